@@ -1,0 +1,74 @@
+using System;
+using System.Drawing.Printing;
+using System.Drawing;
+using FarPoint.Win.Spread;
+
+namespace examplesCSharp
+{
+    public class OwnerPrintDocument : PrintDocument
+    {
+        private FpSpread op_Spread;
+        private FpSpread op1_Spread;
+        public Font PrinterFont;
+
+        public string PatientTitle;
+        public string DoctorTitle;
+
+        //Assigned references to spreadsheets
+        public OwnerPrintDocument(FpSpread aSpread, FpSpread bSpread)
+        {
+            op_Spread = aSpread;
+            op1_Spread = bSpread;
+        }
+
+        //Begin printing of spreadsheet, sets font
+        protected override void OnBeginPrint(PrintEventArgs ev)
+        {
+            base.OnBeginPrint(ev);
+            // A font set by the caller before printing is kept; otherwise Arial 9 is used.
+            if (PrinterFont == null)
+                PrinterFont = new Font("Arial", 9);
+        }
+        //Called for each page to be printed. This method uses FpSpread..GetOwnerPrintPageCount(Graphics, Rectangle, Int32) to calculates the number of pages of a cell assigns the OwnerPrintDraw(Graphics,Rectangle,Int32, Int32) method an area for printing.
+        protected override void OnPrintPage(PrintPageEventArgs e)
+        {
+            base.OnPrintPage(e);
+            int pageCount;
+
+            //Prints first report
+            Rectangle fpSpreadBounds;
+            // The 17-unit offset leaves room for the patient title drawn at the page top, and the
+            // report gets the top-left quarter of the page.
+            fpSpreadBounds = new Rectangle(e.PageBounds.X, e.PageBounds.Y + 17, e.PageBounds.Width / 2, e.PageBounds.Height / 2);
+            pageCount = op_Spread.GetOwnerPrintPageCount(e.Graphics, fpSpreadBounds, 0);
+
+            if (pageCount > 0)
+            {
+                // Only the last page that fits the rectangle is drawn, so a sheet longer than one
+                // page shows just its final part.
+                op_Spread.OwnerPrintDraw(e.Graphics, fpSpreadBounds, 0, pageCount - 1);
+                // Everything goes on one page, so no further pages are requested.
+                e.HasMorePages = false;
+            }
+
+            //Prints second report
+            Rectangle fpSpreadBound2;
+            // This starts 15 units below the doctor title at +235, using the same half-width,
+            // half-height size as the first report.
+            fpSpreadBound2 = new Rectangle(e.PageBounds.X, e.PageBounds.Y + 250, e.PageBounds.Width / 2, e.PageBounds.Height / 2);
+            int page = op1_Spread.GetOwnerPrintPageCount(e.Graphics, fpSpreadBounds, 0);
+
+            if (page > 0)
+            {
+                op1_Spread.OwnerPrintDraw(e.Graphics, fpSpreadBound2, 0, page - 1);
+                e.HasMorePages = false;
+            }
+
+            //Prints header/titles
+            e.Graphics.DrawString(PatientTitle, PrinterFont, new SolidBrush(Color.Black), new Rectangle(e.PageBounds.X, e.PageBounds.Y, e.PageBounds.Width / 2, e.PageBounds.Height / 2));
+            e.Graphics.DrawString(DoctorTitle, PrinterFont, new SolidBrush(Color.Black), new Rectangle(e.PageBounds.X, e.PageBounds.Y + 235, e.PageBounds.Width / 2, e.PageBounds.Height / 2));
+            // The end line sits at a fixed offset, not below the measured report height.
+            e.Graphics.DrawString("End of Reports", PrinterFont, new SolidBrush(Color.Black), new Rectangle(e.PageBounds.X, e.PageBounds.Y + 400, e.PageBounds.Width / 2, e.PageBounds.Height / 2));
+        }
+    }
+}

@@ -1,0 +1,260 @@
+Partial Class AlternatingRowForm
+    Inherits System.Windows.Forms.Form
+
+	'窗体重写 dispose 以清理组件列表。
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing Then
+			If Not (components Is Nothing) Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+
+	'Windows 窗体设计器所必需的
+	Private components As System.ComponentModel.IContainer
+
+	'注意: 下面的过程是 Windows 窗体设计器所必需的
+	'可以使用 Windows 窗体设计器修改它。
+	'不要使用代码编辑器修改它。
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem11 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem13 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem14 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem15 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem16 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem17 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem19 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem20 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem21 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem23 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem24 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem25 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem26 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem27 As System.Windows.Forms.MenuItem
+    Friend WithEvents FpSpread1 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents SheetView1 As FarPoint.Win.Spread.SheetView
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.ListBox1 = New System.Windows.Forms.ListBox()
+        Me.MainMenu1 = New System.Windows.Forms.MainMenu()
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem4 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem5 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem26 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem3 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem6 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem7 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem8 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem9 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem10 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem11 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem12 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem13 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem14 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem15 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem16 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem17 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem18 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem19 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem20 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem21 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem23 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem24 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem25 = New System.Windows.Forms.MenuItem()
+        Me.MenuItem27 = New System.Windows.Forms.MenuItem()
+        Me.FpSpread1 = New FarPoint.Win.Spread.FpSpread()
+        Me.SheetView1 = New FarPoint.Win.Spread.SheetView()
+        CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SheetView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ListBox1
+        '
+        Me.ListBox1.Location = New System.Drawing.Point(472, 24)
+        Me.ListBox1.Name = "ListBox1"
+        Me.ListBox1.Size = New System.Drawing.Size(144, 108)
+        Me.ListBox1.TabIndex = 0
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem20, Me.MenuItem27})
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Index = 0
+        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem2, Me.MenuItem3})
+        Me.MenuItem1.Text = "AlternatingRow"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Index = 0
+        Me.MenuItem2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem4, Me.MenuItem5, Me.MenuItem26})
+        Me.MenuItem2.Text = "方法"
+        '
+        'MenuItem4
+        '
+        Me.MenuItem4.Index = 0
+        Me.MenuItem4.Text = "Equals"
+        '
+        'MenuItem5
+        '
+        Me.MenuItem5.Index = 1
+        Me.MenuItem5.Text = "GetHashCode"
+        '
+        'MenuItem26
+        '
+        Me.MenuItem26.Index = 2
+        Me.MenuItem26.Text = "Invalidate"
+        '
+        'MenuItem3
+        '
+        Me.MenuItem3.Index = 1
+        Me.MenuItem3.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem6, Me.MenuItem7, Me.MenuItem8, Me.MenuItem9, Me.MenuItem10, Me.MenuItem11, Me.MenuItem12, Me.MenuItem13, Me.MenuItem14, Me.MenuItem15, Me.MenuItem16, Me.MenuItem17, Me.MenuItem18, Me.MenuItem19})
+        Me.MenuItem3.Text = "属性"
+        '
+        'MenuItem6
+        '
+        Me.MenuItem6.Index = 0
+        Me.MenuItem6.Text = "BackColor"
+        '
+        'MenuItem7
+        '
+        Me.MenuItem7.Index = 1
+        Me.MenuItem7.Text = "Border"
+        '
+        'MenuItem8
+        '
+        Me.MenuItem8.Index = 2
+        Me.MenuItem8.Text = "CellType"
+        '
+        'MenuItem9
+        '
+        Me.MenuItem9.Index = 3
+        Me.MenuItem9.Text = "Editor"
+        '
+        'MenuItem10
+        '
+        Me.MenuItem10.Index = 4
+        Me.MenuItem10.Text = "Font"
+        '
+        'MenuItem11
+        '
+        Me.MenuItem11.Index = 5
+        Me.MenuItem11.Text = "ForeColor"
+        '
+        'MenuItem12
+        '
+        Me.MenuItem12.Index = 6
+        Me.MenuItem12.Text = "Formatter"
+        '
+        'MenuItem13
+        '
+        Me.MenuItem13.Index = 7
+        Me.MenuItem13.Text = "Horizontal/VerticalAlignment"
+        '
+        'MenuItem14
+        '
+        Me.MenuItem14.Index = 8
+        Me.MenuItem14.Text = "Index"
+        '
+        'MenuItem15
+        '
+        Me.MenuItem15.Index = 9
+        Me.MenuItem15.Text = "Locked"
+        '
+        'MenuItem16
+        '
+        Me.MenuItem16.Index = 10
+        Me.MenuItem16.Text = "Parent"
+        '
+        'MenuItem17
+        '
+        Me.MenuItem17.Index = 11
+        Me.MenuItem17.Text = "ParentStyleName"
+        '
+        'MenuItem18
+        '
+        Me.MenuItem18.Index = 12
+        Me.MenuItem18.Text = "Renderer"
+        '
+        'MenuItem19
+        '
+        Me.MenuItem19.Index = 13
+        Me.MenuItem19.Text = "StyleName"
+        '
+        'MenuItem20
+        '
+        Me.MenuItem20.Index = 1
+        Me.MenuItem20.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem21})
+        Me.MenuItem20.Text = "AlternatingRows"
+        '
+        'MenuItem21
+        '
+        Me.MenuItem21.Index = 0
+        Me.MenuItem21.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem23, Me.MenuItem24, Me.MenuItem25})
+        Me.MenuItem21.Text = "属性"
+        '
+        'MenuItem23
+        '
+        Me.MenuItem23.Index = 0
+        Me.MenuItem23.Text = "Count"
+        '
+        'MenuItem24
+        '
+        Me.MenuItem24.Index = 1
+        Me.MenuItem24.Text = "Item"
+        '
+        'MenuItem25
+        '
+        Me.MenuItem25.Index = 2
+        Me.MenuItem25.Text = "Parent"
+        '
+        'MenuItem27
+        '
+        Me.MenuItem27.Index = 2
+        Me.MenuItem27.Text = "恢复"
+        '
+        'FpSpread1
+        '
+        Me.FpSpread1.Location = New System.Drawing.Point(48, 24)
+        Me.FpSpread1.Name = "FpSpread1"
+        Me.FpSpread1.RetainSelectionBlock = True
+        Me.FpSpread1.Sheets.Add(Me.SheetView1)
+        Me.FpSpread1.Size = New System.Drawing.Size(360, 232)
+        Me.FpSpread1.TabIndex = 1
+        Me.FpSpread1.TabStripRatio = 0.5
+        '
+        'SheetView1
+        '
+        Me.SheetView1.SheetName = "Sheet1"
+        '
+        'AlternatingRowForm
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(672, 405)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.FpSpread1, Me.ListBox1})
+        Me.Menu = Me.MainMenu1
+        Me.Name = "Form1"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "VB - AlternatingRow"
+        CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SheetView1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

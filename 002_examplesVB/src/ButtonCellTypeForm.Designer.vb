@@ -1,0 +1,176 @@
+Partial Class ButtonCellTypeForm
+	Inherits System.Windows.Forms.Form
+
+	'Form overrides dispose to clean up the component list.
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing Then
+			If Not (components Is Nothing) Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+
+	'Required by the Windows Form Designer
+	Private components As System.ComponentModel.IContainer
+
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.  
+	'Do not modify it using the code editor.
+	Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+	Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+	Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem11 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem13 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem14 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem15 As System.Windows.Forms.MenuItem
+	Friend WithEvents FpSpread1 As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents SheetView1 As FarPoint.Win.Spread.SheetView
+	Friend WithEvents FpSpread1_Sheet1 As FarPoint.Win.Spread.SheetView
+	<System.Diagnostics.DebuggerStepThrough()> private sub InitializeComponent()
+		Me.ListBox1 = New System.Windows.Forms.ListBox()
+		Me.MainMenu1 = New System.Windows.Forms.MainMenu()
+		Me.MenuItem1 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem2 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem3 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem4 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem5 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem6 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem7 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem8 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem9 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem10 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem15 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem11 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem12 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem13 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem14 = New System.Windows.Forms.MenuItem()
+		Me.FpSpread1 = New FarPoint.Win.Spread.FpSpread
+		Me.FpSpread1_Sheet1 = New FarPoint.Win.Spread.SheetView
+		Me.SuspendLayout()
+		'
+		'ListBox1
+		'
+		Me.ListBox1.Location = New System.Drawing.Point(368, 40)
+		Me.ListBox1.Name = "ListBox1"
+		Me.ListBox1.Size = New System.Drawing.Size(128, 108)
+		Me.ListBox1.TabIndex = 0
+		'
+		'MainMenu1
+		'
+		Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem14})
+		'
+		'MenuItem1
+		'
+		Me.MenuItem1.Index = 0
+		Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem2})
+		Me.MenuItem1.Text = "ButtonCellType"
+		'
+		'MenuItem2
+		'
+		Me.MenuItem2.Index = 0
+		Me.MenuItem2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem3, Me.MenuItem4, Me.MenuItem5, Me.MenuItem6, Me.MenuItem7, Me.MenuItem8, Me.MenuItem9, Me.MenuItem10, Me.MenuItem15, Me.MenuItem11, Me.MenuItem12, Me.MenuItem13})
+		Me.MenuItem2.Text = "属性"
+		'
+		'MenuItem3
+		'
+		Me.MenuItem3.Index = 0
+		Me.MenuItem3.Text = "ButtonColor"
+		'
+		'MenuItem4
+		'
+		Me.MenuItem4.Index = 1
+		Me.MenuItem4.Text = "DarkColor"
+		'
+		'MenuItem5
+		'
+		Me.MenuItem5.Index = 2
+		Me.MenuItem5.Text = "LightColor"
+		'
+		'MenuItem6
+		'
+		Me.MenuItem6.Index = 3
+		Me.MenuItem6.Text = "Picture"
+		'
+		'MenuItem7
+		'
+		Me.MenuItem7.Index = 4
+		Me.MenuItem7.Text = "PictureDown"
+		'
+		'MenuItem8
+		'
+		Me.MenuItem8.Index = 5
+		Me.MenuItem8.Text = "ShadowSize"
+		'
+		'MenuItem9
+		'
+		Me.MenuItem9.Index = 6
+		Me.MenuItem9.Text = "Text"
+		'
+		'MenuItem10
+		'
+		Me.MenuItem10.Index = 7
+		Me.MenuItem10.Text = "TextAlign"
+		'
+		'MenuItem15
+		'
+		Me.MenuItem15.Index = 8
+		Me.MenuItem15.Text = "TextColor"
+		'
+		'MenuItem11
+		'
+		Me.MenuItem11.Index = 9
+		Me.MenuItem11.Text = "TextDown"
+		'
+		'MenuItem12
+		'
+		Me.MenuItem12.Index = 10
+		Me.MenuItem12.Text = "TwoState"
+		'
+		'MenuItem13
+		'
+		Me.MenuItem13.Index = 11
+		Me.MenuItem13.Text = "WordWrap"
+		'
+		'MenuItem14
+		'
+		Me.MenuItem14.Index = 1
+		Me.MenuItem14.Text = "恢复"
+		'
+		'FpSpread1
+		'
+		Me.FpSpread1.Location = New System.Drawing.Point(32, 40)
+		Me.FpSpread1.Name = "FpSpread1"
+		Me.FpSpread1.Sheets.Add(Me.FpSpread1_Sheet1)
+		Me.FpSpread1.Size = New System.Drawing.Size(288, 200)
+		Me.FpSpread1.TabIndex = 1
+		'
+		'FpSpread1_Sheet1
+		'
+		Me.FpSpread1_Sheet1.ColumnHeader.RowCount = 1
+		Me.FpSpread1_Sheet1.RowHeader.ColumnCount = 1
+		Me.FpSpread1_Sheet1.SheetName = "Sheet1"
+		'
+		'Form1
+		'
+		Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+		Me.ClientSize = New System.Drawing.Size(560, 297)
+		Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.FpSpread1, Me.ListBox1})
+		Me.Menu = Me.MainMenu1
+		Me.Name = "Form1"
+		Me.Text = "VB - ButtonCellType"
+		Me.ResumeLayout(false)
+
+	End Sub
+
+End Class

@@ -1,0 +1,325 @@
+Partial Class CellForm
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem11 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem13 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem14 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem15 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem16 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem17 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem19 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem20 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem21 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem22 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem23 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem24 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem25 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem26 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem27 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem28 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem29 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem30 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem31 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem32 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem33 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem34 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem35 As System.Windows.Forms.MenuItem
+    Friend WithEvents FpSpread1 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents SheetView1 As FarPoint.Win.Spread.SheetView
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer. 
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.ListBox1 = New System.Windows.Forms.ListBox
+        Me.MainMenu1 = New System.Windows.Forms.MainMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.MenuItem4 = New System.Windows.Forms.MenuItem
+        Me.MenuItem5 = New System.Windows.Forms.MenuItem
+        Me.MenuItem34 = New System.Windows.Forms.MenuItem
+        Me.MenuItem6 = New System.Windows.Forms.MenuItem
+        Me.MenuItem7 = New System.Windows.Forms.MenuItem
+        Me.MenuItem8 = New System.Windows.Forms.MenuItem
+        Me.MenuItem9 = New System.Windows.Forms.MenuItem
+        Me.MenuItem3 = New System.Windows.Forms.MenuItem
+        Me.MenuItem10 = New System.Windows.Forms.MenuItem
+        Me.MenuItem11 = New System.Windows.Forms.MenuItem
+        Me.MenuItem12 = New System.Windows.Forms.MenuItem
+        Me.MenuItem13 = New System.Windows.Forms.MenuItem
+        Me.MenuItem14 = New System.Windows.Forms.MenuItem
+        Me.MenuItem15 = New System.Windows.Forms.MenuItem
+        Me.MenuItem16 = New System.Windows.Forms.MenuItem
+        Me.MenuItem17 = New System.Windows.Forms.MenuItem
+        Me.MenuItem18 = New System.Windows.Forms.MenuItem
+        Me.MenuItem19 = New System.Windows.Forms.MenuItem
+        Me.MenuItem20 = New System.Windows.Forms.MenuItem
+        Me.MenuItem21 = New System.Windows.Forms.MenuItem
+        Me.MenuItem22 = New System.Windows.Forms.MenuItem
+        Me.MenuItem23 = New System.Windows.Forms.MenuItem
+        Me.MenuItem24 = New System.Windows.Forms.MenuItem
+        Me.MenuItem25 = New System.Windows.Forms.MenuItem
+        Me.MenuItem26 = New System.Windows.Forms.MenuItem
+        Me.MenuItem27 = New System.Windows.Forms.MenuItem
+        Me.MenuItem28 = New System.Windows.Forms.MenuItem
+        Me.MenuItem29 = New System.Windows.Forms.MenuItem
+        Me.MenuItem30 = New System.Windows.Forms.MenuItem
+        Me.MenuItem31 = New System.Windows.Forms.MenuItem
+        Me.MenuItem32 = New System.Windows.Forms.MenuItem
+        Me.MenuItem33 = New System.Windows.Forms.MenuItem
+        Me.MenuItem35 = New System.Windows.Forms.MenuItem
+        Me.FpSpread1 = New FarPoint.Win.Spread.FpSpread
+        Me.SheetView1 = New FarPoint.Win.Spread.SheetView
+        CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.SheetView1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ListBox1
+        '
+        Me.ListBox1.Location = New System.Drawing.Point(360, 40)
+        Me.ListBox1.Name = "ListBox1"
+        Me.ListBox1.Size = New System.Drawing.Size(136, 134)
+        Me.ListBox1.TabIndex = 0
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem30, Me.MenuItem35})
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Index = 0
+        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem2, Me.MenuItem3})
+        Me.MenuItem1.Text = "Cell"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Index = 0
+        Me.MenuItem2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem4, Me.MenuItem5, Me.MenuItem34, Me.MenuItem6, Me.MenuItem7, Me.MenuItem8, Me.MenuItem9})
+        Me.MenuItem2.Text = "方法"
+        '
+        'MenuItem4
+        '
+        Me.MenuItem4.Index = 0
+        Me.MenuItem4.Text = "Equals"
+        '
+        'MenuItem5
+        '
+        Me.MenuItem5.Index = 1
+        Me.MenuItem5.Text = "GetHashCode"
+        '
+        'MenuItem34
+        '
+        Me.MenuItem34.Index = 2
+        Me.MenuItem34.Text = "Invalidate"
+        '
+        'MenuItem6
+        '
+        Me.MenuItem6.Index = 3
+        Me.MenuItem6.Text = "ToString()"
+        '
+        'MenuItem7
+        '
+        Me.MenuItem7.Index = 4
+        Me.MenuItem7.Text = "ToString(Cell)"
+        '
+        'MenuItem8
+        '
+        Me.MenuItem8.Index = 5
+        Me.MenuItem8.Text = "ToString(Cell, ReferenceStyle)"
+        '
+        'MenuItem9
+        '
+        Me.MenuItem9.Index = 6
+        Me.MenuItem9.Text = "ToString(ReferenceStyle)"
+        '
+        'MenuItem3
+        '
+        Me.MenuItem3.Index = 1
+        Me.MenuItem3.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem10, Me.MenuItem11, Me.MenuItem12, Me.MenuItem13, Me.MenuItem14, Me.MenuItem15, Me.MenuItem16, Me.MenuItem17, Me.MenuItem18, Me.MenuItem19, Me.MenuItem20, Me.MenuItem21, Me.MenuItem22, Me.MenuItem23, Me.MenuItem24, Me.MenuItem25, Me.MenuItem26, Me.MenuItem27, Me.MenuItem28, Me.MenuItem29})
+        Me.MenuItem3.Text = "属性"
+        '
+        'MenuItem10
+        '
+        Me.MenuItem10.Index = 0
+        Me.MenuItem10.Text = "BackColor"
+        '
+        'MenuItem11
+        '
+        Me.MenuItem11.Index = 1
+        Me.MenuItem11.Text = "Border"
+        '
+        'MenuItem12
+        '
+        Me.MenuItem12.Index = 2
+        Me.MenuItem12.Text = "CellType"
+        '
+        'MenuItem13
+        '
+        Me.MenuItem13.Index = 3
+        Me.MenuItem13.Text = "Column"
+        '
+        'MenuItem14
+        '
+        Me.MenuItem14.Index = 4
+        Me.MenuItem14.Text = "ColumnSpan/RowSpan"
+        '
+        'MenuItem15
+        '
+        Me.MenuItem15.Index = 5
+        Me.MenuItem15.Text = "Editor/Formatter/Renderer"
+        '
+        'MenuItem16
+        '
+        Me.MenuItem16.Index = 6
+        Me.MenuItem16.Text = "Font"
+        '
+        'MenuItem17
+        '
+        Me.MenuItem17.Index = 7
+        Me.MenuItem17.Text = "ForeColor"
+        '
+        'MenuItem18
+        '
+        Me.MenuItem18.Index = 8
+        Me.MenuItem18.Text = "Formatter"
+        '
+        'MenuItem19
+        '
+        Me.MenuItem19.Index = 9
+        Me.MenuItem19.Text = "Formula"
+        '
+        'MenuItem20
+        '
+        Me.MenuItem20.Index = 10
+        Me.MenuItem20.Text = "Horizontal/VerticalAlignment"
+        '
+        'MenuItem21
+        '
+        Me.MenuItem21.Index = 11
+        Me.MenuItem21.Text = "Locked"
+        '
+        'MenuItem22
+        '
+        Me.MenuItem22.Index = 12
+        Me.MenuItem22.Text = "Note"
+        '
+        'MenuItem23
+        '
+        Me.MenuItem23.Index = 13
+        Me.MenuItem23.Text = "Parent"
+        '
+        'MenuItem24
+        '
+        Me.MenuItem24.Index = 14
+        Me.MenuItem24.Text = "ParentStyleName"
+        '
+        'MenuItem25
+        '
+        Me.MenuItem25.Index = 15
+        Me.MenuItem25.Text = "Row"
+        '
+        'MenuItem26
+        '
+        Me.MenuItem26.Index = 16
+        Me.MenuItem26.Text = "StyleName"
+        '
+        'MenuItem27
+        '
+        Me.MenuItem27.Index = 17
+        Me.MenuItem27.Text = "Tag"
+        '
+        'MenuItem28
+        '
+        Me.MenuItem28.Index = 18
+        Me.MenuItem28.Text = "Text"
+        '
+        'MenuItem29
+        '
+        Me.MenuItem29.Index = 19
+        Me.MenuItem29.Text = "Value"
+        '
+        'MenuItem30
+        '
+        Me.MenuItem30.Index = 1
+        Me.MenuItem30.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem31})
+        Me.MenuItem30.Text = "Cells"
+        '
+        'MenuItem31
+        '
+        Me.MenuItem31.Index = 0
+        Me.MenuItem31.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem32, Me.MenuItem33})
+        Me.MenuItem31.Text = "属性"
+        '
+        'MenuItem32
+        '
+        Me.MenuItem32.Index = 0
+        Me.MenuItem32.Text = "Item(Int32,Int32)"
+        '
+        'MenuItem33
+        '
+        Me.MenuItem33.Index = 1
+        Me.MenuItem33.Text = "Item(Int32X4)"
+        '
+        'MenuItem35
+        '
+        Me.MenuItem35.Index = 2
+        Me.MenuItem35.Text = "恢复"
+        '
+        'FpSpread1
+        '
+        Me.FpSpread1.Location = New System.Drawing.Point(24, 40)
+        Me.FpSpread1.Name = "FpSpread1"
+        Me.FpSpread1.RetainSelectionBlock = True
+        Me.FpSpread1.Sheets.Add(Me.SheetView1)
+        Me.FpSpread1.Size = New System.Drawing.Size(280, 208)
+        Me.FpSpread1.TabIndex = 1
+        Me.FpSpread1.TabStripRatio = 0.5
+        '
+        'SheetView1
+        '
+        Me.SheetView1.SheetName = "Sheet1"
+        '
+        'Form1
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(544, 313)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.FpSpread1, Me.ListBox1})
+        Me.Menu = Me.MainMenu1
+        Me.Name = "Form1"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "VB - Cell & Cells"
+        CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.SheetView1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

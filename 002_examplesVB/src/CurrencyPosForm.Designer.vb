@@ -1,0 +1,123 @@
+Partial Public Class CurrencyPosForm
+	Inherits System.Windows.Forms.Form
+
+	Private components As System.ComponentModel.IContainer
+	Friend WithEvents FpSpread1 As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents SheetView1 As FarPoint.Win.Spread.SheetView
+	Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+
+	'Form overrides dispose to clean up the component list.
+	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing Then
+			If Not (components Is Nothing) Then
+				components.Dispose()
+			End If
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+
+	'Required by the Windows Form Designer
+	'NOTE: The following procedure is required by the Windows Form Designer
+	'It can be modified using the Windows Form Designer.  
+	'Do not modify it using the code editor.
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+		Me.FpSpread1 = New FarPoint.Win.Spread.FpSpread()
+		Me.SheetView1 = New FarPoint.Win.Spread.SheetView()
+		Me.MainMenu1 = New System.Windows.Forms.MainMenu()
+		Me.MenuItem1 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem2 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem3 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem4 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem5 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem6 = New System.Windows.Forms.MenuItem()
+		Me.MenuItem7 = New System.Windows.Forms.MenuItem()
+		Me.Label1 = New System.Windows.Forms.Label()
+		CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.SheetView1, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.SuspendLayout()
+		'
+		'FpSpread1
+		'
+		Me.FpSpread1.Location = New System.Drawing.Point(40, 80)
+		Me.FpSpread1.Name = "FpSpread1"
+		Me.FpSpread1.RetainSelectionBlock = True
+		Me.FpSpread1.Sheets.Add(Me.SheetView1)
+		Me.FpSpread1.Size = New System.Drawing.Size(320, 168)
+		Me.FpSpread1.TabIndex = 0
+		Me.FpSpread1.TabStripRatio = 0.5
+		'
+		'SheetView1
+		'
+		Me.SheetView1.SheetName = "Sheet1"
+		'
+		'MainMenu1
+		'
+		Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem7})
+		'
+		'MenuItem1
+		'
+		Me.MenuItem1.Index = 0
+		Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem2, Me.MenuItem3, Me.MenuItem4, Me.MenuItem5, Me.MenuItem6})
+		Me.MenuItem1.Text = "CurrencyPositiveFormat"
+		'
+		'MenuItem2
+		'
+		Me.MenuItem2.Index = 0
+		Me.MenuItem2.Text = "CurrencySymbolAfter"
+		'
+		'MenuItem3
+		'
+		Me.MenuItem3.Index = 1
+		Me.MenuItem3.Text = "CurrencySymbolAfterWithSpace"
+		'
+		'MenuItem4
+		'
+		Me.MenuItem4.Index = 2
+		Me.MenuItem4.Text = "CurrencySymbolBefore"
+		'
+		'MenuItem5
+		'
+		Me.MenuItem5.Index = 3
+		Me.MenuItem5.Text = "CurrencySymbolBeforeWithSpace"
+		'
+		'MenuItem6
+		'
+		Me.MenuItem6.Index = 4
+		Me.MenuItem6.Text = "UseRegional"
+		'
+		'MenuItem7
+		'
+		Me.MenuItem7.Index = 1
+		Me.MenuItem7.Text = "恢复"
+		'
+		'Label1
+		'
+		Me.Label1.Location = New System.Drawing.Point(48, 32)
+		Me.Label1.Name = "Label1"
+		Me.Label1.Size = New System.Drawing.Size(320, 24)
+		Me.Label1.TabIndex = 1
+		'
+		'CurrencyPosForm
+		'
+		Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+		Me.ClientSize = New System.Drawing.Size(408, 313)
+		Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.FpSpread1})
+		Me.Menu = Me.MainMenu1
+		Me.Name = "Form1"
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "VB - CurrencyPositiveFormat Enumeration"
+		CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.SheetView1, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.ResumeLayout(False)
+
+	End Sub
+
+End Class

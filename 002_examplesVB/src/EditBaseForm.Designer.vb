@@ -1,0 +1,142 @@
+Partial Public Class EditBaseForm
+	Inherits System.Windows.Forms.Form
+
+	Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+		If disposing AndAlso components IsNot Nothing Then
+			components.Dispose()
+		End If
+		MyBase.Dispose(disposing)
+	End Sub
+
+	Private components As System.ComponentModel.IContainer
+	Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+	Friend WithEvents FpSpread1 As FarPoint.Win.Spread.FpSpread
+	Friend WithEvents FpSpread1_Sheet1 As FarPoint.Win.Spread.SheetView
+	Friend WithEvents Label1 As System.Windows.Forms.Label
+	Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
+	Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
+
+	' Component Inizialized
+	<DebuggerStepThrough()> Private Sub InitializeComponent()
+		Me.MainMenu1 = New System.Windows.Forms.MainMenu
+		Me.MenuItem1 = New System.Windows.Forms.MenuItem
+		Me.MenuItem2 = New System.Windows.Forms.MenuItem
+		Me.MenuItem3 = New System.Windows.Forms.MenuItem
+		Me.MenuItem5 = New System.Windows.Forms.MenuItem
+		Me.MenuItem6 = New System.Windows.Forms.MenuItem
+		Me.MenuItem7 = New System.Windows.Forms.MenuItem
+		Me.MenuItem8 = New System.Windows.Forms.MenuItem
+		Me.MenuItem9 = New System.Windows.Forms.MenuItem
+		Me.MenuItem10 = New System.Windows.Forms.MenuItem
+		Me.MenuItem4 = New System.Windows.Forms.MenuItem
+		Me.FpSpread1 = New FarPoint.Win.Spread.FpSpread
+		Me.FpSpread1_Sheet1 = New FarPoint.Win.Spread.SheetView
+		Me.Label1 = New System.Windows.Forms.Label
+		CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).BeginInit()
+		CType(Me.FpSpread1_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
+		Me.SuspendLayout()
+		'
+		'MainMenu1
+		'
+		Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem4})
+		'
+		'MenuItem1
+		'
+		Me.MenuItem1.Index = 0
+		Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem2, Me.MenuItem3})
+		Me.MenuItem1.Text = "EditBaseCellType"
+		'
+		'MenuItem2
+		'
+		Me.MenuItem2.Index = 0
+		Me.MenuItem2.Text = "构造函数"
+		'
+		'MenuItem3
+		'
+		Me.MenuItem3.Index = 1
+		Me.MenuItem3.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem5, Me.MenuItem6, Me.MenuItem7, Me.MenuItem8, Me.MenuItem9, Me.MenuItem10})
+		Me.MenuItem3.Text = "属性"
+		'
+		'MenuItem5
+		'
+		Me.MenuItem5.Index = 0
+		Me.MenuItem5.Text = "AcceptsArrowKeys"
+		'
+		'MenuItem6
+		'
+		Me.MenuItem6.Index = 1
+		Me.MenuItem6.Text = "BackgroundImage"
+		'
+		'MenuItem7
+		'
+		Me.MenuItem7.Index = 2
+		Me.MenuItem7.Text = "StringTrim"
+		'
+		'MenuItem8
+		'
+		Me.MenuItem8.Index = 3
+		Me.MenuItem8.Text = "SubEditor"
+		'
+		'MenuItem9
+		'
+		Me.MenuItem9.Index = 4
+		Me.MenuItem9.Text = "TextOrientation"
+		'
+		'MenuItem10
+		'
+		Me.MenuItem10.Index = 5
+		Me.MenuItem10.Text = "WordWrap"
+		'
+		'MenuItem4
+		'
+		Me.MenuItem4.Index = 1
+		Me.MenuItem4.Text = "恢复"
+		'
+		'FpSpread1
+		'
+		Me.FpSpread1.Location = New System.Drawing.Point(48, 40)
+		Me.FpSpread1.Name = "FpSpread1"
+		Me.FpSpread1.RetainSelectionBlock = True
+		Me.FpSpread1.Sheets.Add(Me.FpSpread1_Sheet1)
+		Me.FpSpread1.Size = New System.Drawing.Size(368, 200)
+		Me.FpSpread1.TabIndex = 0
+		Me.FpSpread1.TabStripRatio = 0.5
+		'
+		'FpSpread1_Sheet1
+		'
+		Me.FpSpread1_Sheet1.SheetName = "Sheet1"
+		'
+		'Label1
+		'
+		Me.Label1.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+		Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+		Me.Label1.ForeColor = System.Drawing.Color.DarkBlue
+		Me.Label1.Location = New System.Drawing.Point(48, 264)
+		Me.Label1.Name = "Label1"
+		Me.Label1.Size = New System.Drawing.Size(368, 80)
+		Me.Label1.TabIndex = 1
+		'
+		'EditBaseForm
+		'
+		Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+		Me.ClientSize = New System.Drawing.Size(472, 397)
+		Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.Label1, Me.FpSpread1})
+		Me.Menu = Me.MainMenu1
+		Me.Name = "Form1"
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+		Me.Text = "VB - EditBaseCellType"
+		CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).EndInit()
+		CType(Me.FpSpread1_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
+		Me.ResumeLayout(False)
+
+	End Sub
+
+End Class

@@ -1,0 +1,349 @@
+Partial Class NamedStyleForm
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents FpSpread1 As FarPoint.Win.Spread.FpSpread
+    Friend WithEvents SheetView1 As FarPoint.Win.Spread.SheetView
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.ListBox1 = New System.Windows.Forms.ListBox
+        Me.FpSpread1 = New FarPoint.Win.Spread.FpSpread
+        Me.FpSpread1_Sheet1 = New FarPoint.Win.Spread.SheetView
+        Me.MainMenu1 = New System.Windows.Forms.MainMenu
+        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.MenuItem6 = New System.Windows.Forms.MenuItem
+        Me.MenuItem7 = New System.Windows.Forms.MenuItem
+        Me.MenuItem8 = New System.Windows.Forms.MenuItem
+        Me.MenuItem3 = New System.Windows.Forms.MenuItem
+        Me.MenuItem9 = New System.Windows.Forms.MenuItem
+        Me.MenuItem10 = New System.Windows.Forms.MenuItem
+        Me.MenuItem11 = New System.Windows.Forms.MenuItem
+        Me.MenuItem12 = New System.Windows.Forms.MenuItem
+        Me.MenuItem13 = New System.Windows.Forms.MenuItem
+        Me.MenuItem14 = New System.Windows.Forms.MenuItem
+        Me.MenuItem15 = New System.Windows.Forms.MenuItem
+        Me.MenuItem16 = New System.Windows.Forms.MenuItem
+        Me.MenuItem17 = New System.Windows.Forms.MenuItem
+        Me.MenuItem19 = New System.Windows.Forms.MenuItem
+        Me.MenuItem20 = New System.Windows.Forms.MenuItem
+        Me.MenuItem21 = New System.Windows.Forms.MenuItem
+        Me.MenuItem22 = New System.Windows.Forms.MenuItem
+        Me.MenuItem23 = New System.Windows.Forms.MenuItem
+        Me.MenuItem24 = New System.Windows.Forms.MenuItem
+        Me.MenuItem25 = New System.Windows.Forms.MenuItem
+        Me.MenuItem26 = New System.Windows.Forms.MenuItem
+        Me.MenuItem27 = New System.Windows.Forms.MenuItem
+        Me.MenuItem4 = New System.Windows.Forms.MenuItem
+        Me.MenuItem18 = New System.Windows.Forms.MenuItem
+        Me.MenuItem28 = New System.Windows.Forms.MenuItem
+        Me.MenuItem29 = New System.Windows.Forms.MenuItem
+        Me.MenuItem30 = New System.Windows.Forms.MenuItem
+        Me.MenuItem31 = New System.Windows.Forms.MenuItem
+        Me.MenuItem32 = New System.Windows.Forms.MenuItem
+        Me.MenuItem33 = New System.Windows.Forms.MenuItem
+        Me.MenuItem34 = New System.Windows.Forms.MenuItem
+        Me.MenuItem35 = New System.Windows.Forms.MenuItem
+        Me.MenuItem36 = New System.Windows.Forms.MenuItem
+        Me.MenuItem5 = New System.Windows.Forms.MenuItem
+        Me.MenuItem37 = New System.Windows.Forms.MenuItem
+        Me.MenuItem38 = New System.Windows.Forms.MenuItem
+        CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.FpSpread1_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'ListBox1
+        '
+        Me.ListBox1.Location = New System.Drawing.Point(392, 24)
+        Me.ListBox1.Name = "ListBox1"
+        Me.ListBox1.Size = New System.Drawing.Size(200, 173)
+        Me.ListBox1.TabIndex = 0
+        '
+        'FpSpread1
+        '
+        Me.FpSpread1.Location = New System.Drawing.Point(32, 24)
+        Me.FpSpread1.Name = "FpSpread1"
+        Me.FpSpread1.RetainSelectionBlock = True
+        Me.FpSpread1.Sheets.Add(Me.FpSpread1_Sheet1)
+        Me.FpSpread1.Size = New System.Drawing.Size(336, 176)
+        Me.FpSpread1.TabIndex = 1
+        Me.FpSpread1.TabStripRatio = 0.5
+        '
+        'FpSpread1_Sheet1
+        '
+        Me.FpSpread1_Sheet1.SheetName = "Sheet1"
+        '
+        'MainMenu1
+        '
+        Me.MainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem38})
+        '
+        'MenuItem1
+        '
+        Me.MenuItem1.Index = 0
+        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem2, Me.MenuItem3, Me.MenuItem4, Me.MenuItem5})
+        Me.MenuItem1.Text = "NamedStyle"
+        '
+        'MenuItem2
+        '
+        Me.MenuItem2.Index = 0
+        Me.MenuItem2.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem6, Me.MenuItem7, Me.MenuItem8})
+        Me.MenuItem2.Text = "构造函数"
+        '
+        'MenuItem6
+        '
+        Me.MenuItem6.Index = 0
+        Me.MenuItem6.Text = "String"
+        '
+        'MenuItem7
+        '
+        Me.MenuItem7.Index = 1
+        Me.MenuItem7.Text = "String,String"
+        '
+        'MenuItem8
+        '
+        Me.MenuItem8.Index = 2
+        Me.MenuItem8.Text = "String,String,StyleInfo"
+        '
+        'MenuItem3
+        '
+        Me.MenuItem3.Index = 1
+        Me.MenuItem3.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem9, Me.MenuItem10, Me.MenuItem11, Me.MenuItem12, Me.MenuItem13, Me.MenuItem14, Me.MenuItem15, Me.MenuItem16, Me.MenuItem17, Me.MenuItem19, Me.MenuItem20, Me.MenuItem21, Me.MenuItem22, Me.MenuItem23, Me.MenuItem24, Me.MenuItem25, Me.MenuItem26, Me.MenuItem27})
+        Me.MenuItem3.Text = "方法"
+        '
+        'MenuItem9
+        '
+        Me.MenuItem9.Index = 0
+        Me.MenuItem9.Text = "Clone"
+        '
+        'MenuItem10
+        '
+        Me.MenuItem10.Index = 1
+        Me.MenuItem10.Text = "CopyFrom"
+        '
+        'MenuItem11
+        '
+        Me.MenuItem11.Index = 2
+        Me.MenuItem11.Text = "Deserialize"
+        '
+        'MenuItem12
+        '
+        Me.MenuItem12.Index = 3
+        Me.MenuItem12.Text = "Equals"
+        '
+        'MenuItem13
+        '
+        Me.MenuItem13.Index = 4
+        Me.MenuItem13.Text = "GetHashCode"
+        '
+        'MenuItem14
+        '
+        Me.MenuItem14.Index = 5
+        Me.MenuItem14.Text = "op_Equality"
+        '
+        'MenuItem15
+        '
+        Me.MenuItem15.Index = 6
+        Me.MenuItem15.Text = "op_Inequality"
+        '
+        'MenuItem16
+        '
+        Me.MenuItem16.Index = 7
+        Me.MenuItem16.Text = "恢复"
+        '
+        'MenuItem17
+        '
+        Me.MenuItem17.Index = 8
+        Me.MenuItem17.Text = "ResetBackColor"
+        '
+        'MenuItem19
+        '
+        Me.MenuItem19.Index = 9
+        Me.MenuItem19.Text = "ResetBorder"
+        '
+        'MenuItem20
+        '
+        Me.MenuItem20.Index = 10
+        Me.MenuItem20.Text = "ResetCellType"
+        '
+        'MenuItem21
+        '
+        Me.MenuItem21.Index = 11
+        Me.MenuItem21.Text = "ResetEditor/Formatter/Renderer"
+        '
+        'MenuItem22
+        '
+        Me.MenuItem22.Index = 12
+        Me.MenuItem22.Text = "ResetFont"
+        '
+        'MenuItem23
+        '
+        Me.MenuItem23.Index = 13
+        Me.MenuItem23.Text = "ResetForeColor"
+        '
+        'MenuItem24
+        '
+        Me.MenuItem24.Index = 14
+        Me.MenuItem24.Text = "ResetHorizontal/VerticalAlignment"
+        '
+        'MenuItem25
+        '
+        Me.MenuItem25.Index = 15
+        Me.MenuItem25.Text = "ResetLocked"
+        '
+        'MenuItem26
+        '
+        Me.MenuItem26.Index = 16
+        Me.MenuItem26.Text = "ResetProperty"
+        '
+        'MenuItem27
+        '
+        Me.MenuItem27.Index = 17
+        Me.MenuItem27.Text = "Serialize"
+        '
+        'MenuItem4
+        '
+        Me.MenuItem4.Index = 2
+        Me.MenuItem4.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem18, Me.MenuItem28, Me.MenuItem29, Me.MenuItem30, Me.MenuItem31, Me.MenuItem32, Me.MenuItem33, Me.MenuItem34, Me.MenuItem35, Me.MenuItem36})
+        Me.MenuItem4.Text = "属性"
+        '
+        'MenuItem18
+        '
+        Me.MenuItem18.Index = 0
+        Me.MenuItem18.Text = "BackColor"
+        '
+        'MenuItem28
+        '
+        Me.MenuItem28.Index = 1
+        Me.MenuItem28.Text = "Border"
+        '
+        'MenuItem29
+        '
+        Me.MenuItem29.Index = 2
+        Me.MenuItem29.Text = "CellType"
+        '
+        'MenuItem30
+        '
+        Me.MenuItem30.Index = 3
+        Me.MenuItem30.Text = "Editor/Formatter/Renderer"
+        '
+        'MenuItem31
+        '
+        Me.MenuItem31.Index = 4
+        Me.MenuItem31.Text = "Font"
+        '
+        'MenuItem32
+        '
+        Me.MenuItem32.Index = 5
+        Me.MenuItem32.Text = "ForeColor"
+        '
+        'MenuItem33
+        '
+        Me.MenuItem33.Index = 6
+        Me.MenuItem33.Text = "Horizontal/VerticalAlignment"
+        '
+        'MenuItem34
+        '
+        Me.MenuItem34.Index = 7
+        Me.MenuItem34.Text = "Locked"
+        '
+        'MenuItem35
+        '
+        Me.MenuItem35.Index = 8
+        Me.MenuItem35.Text = "Name"
+        '
+        'MenuItem36
+        '
+        Me.MenuItem36.Index = 9
+        Me.MenuItem36.Text = "Parent"
+        '
+        'MenuItem5
+        '
+        Me.MenuItem5.Index = 3
+        Me.MenuItem5.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem37})
+        Me.MenuItem5.Text = "事件"
+        '
+        'MenuItem37
+        '
+        Me.MenuItem37.Index = 0
+        Me.MenuItem37.Text = "Changed"
+        '
+        'MenuItem38
+        '
+        Me.MenuItem38.Index = 1
+        Me.MenuItem38.Text = "恢复"
+        '
+        'NamedStyleForm
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(624, 273)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.FpSpread1, Me.ListBox1})
+        Me.Menu = Me.MainMenu1
+        Me.Name = "Form1"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "VB - NamedStyle"
+        CType(Me.FpSpread1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.FpSpread1_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+#End Region
+
+    Friend WithEvents FpSpread1_Sheet1 As FarPoint.Win.Spread.SheetView
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem8 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem10 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem11 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem13 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem14 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem15 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem16 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem17 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem19 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem20 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem21 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem22 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem23 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem24 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem25 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem26 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem27 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem28 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem29 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem30 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem31 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem32 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem33 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem34 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem35 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem36 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem37 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem38 As System.Windows.Forms.MenuItem
+End Class

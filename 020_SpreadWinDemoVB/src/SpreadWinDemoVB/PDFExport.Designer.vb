@@ -1,0 +1,263 @@
+Namespace SpreadWinDemoVB
+Partial Class PDFExport
+    Inherits System.Windows.Forms.Form
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If components IsNot Nothing Then
+                components.Dispose()
+            End If
+            MyBase.Dispose(disposing)
+        End If
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    '''<summary>
+    '''Required method for Designer support - do not modify
+    '''the contents of this method with the code editor.
+    '''</summary>
+    Private Sub InitializeComponent()
+        Dim EnhancedColumnHeaderRenderer7 As FarPoint.Win.Spread.CellType.EnhancedColumnHeaderRenderer = New FarPoint.Win.Spread.CellType.EnhancedColumnHeaderRenderer()
+        Dim EnhancedRowHeaderRenderer7 As FarPoint.Win.Spread.CellType.EnhancedRowHeaderRenderer = New FarPoint.Win.Spread.CellType.EnhancedRowHeaderRenderer()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(PDFExport))
+        Me.SplitContainer1 = New System.Windows.Forms.SplitContainer()
+        Me.SplitContainer2 = New System.Windows.Forms.SplitContainer()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.fpSpread1 = New FarPoint.Win.Spread.FpSpread()
+        Me.fpSpread1_Sheet1 = New FarPoint.Win.Spread.SheetView()
+        Me.btnExport = New System.Windows.Forms.Button()
+        Me.TabControl1 = New System.Windows.Forms.TabControl()
+        Me.tabCSharp = New System.Windows.Forms.TabPage()
+        Me.RichTextBox3 = New System.Windows.Forms.RichTextBox()
+        Me.tabVB = New System.Windows.Forms.TabPage()
+        Me.RichTextBox4 = New System.Windows.Forms.RichTextBox()
+        Me.saveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
+        Me.SplitContainer1.Panel1.SuspendLayout()
+        Me.SplitContainer1.Panel2.SuspendLayout()
+        Me.SplitContainer1.SuspendLayout()
+        Me.SplitContainer2.Panel1.SuspendLayout()
+        Me.SplitContainer2.Panel2.SuspendLayout()
+        Me.SplitContainer2.SuspendLayout()
+        CType(Me.fpSpread1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.fpSpread1_Sheet1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.TabControl1.SuspendLayout()
+        Me.tabCSharp.SuspendLayout()
+        Me.tabVB.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'EnhancedColumnHeaderRenderer7
+        '
+        EnhancedColumnHeaderRenderer7.ActiveBackgroundColor = System.Drawing.Color.Empty
+        CType(EnhancedColumnHeaderRenderer7, System.Windows.Forms.Control).Name = "EnhancedColumnHeaderRenderer7"
+        EnhancedColumnHeaderRenderer7.NormalBackgroundColor = System.Drawing.Color.Empty
+        EnhancedColumnHeaderRenderer7.SelectedActiveBackgroundColor = System.Drawing.Color.Empty
+        EnhancedColumnHeaderRenderer7.SelectedBackgroundColor = System.Drawing.Color.Empty
+        CType(EnhancedColumnHeaderRenderer7, FarPoint.Win.FpButton).TextRotationAngle = 0.0R
+        CType(EnhancedColumnHeaderRenderer7, FarPoint.Win.FpButton).WordWrap = False
+        '
+        'EnhancedRowHeaderRenderer7
+        '
+        CType(EnhancedRowHeaderRenderer7, System.Windows.Forms.Control).Name = "EnhancedRowHeaderRenderer7"
+        CType(EnhancedRowHeaderRenderer7, FarPoint.Win.FpButton).TextRotationAngle = 0.0R
+        CType(EnhancedRowHeaderRenderer7, FarPoint.Win.FpButton).WordWrap = False
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer1.Location = New System.Drawing.Point(0, 0)
+        Me.SplitContainer1.Margin = New System.Windows.Forms.Padding(4)
+        Me.SplitContainer1.Name = "SplitContainer1"
+        Me.SplitContainer1.Orientation = System.Windows.Forms.Orientation.Horizontal
+        '
+        'SplitContainer1.Panel1
+        '
+        Me.SplitContainer1.Panel1.Controls.Add(Me.SplitContainer2)
+        '
+        'SplitContainer1.Panel2
+        '
+        Me.SplitContainer1.Panel2.Controls.Add(Me.TabControl1)
+        Me.SplitContainer1.Panel2.Padding = New System.Windows.Forms.Padding(13, 6, 13, 6)
+        Me.SplitContainer1.Panel2Collapsed = True
+        Me.SplitContainer1.Size = New System.Drawing.Size(1045, 1015)
+        Me.SplitContainer1.SplitterDistance = 481
+        Me.SplitContainer1.SplitterWidth = 5
+        Me.SplitContainer1.TabIndex = 0
+        '
+        'SplitContainer2
+        '
+        Me.SplitContainer2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainer2.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.SplitContainer2.IsSplitterFixed = True
+        Me.SplitContainer2.Location = New System.Drawing.Point(0, 0)
+        Me.SplitContainer2.Margin = New System.Windows.Forms.Padding(4)
+        Me.SplitContainer2.Name = "SplitContainer2"
+        Me.SplitContainer2.Orientation = System.Windows.Forms.Orientation.Horizontal
+        '
+        'SplitContainer2.Panel1
+        '
+        Me.SplitContainer2.Panel1.BackColor = System.Drawing.Color.Lavender
+        Me.SplitContainer2.Panel1.Controls.Add(Me.Label1)
+        Me.SplitContainer2.Panel1.Controls.Add(Me.Label2)
+        '
+        'SplitContainer2.Panel2
+        '
+        Me.SplitContainer2.Panel2.Controls.Add(Me.fpSpread1)
+        Me.SplitContainer2.Panel2.Controls.Add(Me.btnExport)
+        Me.SplitContainer2.Panel2.Padding = New System.Windows.Forms.Padding(13, 37, 13, 6)
+        Me.SplitContainer2.Size = New System.Drawing.Size(1045, 1015)
+        Me.SplitContainer2.SplitterDistance = 100
+        Me.SplitContainer2.SplitterWidth = 1
+        Me.SplitContainer2.TabIndex = 0
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.Label1.Font = New System.Drawing.Font("宋体", 14.25!, System.Drawing.FontStyle.Underline)
+        Me.Label1.Location = New System.Drawing.Point(0, 0)
+        Me.Label1.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(299, 29)
+        Me.Label1.TabIndex = 4
+        Me.Label1.Text = "打印 (导出) 到 PDF"
+        '
+        'Label2
+        '
+        Me.Label2.Font = New System.Drawing.Font("宋体", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.Location = New System.Drawing.Point(5, 30)
+        Me.Label2.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Padding = New System.Windows.Forms.Padding(0, 6, 0, 0)
+        Me.Label2.Size = New System.Drawing.Size(823, 74)
+        Me.Label2.TabIndex = 3
+        Me.Label2.Text = resources.GetString("Label2.Text")
+        '
+        'fpSpread1
+        '
+        Me.fpSpread1.About = "4.0.2000.2005"
+        Me.fpSpread1.AccessibleDescription = ""
+        Me.fpSpread1.Location = New System.Drawing.Point(9, 41)
+        Me.fpSpread1.Margin = New System.Windows.Forms.Padding(4)
+        Me.fpSpread1.Name = "fpSpread1"
+        Me.fpSpread1.Sheets.AddRange(New FarPoint.Win.Spread.SheetView() {Me.fpSpread1_Sheet1})
+        Me.fpSpread1.Size = New System.Drawing.Size(1013, 416)
+        Me.fpSpread1.TabIndex = 7
+        '
+        'fpSpread1_Sheet1
+        '
+        Me.fpSpread1_Sheet1.Reset()
+        Me.fpSpread1_Sheet1.SheetName = "Sheet1"
+        '
+        'btnExport
+        '
+        Me.btnExport.Location = New System.Drawing.Point(9, 5)
+        Me.btnExport.Margin = New System.Windows.Forms.Padding(4)
+        Me.btnExport.Name = "btnExport"
+        Me.btnExport.Size = New System.Drawing.Size(117, 28)
+        Me.btnExport.TabIndex = 3
+        Me.btnExport.Text = "导出到PDF"
+        Me.btnExport.UseVisualStyleBackColor = True
+        '
+        'TabControl1
+        '
+        Me.TabControl1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.TabControl1.Controls.Add(Me.tabCSharp)
+        Me.TabControl1.Controls.Add(Me.tabVB)
+        Me.TabControl1.Location = New System.Drawing.Point(16, 18)
+        Me.TabControl1.Margin = New System.Windows.Forms.Padding(4)
+        Me.TabControl1.Name = "TabControl1"
+        Me.TabControl1.SelectedIndex = 0
+        Me.TabControl1.Size = New System.Drawing.Size(1013, 443)
+        Me.TabControl1.TabIndex = 6
+        '
+        'tabCSharp
+        '
+        Me.tabCSharp.Controls.Add(Me.RichTextBox3)
+        Me.tabCSharp.Location = New System.Drawing.Point(5, 27)
+        Me.tabCSharp.Margin = New System.Windows.Forms.Padding(4)
+        Me.tabCSharp.Name = "tabCSharp"
+        Me.tabCSharp.Size = New System.Drawing.Size(1003, 411)
+        Me.tabCSharp.TabIndex = 0
+        Me.tabCSharp.Text = "C#"
+        Me.tabCSharp.UseVisualStyleBackColor = True
+        '
+        'RichTextBox3
+        '
+        Me.RichTextBox3.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.RichTextBox3.Location = New System.Drawing.Point(0, -1)
+        Me.RichTextBox3.Margin = New System.Windows.Forms.Padding(4)
+        Me.RichTextBox3.Name = "RichTextBox3"
+        Me.RichTextBox3.Size = New System.Drawing.Size(1003, 411)
+        Me.RichTextBox3.TabIndex = 2
+        Me.RichTextBox3.Text = resources.GetString("RichTextBox3.Text")
+        '
+        'tabVB
+        '
+        Me.tabVB.Controls.Add(Me.RichTextBox4)
+        Me.tabVB.Location = New System.Drawing.Point(5, 27)
+        Me.tabVB.Margin = New System.Windows.Forms.Padding(4)
+        Me.tabVB.Name = "tabVB"
+        Me.tabVB.Size = New System.Drawing.Size(1003, 411)
+        Me.tabVB.TabIndex = 1
+        Me.tabVB.Text = "VB.NET"
+        Me.tabVB.UseVisualStyleBackColor = True
+        '
+        'RichTextBox4
+        '
+        Me.RichTextBox4.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left) _
+            Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.RichTextBox4.Location = New System.Drawing.Point(0, -1)
+        Me.RichTextBox4.Margin = New System.Windows.Forms.Padding(4)
+        Me.RichTextBox4.Name = "RichTextBox4"
+        Me.RichTextBox4.Size = New System.Drawing.Size(1007, 290)
+        Me.RichTextBox4.TabIndex = 3
+        Me.RichTextBox4.Text = resources.GetString("RichTextBox4.Text")
+        '
+        'PDFExport
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(8.0!, 16.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.White
+        Me.ClientSize = New System.Drawing.Size(1045, 1015)
+        Me.Controls.Add(Me.SplitContainer1)
+        Me.Margin = New System.Windows.Forms.Padding(4)
+        Me.Name = "PDFExport"
+        Me.Text = "PDF 导出"
+        Me.SplitContainer1.Panel1.ResumeLayout(False)
+        Me.SplitContainer1.Panel2.ResumeLayout(False)
+        Me.SplitContainer1.ResumeLayout(False)
+        Me.SplitContainer2.Panel1.ResumeLayout(False)
+        Me.SplitContainer2.Panel1.PerformLayout()
+        Me.SplitContainer2.Panel2.ResumeLayout(False)
+        Me.SplitContainer2.ResumeLayout(False)
+        CType(Me.fpSpread1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.fpSpread1_Sheet1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.TabControl1.ResumeLayout(False)
+        Me.tabCSharp.ResumeLayout(False)
+        Me.tabVB.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Private WithEvents btnExport As System.Windows.Forms.Button
+
+    Private saveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Private SplitContainer2 As System.Windows.Forms.SplitContainer
+    Private SplitContainer1 As System.Windows.Forms.SplitContainer
+    Private TabControl1 As System.Windows.Forms.TabControl
+    Private tabCSharp As System.Windows.Forms.TabPage
+    Private tabVB As System.Windows.Forms.TabPage
+    Private RichTextBox3 As System.Windows.Forms.RichTextBox
+    Private RichTextBox4 As System.Windows.Forms.RichTextBox
+    Private WithEvents fpSpread1 As FarPoint.Win.Spread.FpSpread
+    Private fpSpread1_Sheet1 As FarPoint.Win.Spread.SheetView
+    Private Label1 As System.Windows.Forms.Label
+    Private Label2 As System.Windows.Forms.Label
+End Class
+End Namespace
