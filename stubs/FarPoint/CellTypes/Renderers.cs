@@ -1,0 +1,35 @@
+// Part of the stand-in for the grid control library (shared/STANDIN.md): renderers. Header renderers paint a plain header.
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace FarPoint.Win.Spread.CellType
+{
+    /// <summary>Paints one cell; the grid calls the renderer set on a cell's style.</summary>
+    public interface IRenderer
+    {
+        void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor);
+    }
+
+    /// <summary>A plain raised header cell with its label centred.</summary>
+    public class ColumnHeaderRenderer : IRenderer
+    {
+        public void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
+            using (var pen = new Pen(Color.FromArgb(appearance.BackColor.A, SystemColors.ControlDark)))
+            {
+                g.DrawLine(pen, r.Left, r.Bottom - 1, r.Right - 1, r.Bottom - 1);
+                g.DrawLine(pen, r.Right - 1, r.Top, r.Right - 1, r.Bottom - 1);
+            }
+            if (value != null)
+                TextRenderer.DrawText(g, value.ToString(), appearance.Font, r, appearance.ForeColor,
+                    TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
+        }
+    }
+
+    /// <summary>Row headers look as column headers do.</summary>
+    public class RowHeaderRenderer : ColumnHeaderRenderer { }
+
+    /// <summary>The sheet corner looks as a header cell does.</summary>
+    public class CornerRenderer : ColumnHeaderRenderer { }
+}

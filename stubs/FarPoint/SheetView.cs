@@ -1,0 +1,234 @@
+// Part of the stand-in for the grid control library (shared/STANDIN.md): a sheet, its headers and its child sheets.
+using System.Collections;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Data;
+using System.Drawing;
+using FarPoint.Win.Spread.Model;
+
+namespace FarPoint.Win.Spread
+{
+    /// <summary>The models that hold a sheet's state.</summary>
+    public class SheetViewModels
+    {
+        private readonly SheetView sheet;
+        private ISheetDataModel data;
+
+        internal SheetViewModels(SheetView sheet) => this.sheet = sheet;
+
+        public ISheetDataModel Data
+        {
+            get => data;
+            set { data = value; sheet.Invalidate(); }
+        }
+    }
+
+    /// <summary>The column header band of a sheet.</summary>
+    public class ColumnHeader
+    {
+        internal ColumnHeader(SheetView sheet) => Cells = new Cells(sheet, Store);
+        internal readonly CellStore Store = new CellStore();
+        public StyleInfo DefaultStyle { get; } = new StyleInfo();
+        public Cells Cells { get; }
+    }
+
+    /// <summary>The row header band of a sheet.</summary>
+    public class RowHeader
+    {
+        internal RowHeader(SheetView sheet) => Cells = new Cells(sheet, Store);
+        internal readonly CellStore Store = new CellStore();
+        public StyleInfo DefaultStyle { get; } = new StyleInfo();
+        public Cells Cells { get; }
+        public HeaderAutoText AutoText { get; set; } = HeaderAutoText.Numbers;
+    }
+
+    /// <summary>The cell where the two header bands meet.</summary>
+    public class SheetCorner
+    {
+        public StyleInfo DefaultStyle { get; } = new StyleInfo();
+    }
+
+    /// <summary>
+    /// One sheet of the grid. A sheet bound to a DataSet table shows its rows; a row whose
+    /// relations have child rows can be expanded to child sheets shown below it.
+    /// </summary>
+    public class SheetView : ISupportInitialize
+    {
+        internal const int DefaultRowHeight = 20, DefaultColumnWidth = 60, HeaderHeight = 20, RowHeaderWidth = 40;
+
+        private readonly Dictionary<int, int> columnWidths = new Dictionary<int, int>();
+        private readonly HashSet<int> expandedRows = new HashSet<int>();
+        private readonly Dictionary<(int, int), SheetView> childViews = new Dictionary<(int, int), SheetView>();
+        private FpSpread owner;
+        private SheetView parentView;
+
+        public SheetView()
+        {
+            Reset();
+        }
+
+        /// <summary>Returns the sheet to a new, empty, unbound state.</summary>
+        public void Reset()
+        {
+            DataCells = new CellStore();
+            Cells = new Cells(this, DataCells);
+            Models = new SheetViewModels(this) { Data = new DefaultSheetDataModel(500, 26) };
+            ColumnHeader = new ColumnHeader(this);
+            RowHeader = new RowHeader(this);
+            SheetCorner = new SheetCorner();
+            DefaultStyle = new StyleInfo { BackColor = SystemColors.Window, ForeColor = SystemColors.WindowText };
+            AlternatingRows = new AlternatingRows();
+            GrayAreaBackColor = SystemColors.ControlDark;
+            columnWidths.Clear();
+            expandedRows.Clear();
+            childViews.Clear();
+            Invalidate();
+        }
+
+        internal CellStore DataCells { get; private set; }
+        public Cells Cells { get; private set; }
+        public SheetViewModels Models { get; private set; }
+        public ColumnHeader ColumnHeader { get; private set; }
+        public RowHeader RowHeader { get; private set; }
+        public SheetCorner SheetCorner { get; private set; }
+        public StyleInfo SheetCornerStyle => SheetCorner.DefaultStyle;
+        public StyleInfo DefaultStyle { get; private set; }
+        public AlternatingRows AlternatingRows { get; private set; }
+        public Color GrayAreaBackColor { get; set; }
+        public string SheetName { get; set; }
+        public ReferenceStyle ReferenceStyle { get; set; }
+
+        public int RowCount
+        {
+            get => (Models.Data as DefaultSheetDataModel)?.RowCount ?? 0;
+            set { if (Models.Data is DefaultSheetDataModel d) d.RowCount = value; Invalidate(); }
+        }
+
+        public int ColumnCount
+        {
+            get => (Models.Data as DefaultSheetDataModel)?.ColumnCount ?? 0;
+            set { if (Models.Data is DefaultSheetDataModel d) d.ColumnCount = value; Invalidate(); }
+        }
+
+        /// <summary>The DataView the sheet is bound to.</summary>
+        public DataView GetDataView(bool create) => (Models.Data as DefaultSheetDataModel)?.View;
+
+        public void SetColumnWidth(int column, int width)
+        {
+            columnWidths[column] = width;
+            Invalidate();
+        }
+
+        internal int GetColumnWidth(int column) => columnWidths.TryGetValue(column, out var w) ? w : DefaultColumnWidth;
+
+        internal int GetRowHeight(int row) => DefaultRowHeight;
+
+        /// <summary>The grid that shows this sheet, directly or as a child of one of its sheets.</summary>
+        internal FpSpread Owner
+        {
+            get => owner ?? parentView?.Owner;
+            set => owner = value;
+        }
+
+        internal void Invalidate() => Owner?.Invalidate();
+
+        /// <summary>The text of a cell: its value as a string.</summary>
+        internal string GetText(int row, int column) => Models.Data.GetValue(row, column)?.ToString();
+
+        /// <summary>The label a column header cell shows: a set value, else the bound column's name, else the column letter.</summary>
+        internal string GetColumnLabel(int column)
+        {
+            var set = ColumnHeader.Store.Find(0, column)?.Value;
+            if (set != null) return set.ToString();
+            var name = (Models.Data as DefaultSheetDataModel)?.GetColumnName(column);
+            if (name != null) return name;
+            string letters = "";
+            for (int c = column + 1; c > 0; c = (c - 1) / 26) letters = (char)('A' + (c - 1) % 26) + letters;
+            return letters;
+        }
+
+        internal string GetRowLabel(int row)
+        {
+            var set = RowHeader.Store.Find(row, 0)?.Value;
+            if (set != null) return set.ToString();
+            return RowHeader.AutoText == HeaderAutoText.Blank ? null : (row + 1).ToString();
+        }
+
+        /// <summary>Whether any relation of the bound table has rows under this row.</summary>
+        internal bool HasChildRows(int row)
+        {
+            if (!(Models.Data is DefaultSheetDataModel d) || d.View == null) return false;
+            for (int i = 0; i < d.ChildRelationCount; i++)
+                if (d.GetChildRows(row, i)?.Count > 0) return true;
+            return false;
+        }
+
+        public bool IsRowExpanded(int row) => expandedRows.Contains(row);
+
+        /// <summary>
+        /// Shows or hides the child sheets of a row. A child sheet is made the first time its row
+        /// is expanded, bound to the row's child rows, and handed to the grid's ChildViewCreated.
+        /// </summary>
+        public void ExpandRow(int row, bool expand)
+        {
+            if (expand && HasChildRows(row))
+            {
+                var d = (DefaultSheetDataModel)Models.Data;
+                for (int i = 0; i < d.ChildRelationCount; i++) GetChildView(row, i);
+                expandedRows.Add(row);
+            }
+            else expandedRows.Remove(row);
+            Invalidate();
+        }
+
+        /// <summary>The child sheet of a row for the relation at that index.</summary>
+        public SheetView GetChildView(int row, int relationIndex)
+        {
+            if (childViews.TryGetValue((row, relationIndex), out var child)) return child;
+            var d = Models.Data as DefaultSheetDataModel;
+            if (d?.View == null || relationIndex >= d.ChildRelationCount) return null;
+            child = new SheetView { parentView = this, SheetName = d.GetChildRelation(relationIndex) };
+            ((DefaultSheetDataModel)child.Models.Data).DataSource = d.GetChildRows(row, relationIndex);
+            childViews[(row, relationIndex)] = child;
+            Owner?.OnChildViewCreated(new ChildViewCreatedEventArgs(child));
+            return child;
+        }
+
+        /// <summary>The child sheets shown under an expanded row, in relation order.</summary>
+        internal IEnumerable<SheetView> GetExpandedChildren(int row)
+        {
+            if (!expandedRows.Contains(row)) yield break;
+            for (int i = 0; childViews.TryGetValue((row, i), out var child); i++) yield return child;
+        }
+
+        void ISupportInitialize.BeginInit() { }
+        void ISupportInitialize.EndInit() { }
+    }
+
+    /// <summary>The sheets of a grid.</summary>
+    public class SheetViewCollection : IEnumerable
+    {
+        private readonly FpSpread owner;
+        private readonly List<SheetView> sheets = new List<SheetView>();
+
+        internal SheetViewCollection(FpSpread owner) => this.owner = owner;
+
+        public int Count => sheets.Count;
+
+        public SheetView this[int index] => sheets[index];
+
+        public void Add(SheetView sheet)
+        {
+            sheet.Owner = owner;
+            sheets.Add(sheet);
+            owner.Invalidate();
+        }
+
+        public void AddRange(SheetView[] sheets)
+        {
+            foreach (var sheet in sheets) Add(sheet);
+        }
+
+        public IEnumerator GetEnumerator() => sheets.GetEnumerator();
+    }
+}
