@@ -9,6 +9,14 @@ namespace FarPoint.Win.Spread
 {
     /// <summary>What a header shows where no label is set.</summary>
     public enum HeaderAutoText { Blank, Numbers, Letters }
+
+    /// <summary>What a user may select and edit.</summary>
+    public enum OperationMode { Normal, ReadOnly, RowMode, SingleSelect, MultiSelect, ExtendedSelect }
+
+    /// <summary>How text tips appear when the mouse rests on a cell.</summary>
+    public enum TextTipPolicy { Off, Floating, Fixed, FixedFocusOnly }
+
+    public enum ScrollBarPolicy { AsNeeded, Always, Never }
 }
 
 namespace FarPoint.Win.Spread.Model

@@ -17,6 +17,30 @@ namespace FarPoint.Win.Spread
         public SheetView SheetView { get; }
     }
 
+    public delegate void TextTipFetchEventHandler(object sender, TextTipFetchEventArgs e);
+
+    /// <summary>Asks for the tip of the cell the mouse rests on; FetchCellNote tells that the cell has a note.</summary>
+    public class TextTipFetchEventArgs : EventArgs
+    {
+        public TextTipFetchEventArgs(SheetView sheetView, int row, int column, bool fetchCellNote)
+        {
+            View = sheetView;
+            Row = row;
+            Column = column;
+            FetchCellNote = fetchCellNote;
+            TipText = fetchCellNote ? sheetView.Cells[row, column].Note : "";
+        }
+
+        public SheetView View { get; }
+        public int Row { get; }
+        public int Column { get; }
+        public bool FetchCellNote { get; }
+        public string TipText { get; set; }
+        public int TipWidth { get; set; }
+        public bool WrapText { get; set; }
+        public bool ShowTip { get; set; }
+    }
+
     /// <summary>One of the grid's scroll bars; the stand-in keeps the renderer it is given and draws plain bars.</summary>
     public class FpScrollBar
     {
@@ -53,6 +77,7 @@ namespace FarPoint.Win.Spread
             BackColor = SystemColors.ControlDark;
             vScroll.ValueChanged += (s, e) => Invalidate();
             hScroll.ValueChanged += (s, e) => Invalidate();
+            hover.Tick += (s, e) => ShowTextTip();
             Controls.Add(vScroll);
             Controls.Add(hScroll);
         }
@@ -75,7 +100,11 @@ namespace FarPoint.Win.Spread
         public FpScrollBar HorizontalScrollBar { get; }
         public FpScrollBar VerticalScrollBar { get; }
 
+        public TextTipPolicy TextTipPolicy { get; set; }
+        public ScrollBarPolicy HorizontalScrollBarPolicy { get; set; }
+
         public event ChildViewCreatedEventHandler ChildViewCreated;
+        public event TextTipFetchEventHandler TextTipFetch;
 
         protected internal virtual void OnChildViewCreated(ChildViewCreatedEventArgs e) => ChildViewCreated?.Invoke(this, e);
 
@@ -99,7 +128,7 @@ namespace FarPoint.Win.Spread
                 lines.Add(new Line { Sheet = sheet, Row = r, X = x, Y = y, Height = sheet.GetRowHeight(r) });
                 y += sheet.GetRowHeight(r);
                 foreach (var child in sheet.GetExpandedChildren(r))
-                    LayLines(child, x + SheetView.RowHeaderWidth, ref y, lines);
+                    LayLines(child, x + sheet.RowHeaderWidth, ref y, lines);
             }
         }
 
@@ -111,7 +140,7 @@ namespace FarPoint.Win.Spread
             int view = Math.Max(1, ClientSize.Height - hScroll.Height - SheetView.HeaderHeight);
             vScroll.Maximum = Math.Max(0, content - SheetView.HeaderHeight);
             vScroll.LargeChange = view;
-            vScroll.SmallChange = SheetView.DefaultRowHeight;
+            vScroll.SmallChange = 20;
             vScroll.Value = Math.Max(0, Math.Min(vScroll.Value, vScroll.Maximum - view + 1));
             int width = 0;
             foreach (var line in lines) width = Math.Max(width, line.X + SheetWidth(line.Sheet));
@@ -130,7 +159,7 @@ namespace FarPoint.Win.Spread
 
         private static int SheetWidth(SheetView sheet)
         {
-            int w = SheetView.RowHeaderWidth;
+            int w = sheet.RowHeaderWidth;
             for (int c = 0; c < sheet.ColumnCount; c++) w += sheet.GetColumnWidth(c);
             return w;
         }
@@ -141,7 +170,7 @@ namespace FarPoint.Win.Spread
             foreach (var line in PlaceLines())
                 if (line.Sheet == ActiveSheet && line.Row == row)
                 {
-                    int x = line.X + SheetView.RowHeaderWidth;
+                    int x = line.X + line.Sheet.RowHeaderWidth;
                     for (int c = 0; c < column; c++) x += line.Sheet.GetColumnWidth(c);
                     return new Rectangle(x, line.Y, line.Sheet.GetColumnWidth(column), line.Height);
                 }
@@ -179,18 +208,18 @@ namespace FarPoint.Win.Spread
         private void PaintLine(Graphics g, Line line)
         {
             var sheet = line.Sheet;
-            var head = new Rectangle(line.X, line.Y, SheetView.RowHeaderWidth, line.Height);
+            var head = new Rectangle(line.X, line.Y, sheet.RowHeaderWidth, line.Height);
             if (line.Row < 0)
             {
                 PaintHeader(g, head, sheet.SheetCorner.DefaultStyle, null, null, null);
                 int x = head.Right;
                 for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
-                    PaintHeader(g, new Rectangle(x, line.Y, sheet.GetColumnWidth(c), line.Height), sheet.ColumnHeader.DefaultStyle,
+                    if (sheet.GetColumnWidth(c) > 0) PaintHeader(g, new Rectangle(x, line.Y, sheet.GetColumnWidth(c), line.Height), sheet.ColumnHeader.DefaultStyle,
                         sheet.ColumnHeader.Store.Find(0, c), sheet.GetColumnLabel(c), Font);
                 return;
             }
             int r = line.Row;
-            PaintHeader(g, head, sheet.RowHeader.DefaultStyle, sheet.RowHeader.Store.Find(r, 0), sheet.GetRowLabel(r), Font);
+            PaintHeader(g, head, sheet.RowHeader.DefaultStyle, sheet.RowHeader.Store.Find(r, 0), sheet.GetRowLabel(r), sheet.RowHeader.Axis.Find(0)?.Font ?? Font);
             if (sheet.HasChildRows(r))
             {
                 var box = new Rectangle(head.X + 3, head.Y + (head.Height - 9) / 2, 8, 8);
@@ -203,16 +232,29 @@ namespace FarPoint.Win.Spread
             for (int c = 0; c < sheet.ColumnCount; cx += sheet.GetColumnWidth(c), c++)
             {
                 var rect = new Rectangle(cx, line.Y, sheet.GetColumnWidth(c), line.Height);
+                if (rect.Width == 0 || rect.Height == 0) continue;
                 var info = sheet.DataCells.Find(r, c);
                 var stripe = sheet.AlternatingRows.Count > 0 ? sheet.AlternatingRows[r % sheet.AlternatingRows.Count] : null;
-                var back = First(info?.BackColor, stripe?.BackColor, sheet.DefaultStyle.BackColor);
+                var back = First(info?.BackColor, sheet.FindRow(r)?.BackColor, stripe?.BackColor, sheet.DefaultStyle.BackColor);
                 var fore = First(info?.ForeColor, stripe?.ForeColor, sheet.DefaultStyle.ForeColor, SystemColors.WindowText);
                 using (var brush = new SolidBrush(back)) g.FillRectangle(brush, rect);
-                using (var pen = new Pen(Color.LightGray)) g.DrawRectangle(pen, rect.X - 1, rect.Y - 1, rect.Width, rect.Height);
+                using (var pen = new Pen(Color.LightGray))
+                {
+                    if (sheet.HorizontalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1);
+                    if (sheet.VerticalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1);
+                }
+                info?.Border?.Paint(g, rect);
                 var text = sheet.GetText(r, c);
                 if (!string.IsNullOrEmpty(text))
+                {
+                    var type = info?.CellType ?? sheet.FindColumn(c)?.CellType;
+                    var align = type is NumberCellType || (type == null && sheet.GetValue(r, c) is IConvertible v && !(v is string) && !(v is bool) && !(v is DateTime))
+                        ? TextFormatFlags.Right : TextFormatFlags.Left;
                     TextRenderer.DrawText(g, text, info?.Font ?? sheet.DefaultStyle.Font ?? Font, rect, fore,
-                        TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix);
+                        align | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix);
+                }
+                if (!string.IsNullOrEmpty(info?.Note))
+                    g.FillPolygon(Brushes.Red, new[] { new Point(rect.Right - 6, rect.Top), new Point(rect.Right, rect.Top), new Point(rect.Right, rect.Top + 6) });
             }
         }
 
@@ -240,7 +282,7 @@ namespace FarPoint.Win.Spread
             base.OnMouseDown(e);
             if (e.Button != MouseButtons.Left) return;
             foreach (var line in PlaceLines())
-                if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.X && e.X < line.X + SheetView.RowHeaderWidth
+                if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.X && e.X < line.X + line.Sheet.RowHeaderWidth
                     && e.Y >= SheetView.HeaderHeight && line.Sheet.HasChildRows(line.Row))
                 {
                     line.Sheet.ExpandRow(line.Row, !line.Sheet.IsRowExpanded(line.Row));
@@ -248,11 +290,84 @@ namespace FarPoint.Win.Spread
                 }
         }
 
+        /// <summary>The sheet, row and column of the data cell under a point, or null.</summary>
+        private Tuple<SheetView, int, int> CellAt(Point p)
+        {
+            if (p.Y < SheetView.HeaderHeight) return null;
+            foreach (var line in PlaceLines())
+                if (line.Row >= 0 && p.Y >= line.Y && p.Y < line.Y + line.Height)
+                {
+                    int x = line.X + line.Sheet.RowHeaderWidth;
+                    for (int c = 0; c < line.Sheet.ColumnCount; x += line.Sheet.GetColumnWidth(c), c++)
+                        if (p.X >= x && p.X < x + line.Sheet.GetColumnWidth(c)) return Tuple.Create(line.Sheet, line.Row, c);
+                }
+            return null;
+        }
+
+        private readonly ToolTip tip = new ToolTip();
+        private readonly Timer hover = new Timer { Interval = 500 };
+        private Tuple<SheetView, int, int> tipCell;
+        private Point tipPoint;
+
+        protected override void OnMouseMove(MouseEventArgs e)
+        {
+            base.OnMouseMove(e);
+            var cell = CellAt(e.Location);
+            if (!Equals(cell, tipCell))
+            {
+                tipCell = cell;
+                tipPoint = e.Location;
+                tip.Hide(this);
+                hover.Stop();
+                if (cell != null && TextTipPolicy != TextTipPolicy.Off) hover.Start();
+            }
+        }
+
+        protected override void OnMouseLeave(EventArgs e)
+        {
+            base.OnMouseLeave(e);
+            tipCell = null;
+            hover.Stop();
+            tip.Hide(this);
+        }
+
+        /// <summary>When the mouse rests on a cell, the grid asks TextTipFetch for its tip and shows it.</summary>
+        private void ShowTextTip()
+        {
+            hover.Stop();
+            var cell = tipCell;
+            if (cell == null) return;
+            var args = new TextTipFetchEventArgs(cell.Item1, cell.Item2, cell.Item3, !string.IsNullOrEmpty(cell.Item1.Cells[cell.Item2, cell.Item3].Note));
+            args.ShowTip = args.FetchCellNote;
+            TextTipFetch?.Invoke(this, args);
+            if (args.ShowTip && !string.IsNullOrEmpty(args.TipText))
+                tip.Show(args.WrapText && args.TipWidth > 0 ? Wrap(args.TipText, args.TipWidth) : args.TipText, this, tipPoint.X, tipPoint.Y + 20);
+        }
+
+        /// <summary>Breaks a tip into lines no wider than the width asked for.</summary>
+        private string Wrap(string text, int width)
+        {
+            var lines = new List<string>();
+            string current = "";
+            foreach (var word in text.Split(' '))
+            {
+                var tryLine = current.Length == 0 ? word : current + " " + word;
+                if (current.Length > 0 && TextRenderer.MeasureText(tryLine, Font).Width > width)
+                {
+                    lines.Add(current);
+                    current = word;
+                }
+                else current = tryLine;
+            }
+            lines.Add(current);
+            return string.Join("\n", lines);
+        }
+
         protected override void OnMouseWheel(MouseEventArgs e)
         {
             base.OnMouseWheel(e);
             int max = Math.Max(0, vScroll.Maximum - vScroll.LargeChange + 1);
-            vScroll.Value = Math.Max(0, Math.Min(max, vScroll.Value - Math.Sign(e.Delta) * 3 * SheetView.DefaultRowHeight));
+            vScroll.Value = Math.Max(0, Math.Min(max, vScroll.Value - Math.Sign(e.Delta) * 60));
         }
     }
 }

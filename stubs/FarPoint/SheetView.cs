@@ -35,10 +35,17 @@ namespace FarPoint.Win.Spread
     /// <summary>The row header band of a sheet.</summary>
     public class RowHeader
     {
-        internal RowHeader(SheetView sheet) => Cells = new Cells(sheet, Store);
+        internal RowHeader(SheetView sheet)
+        {
+            Cells = new Cells(sheet, Store);
+            Columns = new Columns(sheet, Axis);
+        }
+
         internal readonly CellStore Store = new CellStore();
+        internal readonly Axis Axis = new Axis(40);
         public StyleInfo DefaultStyle { get; } = new StyleInfo();
         public Cells Cells { get; }
+        public Columns Columns { get; }
         public HeaderAutoText AutoText { get; set; } = HeaderAutoText.Numbers;
     }
 
@@ -54,9 +61,9 @@ namespace FarPoint.Win.Spread
     /// </summary>
     public class SheetView : ISupportInitialize
     {
-        internal const int DefaultRowHeight = 20, DefaultColumnWidth = 60, HeaderHeight = 20, RowHeaderWidth = 40;
+        internal const int HeaderHeight = 20;
 
-        private readonly Dictionary<int, int> columnWidths = new Dictionary<int, int>();
+        private Axis columnAxis, rowAxis;
         private readonly HashSet<int> expandedRows = new HashSet<int>();
         private readonly Dictionary<(int, int), SheetView> childViews = new Dictionary<(int, int), SheetView>();
         private FpSpread owner;
@@ -79,7 +86,12 @@ namespace FarPoint.Win.Spread
             DefaultStyle = new StyleInfo { BackColor = SystemColors.Window, ForeColor = SystemColors.WindowText };
             AlternatingRows = new AlternatingRows();
             GrayAreaBackColor = SystemColors.ControlDark;
-            columnWidths.Clear();
+            columnAxis = new Axis(60);
+            rowAxis = new Axis(20);
+            Columns = new Columns(this, columnAxis);
+            Rows = new Rows(this, rowAxis);
+            DataAutoHeadings = DataAutoSizeColumns = DataAutoCellTypes = true;
+            HorizontalGridLine = VerticalGridLine = new GridLine(GridLineType.Flat);
             expandedRows.Clear();
             childViews.Clear();
             Invalidate();
@@ -97,6 +109,30 @@ namespace FarPoint.Win.Spread
         public Color GrayAreaBackColor { get; set; }
         public string SheetName { get; set; }
         public ReferenceStyle ReferenceStyle { get; set; }
+        public Columns Columns { get; private set; }
+        public Rows Rows { get; private set; }
+        public OperationMode OperationMode { get; set; }
+        public GridLine HorizontalGridLine { get; set; }
+        public GridLine VerticalGridLine { get; set; }
+        public bool DataAutoHeadings { get; set; }
+        public bool DataAutoSizeColumns { get; set; }
+        public bool DataAutoCellTypes { get; set; }
+
+        /// <summary>For a child sheet: the relation and the parent row it shows.</summary>
+        public string ParentRelationName { get; private set; }
+        public int ParentRowIndex { get; private set; }
+
+        public object DataSource
+        {
+            get => (Models.Data as DefaultSheetDataModel)?.DataSource;
+            set { ((DefaultSheetDataModel)Models.Data).DataSource = value; Invalidate(); }
+        }
+
+        public string DataMember
+        {
+            get => (Models.Data as DefaultSheetDataModel)?.DataMember;
+            set { ((DefaultSheetDataModel)Models.Data).DataMember = value; Invalidate(); }
+        }
 
         public int RowCount
         {
@@ -113,15 +149,30 @@ namespace FarPoint.Win.Spread
         /// <summary>The DataView the sheet is bound to.</summary>
         public DataView GetDataView(bool create) => (Models.Data as DefaultSheetDataModel)?.View;
 
-        public void SetColumnWidth(int column, int width)
+        public void SetColumnWidth(int column, int width) => Columns[column].Width = width;
+
+        /// <summary>
+        /// A column's width; a bound column with no width of its own is sized to its heading and
+        /// first values while DataAutoSizeColumns is on.
+        /// </summary>
+        internal int GetColumnWidth(int column)
         {
-            columnWidths[column] = width;
-            Invalidate();
+            var d = Models.Data as DefaultSheetDataModel;
+            if (DataAutoSizeColumns && d?.View != null && !columnAxis.IsSet(column) && column < d.View.Table.Columns.Count)
+            {
+                var font = DefaultStyle.Font ?? Owner?.Font ?? System.Windows.Forms.Control.DefaultFont;
+                int width = System.Windows.Forms.TextRenderer.MeasureText(GetColumnLabel(column) ?? "", font).Width;
+                for (int r = 0; r < System.Math.Min(RowCount, 100); r++)
+                    width = System.Math.Max(width, System.Windows.Forms.TextRenderer.MeasureText(GetText(r, column) ?? "", font).Width);
+                if (columnAxis.Find(column)?.Visible != false) columnAxis.Get(column).Size = System.Math.Min(width + 8, 300);
+            }
+            return columnAxis.Size(column);
         }
 
-        internal int GetColumnWidth(int column) => columnWidths.TryGetValue(column, out var w) ? w : DefaultColumnWidth;
-
-        internal int GetRowHeight(int row) => DefaultRowHeight;
+        internal int GetRowHeight(int row) => rowAxis.Size(row);
+        internal int RowHeaderWidth => RowHeader.Axis.Size(0);
+        internal AxisInfo FindRow(int row) => rowAxis.Find(row);
+        internal AxisInfo FindColumn(int column) => columnAxis.Find(column);
 
         /// <summary>The grid that shows this sheet, directly or as a child of one of its sheets.</summary>
         internal FpSpread Owner
@@ -132,15 +183,27 @@ namespace FarPoint.Win.Spread
 
         internal void Invalidate() => Owner?.Invalidate();
 
-        /// <summary>The text of a cell: its value as a string.</summary>
-        internal string GetText(int row, int column) => Models.Data.GetValue(row, column)?.ToString();
+        /// <summary>A cell's value: a formula's result where the cell holds one, else the model's value.</summary>
+        internal object GetValue(int row, int column)
+        {
+            var formula = DataCells.Find(row, column)?.Formula;
+            return formula != null ? Evaluator.Evaluate(this, formula) : Models.Data.GetValue(row, column);
+        }
+
+        /// <summary>The text of a cell: its value as its cell type (or its column's) shows it.</summary>
+        internal string GetText(int row, int column)
+        {
+            var type = DataCells.Find(row, column)?.CellType ?? columnAxis.Find(column)?.CellType;
+            var value = GetValue(row, column);
+            return type != null ? type.Format(value) : value?.ToString();
+        }
 
         /// <summary>The label a column header cell shows: a set value, else the bound column's name, else the column letter.</summary>
         internal string GetColumnLabel(int column)
         {
             var set = ColumnHeader.Store.Find(0, column)?.Value;
             if (set != null) return set.ToString();
-            var name = (Models.Data as DefaultSheetDataModel)?.GetColumnName(column);
+            var name = DataAutoHeadings ? (Models.Data as DefaultSheetDataModel)?.GetColumnName(column) : null;
             if (name != null) return name;
             string letters = "";
             for (int c = column + 1; c > 0; c = (c - 1) / 26) letters = (char)('A' + (c - 1) % 26) + letters;
@@ -187,7 +250,7 @@ namespace FarPoint.Win.Spread
             if (childViews.TryGetValue((row, relationIndex), out var child)) return child;
             var d = Models.Data as DefaultSheetDataModel;
             if (d?.View == null || relationIndex >= d.ChildRelationCount) return null;
-            child = new SheetView { parentView = this, SheetName = d.GetChildRelation(relationIndex) };
+            child = new SheetView { parentView = this, SheetName = d.GetChildRelation(relationIndex), ParentRelationName = d.GetChildRelation(relationIndex), ParentRowIndex = row };
             ((DefaultSheetDataModel)child.Models.Data).DataSource = d.GetChildRows(row, relationIndex);
             childViews[(row, relationIndex)] = child;
             Owner?.OnChildViewCreated(new ChildViewCreatedEventArgs(child));

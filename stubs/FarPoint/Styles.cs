@@ -43,6 +43,15 @@ namespace FarPoint.Win.Spread
             }
         }
 
-        public int Count => rows.Count;
+        /// <summary>How many styles the stripe repeats.</summary>
+        public int Count
+        {
+            get => rows.Count;
+            set
+            {
+                if (value < rows.Count) rows.RemoveRange(value, rows.Count - value);
+                else if (value > 0) _ = this[value - 1];
+            }
+        }
     }
 }

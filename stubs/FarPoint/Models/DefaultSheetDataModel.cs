@@ -20,7 +20,7 @@ namespace FarPoint.Win.Spread.Model
         private readonly Dictionary<(int, int), object> values = new Dictionary<(int, int), object>();
         private object dataSource;
         private string dataMember;
-        private int rowCount, columnCount;
+        private int rowCount, columnCount, extraRows, extraColumns;
 
         public DefaultSheetDataModel(int rowCount, int columnCount)
         {
@@ -45,6 +45,7 @@ namespace FarPoint.Win.Spread.Model
 
         private void Bind()
         {
+            extraRows = extraColumns = 0;
             switch (dataSource)
             {
                 case DataSet set:
@@ -62,31 +63,33 @@ namespace FarPoint.Win.Spread.Model
             }
         }
 
+        private int BoundRows => View.Count + (View.AllowNew ? 1 : 0);
+        private int BoundColumns => View.Table.Columns.Count;
+
+        /// <summary>Rows beyond the bound ones are kept here, as in an unbound sheet.</summary>
         public int RowCount
         {
-            get => View == null ? rowCount : View.Count + (View.AllowNew ? 1 : 0);
-            set => rowCount = value;
+            get => View == null ? rowCount : BoundRows + extraRows;
+            set { if (View == null) rowCount = value; else extraRows = System.Math.Max(0, value - BoundRows); }
         }
 
         public int ColumnCount
         {
-            get => View == null ? columnCount : View.Table.Columns.Count;
-            set => columnCount = value;
+            get => View == null ? columnCount : BoundColumns + extraColumns;
+            set { if (View == null) columnCount = value; else extraColumns = System.Math.Max(0, value - BoundColumns); }
         }
+
+        private bool IsBound(int row, int column) => View != null && row < View.Count && column < BoundColumns;
 
         public object GetValue(int row, int column)
         {
-            if (View != null)
-                return row < View.Count && column < View.Table.Columns.Count ? View[row][column] : null;
+            if (IsBound(row, column)) return View[row][column];
             return values.TryGetValue((row, column), out var value) ? value : null;
         }
 
         public void SetValue(int row, int column, object value)
         {
-            if (View != null)
-            {
-                if (row < View.Count) View[row][column] = value ?? System.DBNull.Value;
-            }
+            if (IsBound(row, column)) View[row][column] = value ?? System.DBNull.Value;
             else values[(row, column)] = value;
         }
 
@@ -94,13 +97,12 @@ namespace FarPoint.Win.Spread.Model
 
         public string GetChildRelation(int index) => View?.Table.ChildRelations[index].RelationName;
 
-        /// <summary>The rows of the given relation under the given row; they allow new rows as the child table's own view does.</summary>
+        /// <summary>The rows of the given relation under the given row; a child sheet offers no new row.</summary>
         internal DataView GetChildRows(int row, int relationIndex)
         {
             if (row >= View.Count) return null;
-            var relation = View.Table.ChildRelations[relationIndex];
-            var rows = View[row].CreateChildView(relation);
-            rows.AllowNew = relation.ChildTable.DefaultView.AllowNew;
+            var rows = View[row].CreateChildView(View.Table.ChildRelations[relationIndex]);
+            rows.AllowNew = false;
             return rows;
         }
 

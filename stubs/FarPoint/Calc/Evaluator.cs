@@ -1,0 +1,261 @@
+// Part of the stand-in for the grid control library (shared/STANDIN.md): a small formula evaluator.
+// It reads A1 references and ranges, numbers, strings, + - * / ^ &, comparisons, parentheses and
+// the built-in functions below. Results are computed each time a formula cell is read, so they
+// follow the cells they refer to.
+using System;
+using System.Collections.Generic;
+using System.Globalization;
+
+namespace FarPoint.Win.Spread
+{
+    internal class Evaluator
+    {
+        /// <summary>A block of cells named by a formula.</summary>
+        private class Range
+        {
+            public SheetView Sheet;
+            public int Row, Column, Row2, Column2;
+
+            public IEnumerable<object> Values()
+            {
+                for (int r = Row; r <= Row2; r++)
+                    for (int c = Column; c <= Column2; c++)
+                        yield return Sheet.GetValue(r, c);
+            }
+        }
+
+        /// <summary>Stops a formula that refers to itself.</summary>
+        [ThreadStatic] private static int depth;
+
+        private readonly SheetView sheet;
+        private readonly string text;
+        private int pos;
+
+        private Evaluator(SheetView sheet, string text)
+        {
+            this.sheet = sheet;
+            this.text = text;
+        }
+
+        public static object Evaluate(SheetView sheet, string formula)
+        {
+            if (depth > 64) return "#REF!";
+            depth++;
+            try
+            {
+                var e = new Evaluator(sheet, formula.TrimStart('='));
+                var value = Single(e.Compare());
+                e.Skip();
+                return e.pos < e.text.Length ? "#NAME?" : value;
+            }
+            catch (FormatException) { return "#VALUE!"; }
+            catch (InvalidCastException) { return "#VALUE!"; }
+            catch (DivideByZeroException) { return "#DIV/0!"; }
+            catch (ArgumentException) { return "#NAME?"; }
+            finally { depth--; }
+        }
+
+        private void Skip()
+        {
+            while (pos < text.Length && char.IsWhiteSpace(text[pos])) pos++;
+        }
+
+        private bool Take(string token)
+        {
+            Skip();
+            if (string.Compare(text, pos, token, 0, token.Length, StringComparison.Ordinal) != 0) return false;
+            pos += token.Length;
+            return true;
+        }
+
+        private object Compare()
+        {
+            var left = Concat();
+            foreach (var op in new[] { "<=", ">=", "<>", "=", "<", ">" })
+                if (Take(op))
+                {
+                    var a = Single(left);
+                    var b = Single(Concat());
+                    int c = a is string || b is string
+                        ? string.Compare(Convert.ToString(a), Convert.ToString(b), StringComparison.OrdinalIgnoreCase)
+                        : Number(a).CompareTo(Number(b));
+                    switch (op)
+                    {
+                        case "<=": return c <= 0;
+                        case ">=": return c >= 0;
+                        case "<>": return c != 0;
+                        case "=": return c == 0;
+                        case "<": return c < 0;
+                        default: return c > 0;
+                    }
+                }
+            return left;
+        }
+
+        private object Concat()
+        {
+            var left = Add();
+            while (Take("&")) left = Convert.ToString(Single(left), CultureInfo.CurrentCulture) + Convert.ToString(Single(Add()), CultureInfo.CurrentCulture);
+            return left;
+        }
+
+        private object Add()
+        {
+            var left = Multiply();
+            while (true)
+            {
+                if (Take("+")) left = Number(left) + Number(Multiply());
+                else if (Take("-")) left = Number(left) - Number(Multiply());
+                else return left;
+            }
+        }
+
+        private object Multiply()
+        {
+            var left = Power();
+            while (true)
+            {
+                if (Take("*")) left = Number(left) * Number(Power());
+                else if (Take("/"))
+                {
+                    double d = Number(Power());
+                    if (d == 0) throw new DivideByZeroException();
+                    left = Number(left) / d;
+                }
+                else return left;
+            }
+        }
+
+        private object Power()
+        {
+            var left = Unary();
+            while (Take("^")) left = Math.Pow(Number(left), Number(Unary()));
+            return left;
+        }
+
+        private object Unary()
+        {
+            if (Take("-")) return -Number(Unary());
+            if (Take("+")) return Number(Unary());
+            var value = Primary();
+            return Take("%") ? Number(value) / 100 : value;
+        }
+
+        private object Primary()
+        {
+            Skip();
+            if (pos >= text.Length) throw new FormatException();
+            char ch = text[pos];
+            if (Take("("))
+            {
+                var inner = Compare();
+                if (!Take(")")) throw new FormatException();
+                return inner;
+            }
+            if (ch == '"')
+            {
+                int end = text.IndexOf('"', pos + 1);
+                if (end < 0) throw new FormatException();
+                var s = text.Substring(pos + 1, end - pos - 1);
+                pos = end + 1;
+                return s;
+            }
+            if (char.IsDigit(ch) || ch == '.')
+            {
+                int start = pos;
+                while (pos < text.Length && (char.IsDigit(text[pos]) || text[pos] == '.')) pos++;
+                if (pos < text.Length && (text[pos] == 'e' || text[pos] == 'E'))
+                {
+                    pos++;
+                    if (pos < text.Length && (text[pos] == '+' || text[pos] == '-')) pos++;
+                    while (pos < text.Length && char.IsDigit(text[pos])) pos++;
+                }
+                return double.Parse(text.Substring(start, pos - start), CultureInfo.InvariantCulture);
+            }
+            string name = Name();
+            if (name.Length == 0) throw new FormatException();
+            if (Take("("))
+            {
+                var args = new List<object>();
+                if (!Take(")"))
+                {
+                    do args.Add(Compare()); while (Take(","));
+                    if (!Take(")")) throw new FormatException();
+                }
+                return Call(name.ToUpperInvariant(), args);
+            }
+            if (name.Equals("TRUE", StringComparison.OrdinalIgnoreCase)) return true;
+            if (name.Equals("FALSE", StringComparison.OrdinalIgnoreCase)) return false;
+            var range = Reference(name);
+            if (Take(":"))
+            {
+                var end = Reference(Name());
+                range.Row2 = end.Row;
+                range.Column2 = end.Column;
+                if (range.Row2 < range.Row) { int t = range.Row; range.Row = range.Row2; range.Row2 = t; }
+                if (range.Column2 < range.Column) { int t = range.Column; range.Column = range.Column2; range.Column2 = t; }
+            }
+            return range;
+        }
+
+        private string Name()
+        {
+            Skip();
+            int start = pos;
+            while (pos < text.Length && (char.IsLetterOrDigit(text[pos]) || text[pos] == '$' || text[pos] == '_' || text[pos] == '.')) pos++;
+            return text.Substring(start, pos - start);
+        }
+
+        /// <summary>An A1 reference such as B3 or $B$3.</summary>
+        private Range Reference(string name)
+        {
+            name = name.Replace("$", "").ToUpperInvariant();
+            int i = 0, column = 0, row = 0;
+            while (i < name.Length && name[i] >= 'A' && name[i] <= 'Z') column = column * 26 + (name[i++] - 'A' + 1);
+            if (i == 0 || i == name.Length || !int.TryParse(name.Substring(i), out row)) throw new ArgumentException(name);
+            return new Range { Sheet = sheet, Row = row - 1, Column = column - 1, Row2 = row - 1, Column2 = column - 1 };
+        }
+
+        private static object Single(object value) => value is Range r ? r.Sheet.GetValue(r.Row, r.Column) : value;
+
+        private static double Number(object value)
+        {
+            value = Single(value);
+            switch (value)
+            {
+                case null: return 0;
+                case DBNull _: return 0;
+                case bool b: return b ? 1 : 0;
+                case string s: return s.Length == 0 ? 0 : double.Parse(s, CultureInfo.CurrentCulture);
+                default: return Convert.ToDouble(value, CultureInfo.InvariantCulture);
+            }
+        }
+
+        /// <summary>The numbers among the arguments: every numeric cell of a range, and each plain argument.</summary>
+        private static IEnumerable<double> Numbers(List<object> args)
+        {
+            foreach (var arg in args)
+            {
+                if (arg is Range r)
+                {
+                    foreach (var v in r.Values())
+                        if (v != null && !(v is DBNull) && !(v is string) && !(v is bool)) yield return Number(v);
+                }
+                else yield return Number(arg);
+            }
+        }
+
+        private static object Call(string name, List<object> args)
+        {
+            switch (name)
+            {
+                case "SUM":
+                    double sum = 0;
+                    foreach (var n in Numbers(args)) sum += n;
+                    return sum;
+                default:
+                    throw new ArgumentException(name);
+            }
+        }
+    }
+}

@@ -1,0 +1,222 @@
+' Stand-in for the Jet OLE DB provider (shared/PLAN.md, "stubs/Jet"): System.Data.OleDb cannot open
+' .mdb files here, so the OleDb types the parts call are defined again and hand the work to SQLite
+' through Mono.Data.Sqlite. "Data Source=<folder>\X.mdb" opens <folder>/X.db, which is built from
+' <folder>/X.sql when it is missing or older than the script.
+' The Jet SQL stays as the parts wrote it; the only rewrites are for what SQLite reads otherwise:
+' "TOP n" becomes "LIMIT n", and True/False become -1/0 as Jet stores them.
+Imports System.Data
+Imports System.IO
+Imports System.Text.RegularExpressions
+Imports Mono.Data.Sqlite
+
+Namespace Global.System.Data.OleDb
+
+    Public Class OleDbConnection
+        Implements IDisposable
+
+        Private ReadOnly connection As New SqliteConnection()
+        Private source As String
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal connectionString As String)
+            Me.ConnectionString = connectionString
+        End Sub
+
+        Public Property ConnectionString() As String
+            Get
+                Return source
+            End Get
+            Set(ByVal value As String)
+                source = value
+                Dim m As Match = Regex.Match(value, "Data Source\s*=\s*([^;]+)", RegexOptions.IgnoreCase)
+                If m.Success Then connection.ConnectionString = "Data Source=" & DatabaseFile(m.Groups(1).Value.Trim())
+            End Set
+        End Property
+
+        Public ReadOnly Property State() As ConnectionState
+            Get
+                Return connection.State
+            End Get
+        End Property
+
+        Friend ReadOnly Property Sqlite() As SqliteConnection
+            Get
+                Return connection
+            End Get
+        End Property
+
+        Public Sub Open()
+            If connection.State <> ConnectionState.Open Then connection.Open()
+        End Sub
+
+        Public Sub Close()
+            connection.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            connection.Dispose()
+        End Sub
+
+        ''' <summary>
+        ''' The SQLite file that stands for a .mdb path, built from the .sql script beside it when
+        ''' it is missing or older than the script.
+        ''' </summary>
+        Private Shared Function DatabaseFile(ByVal mdb As String) As String
+            mdb = mdb.Replace("\"c, Path.DirectorySeparatorChar)
+            Dim folder As String = Path.GetDirectoryName(Path.GetFullPath(mdb))
+            Dim name As String = Path.GetFileNameWithoutExtension(mdb)
+            Dim script As String = Path.Combine(folder, name & ".sql")
+            For Each f As String In If(Directory.Exists(folder), Directory.GetFiles(folder, "*.sql"), New String() {})
+                If String.Equals(Path.GetFileName(f), name & ".sql", StringComparison.OrdinalIgnoreCase) Then script = f
+            Next
+            Dim db As String = Path.ChangeExtension(script, ".db")
+            If File.Exists(script) AndAlso (Not File.Exists(db) OrElse File.GetLastWriteTimeUtc(db) < File.GetLastWriteTimeUtc(script)) Then
+                SyncLock GetType(OleDbConnection)
+                    Dim building As String = db & ".building"
+                    If File.Exists(building) Then File.Delete(building)
+                    Using cn As New SqliteConnection("Data Source=" & building)
+                        cn.Open()
+                        Using cmd As New SqliteCommand(File.ReadAllText(script), cn)
+                            cmd.ExecuteNonQuery()
+                        End Using
+                    End Using
+                    If File.Exists(db) Then File.Delete(db)
+                    File.Move(building, db)
+                End SyncLock
+            End If
+            Return db
+        End Function
+    End Class
+
+    Public Enum OleDbType
+        [Boolean] = 11
+        [Integer] = 3
+        [Double] = 5
+        Currency = 6
+        [Date] = 7
+        VarWChar = 202
+    End Enum
+
+    Public Class OleDbParameter
+        Public Sub New(ByVal name As String, ByVal type As OleDbType)
+            ParameterName = name
+            OleDbType = type
+        End Sub
+
+        Public Property ParameterName() As String
+        Public Property OleDbType() As OleDbType
+        Public Property Value() As Object
+    End Class
+
+    Public Class OleDbParameterCollection
+        Inherits Collections.ObjectModel.Collection(Of OleDbParameter)
+
+        Public Overloads Function Add(ByVal name As String, ByVal type As OleDbType) As OleDbParameter
+            Dim p As New OleDbParameter(name, type)
+            Add(p)
+            Return p
+        End Function
+    End Class
+
+    Public Class OleDbCommand
+        Implements IDisposable
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal commandText As String, ByVal connection As OleDbConnection)
+            Me.CommandText = commandText
+            Me.Connection = connection
+        End Sub
+
+        Public Property Connection() As OleDbConnection
+        Public Property CommandText() As String
+        Public Property CommandType() As CommandType = CommandType.Text
+        Public ReadOnly Property Parameters() As New OleDbParameterCollection()
+
+        ''' <summary>The command for SQLite: the text rewritten where Jet SQL differs, the parameters bound in order.</summary>
+        Friend Function ToSqlite() As SqliteCommand
+            Dim sql As String = CommandText
+            If CommandType = CommandType.TableDirect Then sql = "SELECT * FROM [" & sql & "]"
+            Dim top As Match = Regex.Match(sql, "^\s*select\s+(distinct\s+)?top\s+(\d+)\s+", RegexOptions.IgnoreCase)
+            If top.Success Then
+                sql = "SELECT " & top.Groups(1).Value & sql.Substring(top.Length).TrimEnd().TrimEnd(";"c) & " LIMIT " & top.Groups(2).Value
+            End If
+            Dim pieces() As String = sql.Split("'"c)
+            For i As Integer = 0 To pieces.Length - 1 Step 2
+                pieces(i) = Regex.Replace(pieces(i), "\bTrue\b", "-1", RegexOptions.IgnoreCase)
+                pieces(i) = Regex.Replace(pieces(i), "\bFalse\b", "0", RegexOptions.IgnoreCase)
+            Next
+            sql = String.Join("'", pieces)
+            Dim cmd As New SqliteCommand(sql, Connection.Sqlite)
+            For Each p As OleDbParameter In Parameters
+                cmd.Parameters.Add(New SqliteParameter() With {.Value = If(p.Value, DBNull.Value)})
+            Next
+            Return cmd
+        End Function
+
+        ''' <summary>Runs the command on an open connection, opening and closing it around the call when it was closed.</summary>
+        Friend Function Run(Of T)(ByVal work As Func(Of SqliteCommand, T)) As T
+            Dim wasClosed As Boolean = Connection.State <> ConnectionState.Open
+            Connection.Open()
+            Try
+                Using cmd As SqliteCommand = ToSqlite()
+                    Return work(cmd)
+                End Using
+            Finally
+                If wasClosed Then Connection.Close()
+            End Try
+        End Function
+
+        Public Function ExecuteNonQuery() As Integer
+            Return Run(Function(cmd) cmd.ExecuteNonQuery())
+        End Function
+
+        Public Function ExecuteScalar() As Object
+            Return Run(Function(cmd) cmd.ExecuteScalar())
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+    Public Class OleDbDataAdapter
+        Implements IDisposable
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal selectCommandText As String, ByVal selectConnection As OleDbConnection)
+            SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
+        End Sub
+
+        Public Property SelectCommand() As OleDbCommand
+
+        ''' <summary>Adds the rows of the select command to the named table of the data set, making it from the result's columns if it is new.</summary>
+        Public Function Fill(ByVal dataSet As DataSet, ByVal srcTable As String) As Integer
+            If Not dataSet.Tables.Contains(srcTable) Then dataSet.Tables.Add(srcTable)
+            Return Fill(dataSet.Tables(srcTable))
+        End Function
+
+        Public Function Fill(ByVal dataSet As DataSet) As Integer
+            Return Fill(dataSet, "Table")
+        End Function
+
+        Public Function Fill(ByVal dataTable As DataTable) As Integer
+            Return SelectCommand.Run(
+                Function(cmd)
+                    Dim before As Integer = dataTable.Rows.Count
+                    Using reader As SqliteDataReader = cmd.ExecuteReader()
+                        dataTable.Load(reader, LoadOption.PreserveChanges)
+                    End Using
+                    Return dataTable.Rows.Count - before
+                End Function)
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+    End Class
+
+End Namespace
