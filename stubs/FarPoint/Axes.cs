@@ -3,53 +3,17 @@ using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
 using FarPoint.Win.Spread.CellType;
+using FarPoint.Win.Spread.Model;
 
 namespace FarPoint.Win.Spread
 {
-    /// <summary>What is set on one row or column; null and Color.Empty mean "not set".</summary>
-    internal class AxisInfo
-    {
-        public int? Size;
-        public bool Visible = true;
-        public BaseCellType CellType;
-        public Color BackColor;
-        public Font Font;
-    }
-
-    /// <summary>The rows or the columns of one area, with the default that unset ones follow.</summary>
-    internal class Axis
-    {
-        private readonly Dictionary<int, AxisInfo> items = new Dictionary<int, AxisInfo>();
-        public readonly AxisInfo Default = new AxisInfo();
-
-        public Axis(int size) => Default.Size = size;
-
-        public AxisInfo Find(int index) => items.TryGetValue(index, out var info) ? info : null;
-
-        public AxisInfo Get(int index)
-        {
-            if (index < 0) return Default;
-            if (!items.TryGetValue(index, out var info)) items[index] = info = new AxisInfo();
-            return info;
-        }
-
-        public bool IsSet(int index) => Find(index)?.Size != null;
-
-        /// <summary>The size shown: 0 when hidden, else its own size or the default.</summary>
-        public int Size(int index)
-        {
-            var info = Find(index);
-            return info != null && !info.Visible ? 0 : info?.Size ?? Default.Size.Value;
-        }
-    }
-
     /// <summary>A column, or the default of all columns (index -1).</summary>
     public class Column
     {
         private readonly SheetView sheet;
-        private readonly Axis axis;
+        private readonly DefaultSheetAxisModel axis;
 
-        internal Column(SheetView sheet, Axis axis, int index)
+        internal Column(SheetView sheet, DefaultSheetAxisModel axis, int index)
         {
             this.sheet = sheet;
             this.axis = axis;
@@ -61,7 +25,7 @@ namespace FarPoint.Win.Spread
 
         public int Width
         {
-            get => axis.Size(Index);
+            get => axis.GetSize(Index);
             set { Info.Size = value; sheet.Invalidate(); }
         }
 
@@ -88,9 +52,9 @@ namespace FarPoint.Win.Spread
     public class Row
     {
         private readonly SheetView sheet;
-        private readonly Axis axis;
+        private readonly DefaultSheetAxisModel axis;
 
-        internal Row(SheetView sheet, Axis axis, int index)
+        internal Row(SheetView sheet, DefaultSheetAxisModel axis, int index)
         {
             this.sheet = sheet;
             this.axis = axis;
@@ -102,7 +66,7 @@ namespace FarPoint.Win.Spread
 
         public int Height
         {
-            get => axis.Size(Index);
+            get => axis.GetSize(Index);
             set { Info.Size = value; sheet.Invalidate(); }
         }
 
@@ -117,9 +81,9 @@ namespace FarPoint.Win.Spread
     public class Columns
     {
         private readonly SheetView sheet;
-        private readonly Axis axis;
+        private readonly DefaultSheetAxisModel axis;
 
-        internal Columns(SheetView sheet, Axis axis)
+        internal Columns(SheetView sheet, DefaultSheetAxisModel axis)
         {
             this.sheet = sheet;
             this.axis = axis;
@@ -133,9 +97,9 @@ namespace FarPoint.Win.Spread
     public class Rows : IEnumerable
     {
         private readonly SheetView sheet;
-        private readonly Axis axis;
+        private readonly DefaultSheetAxisModel axis;
 
-        internal Rows(SheetView sheet, Axis axis)
+        internal Rows(SheetView sheet, DefaultSheetAxisModel axis)
         {
             this.sheet = sheet;
             this.axis = axis;

@@ -1,10 +1,11 @@
-// Part of the stand-in for the grid control library (shared/STANDIN.md): the grid control, which lays out and paints its sheets.
+// Part of the stand-in for the grid control library (shared/STANDIN.md): the grid control, which lays out, paints and clicks its sheets.
 using System;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Drawing;
 using System.Windows.Forms;
 using FarPoint.Win.Spread.CellType;
+using FarPoint.Win.Spread.Model;
 
 namespace FarPoint.Win.Spread
 {
@@ -41,6 +42,36 @@ namespace FarPoint.Win.Spread
         public bool ShowTip { get; set; }
     }
 
+    public delegate void CellClickEventHandler(object sender, CellClickEventArgs e);
+
+    /// <summary>A click on a cell of the active sheet; Cancel stops the grid's own handling of it.</summary>
+    public class CellClickEventArgs : CancelEventArgs
+    {
+        public CellClickEventArgs(SpreadView view, int row, int column, int x, int y, MouseButtons button, bool columnHeader, bool rowHeader)
+        {
+            View = view;
+            Row = row;
+            Column = column;
+            X = x;
+            Y = y;
+            Button = button;
+            ColumnHeader = columnHeader;
+            RowHeader = rowHeader;
+        }
+
+        public SpreadView View { get; }
+        public int Row { get; }
+        public int Column { get; }
+        public int X { get; }
+        public int Y { get; }
+        public MouseButtons Button { get; }
+        public bool ColumnHeader { get; }
+        public bool RowHeader { get; }
+    }
+
+    public enum SplitBoxPolicy { AsNeeded, Always, Never }
+    public enum CursorType { Normal }
+
     /// <summary>One of the grid's scroll bars; the stand-in keeps the renderer it is given and draws plain bars.</summary>
     public class FpScrollBar
     {
@@ -49,14 +80,40 @@ namespace FarPoint.Win.Spread
         public object Renderer { get; set; }
     }
 
+    /// <summary>Draws the active cell's focus frame in one colour and width; the stand-in keeps it and draws no frame.</summary>
+    public class SolidFocusIndicatorRenderer
+    {
+        public SolidFocusIndicatorRenderer(Color color, int thickness)
+        {
+            Color = color;
+            Thickness = thickness;
+        }
+
+        internal Color Color { get; }
+        internal int Thickness { get; }
+    }
+
+    /// <summary>The visible part of the grid (its one viewport).</summary>
+    public class SpreadView
+    {
+        private readonly FpSpread spread;
+
+        internal SpreadView(FpSpread spread) => this.spread = spread;
+
+        /// <summary>The width left for cells: the control less the row header and a shown vertical scroll bar.</summary>
+        public int GetViewportWidth(int columnViewportIndex) => spread.CellAreaWidth;
+    }
+
     /// <summary>
     /// The grid control. It shows the active sheet: a column header band, then each row with its
     /// row header, and under each expanded row that row's child sheets, indented by one row
-    /// header's width. A click on the row header of a row with child rows expands or collapses it.
+    /// header's width. A click on the row header of a row with child rows expands or collapses it;
+    /// a click on a cell raises CellClick, and selects the cell unless the handler cancels it.
     /// </summary>
     public class FpSpread : Control, ISupportInitialize
     {
         private static readonly ColumnHeaderRenderer plainHeader = new ColumnHeaderRenderer();
+        private static readonly GeneralCellType plainCell = new GeneralCellType();
         private readonly VScrollBar vScroll = new VScrollBar { Dock = DockStyle.Right };
         private readonly HScrollBar hScroll = new HScrollBar { Dock = DockStyle.Bottom };
         private int activeSheetIndex;
@@ -99,17 +156,30 @@ namespace FarPoint.Win.Spread
         public VisualStyles VisualStyles { get; set; }
         public FpScrollBar HorizontalScrollBar { get; }
         public FpScrollBar VerticalScrollBar { get; }
-
         public TextTipPolicy TextTipPolicy { get; set; }
         public ScrollBarPolicy HorizontalScrollBarPolicy { get; set; }
+        public ScrollBarPolicy VerticalScrollBarPolicy { get; set; }
+        public SplitBoxPolicy ColumnSplitBoxPolicy { get; set; }
+        public SplitBoxPolicy RowSplitBoxPolicy { get; set; }
+        public SolidFocusIndicatorRenderer FocusRenderer { get; set; }
 
         public event ChildViewCreatedEventHandler ChildViewCreated;
         public event TextTipFetchEventHandler TextTipFetch;
+        public event CellClickEventHandler CellClick;
+        public event CellClickEventHandler CellDoubleClick;
 
         protected internal virtual void OnChildViewCreated(ChildViewCreatedEventArgs e) => ChildViewCreated?.Invoke(this, e);
 
         void ISupportInitialize.BeginInit() { }
         void ISupportInitialize.EndInit() { }
+
+        public SpreadView GetRootWorkbook() => new SpreadView(this);
+
+        public void SetCursor(CursorType type, Cursor cursor) => Cursor = cursor;
+
+        internal int CellAreaWidth => ClientSize.Width - (ActiveSheet?.RowHeaderWidth ?? 0) - (vScroll.Visible ? vScroll.Width : 0);
+
+        private int FixedTop => ActiveSheet?.ColumnHeaderHeight ?? 0;
 
         private List<Line> LayLines()
         {
@@ -121,9 +191,12 @@ namespace FarPoint.Win.Spread
 
         private static void LayLines(SheetView sheet, int x, ref int y, List<Line> lines)
         {
-            lines.Add(new Line { Sheet = sheet, Row = -1, X = x, Y = y, Height = SheetView.HeaderHeight });
-            y += SheetView.HeaderHeight;
-            for (int r = 0; r < sheet.RowCount; r++)
+            if (sheet.ColumnHeaderHeight > 0)
+            {
+                lines.Add(new Line { Sheet = sheet, Row = -1, X = x, Y = y, Height = sheet.ColumnHeaderHeight });
+                y += sheet.ColumnHeaderHeight;
+            }
+            for (int r = 0, n = sheet.RowCount; r < n; r++)
             {
                 lines.Add(new Line { Sheet = sheet, Row = r, X = x, Y = y, Height = sheet.GetRowHeight(r) });
                 y += sheet.GetRowHeight(r);
@@ -132,25 +205,33 @@ namespace FarPoint.Win.Spread
             }
         }
 
+        private static bool Shown(ScrollBarPolicy policy, bool needed) =>
+            policy == ScrollBarPolicy.Always || (policy == ScrollBarPolicy.AsNeeded && needed);
+
         /// <summary>Where each line is drawn: the top sheet's column header stays at the top and the rest scrolls.</summary>
         private List<Line> PlaceLines()
         {
             var lines = LayLines();
+            int top = FixedTop;
             int content = lines.Count > 0 ? lines[lines.Count - 1].Y + lines[lines.Count - 1].Height : 0;
-            int view = Math.Max(1, ClientSize.Height - hScroll.Height - SheetView.HeaderHeight);
-            vScroll.Maximum = Math.Max(0, content - SheetView.HeaderHeight);
-            vScroll.LargeChange = view;
-            vScroll.SmallChange = 20;
-            vScroll.Value = Math.Max(0, Math.Min(vScroll.Value, vScroll.Maximum - view + 1));
             int width = 0;
             foreach (var line in lines) width = Math.Max(width, line.X + SheetWidth(line.Sheet));
+            bool v = Shown(VerticalScrollBarPolicy, content > ClientSize.Height);
+            bool h = Shown(HorizontalScrollBarPolicy, width > ClientSize.Width - (v ? vScroll.Width : 0));
+            if (vScroll.Visible != v) vScroll.Visible = v;
+            if (hScroll.Visible != h) hScroll.Visible = h;
+            int view = Math.Max(1, ClientSize.Height - (h ? hScroll.Height : 0) - top);
+            vScroll.Maximum = Math.Max(0, content - top);
+            vScroll.LargeChange = view;
+            vScroll.SmallChange = 20;
+            vScroll.Value = v ? Math.Max(0, Math.Min(vScroll.Value, vScroll.Maximum - view + 1)) : 0;
             hScroll.Maximum = width;
-            hScroll.LargeChange = Math.Max(1, ClientSize.Width - vScroll.Width);
-            hScroll.Value = Math.Max(0, Math.Min(hScroll.Value, hScroll.Maximum - hScroll.LargeChange + 1));
+            hScroll.LargeChange = Math.Max(1, ClientSize.Width - (v ? vScroll.Width : 0));
+            hScroll.Value = h ? Math.Max(0, Math.Min(hScroll.Value, hScroll.Maximum - hScroll.LargeChange + 1)) : 0;
             for (int i = 0; i < lines.Count; i++)
             {
                 var line = lines[i];
-                if (i > 0) line.Y -= vScroll.Value;
+                if (i > 0 || top == 0) line.Y -= vScroll.Value;
                 line.X -= hScroll.Value;
                 lines[i] = line;
             }
@@ -164,54 +245,106 @@ namespace FarPoint.Win.Spread
             return w;
         }
 
+        /// <summary>The rectangle of a cell of a line; a span's first cell covers the whole span.</summary>
+        private static Rectangle CellBounds(Line line, int column)
+        {
+            var sheet = line.Sheet;
+            int x = line.X + sheet.RowHeaderWidth;
+            for (int c = 0; c < column; c++) x += sheet.GetColumnWidth(c);
+            var rect = new Rectangle(x, line.Y, sheet.GetColumnWidth(column), line.Height);
+            var span = sheet.FindSpan(line.Row, column);
+            if (span != null && span.Row == line.Row && span.Column == column)
+            {
+                for (int c = column + 1; c < column + span.ColumnCount; c++) rect.Width += sheet.GetColumnWidth(c);
+                for (int r = line.Row + 1; r < line.Row + span.RowCount; r++) rect.Height += sheet.GetRowHeight(r);
+            }
+            return rect;
+        }
+
         /// <summary>The rectangle of a cell of the active sheet, in the control's coordinates.</summary>
         public Rectangle GetCellRectangle(int rowViewportIndex, int columnViewportIndex, int row, int column)
         {
             foreach (var line in PlaceLines())
-                if (line.Sheet == ActiveSheet && line.Row == row)
-                {
-                    int x = line.X + line.Sheet.RowHeaderWidth;
-                    for (int c = 0; c < column; c++) x += line.Sheet.GetColumnWidth(c);
-                    return new Rectangle(x, line.Y, line.Sheet.GetColumnWidth(column), line.Height);
-                }
+                if (line.Sheet == ActiveSheet && line.Row == row) return CellBounds(line, column);
             return Rectangle.Empty;
+        }
+
+        /// <summary>The sheet, row and column of the data cell under a point (a span's first cell for any cell of the span), or null.</summary>
+        private Tuple<SheetView, int, int> CellAt(Point p)
+        {
+            if (p.Y < FixedTop) return null;
+            foreach (var line in PlaceLines())
+                if (line.Row >= 0 && p.Y >= line.Y && p.Y < line.Y + line.Height)
+                {
+                    var sheet = line.Sheet;
+                    int x = line.X + sheet.RowHeaderWidth;
+                    for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
+                        if (p.X >= x && p.X < x + sheet.GetColumnWidth(c))
+                        {
+                            var span = sheet.FindSpan(line.Row, c);
+                            return span == null ? Tuple.Create(sheet, line.Row, c) : Tuple.Create(sheet, span.Row, span.Column);
+                        }
+                }
+            return null;
+        }
+
+        /// <summary>The cell of the active sheet under a point; row and column are -1 where there is none.</summary>
+        public CellRange GetCellFromPixel(int rowViewportIndex, int columnViewportIndex, int x, int y)
+        {
+            var cell = CellAt(new Point(x, y));
+            return cell != null && cell.Item1 == ActiveSheet ? new CellRange(cell.Item2, cell.Item3, 1, 1) : new CellRange(-1, -1, 0, 0);
+        }
+
+        public int GetViewportTopRow(int rowViewportIndex)
+        {
+            foreach (var line in PlaceLines())
+                if (line.Sheet == ActiveSheet && line.Row >= 0 && line.Y + line.Height > FixedTop) return line.Row;
+            return 0;
+        }
+
+        public int GetViewportLeftColumn(int columnViewportIndex)
+        {
+            int x = 0;
+            for (int c = 0; ActiveSheet != null && c < ActiveSheet.ColumnCount; x += ActiveSheet.GetColumnWidth(c), c++)
+                if (x + ActiveSheet.GetColumnWidth(c) > hScroll.Value) return c;
+            return 0;
         }
 
         protected override void OnPaint(PaintEventArgs e)
         {
             var g = e.Graphics;
             var lines = PlaceLines();
-            int top = SheetView.HeaderHeight;
-            int bottom = 0;
-            g.SetClip(new Rectangle(0, top, ClientSize.Width - vScroll.Width, ClientSize.Height - hScroll.Height - top));
-            for (int i = 1; i < lines.Count; i++)
+            int top = FixedTop;
+            int bottom = top;
+            var area = new Rectangle(0, top, ClientSize.Width - (vScroll.Visible ? vScroll.Width : 0), ClientSize.Height - (hScroll.Visible ? hScroll.Height : 0) - top);
+            for (int i = top > 0 ? 1 : 0; i < lines.Count; i++)
             {
                 if (lines[i].Y + lines[i].Height < top || lines[i].Y > ClientSize.Height) continue;
-                PaintLine(g, lines[i]);
+                g.SetClip(area);
+                PaintLine(g, lines[i], area);
                 bottom = Math.Max(bottom, lines[i].Y + lines[i].Height);
             }
             g.ResetClip();
-            if (lines.Count > 0)
+            if (top > 0) PaintLine(g, lines[0], ClientRectangle);
+            if (ActiveSheet != null)
             {
-                PaintLine(g, lines[0]);
-                var sheet = lines[0].Sheet;
-                int right = lines[0].X + SheetWidth(sheet);
-                using (var gray = new SolidBrush(sheet.GrayAreaBackColor))
+                int right = -hScroll.Value + SheetWidth(ActiveSheet);
+                using (var gray = new SolidBrush(ActiveSheet.GrayAreaBackColor))
                 {
                     g.FillRectangle(gray, right, 0, ClientSize.Width - right, ClientSize.Height);
-                    g.FillRectangle(gray, 0, Math.Max(bottom, top), Math.Max(0, right), ClientSize.Height - Math.Max(bottom, top));
+                    g.FillRectangle(gray, 0, bottom, Math.Max(0, right), ClientSize.Height - bottom);
                 }
             }
             base.OnPaint(e);
         }
 
-        private void PaintLine(Graphics g, Line line)
+        private void PaintLine(Graphics g, Line line, Rectangle area)
         {
             var sheet = line.Sheet;
             var head = new Rectangle(line.X, line.Y, sheet.RowHeaderWidth, line.Height);
             if (line.Row < 0)
             {
-                PaintHeader(g, head, sheet.SheetCorner.DefaultStyle, null, null, null);
+                if (head.Width > 0) PaintHeader(g, head, sheet.SheetCorner.DefaultStyle, null, null, null);
                 int x = head.Right;
                 for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
                     if (sheet.GetColumnWidth(c) > 0) PaintHeader(g, new Rectangle(x, line.Y, sheet.GetColumnWidth(c), line.Height), sheet.ColumnHeader.DefaultStyle,
@@ -219,43 +352,53 @@ namespace FarPoint.Win.Spread
                 return;
             }
             int r = line.Row;
-            PaintHeader(g, head, sheet.RowHeader.DefaultStyle, sheet.RowHeader.Store.Find(r, 0), sheet.GetRowLabel(r), sheet.RowHeader.Axis.Find(0)?.Font ?? Font);
-            if (sheet.HasChildRows(r))
+            if (head.Width > 0)
             {
-                var box = new Rectangle(head.X + 3, head.Y + (head.Height - 9) / 2, 8, 8);
-                g.FillRectangle(Brushes.White, box);
-                g.DrawRectangle(Pens.Black, box);
-                g.DrawLine(Pens.Black, box.X + 2, box.Y + 4, box.Right - 2, box.Y + 4);
-                if (!sheet.IsRowExpanded(r)) g.DrawLine(Pens.Black, box.X + 4, box.Y + 2, box.X + 4, box.Bottom - 2);
+                PaintHeader(g, head, sheet.RowHeader.DefaultStyle, sheet.RowHeader.Store.Find(r, 0), sheet.GetRowLabel(r), sheet.RowHeader.Axis.Find(0)?.Font ?? Font);
+                if (sheet.HasChildRows(r))
+                {
+                    var box = new Rectangle(head.X + 3, head.Y + (head.Height - 9) / 2, 8, 8);
+                    g.FillRectangle(Brushes.White, box);
+                    g.DrawRectangle(Pens.Black, box);
+                    g.DrawLine(Pens.Black, box.X + 2, box.Y + 4, box.Right - 2, box.Y + 4);
+                    if (!sheet.IsRowExpanded(r)) g.DrawLine(Pens.Black, box.X + 4, box.Y + 2, box.X + 4, box.Bottom - 2);
+                }
             }
-            int cx = head.Right;
-            for (int c = 0; c < sheet.ColumnCount; cx += sheet.GetColumnWidth(c), c++)
+            for (int c = 0; c < sheet.ColumnCount; c++)
             {
-                var rect = new Rectangle(cx, line.Y, sheet.GetColumnWidth(c), line.Height);
-                if (rect.Width == 0 || rect.Height == 0) continue;
-                var info = sheet.DataCells.Find(r, c);
-                var stripe = sheet.AlternatingRows.Count > 0 ? sheet.AlternatingRows[r % sheet.AlternatingRows.Count] : null;
-                var back = First(info?.BackColor, sheet.FindRow(r)?.BackColor, stripe?.BackColor, sheet.DefaultStyle.BackColor);
-                var fore = First(info?.ForeColor, stripe?.ForeColor, sheet.DefaultStyle.ForeColor, SystemColors.WindowText);
-                using (var brush = new SolidBrush(back)) g.FillRectangle(brush, rect);
-                using (var pen = new Pen(Color.LightGray))
-                {
-                    if (sheet.HorizontalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1);
-                    if (sheet.VerticalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1);
-                }
-                info?.Border?.Paint(g, rect);
-                var text = sheet.GetText(r, c);
-                if (!string.IsNullOrEmpty(text))
-                {
-                    var type = info?.CellType ?? sheet.FindColumn(c)?.CellType;
-                    var align = type is NumberCellType || (type == null && sheet.GetValue(r, c) is IConvertible v && !(v is string) && !(v is bool) && !(v is DateTime))
-                        ? TextFormatFlags.Right : TextFormatFlags.Left;
-                    TextRenderer.DrawText(g, text, info?.Font ?? sheet.DefaultStyle.Font ?? Font, rect, fore,
-                        align | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix);
-                }
-                if (!string.IsNullOrEmpty(info?.Note))
-                    g.FillPolygon(Brushes.Red, new[] { new Point(rect.Right - 6, rect.Top), new Point(rect.Right, rect.Top), new Point(rect.Right, rect.Top + 6) });
+                var span = sheet.FindSpan(r, c);
+                if (span != null && (span.Row != r || span.Column != c)) continue;
+                var rect = CellBounds(line, c);
+                if (rect.Width == 0 || rect.Height == 0 || rect.Left > area.Right) continue;
+                g.SetClip(Rectangle.Intersect(rect, area));
+                PaintCell(g, sheet, r, c, rect);
+                g.SetClip(area);
             }
+        }
+
+        /// <summary>Paints a data cell through the renderer of its cell type or style, then its lines, border, selection and note mark.</summary>
+        private void PaintCell(Graphics g, SheetView sheet, int r, int c, Rectangle rect)
+        {
+            var info = sheet.DataCells.Find(r, c);
+            var style = sheet.GetStyle(r, c);
+            var stripe = sheet.AlternatingRows.Count > 0 ? sheet.AlternatingRows[r % sheet.AlternatingRows.Count] : null;
+            var appearance = style.GetAppearance(null);
+            appearance.BackColor = First(info?.BackColor, sheet.FindRow(r)?.BackColor, stripe?.BackColor, style.BackColor);
+            appearance.ForeColor = First(info?.ForeColor, stripe?.ForeColor, style.ForeColor, SystemColors.WindowText);
+            appearance.Font = info?.Font ?? style.Font ?? Font;
+            var renderer = (IRenderer)(info?.CellType ?? sheet.FindColumn(c)?.CellType) ?? style.Renderer ?? plainCell;
+            bool selected = sheet.Models.Selection.IsSelected(r, c);
+            renderer.PaintCell(g, rect, appearance, sheet.GetValue(r, c), selected, sheet.OperationMode == OperationMode.ReadOnly, 1f);
+            using (var pen = new Pen(Color.LightGray))
+            {
+                if (sheet.HorizontalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1);
+                if (sheet.VerticalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1);
+            }
+            (info?.Border ?? style.Border)?.Paint(g, rect.X, rect.Y, rect.Width, rect.Height);
+            if (selected)
+                using (var shade = new SolidBrush(Color.FromArgb(80, SystemColors.Highlight))) g.FillRectangle(shade, rect);
+            if (!string.IsNullOrEmpty(info?.Note))
+                g.FillPolygon(Brushes.Red, new[] { new Point(rect.Right - 6, rect.Top), new Point(rect.Right, rect.Top), new Point(rect.Right, rect.Top + 6) });
         }
 
         private static Color First(params Color?[] colors)
@@ -276,32 +419,39 @@ namespace FarPoint.Win.Spread
             (style.Renderer ?? plainHeader).PaintCell(g, rect, appearance, label, false, true, 1f);
         }
 
-        /// <summary>A left click on the row header of a row with child rows expands or collapses it.</summary>
+        /// <summary>
+        /// A left click on the row header of a row with child rows expands or collapses it. A click
+        /// on a cell of the active sheet raises CellClick; unless it is cancelled, the cell becomes
+        /// the active and selected cell.
+        /// </summary>
         protected override void OnMouseDown(MouseEventArgs e)
         {
             base.OnMouseDown(e);
-            if (e.Button != MouseButtons.Left) return;
-            foreach (var line in PlaceLines())
-                if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.X && e.X < line.X + line.Sheet.RowHeaderWidth
-                    && e.Y >= SheetView.HeaderHeight && line.Sheet.HasChildRows(line.Row))
-                {
-                    line.Sheet.ExpandRow(line.Row, !line.Sheet.IsRowExpanded(line.Row));
-                    return;
-                }
+            Focus();
+            var lines = PlaceLines();
+            if (e.Button == MouseButtons.Left)
+                foreach (var line in lines)
+                    if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.X && e.X < line.X + line.Sheet.RowHeaderWidth
+                        && e.Y >= FixedTop && line.Sheet.HasChildRows(line.Row))
+                    {
+                        line.Sheet.ExpandRow(line.Row, !line.Sheet.IsRowExpanded(line.Row));
+                        return;
+                    }
+            var cell = CellAt(e.Location);
+            if (cell == null || cell.Item1 != ActiveSheet || e.Clicks > 1) return;
+            var args = new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false);
+            CellClick?.Invoke(this, args);
+            if (args.Cancel) return;
+            ActiveSheet.SetActiveCell(cell.Item2, cell.Item3);
+            ActiveSheet.Models.Selection.SetSelection(cell.Item2, cell.Item3, 1, 1);
         }
 
-        /// <summary>The sheet, row and column of the data cell under a point, or null.</summary>
-        private Tuple<SheetView, int, int> CellAt(Point p)
+        protected override void OnMouseDoubleClick(MouseEventArgs e)
         {
-            if (p.Y < SheetView.HeaderHeight) return null;
-            foreach (var line in PlaceLines())
-                if (line.Row >= 0 && p.Y >= line.Y && p.Y < line.Y + line.Height)
-                {
-                    int x = line.X + line.Sheet.RowHeaderWidth;
-                    for (int c = 0; c < line.Sheet.ColumnCount; x += line.Sheet.GetColumnWidth(c), c++)
-                        if (p.X >= x && p.X < x + line.Sheet.GetColumnWidth(c)) return Tuple.Create(line.Sheet, line.Row, c);
-                }
-            return null;
+            base.OnMouseDoubleClick(e);
+            var cell = CellAt(e.Location);
+            if (cell != null && cell.Item1 == ActiveSheet)
+                CellDoubleClick?.Invoke(this, new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false));
         }
 
         private readonly ToolTip tip = new ToolTip();

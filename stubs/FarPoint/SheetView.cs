@@ -14,13 +14,36 @@ namespace FarPoint.Win.Spread
         private readonly SheetView sheet;
         private ISheetDataModel data;
 
-        internal SheetViewModels(SheetView sheet) => this.sheet = sheet;
+        internal SheetViewModels(SheetView sheet)
+        {
+            this.sheet = sheet;
+            Style = new DefaultSheetStyleModel { Sheet = sheet };
+            Span = new DefaultSheetSpanModel { Sheet = sheet };
+            Selection = new DefaultSheetSelectionModel { Sheet = sheet };
+            ColumnAxis = new DefaultSheetAxisModel(60) { Sheet = sheet };
+            RowAxis = new DefaultSheetAxisModel(20) { Sheet = sheet };
+        }
 
+        /// <summary>The source of the values; a model's Changed event repaints the sheet.</summary>
         public ISheetDataModel Data
         {
             get => data;
-            set { data = value; sheet.Invalidate(); }
+            set
+            {
+                if (data != null) data.Changed -= OnDataChanged;
+                data = value;
+                if (data != null) data.Changed += OnDataChanged;
+                sheet.Invalidate();
+            }
         }
+
+        private void OnDataChanged(object sender, SheetDataModelEventArgs e) => sheet.Invalidate();
+
+        public ISheetStyleModel Style { get; }
+        public ISheetSpanModel Span { get; }
+        public ISheetSelectionModel Selection { get; }
+        public DefaultSheetAxisModel ColumnAxis { get; }
+        public DefaultSheetAxisModel RowAxis { get; }
     }
 
     /// <summary>The column header band of a sheet.</summary>
@@ -38,11 +61,12 @@ namespace FarPoint.Win.Spread
         internal RowHeader(SheetView sheet)
         {
             Cells = new Cells(sheet, Store);
+            Axis = new DefaultSheetAxisModel(40) { Sheet = sheet };
             Columns = new Columns(sheet, Axis);
         }
 
         internal readonly CellStore Store = new CellStore();
-        internal readonly Axis Axis = new Axis(40);
+        internal readonly DefaultSheetAxisModel Axis;
         public StyleInfo DefaultStyle { get; } = new StyleInfo();
         public Cells Cells { get; }
         public Columns Columns { get; }
@@ -61,9 +85,7 @@ namespace FarPoint.Win.Spread
     /// </summary>
     public class SheetView : ISupportInitialize
     {
-        internal const int HeaderHeight = 20;
-
-        private Axis columnAxis, rowAxis;
+        private DefaultSheetAxisModel columnAxis, rowAxis;
         private readonly HashSet<int> expandedRows = new HashSet<int>();
         private readonly Dictionary<(int, int), SheetView> childViews = new Dictionary<(int, int), SheetView>();
         private FpSpread owner;
@@ -83,11 +105,14 @@ namespace FarPoint.Win.Spread
             ColumnHeader = new ColumnHeader(this);
             RowHeader = new RowHeader(this);
             SheetCorner = new SheetCorner();
-            DefaultStyle = new StyleInfo { BackColor = SystemColors.Window, ForeColor = SystemColors.WindowText };
+            DefaultStyle = ((DefaultSheetStyleModel)Models.Style).Default;
+            DefaultStyle.BackColor = SystemColors.Window;
+            DefaultStyle.ForeColor = SystemColors.WindowText;
             AlternatingRows = new AlternatingRows();
             GrayAreaBackColor = SystemColors.ControlDark;
-            columnAxis = new Axis(60);
-            rowAxis = new Axis(20);
+            columnAxis = Models.ColumnAxis;
+            rowAxis = Models.RowAxis;
+            ColumnHeaderVisible = RowHeaderVisible = true;
             Columns = new Columns(this, columnAxis);
             Rows = new Rows(this, rowAxis);
             DataAutoHeadings = DataAutoSizeColumns = DataAutoCellTypes = true;
@@ -117,6 +142,17 @@ namespace FarPoint.Win.Spread
         public bool DataAutoHeadings { get; set; }
         public bool DataAutoSizeColumns { get; set; }
         public bool DataAutoCellTypes { get; set; }
+        public bool ColumnHeaderVisible { get; set; }
+        public bool RowHeaderVisible { get; set; }
+        public int ActiveRowIndex { get; private set; }
+        public int ActiveColumnIndex { get; private set; }
+
+        public void SetActiveCell(int row, int column)
+        {
+            ActiveRowIndex = row;
+            ActiveColumnIndex = column;
+            Invalidate();
+        }
 
         /// <summary>For a child sheet: the relation and the parent row it shows.</summary>
         public string ParentRelationName { get; private set; }
@@ -136,14 +172,14 @@ namespace FarPoint.Win.Spread
 
         public int RowCount
         {
-            get => (Models.Data as DefaultSheetDataModel)?.RowCount ?? 0;
-            set { if (Models.Data is DefaultSheetDataModel d) d.RowCount = value; Invalidate(); }
+            get => Models.Data.RowCount;
+            set { Models.Data.RowCount = value; Invalidate(); }
         }
 
         public int ColumnCount
         {
-            get => (Models.Data as DefaultSheetDataModel)?.ColumnCount ?? 0;
-            set { if (Models.Data is DefaultSheetDataModel d) d.ColumnCount = value; Invalidate(); }
+            get => Models.Data.ColumnCount;
+            set { Models.Data.ColumnCount = value; Invalidate(); }
         }
 
         /// <summary>The DataView the sheet is bound to.</summary>
@@ -163,14 +199,19 @@ namespace FarPoint.Win.Spread
                 var font = DefaultStyle.Font ?? Owner?.Font ?? System.Windows.Forms.Control.DefaultFont;
                 int width = System.Windows.Forms.TextRenderer.MeasureText(GetColumnLabel(column) ?? "", font).Width;
                 for (int r = 0; r < System.Math.Min(RowCount, 100); r++)
-                    width = System.Math.Max(width, System.Windows.Forms.TextRenderer.MeasureText(GetText(r, column) ?? "", font).Width);
+                    width = System.Math.Max(width, System.Windows.Forms.TextRenderer.MeasureText(GetText(r, column) ?? "", DataCells.Find(r, column)?.Font ?? font).Width);
                 if (columnAxis.Find(column)?.Visible != false) columnAxis.Get(column).Size = System.Math.Min(width + 8, 300);
             }
-            return columnAxis.Size(column);
+            return columnAxis.GetSize(column);
         }
 
-        internal int GetRowHeight(int row) => rowAxis.Size(row);
-        internal int RowHeaderWidth => RowHeader.Axis.Size(0);
+        internal int GetRowHeight(int row) => rowAxis.GetSize(row);
+        internal int RowHeaderWidth => RowHeaderVisible ? RowHeader.Axis.GetSize(0) : 0;
+        internal int ColumnHeaderHeight => ColumnHeaderVisible ? 20 : 0;
+
+        /// <summary>The style a data cell is drawn with.</summary>
+        internal StyleInfo GetStyle(int row, int column) => Models.Style.GetCompositeInfo(row, column, -1, null);
+        internal CellRange FindSpan(int row, int column) => ((DefaultSheetSpanModel)Models.Span).Find(row, column);
         internal AxisInfo FindRow(int row) => rowAxis.Find(row);
         internal AxisInfo FindColumn(int column) => columnAxis.Find(column);
 

@@ -1,17 +1,62 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): styles and the appearance handed to renderers.
 using System.Collections.Generic;
 using System.Drawing;
+using FarPoint.Win;
 using FarPoint.Win.Spread.CellType;
 
 namespace FarPoint.Win.Spread
 {
-    /// <summary>A set of look settings; Color.Empty and null mean "not set here".</summary>
+    public enum CellHorizontalAlignment { General, Left, Center, Right }
+    public enum CellVerticalAlignment { General, Top, Center, Bottom }
+
+    /// <summary>A set of look settings; Color.Empty, null and General mean "not set here".</summary>
     public class StyleInfo
     {
         public Color BackColor { get; set; }
         public Color ForeColor { get; set; }
         public Font Font { get; set; }
         public IRenderer Renderer { get; set; }
+        public IBorder Border { get; set; }
+        public object Editor { get; set; }
+        public CellHorizontalAlignment HorizontalAlignment { get; set; }
+        public CellVerticalAlignment VerticalAlignment { get; set; }
+
+        /// <summary>Clears every setting.</summary>
+        public void Reset()
+        {
+            BackColor = ForeColor = Color.Empty;
+            Font = null;
+            Renderer = null;
+            Border = null;
+            Editor = null;
+            HorizontalAlignment = CellHorizontalAlignment.General;
+            VerticalAlignment = CellVerticalAlignment.General;
+        }
+
+        /// <summary>Takes over what is set in another style.</summary>
+        internal void Merge(StyleInfo other)
+        {
+            if (!other.BackColor.IsEmpty) BackColor = other.BackColor;
+            if (!other.ForeColor.IsEmpty) ForeColor = other.ForeColor;
+            Font = other.Font ?? Font;
+            Renderer = other.Renderer ?? Renderer;
+            Border = other.Border ?? Border;
+            Editor = other.Editor ?? Editor;
+            if (other.HorizontalAlignment != CellHorizontalAlignment.General) HorizontalAlignment = other.HorizontalAlignment;
+            if (other.VerticalAlignment != CellVerticalAlignment.General) VerticalAlignment = other.VerticalAlignment;
+        }
+
+        /// <summary>Fills (or makes, when null) the appearance a renderer is given from this style.</summary>
+        public Appearance GetAppearance(Appearance appearance)
+        {
+            appearance = appearance ?? new Appearance();
+            appearance.BackColor = BackColor;
+            appearance.ForeColor = ForeColor;
+            appearance.Font = Font;
+            appearance.HorizontalAlignment = HorizontalAlignment;
+            appearance.VerticalAlignment = VerticalAlignment;
+            return appearance;
+        }
     }
 
     /// <summary>What a renderer is told about the cell it paints.</summary>
@@ -20,6 +65,8 @@ namespace FarPoint.Win.Spread
         public Color BackColor { get; set; }
         public Color ForeColor { get; set; }
         public Font Font { get; set; }
+        internal CellHorizontalAlignment HorizontalAlignment;
+        internal CellVerticalAlignment VerticalAlignment;
     }
 
     /// <summary>One style of a repeating stripe of rows.</summary>

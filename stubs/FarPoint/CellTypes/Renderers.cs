@@ -4,15 +4,20 @@ using System.Windows.Forms;
 
 namespace FarPoint.Win.Spread.CellType
 {
-    /// <summary>Paints one cell; the grid calls the renderer set on a cell's style.</summary>
+    /// <summary>Paints one cell; the grid calls the renderer of a cell's type or style.</summary>
     public interface IRenderer
     {
+        Size GetPreferredSize(Graphics g, Size size, Appearance appearance, object value, float zoomFactor);
         void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor);
+        bool CanBeOverflown();
+        bool CanOverflow();
     }
 
     /// <summary>A plain raised header cell with its label centred.</summary>
     public class ColumnHeaderRenderer : IRenderer
     {
+        public Size GetPreferredSize(Graphics g, Size size, Appearance appearance, object value, float zoomFactor) => size;
+
         public void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
             using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
@@ -25,6 +30,9 @@ namespace FarPoint.Win.Spread.CellType
                 TextRenderer.DrawText(g, value.ToString(), appearance.Font, r, appearance.ForeColor,
                     TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
         }
+
+        public bool CanBeOverflown() => false;
+        public bool CanOverflow() => false;
     }
 
     /// <summary>Row headers look as column headers do.</summary>

@@ -4,11 +4,37 @@ using System.Data;
 
 namespace FarPoint.Win.Spread.Model
 {
-    /// <summary>The source of a sheet's cell values.</summary>
+    public enum SheetDataModelEventType { CellsUpdated, ModelChanged }
+
+    public delegate void SheetDataModelEventHandler(object sender, SheetDataModelEventArgs e);
+
+    /// <summary>Tells which block of a data model changed, or that all of it did.</summary>
+    public class SheetDataModelEventArgs : System.EventArgs
+    {
+        public SheetDataModelEventArgs(int row, int column, int rowCount, int columnCount, SheetDataModelEventType type)
+        {
+            Row = row;
+            Column = column;
+            RowCount = rowCount;
+            ColumnCount = columnCount;
+            Type = type;
+        }
+
+        public int Row { get; }
+        public int Column { get; }
+        public int RowCount { get; }
+        public int ColumnCount { get; }
+        public SheetDataModelEventType Type { get; }
+    }
+
+    /// <summary>The source of a sheet's cell values and of its size.</summary>
     public interface ISheetDataModel
     {
+        int RowCount { get; set; }
+        int ColumnCount { get; set; }
         object GetValue(int row, int column);
         void SetValue(int row, int column, object value);
+        event SheetDataModelEventHandler Changed;
     }
 
     /// <summary>
@@ -27,6 +53,10 @@ namespace FarPoint.Win.Spread.Model
             this.rowCount = rowCount;
             this.columnCount = columnCount;
         }
+
+        public event SheetDataModelEventHandler Changed;
+
+        private void OnChanged(SheetDataModelEventArgs e) => Changed?.Invoke(this, e);
 
         public object DataSource
         {
@@ -61,6 +91,7 @@ namespace FarPoint.Win.Spread.Model
                     View = null;
                     break;
             }
+            OnChanged(new SheetDataModelEventArgs(-1, -1, -1, -1, SheetDataModelEventType.ModelChanged));
         }
 
         private int BoundRows => View.Count + (View.AllowNew ? 1 : 0);
@@ -91,6 +122,7 @@ namespace FarPoint.Win.Spread.Model
         {
             if (IsBound(row, column)) View[row][column] = value ?? System.DBNull.Value;
             else values[(row, column)] = value;
+            OnChanged(new SheetDataModelEventArgs(row, column, 1, 1, SheetDataModelEventType.CellsUpdated));
         }
 
         public int ChildRelationCount => View?.Table.ChildRelations.Count ?? 0;

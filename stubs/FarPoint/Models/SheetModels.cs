@@ -1,0 +1,196 @@
+// Part of the stand-in for the grid control library (shared/STANDIN.md): the axis, span, selection and style models.
+using System.Collections.Generic;
+using System.Drawing;
+using FarPoint.Win.Spread.CellType;
+
+namespace FarPoint.Win.Spread
+{
+    /// <summary>What is set on one row or column; null and Color.Empty mean "not set".</summary>
+    internal class AxisInfo
+    {
+        public int? Size;
+        public bool Visible = true;
+        public BaseCellType CellType;
+        public Color BackColor;
+        public Font Font;
+    }
+}
+
+namespace FarPoint.Win.Spread.Model
+{
+    /// <summary>A block of cells: its first row and column and how many of each.</summary>
+    public class CellRange
+    {
+        public CellRange(int row, int column, int rowCount, int columnCount)
+        {
+            Row = row;
+            Column = column;
+            RowCount = rowCount;
+            ColumnCount = columnCount;
+        }
+
+        public int Row { get; }
+        public int Column { get; }
+        public int RowCount { get; }
+        public int ColumnCount { get; }
+
+        internal bool Contains(int row, int column) => row >= Row && row < Row + RowCount && column >= Column && column < Column + ColumnCount;
+    }
+
+    /// <summary>The sizes of the rows or the columns of one area, with the default (index -1) that unset ones follow.</summary>
+    public class DefaultSheetAxisModel
+    {
+        private readonly Dictionary<int, AxisInfo> items = new Dictionary<int, AxisInfo>();
+        internal readonly AxisInfo Default = new AxisInfo();
+        internal SheetView Sheet;
+
+        internal DefaultSheetAxisModel(int size) => Default.Size = size;
+
+        internal AxisInfo Find(int index) => items.TryGetValue(index, out var info) ? info : null;
+
+        internal AxisInfo Get(int index)
+        {
+            if (index < 0) return Default;
+            if (!items.TryGetValue(index, out var info)) items[index] = info = new AxisInfo();
+            return info;
+        }
+
+        internal bool IsSet(int index) => Find(index)?.Size != null;
+
+        /// <summary>The size shown: 0 when hidden, else its own size or the default.</summary>
+        public int GetSize(int index)
+        {
+            var info = index < 0 ? Default : Find(index);
+            return info != null && !info.Visible ? 0 : info?.Size ?? Default.Size.Value;
+        }
+
+        public void SetSize(int index, int size)
+        {
+            Get(index).Size = size;
+            Sheet?.Invalidate();
+        }
+    }
+
+    /// <summary>Cells joined into one: the first cell of a span is painted over the whole block.</summary>
+    public interface ISheetSpanModel
+    {
+        void Add(int row, int column, int rowCount, int columnCount);
+        void Remove(int row, int column);
+    }
+
+    public class DefaultSheetSpanModel : ISheetSpanModel
+    {
+        private readonly List<CellRange> spans = new List<CellRange>();
+        internal SheetView Sheet;
+
+        public void Add(int row, int column, int rowCount, int columnCount)
+        {
+            spans.RemoveAll(s => s.Row == row && s.Column == column);
+            spans.Add(new CellRange(row, column, rowCount, columnCount));
+            Sheet?.Invalidate();
+        }
+
+        public void Remove(int row, int column)
+        {
+            spans.RemoveAll(s => s.Row == row && s.Column == column);
+            Sheet?.Invalidate();
+        }
+
+        /// <summary>The span that covers a cell, or null.</summary>
+        internal CellRange Find(int row, int column) => spans.Find(s => s.Contains(row, column));
+    }
+
+    /// <summary>The selected blocks of a sheet; the anchor is where the last block began, the lead where it ends.</summary>
+    public interface ISheetSelectionModel
+    {
+        int Count { get; }
+        int AnchorRow { get; }
+        int AnchorColumn { get; }
+        int LeadRow { get; }
+        int LeadColumn { get; }
+        void ClearSelection();
+        bool IsSelected(int row, int column);
+        void SetSelection(int row, int column, int rowCount, int columnCount);
+    }
+
+    public class DefaultSheetSelectionModel : ISheetSelectionModel
+    {
+        private readonly List<CellRange> ranges = new List<CellRange>();
+        internal SheetView Sheet;
+
+        public int Count => ranges.Count;
+        public int AnchorRow { get; private set; } = -1;
+        public int AnchorColumn { get; private set; } = -1;
+        public int LeadRow { get; private set; } = -1;
+        public int LeadColumn { get; private set; } = -1;
+
+        public void ClearSelection()
+        {
+            ranges.Clear();
+            Sheet?.Invalidate();
+        }
+
+        public bool IsSelected(int row, int column) => ranges.Exists(r => r.Contains(row, column));
+
+        public void SetSelection(int row, int column, int rowCount, int columnCount)
+        {
+            ranges.Clear();
+            ranges.Add(new CellRange(row, column, rowCount, columnCount));
+            AnchorRow = row;
+            AnchorColumn = column;
+            LeadRow = row + rowCount - 1;
+            LeadColumn = column + columnCount - 1;
+            Sheet?.Invalidate();
+        }
+    }
+
+    /// <summary>The styles set directly on cells, rows (column -1), columns (row -1) and the sheet (-1, -1).</summary>
+    public interface ISheetStyleModel
+    {
+        void SetDirectInfo(int row, int column, StyleInfo info);
+        StyleInfo GetDirectInfo(int row, int column, StyleInfo info);
+        StyleInfo GetCompositeInfo(int row, int column, int index, StyleInfo info);
+    }
+
+    public class DefaultSheetStyleModel : ISheetStyleModel
+    {
+        private readonly Dictionary<(int, int), StyleInfo> direct = new Dictionary<(int, int), StyleInfo>();
+        internal SheetView Sheet;
+
+        /// <summary>The sheet's own default style, the (-1, -1) entry.</summary>
+        internal StyleInfo Default => Direct(-1, -1);
+
+        private StyleInfo Direct(int row, int column)
+        {
+            if (!direct.TryGetValue((row, column), out var info)) direct[(row, column)] = info = new StyleInfo();
+            return info;
+        }
+
+        /// <summary>Keeps a copy of what is set in the given style.</summary>
+        public void SetDirectInfo(int row, int column, StyleInfo info)
+        {
+            var target = Direct(row, column);
+            target.Reset();
+            target.Merge(info);
+            Sheet?.Invalidate();
+        }
+
+        public StyleInfo GetDirectInfo(int row, int column, StyleInfo info)
+        {
+            if (info == null) return Direct(row, column);
+            info.Reset();
+            info.Merge(Direct(row, column));
+            return info;
+        }
+
+        /// <summary>The style a cell is drawn with: the sheet's, then its column's, its row's and its own on top (index is not used).</summary>
+        public StyleInfo GetCompositeInfo(int row, int column, int index, StyleInfo info)
+        {
+            info = info ?? new StyleInfo();
+            info.Reset();
+            foreach (var key in new[] { (-1, -1), (-1, column), (row, -1), (row, column) })
+                if (direct.TryGetValue(key, out var set)) info.Merge(set);
+            return info;
+        }
+    }
+}
