@@ -70,6 +70,14 @@ namespace FarPoint.Win.Spread
     }
 
     public enum SplitBoxPolicy { AsNeeded, Always, Never }
+
+    /// <summary>The colours and font of text tips.</summary>
+    public class TipAppearance
+    {
+        public Color BackColor { get; set; }
+        public Color ForeColor { get; set; }
+        public Font Font { get; set; }
+    }
     public enum CursorType { Normal }
 
     /// <summary>One of the grid's scroll bars; the stand-in keeps the renderer it is given and draws plain bars.</summary>
@@ -110,7 +118,7 @@ namespace FarPoint.Win.Spread
     /// header's width. A click on the row header of a row with child rows expands or collapses it;
     /// a click on a cell raises CellClick, and selects the cell unless the handler cancels it.
     /// </summary>
-    public class FpSpread : Control, ISupportInitialize
+    public partial class FpSpread : Control, ISupportInitialize
     {
         private static readonly ColumnHeaderRenderer plainHeader = new ColumnHeaderRenderer();
         private static readonly GeneralCellType plainCell = new GeneralCellType();
@@ -162,6 +170,18 @@ namespace FarPoint.Win.Spread
         public SplitBoxPolicy ColumnSplitBoxPolicy { get; set; }
         public SplitBoxPolicy RowSplitBoxPolicy { get; set; }
         public SolidFocusIndicatorRenderer FocusRenderer { get; set; }
+        public TipAppearance TextTipAppearance { get; set; }
+
+        /// <summary>Lets a selected block be picked up at its border: the cursor shows it there.</summary>
+        public bool AllowDragDrop { get; set; }
+
+        /// <summary>Returns the grid to one new, empty sheet.</summary>
+        public void Reset()
+        {
+            Sheets.Clear();
+            Sheets.Add(new SheetView { SheetName = "Sheet1" });
+            ActiveSheetIndex = 0;
+        }
 
         public event ChildViewCreatedEventHandler ChildViewCreated;
         public event TextTipFetchEventHandler TextTipFetch;
@@ -292,7 +312,7 @@ namespace FarPoint.Win.Spread
         public CellRange GetCellFromPixel(int rowViewportIndex, int columnViewportIndex, int x, int y)
         {
             var cell = CellAt(new Point(x, y));
-            return cell != null && cell.Item1 == ActiveSheet ? new CellRange(cell.Item2, cell.Item3, 1, 1) : new CellRange(-1, -1, 0, 0);
+            return cell != null && cell.Item1 == ActiveSheet ? new CellRange(cell.Item2, cell.Item3, 1, 1) : new CellRange(-1, -1, -1, -1);
         }
 
         public int GetViewportTopRow(int rowViewportIndex)
@@ -335,6 +355,7 @@ namespace FarPoint.Win.Spread
                     g.FillRectangle(gray, 0, bottom, Math.Max(0, right), ClientSize.Height - bottom);
                 }
             }
+            PaintAnnotations(g);
             base.OnPaint(e);
         }
 
@@ -428,6 +449,7 @@ namespace FarPoint.Win.Spread
         {
             base.OnMouseDown(e);
             Focus();
+            if (AnnotationDown(e)) return;
             var lines = PlaceLines();
             if (e.Button == MouseButtons.Left)
                 foreach (var line in lines)
@@ -441,9 +463,34 @@ namespace FarPoint.Win.Spread
             if (cell == null || cell.Item1 != ActiveSheet || e.Clicks > 1) return;
             var args = new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false);
             CellClick?.Invoke(this, args);
-            if (args.Cancel) return;
+            if (args.Cancel || e.Button != MouseButtons.Left) return;
             ActiveSheet.SetActiveCell(cell.Item2, cell.Item3);
             ActiveSheet.Models.Selection.SetSelection(cell.Item2, cell.Item3, 1, 1);
+            dragFrom = cell;
+        }
+
+        /// <summary>The cell where a left-button drag that selects a block began.</summary>
+        private Tuple<SheetView, int, int> dragFrom;
+
+        protected override void OnMouseUp(MouseEventArgs e)
+        {
+            dragFrom = null;
+            AnnotationUp();
+            base.OnMouseUp(e);
+        }
+
+        /// <summary>Whether a point lies on the edge of the active sheet's first selected block.</summary>
+        private bool OnSelectionBorder(Point p)
+        {
+            var block = ActiveSheet?.GetSelection(0);
+            if (block == null) return false;
+            var first = GetCellRectangle(0, 0, block.Row, block.Column);
+            var last = GetCellRectangle(0, 0, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1);
+            var outer = Rectangle.FromLTRB(first.Left, first.Top, last.Right, last.Bottom);
+            var inner = outer;
+            outer.Inflate(3, 3);
+            inner.Inflate(-3, -3);
+            return outer.Contains(p) && !inner.Contains(p);
         }
 
         protected override void OnMouseDoubleClick(MouseEventArgs e)
@@ -462,7 +509,12 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseMove(MouseEventArgs e)
         {
             base.OnMouseMove(e);
+            if (AnnotationMove(e)) return;
             var cell = CellAt(e.Location);
+            if (dragFrom != null && e.Button == MouseButtons.Left && cell != null && cell.Item1 == dragFrom.Item1)
+                ((DefaultSheetSelectionModel)ActiveSheet.Models.Selection).Extend(dragFrom.Item2, dragFrom.Item3, cell.Item2, cell.Item3);
+            else if (AllowDragDrop && e.Button == MouseButtons.None)
+                Cursor = OnSelectionBorder(e.Location) ? Cursors.SizeAll : Cursors.Default;
             if (!Equals(cell, tipCell))
             {
                 tipCell = cell;

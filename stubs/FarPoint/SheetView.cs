@@ -144,6 +144,37 @@ namespace FarPoint.Win.Spread
         public bool DataAutoCellTypes { get; set; }
         public bool ColumnHeaderVisible { get; set; }
         public bool RowHeaderVisible { get; set; }
+        private DefaultSheetSelectionModel Selection => (DefaultSheetSelectionModel)Models.Selection;
+
+        /// <summary>The selected block at that index, or null.</summary>
+        public CellRange GetSelection(int index) => Selection.Get(index);
+        public void AddSelection(int row, int column, int rowCount, int columnCount) => Selection.AddSelection(row, column, rowCount, columnCount);
+        public void RemoveSelection(int row, int column, int rowCount, int columnCount) => Selection.RemoveSelection(row, column, rowCount, columnCount);
+
+        /// <summary>The text of a block: cells joined by tabs, rows by line breaks.</summary>
+        public string GetClip(int row, int column, int rowCount, int columnCount)
+        {
+            var lines = new List<string>();
+            for (int r = row; r < row + rowCount; r++)
+            {
+                var cells = new List<string>();
+                for (int c = column; c < column + columnCount; c++) cells.Add(GetText(r, c) ?? "");
+                lines.Add(string.Join("\t", cells));
+            }
+            return string.Join("\r\n", lines);
+        }
+
+        /// <summary>Puts tab and line separated text into a block, cell by cell, as far as both reach.</summary>
+        public void SetClip(int row, int column, int rowCount, int columnCount, string value)
+        {
+            var lines = value.Replace("\r\n", "\n").Split('\n');
+            for (int r = 0; r < rowCount && r < lines.Length; r++)
+            {
+                var cells = lines[r].Split('\t');
+                for (int c = 0; c < columnCount && c < cells.Length; c++) Cells[row + r, column + c].Value = cells[c];
+            }
+        }
+
         public int ActiveRowIndex { get; private set; }
         public int ActiveColumnIndex { get; private set; }
 
@@ -334,5 +365,7 @@ namespace FarPoint.Win.Spread
         }
 
         public IEnumerator GetEnumerator() => sheets.GetEnumerator();
+
+        internal void Clear() => sheets.Clear();
     }
 }

@@ -13,7 +13,7 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.SpreadChildControls.Form1
+            Me.MainForm = Global.SpreadChildControls.My.Forms.Form1
         End Sub
     End Class
 End Namespace

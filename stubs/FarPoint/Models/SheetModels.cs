@@ -135,11 +135,39 @@ namespace FarPoint.Win.Spread.Model
         public void SetSelection(int row, int column, int rowCount, int columnCount)
         {
             ranges.Clear();
+            AddSelection(row, column, rowCount, columnCount);
+        }
+
+        public void AddSelection(int row, int column, int rowCount, int columnCount)
+        {
             ranges.Add(new CellRange(row, column, rowCount, columnCount));
             AnchorRow = row;
             AnchorColumn = column;
             LeadRow = row + rowCount - 1;
             LeadColumn = column + columnCount - 1;
+            Sheet?.Invalidate();
+        }
+
+        /// <summary>Drops the selected blocks that lie inside the given block.</summary>
+        public void RemoveSelection(int row, int column, int rowCount, int columnCount)
+        {
+            var block = new CellRange(row, column, rowCount, columnCount);
+            ranges.RemoveAll(r => block.Contains(r.Row, r.Column) && block.Contains(r.Row + r.RowCount - 1, r.Column + r.ColumnCount - 1));
+            Sheet?.Invalidate();
+        }
+
+        internal CellRange Get(int index) => index < ranges.Count ? ranges[index] : null;
+
+        /// <summary>A mouse drag: one block from the anchor cell to the lead cell, whichever way it runs.</summary>
+        internal void Extend(int anchorRow, int anchorColumn, int leadRow, int leadColumn)
+        {
+            ranges.Clear();
+            ranges.Add(new CellRange(System.Math.Min(anchorRow, leadRow), System.Math.Min(anchorColumn, leadColumn),
+                System.Math.Abs(leadRow - anchorRow) + 1, System.Math.Abs(leadColumn - anchorColumn) + 1));
+            AnchorRow = anchorRow;
+            AnchorColumn = anchorColumn;
+            LeadRow = leadRow;
+            LeadColumn = leadColumn;
             Sheet?.Invalidate();
         }
     }
