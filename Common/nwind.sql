@@ -18,6 +18,16 @@ INSERT INTO Employees VALUES (1, 'Adams', 'Nora', 'Sales Manager', 'Ms.', '1970-
 INSERT INTO Employees VALUES (2, 'Baker', 'Omar', 'Sales Representative', 'Mr.', '1975-06-11', '2002-08-14', '11 Oak Rd', 'Tacoma', 'WA', '98401', 'USA', '253-2222', '102', 'Covers the north.', 1);
 INSERT INTO Employees VALUES (3, 'Clark', 'Pia', 'Sales Representative', 'Ms.', '1980-09-21', '2003-04-01', '12 Pine Rd', 'Kirkland', 'WA', '98033', 'USA', '425-3333', '103', 'Covers the south.', 1);
 INSERT INTO Employees VALUES (4, 'Dunn', 'Quin', 'Inside Sales Coordinator', 'Dr.', '1978-12-30', '2004-01-02', '13 Ash Rd', 'Redmond', 'WA', '98052', 'USA', '425-4444', '104', 'Handles phone orders.', 1);
+INSERT INTO Employees VALUES (5, 'Evans', 'Eli', 'Sales Representative', 'Mr.', '1970-01-10', '2005-01-15', '20 Maple Rd', 'Seattle', 'WA', '98010', 'USA', '206-5000', '105', 'Covers region 5.', 1);
+INSERT INTO Employees VALUES (6, 'Fisher', 'Fay', 'Sales Representative', 'Ms.', '1971-02-11', '2006-02-15', '21 Maple Rd', 'Tacoma', 'WA', '98011', 'USA', '206-5001', '106', 'Covers region 6.', 1);
+INSERT INTO Employees VALUES (7, 'Grant', 'Gus', 'Sales Representative', 'Mr.', '1972-03-12', '2007-03-15', '22 Maple Rd', 'Everett', 'WA', '98012', 'USA', '206-5002', '107', 'Covers region 7.', 1);
+INSERT INTO Employees VALUES (8, 'Hayes', 'Hana', 'Sales Representative', 'Ms.', '1973-04-13', '2008-04-15', '23 Maple Rd', 'Bellevue', 'WA', '98013', 'USA', '206-5003', '108', 'Covers region 8.', 1);
+INSERT INTO Employees VALUES (9, 'Irwin', 'Ivo', 'Sales Representative', 'Mr.', '1974-05-14', '2009-05-15', '24 Maple Rd', 'Redmond', 'WA', '98014', 'USA', '206-5004', '109', 'Covers region 9.', 1);
+INSERT INTO Employees VALUES (10, 'James', 'Jun', 'Sales Representative', 'Ms.', '1975-06-15', '2005-06-15', '25 Maple Rd', 'Seattle', 'WA', '98015', 'USA', '206-5005', '110', 'Covers region 10.', 1);
+INSERT INTO Employees VALUES (11, 'Kerr', 'Kim', 'Sales Representative', 'Mr.', '1976-07-16', '2006-07-15', '26 Maple Rd', 'Tacoma', 'WA', '98016', 'USA', '206-5006', '111', 'Covers region 11.', 1);
+INSERT INTO Employees VALUES (12, 'Lowe', 'Lia', 'Sales Representative', 'Ms.', '1977-08-17', '2007-08-15', '27 Maple Rd', 'Everett', 'WA', '98017', 'USA', '206-5007', '112', 'Covers region 12.', 1);
+INSERT INTO Employees VALUES (13, 'Marsh', 'Max', 'Sales Representative', 'Mr.', '1978-09-18', '2008-09-15', '28 Maple Rd', 'Bellevue', 'WA', '98018', 'USA', '206-5008', '113', 'Covers region 13.', 1);
+INSERT INTO Employees VALUES (14, 'Nash', 'Noa', 'Sales Representative', 'Ms.', '1979-01-19', '2009-01-15', '29 Maple Rd', 'Redmond', 'WA', '98019', 'USA', '206-5009', '114', 'Covers region 14.', 1);
 CREATE TABLE Products (ProductID INT PRIMARY KEY, ProductName TEXT, SupplierID INT, CategoryID INT, QuantityPerUnit TEXT,
   UnitPrice CURRENCY, UnitsInStock INT, UnitsOnOrder INT, ReorderLevel INT, Discontinued BOOLEAN);
 INSERT INTO Products VALUES (1, 'Apple Juice', 1, 1, '12 bottles', 18.0, 39, 0, 10, 0);

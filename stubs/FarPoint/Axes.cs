@@ -7,44 +7,59 @@ using FarPoint.Win.Spread.Model;
 
 namespace FarPoint.Win.Spread
 {
-    /// <summary>A column, or the default of all columns (index -1).</summary>
+    /// <summary>A column or a run of columns, or the default of all columns (index -1). Setting a property sets it on each.</summary>
     public class Column
     {
         private readonly SheetView sheet;
         private readonly DefaultSheetAxisModel axis;
+        private readonly int last;
 
-        internal Column(SheetView sheet, DefaultSheetAxisModel axis, int index)
+        internal Column(SheetView sheet, DefaultSheetAxisModel axis, int index, int last)
         {
             this.sheet = sheet;
             this.axis = axis;
             Index = index;
+            this.last = last;
         }
 
         public int Index { get; }
         private AxisInfo Info => axis.Get(Index);
 
+        private void SetAll(System.Action<AxisInfo> set)
+        {
+            for (int i = Index; i <= last; i++) set(axis.Get(i));
+            sheet.Invalidate();
+        }
+
         public int Width
         {
             get => axis.GetSize(Index);
-            set { Info.Size = value; sheet.Invalidate(); }
+            set => SetAll(i => i.Size = value);
         }
 
         public bool Visible
         {
             get => Info.Visible;
-            set { Info.Visible = value; sheet.Invalidate(); }
+            set => SetAll(i => i.Visible = value);
         }
 
         public BaseCellType CellType
         {
             get => Info.CellType;
-            set { Info.CellType = value; sheet.Invalidate(); }
+            set => SetAll(i => i.CellType = value);
         }
 
         public Font Font
         {
             get => Info.Font;
-            set { Info.Font = value; sheet.Invalidate(); }
+            set => SetAll(i => i.Font = value);
+        }
+
+        /// <summary>The column's heading in the column header.</summary>
+        public string Label
+        {
+            get => sheet.ColumnHeader.Cells[0, Index].Text;
+            set => sheet.ColumnHeader.Cells[0, Index, 0, last].Value = value;
         }
     }
 
@@ -75,6 +90,12 @@ namespace FarPoint.Win.Spread
             get => Info.BackColor;
             set { Info.BackColor = value; sheet.Invalidate(); }
         }
+
+        public CellHorizontalAlignment HorizontalAlignment
+        {
+            get => sheet.StyleModel.Direct(Index, -1).HorizontalAlignment;
+            set { sheet.StyleModel.Direct(Index, -1).HorizontalAlignment = value; sheet.Invalidate(); }
+        }
     }
 
     /// <summary>The columns of an area.</summary>
@@ -89,8 +110,9 @@ namespace FarPoint.Win.Spread
             this.axis = axis;
         }
 
-        public Column this[int index] => new Column(sheet, axis, index);
-        public Column Default => new Column(sheet, axis, -1);
+        public Column this[int index] => new Column(sheet, axis, index, index);
+        public Column this[int index, int index2] => new Column(sheet, axis, index, index2);
+        public Column Default => new Column(sheet, axis, -1, -1);
     }
 
     /// <summary>The rows of a sheet; enumerating gives each row the sheet has.</summary>

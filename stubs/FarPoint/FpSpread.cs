@@ -69,6 +69,15 @@ namespace FarPoint.Win.Spread
         public bool RowHeader { get; }
     }
 
+    public delegate void ActiveSheetChangingEventHandler(object sender, ActiveSheetChangingEventArgs e);
+
+    /// <summary>The sheet about to become active; Cancel keeps the current one.</summary>
+    public class ActiveSheetChangingEventArgs : CancelEventArgs
+    {
+        public ActiveSheetChangingEventArgs(int activatedSheetIndex) => ActivatedSheetIndex = activatedSheetIndex;
+        public int ActivatedSheetIndex { get; }
+    }
+
     public enum SplitBoxPolicy { AsNeeded, Always, Never }
 
     /// <summary>The colours and font of text tips.</summary>
@@ -149,10 +158,57 @@ namespace FarPoint.Win.Spread
 
         public SheetViewCollection Sheets { get; }
 
+        /// <summary>The sheet shown; a change raises ActiveSheetChanging (which may cancel it), then ActiveSheetChanged.</summary>
         public int ActiveSheetIndex
         {
             get => activeSheetIndex;
-            set { activeSheetIndex = value; Invalidate(); }
+            set
+            {
+                if (value == activeSheetIndex) return;
+                var changing = new ActiveSheetChangingEventArgs(value);
+                ActiveSheetChanging?.Invoke(this, changing);
+                if (changing.Cancel) return;
+                activeSheetIndex = value;
+                vScroll.Value = hScroll.Value = 0;
+                Invalidate();
+                ActiveSheetChanged?.Invoke(this, EventArgs.Empty);
+            }
+        }
+
+        public event ActiveSheetChangingEventHandler ActiveSheetChanging;
+        public event EventHandler ActiveSheetChanged;
+        public bool AllowCellOverflow { get; set; }
+
+        /// <summary>Paints the look of selected blocks; null paints none.</summary>
+        public ISelectionRenderer SelectionRenderer { get; set; } = new DefaultSelectionRenderer();
+
+        /// <summary>The strip of sheet tabs at the bottom, shown when there are several sheets.</summary>
+        private int TabStripHeight => Sheets.Count > 1 ? 20 : 0;
+
+        private Rectangle TabRectangle(int index)
+        {
+            int x = 0;
+            using (var g = CreateGraphics())
+                for (int i = 0; ; i++)
+                {
+                    int w = TextRenderer.MeasureText(g, Sheets[i].SheetName ?? "", Font).Width + 16;
+                    if (i == index) return new Rectangle(x, ClientSize.Height - (hScroll.Visible ? hScroll.Height : 0) - TabStripHeight, w, TabStripHeight);
+                    x += w;
+                }
+        }
+
+        private void PaintTabs(Graphics g)
+        {
+            if (TabStripHeight == 0) return;
+            var strip = TabRectangle(0);
+            g.FillRectangle(SystemBrushes.Control, 0, strip.Y, ClientSize.Width, strip.Height);
+            for (int i = 0; i < Sheets.Count; i++)
+            {
+                var tab = TabRectangle(i);
+                g.FillRectangle(i == activeSheetIndex ? SystemBrushes.Window : SystemBrushes.Control, tab);
+                g.DrawRectangle(SystemPens.ControlDark, tab.X, tab.Y, tab.Width - 1, tab.Height - 1);
+                TextRenderer.DrawText(g, Sheets[i].SheetName, Font, tab, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+            }
         }
 
         public SheetView ActiveSheet => activeSheetIndex < Sheets.Count ? Sheets[activeSheetIndex] : null;
@@ -240,7 +296,7 @@ namespace FarPoint.Win.Spread
             bool h = Shown(HorizontalScrollBarPolicy, width > ClientSize.Width - (v ? vScroll.Width : 0));
             if (vScroll.Visible != v) vScroll.Visible = v;
             if (hScroll.Visible != h) hScroll.Visible = h;
-            int view = Math.Max(1, ClientSize.Height - (h ? hScroll.Height : 0) - top);
+            int view = Math.Max(1, ClientSize.Height - (h ? hScroll.Height : 0) - top - TabStripHeight);
             vScroll.Maximum = Math.Max(0, content - top);
             vScroll.LargeChange = view;
             vScroll.SmallChange = 20;
@@ -336,7 +392,7 @@ namespace FarPoint.Win.Spread
             var lines = PlaceLines();
             int top = FixedTop;
             int bottom = top;
-            var area = new Rectangle(0, top, ClientSize.Width - (vScroll.Visible ? vScroll.Width : 0), ClientSize.Height - (hScroll.Visible ? hScroll.Height : 0) - top);
+            var area = new Rectangle(0, top, ClientSize.Width - (vScroll.Visible ? vScroll.Width : 0), ClientSize.Height - (hScroll.Visible ? hScroll.Height : 0) - top - TabStripHeight);
             for (int i = top > 0 ? 1 : 0; i < lines.Count; i++)
             {
                 if (lines[i].Y + lines[i].Height < top || lines[i].Y > ClientSize.Height) continue;
@@ -355,8 +411,26 @@ namespace FarPoint.Win.Spread
                     g.FillRectangle(gray, 0, bottom, Math.Max(0, right), ClientSize.Height - bottom);
                 }
             }
+            g.SetClip(area);
+            PaintSelection(g);
+            g.ResetClip();
+            PaintTabs(g);
             PaintAnnotations(g);
             base.OnPaint(e);
+        }
+
+        /// <summary>Each selected block of the active sheet, painted as a whole by the selection renderer.</summary>
+        private void PaintSelection(Graphics g)
+        {
+            var selection = ActiveSheet?.Models.Selection as DefaultSheetSelectionModel;
+            if (selection == null || SelectionRenderer == null) return;
+            for (int i = 0; selection.Get(i) is CellRange block; i++)
+            {
+                var first = GetCellRectangle(0, 0, block.Row, block.Column);
+                var last = GetCellRectangle(0, 0, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1);
+                if (first.IsEmpty || last.IsEmpty) continue;
+                SelectionRenderer.PaintSelection(g, first.Left, first.Top, last.Right - first.Left, last.Bottom - first.Top);
+            }
         }
 
         private void PaintLine(Graphics g, Line line, Rectangle area)
@@ -391,11 +465,34 @@ namespace FarPoint.Win.Spread
                 if (span != null && (span.Row != r || span.Column != c)) continue;
                 var rect = CellBounds(line, c);
                 if (rect.Width == 0 || rect.Height == 0 || rect.Left > area.Right) continue;
+                int covered = span == null ? Overflow(sheet, r, c) : 0;
+                for (int i = 1; i <= covered; i++) rect.Width += sheet.GetColumnWidth(c + i);
                 g.SetClip(Rectangle.Intersect(rect, area));
                 PaintCell(g, sheet, r, c, rect);
                 g.SetClip(area);
+                c += covered;
             }
         }
+
+        /// <summary>With AllowCellOverflow, how many empty cells to the right a cell's text runs into.</summary>
+        private int Overflow(SheetView sheet, int row, int column)
+        {
+            if (!AllowCellOverflow) return 0;
+            var renderer = Renderer(sheet, row, column);
+            var text = sheet.GetText(row, column);
+            if (string.IsNullOrEmpty(text) || !renderer.CanOverflow()) return 0;
+            var font = sheet.DataCells.Find(row, column)?.Font ?? sheet.FindColumn(column)?.Font ?? Font;
+            int need = TextRenderer.MeasureText(text, font).Width, width = sheet.GetColumnWidth(column), covered = 0;
+            for (int c = column + 1; width < need && c < sheet.ColumnCount; c++, covered++)
+            {
+                if (!string.IsNullOrEmpty(sheet.GetText(row, c)) || sheet.FindSpan(row, c) != null || !Renderer(sheet, row, c).CanBeOverflown()) break;
+                width += sheet.GetColumnWidth(c);
+            }
+            return covered;
+        }
+
+        private static IRenderer Renderer(SheetView sheet, int row, int column) =>
+            (IRenderer)sheet.GetCellType(row, column) ?? sheet.GetStyle(row, column).Renderer ?? plainCell;
 
         /// <summary>Paints a data cell through the renderer of its cell type or style, then its lines, border, selection and note mark.</summary>
         private void PaintCell(Graphics g, SheetView sheet, int r, int c, Rectangle rect)
@@ -406,8 +503,8 @@ namespace FarPoint.Win.Spread
             var appearance = style.GetAppearance(null);
             appearance.BackColor = First(info?.BackColor, sheet.FindRow(r)?.BackColor, stripe?.BackColor, style.BackColor);
             appearance.ForeColor = First(info?.ForeColor, stripe?.ForeColor, style.ForeColor, SystemColors.WindowText);
-            appearance.Font = info?.Font ?? style.Font ?? Font;
-            var renderer = (IRenderer)(info?.CellType ?? sheet.FindColumn(c)?.CellType) ?? style.Renderer ?? plainCell;
+            appearance.Font = info?.Font ?? sheet.FindColumn(c)?.Font ?? style.Font ?? Font;
+            var renderer = Renderer(sheet, r, c);
             bool selected = sheet.Models.Selection.IsSelected(r, c);
             renderer.PaintCell(g, rect, appearance, sheet.GetValue(r, c), selected, sheet.OperationMode == OperationMode.ReadOnly, 1f);
             using (var pen = new Pen(Color.LightGray))
@@ -416,8 +513,6 @@ namespace FarPoint.Win.Spread
                 if (sheet.VerticalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1);
             }
             (info?.Border ?? style.Border)?.Paint(g, rect.X, rect.Y, rect.Width, rect.Height);
-            if (selected)
-                using (var shade = new SolidBrush(Color.FromArgb(80, SystemColors.Highlight))) g.FillRectangle(shade, rect);
             if (!string.IsNullOrEmpty(info?.Note))
                 g.FillPolygon(Brushes.Red, new[] { new Point(rect.Right - 6, rect.Top), new Point(rect.Right, rect.Top), new Point(rect.Right, rect.Top + 6) });
         }
@@ -450,6 +545,12 @@ namespace FarPoint.Win.Spread
             base.OnMouseDown(e);
             Focus();
             if (AnnotationDown(e)) return;
+            for (int i = 0; i < Sheets.Count && TabStripHeight > 0; i++)
+                if (TabRectangle(i).Contains(e.Location))
+                {
+                    ActiveSheetIndex = i;
+                    return;
+                }
             var lines = PlaceLines();
             if (e.Button == MouseButtons.Left)
                 foreach (var line in lines)
@@ -465,8 +566,13 @@ namespace FarPoint.Win.Spread
             CellClick?.Invoke(this, args);
             if (args.Cancel || e.Button != MouseButtons.Left) return;
             ActiveSheet.SetActiveCell(cell.Item2, cell.Item3);
+            if (ActiveSheet.OperationMode == OperationMode.RowMode)
+            {
+                ActiveSheet.Models.Selection.SetSelection(cell.Item2, 0, 1, ActiveSheet.ColumnCount);
+                return;
+            }
             ActiveSheet.Models.Selection.SetSelection(cell.Item2, cell.Item3, 1, 1);
-            dragFrom = cell;
+            if (!StartEditor(ActiveSheet, cell.Item2, cell.Item3, e.Location)) dragFrom = cell;
         }
 
         /// <summary>The cell where a left-button drag that selects a block began.</summary>

@@ -4,6 +4,7 @@ using System.Collections.Generic;
 using System.ComponentModel;
 using System.Data;
 using System.Drawing;
+using FarPoint.Win.Spread.CellType;
 using FarPoint.Win.Spread.Model;
 
 namespace FarPoint.Win.Spread
@@ -49,8 +50,14 @@ namespace FarPoint.Win.Spread
     /// <summary>The column header band of a sheet.</summary>
     public class ColumnHeader
     {
-        internal ColumnHeader(SheetView sheet) => Cells = new Cells(sheet, Store);
+        internal ColumnHeader(SheetView sheet)
+        {
+            Cells = new Cells(sheet, Store);
+            Columns = sheet.Columns;
+        }
+
         internal readonly CellStore Store = new CellStore();
+        public Columns Columns { get; }
         public StyleInfo DefaultStyle { get; } = new StyleInfo();
         public Cells Cells { get; }
     }
@@ -102,6 +109,10 @@ namespace FarPoint.Win.Spread
             DataCells = new CellStore();
             Cells = new Cells(this, DataCells);
             Models = new SheetViewModels(this) { Data = new DefaultSheetDataModel(500, 26) };
+            columnAxis = Models.ColumnAxis;
+            rowAxis = Models.RowAxis;
+            Columns = new Columns(this, columnAxis);
+            Rows = new Rows(this, rowAxis);
             ColumnHeader = new ColumnHeader(this);
             RowHeader = new RowHeader(this);
             SheetCorner = new SheetCorner();
@@ -110,11 +121,9 @@ namespace FarPoint.Win.Spread
             DefaultStyle.ForeColor = SystemColors.WindowText;
             AlternatingRows = new AlternatingRows();
             GrayAreaBackColor = SystemColors.ControlDark;
-            columnAxis = Models.ColumnAxis;
-            rowAxis = Models.RowAxis;
             ColumnHeaderVisible = RowHeaderVisible = true;
-            Columns = new Columns(this, columnAxis);
-            Rows = new Rows(this, rowAxis);
+            PrintInfo = new PrintInfo();
+            customFunctions.Clear();
             DataAutoHeadings = DataAutoSizeColumns = DataAutoCellTypes = true;
             HorizontalGridLine = VerticalGridLine = new GridLine(GridLineType.Flat);
             expandedRows.Clear();
@@ -173,6 +182,91 @@ namespace FarPoint.Win.Spread
                 var cells = lines[r].Split('\t');
                 for (int c = 0; c < columnCount && c < cells.Length; c++) Cells[row + r, column + c].Value = cells[c];
             }
+        }
+
+        internal DefaultSheetStyleModel StyleModel => (DefaultSheetStyleModel)Models.Style;
+        public PrintInfo PrintInfo { get; set; }
+
+        private readonly Dictionary<string, FarPoint.CalcEngine.FunctionInfo> customFunctions = new Dictionary<string, FarPoint.CalcEngine.FunctionInfo>();
+
+        /// <summary>Lets this sheet's formulas call the function by its name.</summary>
+        public void AddCustomFunction(FarPoint.CalcEngine.FunctionInfo function)
+        {
+            customFunctions[function.Name.ToUpperInvariant()] = function;
+            Invalidate();
+        }
+
+        internal FarPoint.CalcEngine.FunctionInfo FindCustomFunction(string name) =>
+            customFunctions.TryGetValue(name, out var f) ? f : null;
+
+        /// <summary>The width that shows the column's heading and every cell's text whole.</summary>
+        public int GetPreferredColumnWidth(int column)
+        {
+            var font = DefaultStyle.Font ?? Owner?.Font ?? System.Windows.Forms.Control.DefaultFont;
+            int width = System.Windows.Forms.TextRenderer.MeasureText(GetColumnLabel(column) ?? "", font).Width;
+            for (int r = 0; r < RowCount; r++)
+                width = System.Math.Max(width, System.Windows.Forms.TextRenderer.MeasureText(GetText(r, column) ?? "",
+                    DataCells.Find(r, column)?.Font ?? columnAxis.Find(column)?.Font ?? font).Width);
+            return width + 4;
+        }
+
+        /// <summary>The height that shows each cell of the row in its font.</summary>
+        public int GetPreferredRowHeight(int row)
+        {
+            var font = DefaultStyle.Font ?? Owner?.Font ?? System.Windows.Forms.Control.DefaultFont;
+            int height = 0;
+            for (int c = 0; c < ColumnCount; c++)
+                height = System.Math.Max(height, System.Windows.Forms.TextRenderer.MeasureText(GetText(row, c) ?? "",
+                    DataCells.Find(row, c)?.Font ?? columnAxis.Find(c)?.Font ?? font).Height);
+            return height + 4;
+        }
+
+        /// <summary>
+        /// Sorts the rows (byRows) or columns of a block by the keys the sort infos name, moving
+        /// each row's values and formulas with it. Empty entries of the array are passed over.
+        /// </summary>
+        public void SortRange(int row, int column, int rowCount, int columnCount, bool byRows, SortInfo[] sorts)
+        {
+            int lines = byRows ? rowCount : columnCount, width = byRows ? columnCount : rowCount;
+            (int, int) At(int line, int i) => byRows ? (row + line, column + i) : (row + i, column + line);
+            var keys = new List<SortInfo>();
+            foreach (var sort in sorts) if (sort != null) keys.Add(sort);
+            var order = new List<int>();
+            for (int i = 0; i < lines; i++) order.Add(i);
+            var snapshot = new object[lines][];
+            for (int line = 0; line < lines; line++)
+            {
+                snapshot[line] = new object[keys.Count];
+                for (int k = 0; k < keys.Count; k++)
+                {
+                    var (r, c) = byRows ? (row + line, keys[k].Index) : (keys[k].Index, column + line);
+                    snapshot[line][k] = GetValue(r, c);
+                }
+            }
+            order.Sort((a, b) =>
+            {
+                for (int k = 0; k < keys.Count; k++)
+                {
+                    int result = keys[k].Comparer.Compare(snapshot[a][k], snapshot[b][k]);
+                    if (result != 0) return keys[k].Ascending ? result : -result;
+                }
+                return a.CompareTo(b);
+            });
+            var moved = new (object, string)[lines, width];
+            for (int line = 0; line < lines; line++)
+                for (int i = 0; i < width; i++)
+                {
+                    var (r, c) = At(order[line], i);
+                    moved[line, i] = (Models.Data.GetValue(r, c), DataCells.Find(r, c)?.Formula);
+                }
+            for (int line = 0; line < lines; line++)
+                for (int i = 0; i < width; i++)
+                {
+                    var (r, c) = At(line, i);
+                    Models.Data.SetValue(r, c, moved[line, i].Item1);
+                    if (moved[line, i].Item2 != null || DataCells.Find(r, c)?.Formula != null) DataCells.Get(r, c).Formula = moved[line, i].Item2;
+                }
+            Invalidate();
         }
 
         public int ActiveRowIndex { get; private set; }
@@ -256,16 +350,18 @@ namespace FarPoint.Win.Spread
         internal void Invalidate() => Owner?.Invalidate();
 
         /// <summary>A cell's value: a formula's result where the cell holds one, else the model's value.</summary>
-        internal object GetValue(int row, int column)
+        public object GetValue(int row, int column)
         {
             var formula = DataCells.Find(row, column)?.Formula;
-            return formula != null ? Evaluator.Evaluate(this, formula) : Models.Data.GetValue(row, column);
+            return formula != null ? Evaluator.Evaluate(this, row, column, formula) : Models.Data.GetValue(row, column);
         }
+
+        internal BaseCellType GetCellType(int row, int column) => DataCells.Find(row, column)?.CellType ?? columnAxis.Find(column)?.CellType;
 
         /// <summary>The text of a cell: its value as its cell type (or its column's) shows it.</summary>
         internal string GetText(int row, int column)
         {
-            var type = DataCells.Find(row, column)?.CellType ?? columnAxis.Find(column)?.CellType;
+            var type = GetCellType(row, column);
             var value = GetValue(row, column);
             return type != null ? type.Format(value) : value?.ToString();
         }
@@ -348,7 +444,17 @@ namespace FarPoint.Win.Spread
 
         internal SheetViewCollection(FpSpread owner) => this.owner = owner;
 
-        public int Count => sheets.Count;
+        /// <summary>How many sheets the grid has; a larger count adds empty sheets, a smaller one drops the last.</summary>
+        public int Count
+        {
+            get => sheets.Count;
+            set
+            {
+                while (sheets.Count > value) sheets.RemoveAt(sheets.Count - 1);
+                while (sheets.Count < value) Add(new SheetView { SheetName = "Sheet" + (sheets.Count + 1) });
+                owner.Invalidate();
+            }
+        }
 
         public SheetView this[int index] => sheets[index];
 

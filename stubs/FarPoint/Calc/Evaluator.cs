@@ -1,6 +1,7 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): a small formula evaluator.
-// It reads A1 references and ranges, numbers, strings, + - * / ^ &, comparisons, parentheses and
-// the built-in functions below. Results are computed each time a formula cell is read, so they
+// It reads A1 or R1C1 references (as the sheet's ReferenceStyle says) and ranges, numbers,
+// strings, + - * / ^ &, comparisons, parentheses, the built-in functions below and the custom
+// functions a sheet was given. Results are computed each time a formula cell is read, so they
 // follow the cells they refer to.
 using System;
 using System.Collections.Generic;
@@ -29,21 +30,25 @@ namespace FarPoint.Win.Spread
 
         private readonly SheetView sheet;
         private readonly string text;
+        private readonly int row, column;
         private int pos;
 
-        private Evaluator(SheetView sheet, string text)
+        private Evaluator(SheetView sheet, int row, int column, string text)
         {
             this.sheet = sheet;
+            this.row = row;
+            this.column = column;
             this.text = text;
         }
 
-        public static object Evaluate(SheetView sheet, string formula)
+        /// <summary>The value of the formula in a cell (whose place R1C1 references count from).</summary>
+        public static object Evaluate(SheetView sheet, int row, int column, string formula)
         {
             if (depth > 64) return "#REF!";
             depth++;
             try
             {
-                var e = new Evaluator(sheet, formula.TrimStart('='));
+                var e = new Evaluator(sheet, row, column, formula.TrimStart('='));
                 var value = Single(e.Compare());
                 e.Skip();
                 return e.pos < e.text.Length ? "#NAME?" : value;
@@ -182,7 +187,7 @@ namespace FarPoint.Win.Spread
                     do args.Add(Compare()); while (Take(","));
                     if (!Take(")")) throw new FormatException();
                 }
-                return Call(name.ToUpperInvariant(), args);
+                return Call(sheet, name.ToUpperInvariant(), args);
             }
             if (name.Equals("TRUE", StringComparison.OrdinalIgnoreCase)) return true;
             if (name.Equals("FALSE", StringComparison.OrdinalIgnoreCase)) return false;
@@ -202,19 +207,34 @@ namespace FarPoint.Win.Spread
         {
             Skip();
             int start = pos;
-            while (pos < text.Length && (char.IsLetterOrDigit(text[pos]) || text[pos] == '$' || text[pos] == '_' || text[pos] == '.')) pos++;
+            while (pos < text.Length && (char.IsLetterOrDigit(text[pos]) || "$_.[]-".IndexOf(text[pos]) >= 0))
+            {
+                if (text[pos] == '-' && (pos == start || text[pos - 1] != '[')) break;
+                pos++;
+            }
             return text.Substring(start, pos - start);
         }
 
-        /// <summary>An A1 reference such as B3 or $B$3.</summary>
+        /// <summary>An A1 reference such as B3 or $B$3, or on an R1C1 sheet one such as R4C2, RC[-4] or R4C.</summary>
         private Range Reference(string name)
         {
             name = name.Replace("$", "").ToUpperInvariant();
-            int i = 0, column = 0, row = 0;
-            while (i < name.Length && name[i] >= 'A' && name[i] <= 'Z') column = column * 26 + (name[i++] - 'A' + 1);
-            if (i == 0 || i == name.Length || !int.TryParse(name.Substring(i), out row)) throw new ArgumentException(name);
-            return new Range { Sheet = sheet, Row = row - 1, Column = column - 1, Row2 = row - 1, Column2 = column - 1 };
+            if (sheet.ReferenceStyle == Model.ReferenceStyle.R1C1)
+            {
+                var m = System.Text.RegularExpressions.Regex.Match(name, @"^R(\[-?\d+\]|\d+)?C(\[-?\d+\]|\d+)?$");
+                if (!m.Success) throw new ArgumentException(name);
+                int r = Axis(m.Groups[1].Value, row), c = Axis(m.Groups[2].Value, column);
+                return new Range { Sheet = sheet, Row = r, Column = c, Row2 = r, Column2 = c };
+            }
+            int i = 0, col = 0, number = 0;
+            while (i < name.Length && name[i] >= 'A' && name[i] <= 'Z') col = col * 26 + (name[i++] - 'A' + 1);
+            if (i == 0 || i == name.Length || !int.TryParse(name.Substring(i), out number)) throw new ArgumentException(name);
+            return new Range { Sheet = sheet, Row = number - 1, Column = col - 1, Row2 = number - 1, Column2 = col - 1 };
         }
+
+        /// <summary>One part of an R1C1 reference: empty is this cell's own, [n] is n away from it, n is the n-th (from 1).</summary>
+        private static int Axis(string part, int here) =>
+            part.Length == 0 ? here : part[0] == '[' ? here + int.Parse(part.Trim('[', ']')) : int.Parse(part) - 1;
 
         private static object Single(object value) => value is Range r ? r.Sheet.GetValue(r.Row, r.Column) : value;
 
@@ -245,8 +265,14 @@ namespace FarPoint.Win.Spread
             }
         }
 
-        private static object Call(string name, List<object> args)
+        private static object Call(SheetView sheet, string name, List<object> args)
         {
+            var custom = sheet.FindCustomFunction(name);
+            if (custom != null)
+            {
+                if (args.Count < custom.MinArgs || args.Count > custom.MaxArgs) return "#VALUE!";
+                return custom.Evaluate(args.ConvertAll(Single).ToArray());
+            }
             switch (name)
             {
                 case "SUM":

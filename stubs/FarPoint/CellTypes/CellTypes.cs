@@ -40,26 +40,33 @@ namespace FarPoint.Win.Spread.CellType
         }
 
         public virtual bool CanBeOverflown() => true;
-        public virtual bool CanOverflow() => false;
+        public virtual bool CanOverflow() => true;
     }
 
     /// <summary>Shows any value as its text.</summary>
     public class GeneralCellType : BaseCellType { }
 
-    /// <summary>Shows a number with a fixed count of decimals, grouped when ShowSeparator is set.</summary>
-    public class NumberCellType : BaseCellType
+    /// <summary>
+    /// Shows a number with a fixed count of decimals, grouped when ShowSeparator is set; a
+    /// fraction shows its leading zero unless LeadingZero is No.
+    /// </summary>
+    public class NumberCellType : EditBaseCellType
     {
         public int DecimalPlaces { get; set; } = 2;
         public bool ShowSeparator { get; set; }
+        public LeadingZero LeadingZero { get; set; }
 
         internal override bool AlignsRight(object value) => true;
+        public override bool CanOverflow() => false;
 
         internal override string Format(object value)
         {
             if (value == null || value is DBNull) return null;
             if (value is string s && !double.TryParse(s, out _)) return s;
             double d = Convert.ToDouble(value, CultureInfo.CurrentCulture);
-            return d.ToString((ShowSeparator ? "N" : "F") + DecimalPlaces, CultureInfo.CurrentCulture);
+            var text = d.ToString((ShowSeparator ? "N" : "F") + DecimalPlaces, CultureInfo.CurrentCulture);
+            if (LeadingZero == LeadingZero.No && Math.Abs(d) < 1 && d != 0) text = text.Replace("0" + CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator);
+            return text;
         }
     }
 
@@ -76,4 +83,79 @@ namespace FarPoint.Win.Spread.CellType
             return text.StartsWith("-") ? "-" + format.CurrencySymbol + text.Substring(1) : format.CurrencySymbol + text;
         }
     }
+}
+
+namespace FarPoint.Win.Spread.CellType
+{
+    public enum LeadingZero { UseRegional, No, Yes }
+    public enum EditorValue { Item, Index, ItemData }
+
+    /// <summary>
+    /// A drop-down editor of a cell type: the grid shows its control below the cell, gives it the
+    /// cell's value, takes GetValue back on ValueChanged and hides it on CloseUp.
+    /// </summary>
+    public interface ISubEditor
+    {
+        event EventHandler CloseUp;
+        event EventHandler ValueChanged;
+        Point GetLocation(Rectangle rect);
+        Size GetPreferredSize();
+        Control GetSubEditorControl();
+        object GetValue();
+        void SetValue(object value);
+    }
+
+    /// <summary>A cell type edited as text, or through its sub-editor where one is set.</summary>
+    public class EditBaseCellType : BaseCellType
+    {
+        public ISubEditor SubEditor { get; set; }
+
+        /// <summary>Whether a point of the cell belongs to the type (a button, say): null where it does not.</summary>
+        public virtual object IsReservedLocation(Graphics g, int x, int y, Rectangle rc, Appearance appearance, object value, float zoomFactor) => null;
+    }
+
+    /// <summary>A list of items to pick from; the value is the item, its index or its data, as EditorValue says.</summary>
+    public class ComboBoxCellType : EditBaseCellType
+    {
+        public string[] Items { get; set; } = new string[0];
+        public EditorValue EditorValue { get; set; }
+
+        internal int IndexOf(object value)
+        {
+            if (value == null || value is DBNull) return -1;
+            if (EditorValue == EditorValue.Index) return Convert.ToInt32(value, CultureInfo.InvariantCulture);
+            return Array.IndexOf(Items, value.ToString());
+        }
+
+        internal object ValueOf(int index) =>
+            index < 0 ? null : EditorValue == EditorValue.Index ? (object)index : Items[index];
+
+        internal override string Format(object value)
+        {
+            int i = IndexOf(value);
+            return i >= 0 && i < Items.Length ? Items[i] : base.Format(value);
+        }
+
+        internal override bool AlignsRight(object value) => false;
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            var button = new Rectangle(r.Right - SystemInformation.VerticalScrollBarWidth, r.Y, SystemInformation.VerticalScrollBarWidth, r.Height);
+            base.PaintCell(g, new Rectangle(r.X, r.Y, r.Width - button.Width, r.Height), appearance, value, isSelected, isLocked, zoomFactor);
+            ControlPaint.DrawComboButton(g, button, ButtonState.Normal);
+        }
+    }
+
+    /// <summary>The owner-drawn list combo: shown as its chosen item.</summary>
+    public class FPComboBoxCellType : ComboBoxCellType { }
+
+    /// <summary>A date shown in the culture's short date format.</summary>
+    public class FPDateTimeCellType : BaseCellType
+    {
+        internal override string Format(object value) => value is DateTime d ? d.ToString("d", CultureInfo.CurrentCulture) : base.Format(value);
+        internal override bool AlignsRight(object value) => false;
+    }
+
+    /// <summary>A date as a date-picker shows it.</summary>
+    public class DateTimePickerCellType : FPDateTimeCellType { }
 }

@@ -188,7 +188,7 @@ namespace FarPoint.Win.Spread.Model
         /// <summary>The sheet's own default style, the (-1, -1) entry.</summary>
         internal StyleInfo Default => Direct(-1, -1);
 
-        private StyleInfo Direct(int row, int column)
+        internal StyleInfo Direct(int row, int column)
         {
             if (!direct.TryGetValue((row, column), out var info)) direct[(row, column)] = info = new StyleInfo();
             return info;
