@@ -55,11 +55,31 @@ namespace FarPoint.Win.Spread
             set => SetAll(i => i.Font = value);
         }
 
+        public bool Resizable { get; set; } = true;
+
         /// <summary>The column's heading in the column header.</summary>
         public string Label
         {
-            get => sheet.ColumnHeader.Cells[0, Index].Text;
-            set => sheet.ColumnHeader.Cells[0, Index, 0, last].Value = value;
+            get => sheet.ColumnHeader.Cells[sheet.ColumnHeader.RowCount - 1, Index].Text;
+            set => sheet.ColumnHeader.Cells[sheet.ColumnHeader.RowCount - 1, Index, sheet.ColumnHeader.RowCount - 1, last].Value = value;
+        }
+
+        public Color BackColor
+        {
+            get => Info.BackColor;
+            set => SetAll(i => i.BackColor = value);
+        }
+
+        public CellHorizontalAlignment HorizontalAlignment
+        {
+            get => sheet.StyleModel.Direct(-1, Index).HorizontalAlignment;
+            set { for (int i = Index; i <= last; i++) sheet.StyleModel.Direct(-1, i).HorizontalAlignment = value; sheet.Invalidate(); }
+        }
+
+        public CellVerticalAlignment VerticalAlignment
+        {
+            get => sheet.StyleModel.Direct(-1, Index).VerticalAlignment;
+            set { for (int i = Index; i <= last; i++) sheet.StyleModel.Direct(-1, i).VerticalAlignment = value; sheet.Invalidate(); }
         }
     }
 
@@ -111,6 +131,7 @@ namespace FarPoint.Win.Spread
         }
 
         public Column this[int index] => new Column(sheet, axis, index, index);
+        public int Count => sheet.ColumnCount;
         public Column this[int index, int index2] => new Column(sheet, axis, index, index2);
         public Column Default => new Column(sheet, axis, -1, -1);
     }
@@ -128,6 +149,7 @@ namespace FarPoint.Win.Spread
         }
 
         public Row this[int index] => new Row(sheet, axis, index);
+        public int Count => sheet.RowCount;
         public Row Default => new Row(sheet, axis, -1);
 
         public IEnumerator GetEnumerator()

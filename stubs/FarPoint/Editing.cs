@@ -46,6 +46,18 @@ namespace FarPoint.Win.Spread
             if (sheet.OperationMode == OperationMode.ReadOnly) return false;
             var rect = GetCellRectangle(0, 0, row, column);
             var type = sheet.GetCellType(row, column);
+            if (type is CheckBoxCellType)
+            {
+                sheet.Cells[row, column].Value = !CheckBoxCellType.IsChecked(sheet.GetValue(row, column));
+                return true;
+            }
+            if (type is MultiOptionCellType options && options.Items.Length > 0)
+            {
+                sheet.Cells[row, column].Value = options.Orientation == RadioOrientation.Horizontal
+                    ? (at.X - rect.X) * options.Items.Length / Math.Max(1, rect.Width)
+                    : (at.Y - rect.Y) * options.Items.Length / Math.Max(1, rect.Height);
+                return true;
+            }
             if (type is ComboBoxCellType combo)
             {
                 var box = new FpCombo { DropDownStyle = ComboBoxStyle.DropDownList, Bounds = rect, Font = Font };

@@ -79,6 +79,22 @@ namespace FarPoint.Win.Spread
     }
 
     public enum SplitBoxPolicy { AsNeeded, Always, Never }
+    public enum BorderCollapse { Collapse, Separate }
+
+    /// <summary>A sheet's tab in the tab strip: its back colour.</summary>
+    public class SheetTab
+    {
+        private readonly FpSpread spread;
+        private Color backColor;
+
+        internal SheetTab(FpSpread spread) => this.spread = spread;
+
+        public Color BackColor
+        {
+            get => backColor;
+            set { backColor = value; spread.Invalidate(); }
+        }
+    }
 
     /// <summary>The colours and font of text tips.</summary>
     public class TipAppearance
@@ -117,6 +133,8 @@ namespace FarPoint.Win.Spread
 
         internal SpreadView(FpSpread spread) => this.spread = spread;
 
+        public SheetViewCollection Sheets => spread.Sheets;
+
         /// <summary>The width left for cells: the control less the row header and a shown vertical scroll bar.</summary>
         public int GetViewportWidth(int columnViewportIndex) => spread.CellAreaWidth;
     }
@@ -140,6 +158,7 @@ namespace FarPoint.Win.Spread
         {
             public SheetView Sheet;
             public int Row, X, Y, Height;
+            public Rectangle Clip;
         }
 
         public FpSpread()
@@ -205,7 +224,8 @@ namespace FarPoint.Win.Spread
             for (int i = 0; i < Sheets.Count; i++)
             {
                 var tab = TabRectangle(i);
-                g.FillRectangle(i == activeSheetIndex ? SystemBrushes.Window : SystemBrushes.Control, tab);
+                var back = tabs.TryGetValue(i, out var set) && !set.BackColor.IsEmpty ? set.BackColor : SystemColors.Control;
+                using (var brush = new SolidBrush(i == activeSheetIndex ? SystemColors.Window : back)) g.FillRectangle(brush, tab);
                 g.DrawRectangle(SystemPens.ControlDark, tab.X, tab.Y, tab.Width - 1, tab.Height - 1);
                 TextRenderer.DrawText(g, Sheets[i].SheetName, Font, tab, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
             }
@@ -227,6 +247,26 @@ namespace FarPoint.Win.Spread
         public SplitBoxPolicy RowSplitBoxPolicy { get; set; }
         public SolidFocusIndicatorRenderer FocusRenderer { get; set; }
         public TipAppearance TextTipAppearance { get; set; }
+        public bool AllowUserFormulas { get; set; }
+        public BorderCollapse BorderCollapse { get; set; }
+
+        private BorderStyle borderStyle;
+
+        /// <summary>The frame drawn around the whole grid.</summary>
+        public BorderStyle BorderStyle
+        {
+            get => borderStyle;
+            set { borderStyle = value; Invalidate(); }
+        }
+
+        private readonly Dictionary<int, SheetTab> tabs = new Dictionary<int, SheetTab>();
+
+        /// <summary>The tab of a sheet in the tab strip.</summary>
+        public SheetTab TabStrip(int index)
+        {
+            if (!tabs.TryGetValue(index, out var tab)) tabs[index] = tab = new SheetTab(this);
+            return tab;
+        }
 
         /// <summary>Lets a selected block be picked up at its border: the cursor shows it there.</summary>
         public bool AllowDragDrop { get; set; }
@@ -304,15 +344,67 @@ namespace FarPoint.Win.Spread
             hScroll.Maximum = width;
             hScroll.LargeChange = Math.Max(1, ClientSize.Width - (v ? vScroll.Width : 0));
             hScroll.Value = h ? Math.Max(0, Math.Min(hScroll.Value, hScroll.Maximum - hScroll.LargeChange + 1)) : 0;
+            var area = new Rectangle(0, top, ClientSize.Width - (v ? vScroll.Width : 0), view);
+            var split = rowViewports.Count > 1 ? Math.Min(view, rowViewports[0].Height > 0 ? rowViewports[0].Height : view / 2) : view;
+            var first = new Rectangle(area.X, area.Y, area.Width, split);
+            var placed = new List<Line>();
             for (int i = 0; i < lines.Count; i++)
             {
                 var line = lines[i];
-                if (i > 0 || top == 0) line.Y -= vScroll.Value;
+                bool fixedHeader = i == 0 && top > 0;
+                if (!fixedHeader) line.Y -= vScroll.Value;
                 line.X -= hScroll.Value;
-                lines[i] = line;
+                line.Clip = fixedHeader ? new Rectangle(0, 0, area.Width, top) : first;
+                placed.Add(line);
             }
-            return lines;
+            if (rowViewports.Count > 1)
+            {
+                // The second row viewport shows the sheet from its own top row, below the first.
+                var second = new Rectangle(area.X, area.Y + split + 2, area.Width, Math.Max(0, view - split - 2));
+                int from = lines.FindIndex(l => l.Sheet == ActiveSheet && l.Row == rowViewports[1].TopRow);
+                for (int i = Math.Max(0, from); from >= 0 && i < lines.Count; i++)
+                {
+                    var line = lines[i];
+                    line.Y += second.Y - lines[from].Y;
+                    line.X -= hScroll.Value;
+                    line.Clip = second;
+                    placed.Add(line);
+                }
+            }
+            return placed;
         }
+
+        /// <summary>A band of rows with its own top row; the first follows the scroll bar.</summary>
+        private class RowViewport
+        {
+            public int TopRow, Height;
+        }
+
+        private readonly List<RowViewport> rowViewports = new List<RowViewport> { new RowViewport() };
+        private readonly List<int> columnViewportLeft = new List<int> { 0 };
+
+        /// <summary>Adds a row viewport and a column viewport at the given indexes where there are none yet.</summary>
+        public void AddViewport(int rowViewportIndex, int columnViewportIndex)
+        {
+            while (rowViewports.Count <= rowViewportIndex) rowViewports.Add(new RowViewport());
+            while (columnViewportLeft.Count <= columnViewportIndex) columnViewportLeft.Add(0);
+            Invalidate();
+        }
+
+        public void SetViewportTopRow(int rowViewportIndex, int row)
+        {
+            rowViewports[rowViewportIndex].TopRow = row;
+            Invalidate();
+        }
+
+        public void SetViewportPreferredHeight(int rowViewportIndex, int height)
+        {
+            rowViewports[rowViewportIndex].Height = height;
+            Invalidate();
+        }
+
+        /// <summary>Kept for the column viewport; the stand-in shows one column band, scrolled by the scroll bar.</summary>
+        public void SetViewportLeftColumn(int columnViewportIndex, int column) => columnViewportLeft[columnViewportIndex] = column;
 
         private static int SheetWidth(SheetView sheet)
         {
@@ -350,7 +442,7 @@ namespace FarPoint.Win.Spread
         {
             if (p.Y < FixedTop) return null;
             foreach (var line in PlaceLines())
-                if (line.Row >= 0 && p.Y >= line.Y && p.Y < line.Y + line.Height)
+                if (line.Row >= 0 && p.Y >= line.Y && p.Y < line.Y + line.Height && line.Clip.Contains(p))
                 {
                     var sheet = line.Sheet;
                     int x = line.X + sheet.RowHeaderWidth;
@@ -391,32 +483,52 @@ namespace FarPoint.Win.Spread
             var g = e.Graphics;
             var lines = PlaceLines();
             int top = FixedTop;
-            int bottom = top;
             var area = new Rectangle(0, top, ClientSize.Width - (vScroll.Visible ? vScroll.Width : 0), ClientSize.Height - (hScroll.Visible ? hScroll.Height : 0) - top - TabStripHeight);
+            if (ActiveSheet != null)
+                using (var gray = new SolidBrush(ActiveSheet.GrayAreaBackColor)) g.FillRectangle(gray, 0, 0, area.Right, area.Bottom);
             for (int i = top > 0 ? 1 : 0; i < lines.Count; i++)
             {
-                if (lines[i].Y + lines[i].Height < top || lines[i].Y > ClientSize.Height) continue;
-                g.SetClip(area);
-                PaintLine(g, lines[i], area);
-                bottom = Math.Max(bottom, lines[i].Y + lines[i].Height);
+                var clip = Rectangle.Intersect(lines[i].Clip, area);
+                if (lines[i].Y + lines[i].Height < clip.Top || lines[i].Y > clip.Bottom) continue;
+                g.SetClip(clip);
+                PaintLine(g, lines[i], clip);
             }
             g.ResetClip();
             if (top > 0) PaintLine(g, lines[0], ClientRectangle);
-            if (ActiveSheet != null)
-            {
-                int right = -hScroll.Value + SheetWidth(ActiveSheet);
-                using (var gray = new SolidBrush(ActiveSheet.GrayAreaBackColor))
-                {
-                    g.FillRectangle(gray, right, 0, ClientSize.Width - right, ClientSize.Height);
-                    g.FillRectangle(gray, 0, bottom, Math.Max(0, right), ClientSize.Height - bottom);
-                }
-            }
             g.SetClip(area);
+            if (ActiveSheet != null)
+                foreach (var chart in ActiveSheet.Charts)
+                    chart.Paint(g, Font, new Point(ActiveSheet.RowHeaderWidth - hScroll.Value, top - vScroll.Value));
             PaintSelection(g);
             g.ResetClip();
             PaintTabs(g);
             PaintAnnotations(g);
+            if (borderStyle == BorderStyle.Fixed3D) ControlPaint.DrawBorder3D(g, ClientRectangle, Border3DStyle.Sunken);
+            else if (borderStyle == BorderStyle.FixedSingle) ControlPaint.DrawBorder(g, ClientRectangle, Color.Black, ButtonBorderStyle.Solid);
             base.OnPaint(e);
+        }
+
+        /// <summary>The corner, then each row of the column header band, with its spans and cell types.</summary>
+        private void PaintColumnHeader(Graphics g, SheetView sheet, Line line, Rectangle corner)
+        {
+            var header = sheet.ColumnHeader;
+            if (corner.Width > 0) PaintHeader(g, corner, sheet.SheetCorner.DefaultStyle, null, null, null);
+            int y = line.Y;
+            for (int hr = 0; hr < header.RowCount; y += header.Axis.GetSize(hr), hr++)
+            {
+                int x = corner.Right;
+                for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
+                {
+                    var span = header.Spans.Find(hr, c);
+                    if (span != null && (span.Row != hr || span.Column != c)) continue;
+                    var rect = new Rectangle(x, y, sheet.GetColumnWidth(c), header.Axis.GetSize(hr));
+                    for (int i = c + 1; span != null && i < Math.Min(sheet.ColumnCount, c + span.ColumnCount); i++) rect.Width += sheet.GetColumnWidth(i);
+                    for (int i = hr + 1; span != null && i < Math.Min(header.RowCount, hr + span.RowCount); i++) rect.Height += header.Axis.GetSize(i);
+                    if (rect.Width == 0 || rect.Height == 0) continue;
+                    var info = header.Store.Find(hr, c);
+                    PaintHeader(g, rect, header.DefaultStyle, info, hr == header.RowCount - 1 ? sheet.GetColumnLabel(c) : info?.Value?.ToString(), Font);
+                }
+            }
         }
 
         /// <summary>Each selected block of the active sheet, painted as a whole by the selection renderer.</summary>
@@ -439,11 +551,7 @@ namespace FarPoint.Win.Spread
             var head = new Rectangle(line.X, line.Y, sheet.RowHeaderWidth, line.Height);
             if (line.Row < 0)
             {
-                if (head.Width > 0) PaintHeader(g, head, sheet.SheetCorner.DefaultStyle, null, null, null);
-                int x = head.Right;
-                for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
-                    if (sheet.GetColumnWidth(c) > 0) PaintHeader(g, new Rectangle(x, line.Y, sheet.GetColumnWidth(c), line.Height), sheet.ColumnHeader.DefaultStyle,
-                        sheet.ColumnHeader.Store.Find(0, c), sheet.GetColumnLabel(c), Font);
+                PaintColumnHeader(g, sheet, line, head);
                 return;
             }
             int r = line.Row;
@@ -501,7 +609,7 @@ namespace FarPoint.Win.Spread
             var style = sheet.GetStyle(r, c);
             var stripe = sheet.AlternatingRows.Count > 0 ? sheet.AlternatingRows[r % sheet.AlternatingRows.Count] : null;
             var appearance = style.GetAppearance(null);
-            appearance.BackColor = First(info?.BackColor, sheet.FindRow(r)?.BackColor, stripe?.BackColor, style.BackColor);
+            appearance.BackColor = First(info?.BackColor, sheet.FindRow(r)?.BackColor, sheet.FindColumn(c)?.BackColor, stripe?.BackColor, style.BackColor);
             appearance.ForeColor = First(info?.ForeColor, stripe?.ForeColor, style.ForeColor, SystemColors.WindowText);
             appearance.Font = info?.Font ?? sheet.FindColumn(c)?.Font ?? style.Font ?? Font;
             var renderer = Renderer(sheet, r, c);
@@ -532,7 +640,7 @@ namespace FarPoint.Win.Spread
                 ForeColor = First(info?.ForeColor, style.ForeColor, SystemColors.ControlText),
                 Font = info?.Font ?? style.Font ?? font ?? Font,
             };
-            (style.Renderer ?? plainHeader).PaintCell(g, rect, appearance, label, false, true, 1f);
+            ((IRenderer)info?.CellType ?? (IRenderer)style.CellType ?? style.Renderer ?? plainHeader).PaintCell(g, rect, appearance, label, false, true, 1f);
         }
 
         /// <summary>

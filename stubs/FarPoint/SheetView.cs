@@ -41,6 +41,7 @@ namespace FarPoint.Win.Spread
         private void OnDataChanged(object sender, SheetDataModelEventArgs e) => sheet.Invalidate();
 
         public ISheetStyleModel Style { get; }
+        public ISheetSpanModel ColumnHeaderSpan => sheet.ColumnHeader.Spans;
         public ISheetSpanModel Span { get; }
         public ISheetSelectionModel Selection { get; }
         public DefaultSheetAxisModel ColumnAxis { get; }
@@ -54,10 +55,18 @@ namespace FarPoint.Win.Spread
         {
             Cells = new Cells(sheet, Store);
             Columns = sheet.Columns;
+            Axis = new DefaultSheetAxisModel(20) { Sheet = sheet };
+            Rows = new Rows(sheet, Axis);
         }
 
         internal readonly CellStore Store = new CellStore();
+        internal readonly DefaultSheetAxisModel Axis;
+        internal readonly DefaultSheetSpanModel Spans = new DefaultSheetSpanModel();
         public Columns Columns { get; }
+        public Rows Rows { get; }
+
+        /// <summary>How many rows the header band has; the column labels stand in its last row.</summary>
+        public int RowCount { get; set; } = 1;
         public StyleInfo DefaultStyle { get; } = new StyleInfo();
         public Cells Cells { get; }
     }
@@ -124,6 +133,7 @@ namespace FarPoint.Win.Spread
             ColumnHeaderVisible = RowHeaderVisible = true;
             PrintInfo = new PrintInfo();
             customFunctions.Clear();
+            Charts.Clear();
             DataAutoHeadings = DataAutoSizeColumns = DataAutoCellTypes = true;
             HorizontalGridLine = VerticalGridLine = new GridLine(GridLineType.Flat);
             expandedRows.Clear();
@@ -186,6 +196,7 @@ namespace FarPoint.Win.Spread
 
         internal DefaultSheetStyleModel StyleModel => (DefaultSheetStyleModel)Models.Style;
         public PrintInfo PrintInfo { get; set; }
+        internal readonly List<SheetChart> Charts = new List<SheetChart>();
 
         private readonly Dictionary<string, FarPoint.CalcEngine.FunctionInfo> customFunctions = new Dictionary<string, FarPoint.CalcEngine.FunctionInfo>();
 
@@ -332,7 +343,15 @@ namespace FarPoint.Win.Spread
 
         internal int GetRowHeight(int row) => rowAxis.GetSize(row);
         internal int RowHeaderWidth => RowHeaderVisible ? RowHeader.Axis.GetSize(0) : 0;
-        internal int ColumnHeaderHeight => ColumnHeaderVisible ? 20 : 0;
+        internal int ColumnHeaderHeight
+        {
+            get
+            {
+                int height = 0;
+                for (int r = 0; ColumnHeaderVisible && r < ColumnHeader.RowCount; r++) height += ColumnHeader.Axis.GetSize(r);
+                return height;
+            }
+        }
 
         /// <summary>The style a data cell is drawn with.</summary>
         internal StyleInfo GetStyle(int row, int column) => Models.Style.GetCompositeInfo(row, column, -1, null);
@@ -366,10 +385,10 @@ namespace FarPoint.Win.Spread
             return type != null ? type.Format(value) : value?.ToString();
         }
 
-        /// <summary>The label a column header cell shows: a set value, else the bound column's name, else the column letter.</summary>
+        /// <summary>The label a column header cell of the last header row shows: a set value, else the bound column's name, else the column letter.</summary>
         internal string GetColumnLabel(int column)
         {
-            var set = ColumnHeader.Store.Find(0, column)?.Value;
+            var set = ColumnHeader.Store.Find(ColumnHeader.RowCount - 1, column)?.Value;
             if (set != null) return set.ToString();
             var name = DataAutoHeadings ? (Models.Data as DefaultSheetDataModel)?.GetColumnName(column) : null;
             if (name != null) return name;
@@ -473,5 +492,8 @@ namespace FarPoint.Win.Spread
         public IEnumerator GetEnumerator() => sheets.GetEnumerator();
 
         internal void Clear() => sheets.Clear();
+
+        /// <summary>Shows another grid's sheet here too, leaving it owned by its grid.</summary>
+        internal void Show(SheetView sheet) => sheets.Add(sheet);
     }
 }

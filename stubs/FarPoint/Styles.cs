@@ -16,6 +16,7 @@ namespace FarPoint.Win.Spread
         public Color ForeColor { get; set; }
         public Font Font { get; set; }
         public IRenderer Renderer { get; set; }
+        public BaseCellType CellType { get; set; }
         public IBorder Border { get; set; }
         public object Editor { get; set; }
         public CellHorizontalAlignment HorizontalAlignment { get; set; }
@@ -27,6 +28,7 @@ namespace FarPoint.Win.Spread
             BackColor = ForeColor = Color.Empty;
             Font = null;
             Renderer = null;
+            CellType = null;
             Border = null;
             Editor = null;
             HorizontalAlignment = CellHorizontalAlignment.General;
@@ -40,6 +42,7 @@ namespace FarPoint.Win.Spread
             if (!other.ForeColor.IsEmpty) ForeColor = other.ForeColor;
             Font = other.Font ?? Font;
             Renderer = other.Renderer ?? Renderer;
+            CellType = other.CellType ?? CellType;
             Border = other.Border ?? Border;
             Editor = other.Editor ?? Editor;
             if (other.HorizontalAlignment != CellHorizontalAlignment.General) HorizontalAlignment = other.HorizontalAlignment;

@@ -43,8 +43,19 @@ namespace FarPoint.Win.Spread.CellType
         public virtual bool CanOverflow() => true;
     }
 
-    /// <summary>Shows any value as its text.</summary>
-    public class GeneralCellType : BaseCellType { }
+    /// <summary>Shows any value as its text, over its background picture where one is set.</summary>
+    public class GeneralCellType : BaseCellType
+    {
+        public FarPoint.Win.Picture BackgroundImage { get; set; }
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
+            BackgroundImage?.Paint(g, r);
+            base.PaintCell(g, r, new Appearance { BackColor = Color.Transparent, ForeColor = appearance.ForeColor, Font = appearance.Font,
+                HorizontalAlignment = appearance.HorizontalAlignment, VerticalAlignment = appearance.VerticalAlignment }, value, isSelected, isLocked, zoomFactor);
+        }
+    }
 
     /// <summary>
     /// Shows a number with a fixed count of decimals, grouped when ShowSeparator is set; a
@@ -55,6 +66,20 @@ namespace FarPoint.Win.Spread.CellType
         public int DecimalPlaces { get; set; } = 2;
         public bool ShowSeparator { get; set; }
         public LeadingZero LeadingZero { get; set; }
+        public bool SpinButton { get; set; }
+
+        /// <summary>With SpinButton, a small up/down button at the right of the cell.</summary>
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            if (!SpinButton || r.Width < 24)
+            {
+                base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
+                return;
+            }
+            base.PaintCell(g, new Rectangle(r.X, r.Y, r.Width - 12, r.Height), appearance, value, isSelected, isLocked, zoomFactor);
+            ControlPaint.DrawScrollButton(g, r.Right - 12, r.Y, 12, r.Height / 2, ScrollButton.Up, ButtonState.Flat);
+            ControlPaint.DrawScrollButton(g, r.Right - 12, r.Y + r.Height / 2, 12, r.Height - r.Height / 2, ScrollButton.Down, ButtonState.Flat);
+        }
 
         internal override bool AlignsRight(object value) => true;
         public override bool CanOverflow() => false;
@@ -113,6 +138,9 @@ namespace FarPoint.Win.Spread.CellType
         /// <summary>Whether a point of the cell belongs to the type (a button, say): null where it does not.</summary>
         public virtual object IsReservedLocation(Graphics g, int x, int y, Rectangle rc, Appearance appearance, object value, float zoomFactor) => null;
     }
+
+    /// <summary>Plain text.</summary>
+    public class TextCellType : EditBaseCellType { }
 
     /// <summary>A list of items to pick from; the value is the item, its index or its data, as EditorValue says.</summary>
     public class ComboBoxCellType : EditBaseCellType

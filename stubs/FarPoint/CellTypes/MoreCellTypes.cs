@@ -1,0 +1,127 @@
+// Part of the stand-in for the grid control library (shared/STANDIN.md): more cell types, each with a
+// plain look and format: check box, date, percent, mask, hyperlink, option buttons.
+using System;
+using System.ComponentModel;
+using System.Drawing;
+using System.Globalization;
+using System.Windows.Forms;
+
+namespace FarPoint.Win
+{
+    public enum RadioOrientation { Horizontal, Vertical }
+}
+
+namespace FarPoint.Win.Spread.CellType
+{
+    public enum DateTimeFormat { ShortDate, LongDate, ShortTime, LongTime, ShortDateWithTime, UserDefined }
+
+    /// <summary>A check box, ticked when the value is true; a click toggles it.</summary>
+    public class CheckBoxCellType : BaseCellType
+    {
+        internal override string Format(object value) => null;
+        public override bool CanOverflow() => false;
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
+            var box = new Rectangle(r.X + (r.Width - 13) / 2, r.Y + (r.Height - 13) / 2, 13, 13);
+            ControlPaint.DrawCheckBox(g, box, IsChecked(value) ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
+        }
+
+        internal static bool IsChecked(object value) => value is bool b ? b : value != null && !(value is DBNull) && Convert.ToString(value) == "1";
+    }
+
+    /// <summary>A date (or time) in one of the culture's formats; text typed in becomes a date.</summary>
+    public class DateTimeCellType : EditBaseCellType
+    {
+        public DateTimeFormat DateTimeFormat { get; set; } = DateTimeFormat.ShortDate;
+
+        internal override bool AlignsRight(object value) => false;
+
+        internal override string Format(object value)
+        {
+            if (value is string s && DateTime.TryParse(s, CultureInfo.CurrentCulture, DateTimeStyles.None, out var parsed)) value = parsed;
+            if (!(value is DateTime d)) return base.Format(value);
+            switch (DateTimeFormat)
+            {
+                case DateTimeFormat.LongDate: return d.ToString("D", CultureInfo.CurrentCulture);
+                case DateTimeFormat.ShortTime: return d.ToString("t", CultureInfo.CurrentCulture);
+                case DateTimeFormat.LongTime: return d.ToString("T", CultureInfo.CurrentCulture);
+                case DateTimeFormat.ShortDateWithTime: return d.ToString("g", CultureInfo.CurrentCulture);
+                default: return d.ToString("d", CultureInfo.CurrentCulture);
+            }
+        }
+    }
+
+    /// <summary>A number shown as a percentage: the value as typed, with the percent sign.</summary>
+    public class PercentCellType : NumberCellType
+    {
+        internal override string Format(object value)
+        {
+            var text = base.Format(value);
+            return text == null || !double.TryParse(text, NumberStyles.Any, CultureInfo.CurrentCulture, out _) ? text : text + CultureInfo.CurrentCulture.NumberFormat.PercentSymbol;
+        }
+    }
+
+    /// <summary>Text laid into a mask: # stands for a digit, MaskChar shows where one is missing.</summary>
+    public class MaskCellType : EditBaseCellType
+    {
+        public string Mask { get; set; } = "";
+        public char MaskChar { get; set; } = '_';
+
+        internal override bool AlignsRight(object value) => false;
+
+        internal override string Format(object value)
+        {
+            var text = base.Format(value);
+            if (string.IsNullOrEmpty(text) || string.IsNullOrEmpty(Mask)) return text;
+            var provider = new MaskedTextProvider(Mask) { PromptChar = MaskChar };
+            provider.Set(text);
+            return provider.ToDisplayString();
+        }
+    }
+
+    /// <summary>A link: its Text (or the value) underlined in blue.</summary>
+    public class HyperLinkCellType : BaseCellType
+    {
+        public string Link { get; set; }
+        public string Text { get; set; }
+        public LinkArea LinkArea { get; set; }
+
+        internal override string Format(object value) => Text ?? base.Format(value);
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            using (var underlined = new Font(appearance.Font ?? Control.DefaultFont, FontStyle.Underline))
+            {
+                var look = new Appearance { BackColor = appearance.BackColor, ForeColor = Color.Blue, Font = underlined, HorizontalAlignment = appearance.HorizontalAlignment, VerticalAlignment = appearance.VerticalAlignment };
+                base.PaintCell(g, r, look, value, isSelected, isLocked, zoomFactor);
+            }
+        }
+    }
+
+    /// <summary>A row (or column) of option buttons, one per item; the value is the chosen index.</summary>
+    public class MultiOptionCellType : BaseCellType
+    {
+        public string[] Items { get; set; } = new string[0];
+        public RadioOrientation Orientation { get; set; }
+
+        internal override string Format(object value) => null;
+        public override bool CanOverflow() => false;
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
+            int chosen = value == null || value is DBNull ? -1 : Convert.ToInt32(value, CultureInfo.InvariantCulture);
+            for (int i = 0; i < Items.Length; i++)
+            {
+                var part = Orientation == RadioOrientation.Horizontal
+                    ? new Rectangle(r.X + i * r.Width / Items.Length, r.Y, r.Width / Items.Length, r.Height)
+                    : new Rectangle(r.X, r.Y + i * r.Height / Items.Length, r.Width, r.Height / Items.Length);
+                ControlPaint.DrawRadioButton(g, part.X + 2, part.Y + (part.Height - 12) / 2, 12, 12, i == chosen ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
+                TextRenderer.DrawText(g, Items[i], appearance.Font ?? Control.DefaultFont, new Rectangle(part.X + 16, part.Y, part.Width - 16, part.Height), appearance.ForeColor,
+                    TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
+            }
+        }
+    }
+}
