@@ -71,11 +71,11 @@ Public Class Form1Tests
 
         Dim list As FpSpread = CType(CType(sheet.Cells(7, 1).CellType, EditBaseCellType).SubEditor.GetSubEditorControl(), FpSpread)
         Assert.True(list.Visible)
-        Dim harry As Rectangle = list.GetCellRectangle(0, 0, 4, 0)
+        Dim harry As Rectangle = list.GetCellRectangle(0, 0, 2, 0)
         Click(list, harry.X + 5, harry.Y + 5)
         Click(list, harry.X + 5, harry.Y + 5, 2)
 
-        Assert.Equal(4, CInt(sheet.Cells(7, 1).Value))
+        Assert.Equal(2, CInt(sheet.Cells(7, 1).Value))
         Assert.Null(list.FindForm())
     End Sub
 
