@@ -87,34 +87,51 @@ namespace FarPoint.Win.Spread
             return false;
         }
 
-        /// <summary>Shows a sub-editor below its cell; its ValueChanged sets the cell, its CloseUp hides it.</summary>
+        /// <summary>
+        /// Shows a sub-editor where its GetLocation says (screen coordinates), or below its cell; its
+        /// ValueChanged sets the cell, its CloseUp hides it. A sub-editor that is a form shows itself.
+        /// </summary>
         private void OpenSubEditor(SheetView sheet, int row, int column, Rectangle rect, ISubEditor sub)
         {
             var control = sub.GetSubEditorControl();
             sub.SetValue(sheet.GetValue(row, column));
             var at = sub.GetLocation(rect);
-            var host = new Form
+            var host = control as Form ?? new Form { FormBorderStyle = FormBorderStyle.None, ShowInTaskbar = false };
+            host.StartPosition = FormStartPosition.Manual;
+            host.Location = at.IsEmpty ? PointToScreen(new Point(rect.Left, rect.Bottom)) : at;
+            if (host == control) host.ClientSize = sub.GetPreferredSize();
+            else host.Size = sub.GetPreferredSize();
+            if (host != control)
             {
-                FormBorderStyle = FormBorderStyle.None,
-                ShowInTaskbar = false,
-                StartPosition = FormStartPosition.Manual,
-                Location = at.IsEmpty ? PointToScreen(new Point(rect.Left, rect.Bottom)) : PointToScreen(at),
-                Size = sub.GetPreferredSize(),
-            };
-            control.Dock = DockStyle.Fill;
-            host.Controls.Add(control);
+                control.Dock = DockStyle.Fill;
+                host.Controls.Add(control);
+            }
             EventHandler changed = (s, e) => sheet.Cells[row, column].Value = sub.GetValue();
             EventHandler closed = null;
             closed = (s, e) =>
             {
                 sub.ValueChanged -= changed;
                 sub.CloseUp -= closed;
-                host.Controls.Remove(control);
-                host.Close();
+                if (host == control) host.Hide();
+                else
+                {
+                    host.Controls.Remove(control);
+                    host.Close();
+                }
             };
             sub.ValueChanged += changed;
             sub.CloseUp += closed;
             host.Show(FindForm());
+        }
+
+        /// <summary>F4 opens the active cell's sub-editor.</summary>
+        protected override void OnKeyDown(KeyEventArgs e)
+        {
+            base.OnKeyDown(e);
+            var sheet = ActiveSheet;
+            if (e.KeyCode != Keys.F4 || sheet == null || sheet.OperationMode == OperationMode.ReadOnly) return;
+            if (sheet.GetCellType(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is EditBaseCellType edit && edit.SubEditor != null)
+                OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, GetCellRectangle(0, 0, sheet.ActiveRowIndex, sheet.ActiveColumnIndex), edit.SubEditor);
         }
     }
 }

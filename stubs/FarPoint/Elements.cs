@@ -11,6 +11,7 @@ namespace FarPoint.Win
     /// <summary>Something that paints itself in a rectangle.</summary>
     public interface IElement
     {
+        ElementState State { get; }
         void OnPaintBackground(Graphics g, Rectangle rect);
         void OnPaint(Graphics g, Rectangle rect);
     }
@@ -56,6 +57,7 @@ namespace FarPoint.Win
     {
         public IBorder Border { get; set; }
         public Picture ForegroundImage { get; set; }
+        public ElementState State => ElementState.Normal;
 
         public void OnPaintBackground(Graphics g, Rectangle rect) => g.FillRectangle(SystemBrushes.Control, rect);
 

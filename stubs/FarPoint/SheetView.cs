@@ -375,7 +375,8 @@ namespace FarPoint.Win.Spread
             return formula != null ? Evaluator.Evaluate(this, row, column, formula) : Models.Data.GetValue(row, column);
         }
 
-        internal BaseCellType GetCellType(int row, int column) => DataCells.Find(row, column)?.CellType ?? columnAxis.Find(column)?.CellType;
+        internal BaseCellType GetCellType(int row, int column) =>
+            DataCells.Find(row, column)?.CellType ?? columnAxis.Find(column)?.CellType ?? GetStyle(row, column).CellType;
 
         /// <summary>The text of a cell: its value as its cell type (or its column's) shows it.</summary>
         internal string GetText(int row, int column)

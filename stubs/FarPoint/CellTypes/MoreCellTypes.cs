@@ -31,10 +31,29 @@ namespace FarPoint.Win.Spread.CellType
         internal static bool IsChecked(object value) => value is bool b ? b : value != null && !(value is DBNull) && Convert.ToString(value) == "1";
     }
 
-    /// <summary>A date (or time) in one of the culture's formats; text typed in becomes a date.</summary>
+    /// <summary>
+    /// A date (or time) in one of the culture's formats. With a sub-editor, a button at the right
+    /// of the cell opens it.
+    /// </summary>
     public class DateTimeCellType : EditBaseCellType
     {
         public DateTimeFormat DateTimeFormat { get; set; } = DateTimeFormat.ShortDate;
+
+        private static Rectangle Button(Rectangle r) => new Rectangle(r.Right - SystemInformation.VerticalScrollBarWidth, r.Y, SystemInformation.VerticalScrollBarWidth, r.Height);
+
+        public override object IsReservedLocation(Graphics g, int x, int y, Rectangle rc, Appearance appearance, object value, float zoomFactor) =>
+            SubEditor != null && Button(rc).Contains(x, y) ? this : null;
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            if (SubEditor == null)
+            {
+                base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
+                return;
+            }
+            base.PaintCell(g, new Rectangle(r.X, r.Y, r.Width - Button(r).Width, r.Height), appearance, value, isSelected, isLocked, zoomFactor);
+            ControlPaint.DrawComboButton(g, Button(r), ButtonState.Normal);
+        }
 
         internal override bool AlignsRight(object value) => false;
 
