@@ -33,7 +33,7 @@ Public Class Form1
         Dim ctlName As String
         For Each o In ListBox1.Items
             s = o.ToString
-            ctlName = s.Remove(0, 7)
+            ctlName = s.Remove(0, 4)
             FpSpread1.ActiveSheet.RemoveControl(ctlName)
         Next o
     End Sub

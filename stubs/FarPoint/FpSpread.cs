@@ -496,6 +496,8 @@ namespace FarPoint.Win.Spread
             g.ResetClip();
             if (top > 0) PaintLine(g, lines[0], ClientRectangle);
             g.SetClip(area);
+            PlaceControls(area);
+            PaintControlPictures(g);
             if (ActiveSheet != null)
                 foreach (var chart in ActiveSheet.Charts)
                     chart.Paint(g, Font, new Point(ActiveSheet.RowHeaderWidth - hScroll.Value, top - vScroll.Value));

@@ -99,7 +99,7 @@ namespace FarPoint.Win.Spread
     /// One sheet of the grid. A sheet bound to a DataSet table shows its rows; a row whose
     /// relations have child rows can be expanded to child sheets shown below it.
     /// </summary>
-    public class SheetView : ISupportInitialize
+    public partial class SheetView : ISupportInitialize
     {
         private DefaultSheetAxisModel columnAxis, rowAxis;
         private readonly HashSet<int> expandedRows = new HashSet<int>();
