@@ -238,18 +238,7 @@ namespace FarPoint.Win.Spread
 
         private static object Single(object value) => value is Range r ? r.Sheet.GetValue(r.Row, r.Column) : value;
 
-        private static double Number(object value)
-        {
-            value = Single(value);
-            switch (value)
-            {
-                case null: return 0;
-                case DBNull _: return 0;
-                case bool b: return b ? 1 : 0;
-                case string s: return s.Length == 0 ? 0 : double.Parse(s, CultureInfo.CurrentCulture);
-                default: return Convert.ToDouble(value, CultureInfo.InvariantCulture);
-            }
-        }
+        private static double Number(object value) => FarPoint.CalcEngine.CalcConvert.ToDouble(Single(value));
 
         /// <summary>The numbers among the arguments: every numeric cell of a range, and each plain argument.</summary>
         private static IEnumerable<double> Numbers(List<object> args)
