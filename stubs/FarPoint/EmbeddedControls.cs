@@ -67,12 +67,12 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>Moves the active sheet's controls onto their cells and hides the others.</summary>
-        private void PlaceControls(Rectangle area)
+        private void PlaceControls(List<Line> lines, Rectangle area)
         {
             foreach (SheetView sheet in Sheets)
                 foreach (var embedded in sheet.EmbeddedControls)
                 {
-                    var cell = sheet == ActiveSheet ? GetCellRectangle(0, 0, embedded.Row, embedded.Column) : Rectangle.Empty;
+                    var cell = sheet == ActiveSheet ? CellRectangle(lines, embedded.Row, embedded.Column) : Rectangle.Empty;
                     bool show = !cell.IsEmpty && area.IntersectsWith(cell) && embedded.Live;
                     if (show && embedded.Control.Bounds != cell) embedded.Control.Bounds = cell;
                     if (embedded.Control.Visible != show) embedded.Control.Visible = show;
@@ -80,13 +80,13 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>The active sheet's inactive controls, painted as pictures in their cells.</summary>
-        private void PaintControlPictures(Graphics g)
+        private void PaintControlPictures(List<Line> lines, Graphics g)
         {
             if (ActiveSheet == null) return;
             foreach (var embedded in ActiveSheet.EmbeddedControls)
                 if (!embedded.Live && embedded.Control is IEmbeddedControlSupport support)
                 {
-                    var cell = GetCellRectangle(0, 0, embedded.Row, embedded.Column);
+                    var cell = CellRectangle(lines, embedded.Row, embedded.Column);
                     if (!cell.IsEmpty)
                         support.ControlPaint(g, cell, ActiveSheet.GetStyle(embedded.Row, embedded.Column).GetAppearance(null),
                             ActiveSheet.GetValue(embedded.Row, embedded.Column), false, false, 1f);

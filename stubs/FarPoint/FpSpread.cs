@@ -430,9 +430,13 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>The rectangle of a cell of the active sheet, in the control's coordinates.</summary>
-        public Rectangle GetCellRectangle(int rowViewportIndex, int columnViewportIndex, int row, int column)
+        public Rectangle GetCellRectangle(int rowViewportIndex, int columnViewportIndex, int row, int column) =>
+            CellRectangle(PlaceLines(), row, column);
+
+        /// <summary>The rectangle of a cell of the active sheet among lines already placed.</summary>
+        private Rectangle CellRectangle(List<Line> lines, int row, int column)
         {
-            foreach (var line in PlaceLines())
+            foreach (var line in lines)
                 if (line.Sheet == ActiveSheet && line.Row == row) return CellBounds(line, column);
             return Rectangle.Empty;
         }
@@ -496,12 +500,12 @@ namespace FarPoint.Win.Spread
             g.ResetClip();
             if (top > 0) PaintLine(g, lines[0], ClientRectangle);
             g.SetClip(area);
-            PlaceControls(area);
-            PaintControlPictures(g);
+            PlaceControls(lines, area);
+            PaintControlPictures(lines, g);
             if (ActiveSheet != null)
                 foreach (var chart in ActiveSheet.Charts)
                     chart.Paint(g, Font, new Point(ActiveSheet.RowHeaderWidth - hScroll.Value, top - vScroll.Value));
-            PaintSelection(g);
+            PaintSelection(lines, g);
             g.ResetClip();
             PaintTabs(g);
             PaintAnnotations(g);
@@ -534,14 +538,14 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>Each selected block of the active sheet, painted as a whole by the selection renderer.</summary>
-        private void PaintSelection(Graphics g)
+        private void PaintSelection(List<Line> lines, Graphics g)
         {
             var selection = ActiveSheet?.Models.Selection as DefaultSheetSelectionModel;
             if (selection == null || SelectionRenderer == null) return;
             for (int i = 0; selection.Get(i) is CellRange block; i++)
             {
-                var first = GetCellRectangle(0, 0, block.Row, block.Column);
-                var last = GetCellRectangle(0, 0, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1);
+                var first = CellRectangle(lines, block.Row, block.Column);
+                var last = CellRectangle(lines, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1);
                 if (first.IsEmpty || last.IsEmpty) continue;
                 SelectionRenderer.PaintSelection(g, first.Left, first.Top, last.Right - first.Left, last.Bottom - first.Top);
             }
@@ -700,8 +704,9 @@ namespace FarPoint.Win.Spread
         {
             var block = ActiveSheet?.GetSelection(0);
             if (block == null) return false;
-            var first = GetCellRectangle(0, 0, block.Row, block.Column);
-            var last = GetCellRectangle(0, 0, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1);
+            var lines = PlaceLines();
+            var first = CellRectangle(lines, block.Row, block.Column);
+            var last = CellRectangle(lines, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1);
             var outer = Rectangle.FromLTRB(first.Left, first.Top, last.Right, last.Bottom);
             var inner = outer;
             outer.Inflate(3, 3);

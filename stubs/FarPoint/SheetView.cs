@@ -409,9 +409,7 @@ namespace FarPoint.Win.Spread
         internal bool HasChildRows(int row)
         {
             if (!(Models.Data is DefaultSheetDataModel d) || d.View == null) return false;
-            for (int i = 0; i < d.ChildRelationCount; i++)
-                if (d.GetChildRows(row, i)?.Count > 0) return true;
-            return false;
+            return d.HasChildRows(row);
         }
 
         public bool IsRowExpanded(int row) => expandedRows.Contains(row);

@@ -138,6 +138,15 @@ namespace FarPoint.Win.Spread.Model
             return rows;
         }
 
+        /// <summary>Whether any relation has rows under this row.</summary>
+        internal bool HasChildRows(int row)
+        {
+            if (row >= View.Count) return false;
+            foreach (DataRelation relation in View.Table.ChildRelations)
+                if (View[row].Row.GetChildRows(relation).Length > 0) return true;
+            return false;
+        }
+
         /// <summary>The heading a bound column shows: its data column's name.</summary>
         internal string GetColumnName(int column) =>
             View != null && column < View.Table.Columns.Count ? View.Table.Columns[column].ColumnName : null;
