@@ -80,6 +80,23 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub EscapeClosesTheDropDownListAndKeepsTheValue()
+        spread.ActiveSheetIndex = 1
+        Dim sheet As SheetView = spread.Sheets(1)
+        sheet.Cells(7, 1).Value = 4
+        Dim cell As Rectangle = spread.GetCellRectangle(0, 0, 7, 1)
+        Click(spread, cell.Right - 4, cell.Y + cell.Height \ 2)
+        Dim list As FpSpread = CType(CType(sheet.Cells(7, 1).CellType, EditBaseCellType).SubEditor.GetSubEditorControl(), FpSpread)
+        Dim harry As Rectangle = list.GetCellRectangle(0, 0, 2, 0)
+        Click(list, harry.X + 5, harry.Y + 5)
+
+        Raise(list.FindForm(), "OnKeyDown", New KeyEventArgs(Keys.Escape))
+
+        Assert.Null(list.FindForm())
+        Assert.Equal(4, CInt(sheet.Cells(7, 1).Value))
+    End Sub
+
+    <Fact>
     Public Sub TheBattingTableComputesItsFormulasAndSortsByAClickedHeading()
         spread.ActiveSheetIndex = 3
         Dim sheet As SheetView = spread.Sheets(3)

@@ -60,8 +60,8 @@ Public Class Form1Tests
         Assert.NotNull(spread.BackgroundImage)
     End Sub
 
-    <Fact>
-    Public Sub AProductCellOpensTheOrderHistoryWhichItsButtonCloses()
+    ''' <summary>Clicks the product cell of a row and closes the order history it opens with its button; returns the history.</summary>
+    Private Function OpenHistory(ByVal row As Integer) As popupspread
         Dim opened As popupspread = Nothing
         Using timer As New Timer() With {.Interval = 50}
             AddHandler timer.Tick,
@@ -73,13 +73,26 @@ Public Class Form1Tests
                     End If
                 End Sub
             timer.Start()
-            Dim cell As Rectangle = spread.GetCellRectangle(0, 0, 2, 1)
+            Dim cell As Rectangle = spread.GetCellRectangle(0, 0, row, 1)
             Dim click As New MouseEventArgs(MouseButtons.Left, 1, cell.X + 10, cell.Y + 5, 0)
             GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(spread, New Object() {click})
         End Using
+        Return opened
+    End Function
+
+    <Fact>
+    Public Sub AProductCellOpensTheOrderHistoryWhichItsButtonCloses()
+        Dim opened As popupspread = OpenHistory(2)
 
         Assert.NotNull(opened)
         Assert.Equal("Last Order", opened.Controls.OfType(Of FpSpread)().Single().ActiveSheet.ColumnHeader.Columns(0).Label)
         Assert.False(opened.Visible)
+    End Sub
+
+    ''' <summary>The total row's cells were emptied with Text "", so its product cell reads 0 and opens the history too.</summary>
+    <Fact>
+    Public Sub TheTotalRowsProductCellOpensTheOrderHistory()
+        Assert.Null(spread.ActiveSheet.GetValue(19, 5))
+        Assert.NotNull(OpenHistory(19))
     End Sub
 End Class

@@ -48,6 +48,52 @@ namespace WindowsApplication6.Tests
 
         private FpCalendar Calendar => Field<FpCalendar>(editor, "Calendar");
 
+        /// <summary>Types text into a cell as a user does: a click on it, the keys, then Enter.</summary>
+        private void Type(int row, int column, string text)
+        {
+            var cell = spread.GetCellRectangle(0, 0, row, column);
+            Raise(spread, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, cell.X + 3, cell.Y + 3, 0));
+            typeof(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(spread, new object[] { new KeyPressEventArgs(text[0]) });
+            spread.EditingControl.Text = text;
+            typeof(FpSpread).GetMethod("ProcessCmdKey", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(spread, new object[] { new Message(), Keys.Enter });
+        }
+
+        [Fact]
+        public void TypedTextGoesThroughTheCalendarsSetValue()
+        {
+            Type(2, 1, "1/5/2027");
+            Type(3, 1, "hello");
+
+            Assert.Equal(new DateTime(2027, 1, 5), spread.ActiveSheet.Cells[2, 1].Value);
+            Assert.Equal(DateTime.Today, spread.ActiveSheet.Cells[3, 1].Value);
+            Assert.Null(spread.EditingControl);
+        }
+
+        [Fact]
+        public void ADoubleClickOnADayCommitsIt()
+        {
+            spread.ActiveSheet.Cells[4, 1].Value = new DateTime(2007, 3, 14);
+            OpenWithButton(4, 1);
+            // The fourth week of March 2007, Wednesday: the 21st.
+            var day = new MouseEventArgs(MouseButtons.Left, 1, 100, 38 + 27 * 3 + 10, 0);
+            Raise(Calendar, "OnMouseDown", day);
+            Raise(Calendar, "OnMouseDown", day);
+
+            Assert.Equal(new DateTime(2007, 3, 21), spread.ActiveSheet.Cells[4, 1].Value);
+            Assert.False(editor.Visible);
+        }
+
+        [Fact]
+        public void OkAfterTheNextMonthArrowStoresThatMonthsDate()
+        {
+            spread.ActiveSheet.Cells[5, 1].Value = new DateTime(2007, 12, 14);
+            OpenWithButton(5, 1);
+            Raise(Calendar, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, Calendar.Width - 10, 10, 0));
+            Field<Button>(editor, "BtnOk").PerformClick();
+
+            Assert.Equal(new DateTime(2008, 1, 14), spread.ActiveSheet.Cells[5, 1].Value);
+        }
+
         [Fact]
         public void PickingADateAndOkSetsItInTheCellInItsFormat()
         {

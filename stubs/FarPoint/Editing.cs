@@ -1,5 +1,7 @@
-// Part of the stand-in for the grid control library (shared/STANDIN.md): the editors the grid opens
-// in a cell: a combo cell's list, and an edit cell type's drop-down sub-editor.
+// Part of the stand-in for the grid control library (shared/STANDIN.md): editing. Typing, a double
+// click or F2 edits the active cell with its editor (its cell type's text box, or an IEditor set on
+// it); Enter, Tab or a click elsewhere ends the edit and stores the value, Escape cancels it. Click
+// editors: a combo cell's list, and an edit cell type's drop-down sub-editor, one open at a time.
 using System;
 using System.Drawing;
 using System.Windows.Forms;
@@ -32,9 +34,185 @@ namespace FarPoint.Win.Spread
         public int Column { get; }
     }
 
+    /// <summary>Why an edit was refused: the cell is locked, or its type can't read what was typed.</summary>
+    public enum EditError { LockedCell, InvalidValue }
+
+    public delegate void EditErrorEventHandler(object sender, EditErrorEventArgs e);
+
+    public class EditErrorEventArgs : EventArgs
+    {
+        public EditErrorEventArgs(SpreadView view, int row, int column, EditError editError)
+        {
+            View = view;
+            Row = row;
+            Column = column;
+            EditError = editError;
+        }
+
+        public SpreadView View { get; }
+        public int Row { get; }
+        public int Column { get; }
+        public EditError EditError { get; }
+    }
+
     public partial class FpSpread
     {
         public event EditorNotifyEventHandler ComboCloseUp;
+        public event EventHandler EditModeOn;
+        public event EventHandler EditModeOff;
+        public event EditorNotifyEventHandler EditChange;
+        public event EditErrorEventHandler EditError;
+
+        private IEditor editor;
+        private SheetView editSheet;
+        private int editRow, editColumn;
+        private string editStartText;
+
+        /// <summary>The control the active cell is being edited in, or null.</summary>
+        public Control EditingControl { get; private set; }
+
+        /// <summary>Whether the active cell is being edited; setting it starts the edit or ends it, keeping what was typed.</summary>
+        public bool EditMode
+        {
+            get => editor != null;
+            set
+            {
+                if (value) StartEdit(null);
+                else EndEdit(true);
+            }
+        }
+
+        private Appearance CellAppearance(SheetView sheet, int row, int column)
+        {
+            var info = sheet.DataCells.Find(row, column);
+            var appearance = sheet.GetStyle(row, column).GetAppearance(null);
+            appearance.BackColor = First(info?.BackColor, sheet.FindRow(row)?.BackColor, sheet.FindColumn(column)?.BackColor, appearance.BackColor, SystemColors.Window);
+            appearance.ForeColor = First(info?.ForeColor, appearance.ForeColor, SystemColors.WindowText);
+            appearance.Font = info?.Font ?? sheet.FindColumn(column)?.Font ?? appearance.Font ?? Font;
+            return appearance;
+        }
+
+        /// <summary>
+        /// Edits the active cell with its editor, starting from the typed text or, when that is
+        /// null, from the cell's value. A read-only or selecting operation mode refuses; a locked
+        /// cell of a protected sheet raises EditError.
+        /// </summary>
+        private bool StartEdit(string typed)
+        {
+            var sheet = ActiveSheet;
+            if (editor != null || sheet == null || FindForm() == null) return editor != null;
+            if (sheet.OperationMode != OperationMode.Normal && sheet.OperationMode != OperationMode.RowMode) return false;
+            int row = sheet.ActiveRowIndex, column = sheet.ActiveColumnIndex;
+            if (sheet.Protect && sheet.GetStyle(row, column).Locked)
+            {
+                EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), row, column, Spread.EditError.LockedCell));
+                return false;
+            }
+            var cellEditor = sheet.GetStyle(row, column).Editor as IEditor ?? sheet.GetCellType(row, column) ?? plainCell;
+            var control = cellEditor.GetEditorControl(CellAppearance(sheet, row, column), 1f);
+            if (control == null) return false;
+            var formula = sheet.DataCells.Find(row, column)?.Formula;
+            cellEditor.SetEditorValue(typed ?? (formula != null && AllowUserFormulas ? "=" + formula : sheet.GetValue(row, column)));
+            var rect = GetCellRectangle(0, 0, row, column);
+            var size = cellEditor.GetPreferredSize(control);
+            control.Bounds = new Rectangle(rect.Location, size.IsEmpty ? rect.Size : size);
+            editor = cellEditor;
+            editSheet = sheet;
+            editRow = row;
+            editColumn = column;
+            editStartText = typed == null ? control.Text : null;
+            EditingControl = control;
+            control.TextChanged += OnEditChanged;
+            control.LostFocus += OnEditorLostFocus;
+            cellEditor.EditingStopped += OnEditorStopped;
+            cellEditor.EditingCanceled += OnEditorCanceled;
+            Controls.Add(control);
+            control.BringToFront();
+            control.Focus();
+            cellEditor.StartEditing(EventArgs.Empty, typed == null, false);
+            EditModeOn?.Invoke(this, EventArgs.Empty);
+            return true;
+        }
+
+        private void OnEditChanged(object sender, EventArgs e) =>
+            EditChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), EditingControl, editRow, editColumn));
+
+        private void OnEditorLostFocus(object sender, EventArgs e)
+        {
+            if (sender == EditingControl && !ContainsFocus) EndEdit(true);
+        }
+
+        private void OnEditorStopped(object sender, EventArgs e) => EndEdit(true);
+        private void OnEditorCanceled(object sender, EventArgs e) => EndEdit(false);
+
+        /// <summary>Ends the edit; with commit, the editor's value (or a typed formula) goes into the cell.</summary>
+        private void EndEdit(bool commit)
+        {
+            if (editor == null) return;
+            var cellEditor = editor;
+            var control = EditingControl;
+            editor = null;
+            EditingControl = null;
+            control.TextChanged -= OnEditChanged;
+            control.LostFocus -= OnEditorLostFocus;
+            cellEditor.EditingStopped -= OnEditorStopped;
+            cellEditor.EditingCanceled -= OnEditorCanceled;
+            if (commit && control.Text != editStartText) Commit(cellEditor, control.Text);
+            bool focused = control.ContainsFocus;
+            Controls.Remove(control);
+            if (focused) Focus();
+            Invalidate();
+            EditModeOff?.Invoke(this, EventArgs.Empty);
+        }
+
+        /// <summary>Stores an edit; text the editor can't read raises EditError and leaves the cell as it was.</summary>
+        private void Commit(IEditor cellEditor, string text)
+        {
+            var cell = editSheet.Cells[editRow, editColumn];
+            if (AllowUserFormulas && text.StartsWith("=") && text.Length > 1)
+            {
+                cell.Formula = text.Substring(1);
+                return;
+            }
+            object value;
+            try { value = cellEditor.GetEditorValue(); }
+            catch (Exception e) when (e is FormatException || e is InvalidCastException || e is OverflowException || e is ArgumentException) { value = e; }
+            if (value is Exception || !cellEditor.IsValid(value))
+                EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), editRow, editColumn, Spread.EditError.InvalidValue));
+            else cell.Value = value;
+        }
+
+        /// <summary>While editing, Enter and Tab end the edit (Tab moving one cell right) and Escape cancels it.</summary>
+        private bool EditKey(Keys key)
+        {
+            if (editor == null) return false;
+            switch (key)
+            {
+                case Keys.Enter:
+                    EndEdit(true);
+                    return true;
+                case Keys.Tab:
+                    EndEdit(true);
+                    if (ActiveSheet.ActiveColumnIndex + 1 < ActiveSheet.ColumnCount)
+                    {
+                        ActiveSheet.SetActiveCell(ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex + 1);
+                        ActiveSheet.Models.Selection.SetSelection(ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, 1, 1);
+                    }
+                    return true;
+                case Keys.Escape:
+                    EndEdit(false);
+                    return true;
+                default:
+                    return false;
+            }
+        }
+
+        /// <summary>A typed character starts editing the active cell with that character.</summary>
+        protected override void OnKeyPress(KeyPressEventArgs e)
+        {
+            base.OnKeyPress(e);
+            if (!e.Handled && editor == null && !char.IsControl(e.KeyChar) && StartEdit(e.KeyChar.ToString())) e.Handled = true;
+        }
 
         /// <summary>
         /// Opens the editor that a cell's type offers for a click at a point: a combo cell's list
@@ -87,31 +265,48 @@ namespace FarPoint.Win.Spread
             return false;
         }
 
+        /// <summary>Closes the open sub-editor without a change; null when none is open.</summary>
+        private Action closePopUp;
+        private Tuple<SheetView, int, int> popUpCell;
+
         /// <summary>
-        /// Shows a sub-editor where its GetLocation says (screen coordinates), or below its cell; its
-        /// ValueChanged sets the cell, its CloseUp hides it. A sub-editor that is a form shows itself.
+        /// Shows a sub-editor where its GetLocation says (screen coordinates), or below its cell, at
+        /// its preferred size; its ValueChanged sets the cell, its CloseUp hides it, and so do
+        /// Escape and a click outside it without a change. A sub-editor that is a form shows itself.
         /// </summary>
         private void OpenSubEditor(SheetView sheet, int row, int column, Rectangle rect, ISubEditor sub)
         {
+            closePopUp?.Invoke();
             var control = sub.GetSubEditorControl();
             sub.SetValue(sheet.GetValue(row, column));
             var at = sub.GetLocation(rect);
             var host = control as Form ?? new Form { FormBorderStyle = FormBorderStyle.None, ShowInTaskbar = false };
             host.StartPosition = FormStartPosition.Manual;
             host.Location = at.IsEmpty ? PointToScreen(new Point(rect.Left, rect.Bottom)) : at;
-            if (host == control) host.ClientSize = sub.GetPreferredSize();
-            else host.Size = sub.GetPreferredSize();
+            host.Size = sub.GetPreferredSize();
             if (host != control)
             {
                 control.Dock = DockStyle.Fill;
                 host.Controls.Add(control);
             }
+            bool keyPreview = host.KeyPreview;
+            host.KeyPreview = true;
+            var filter = new OutsideClickFilter(this, host);
             EventHandler changed = (s, e) => sheet.Cells[row, column].Value = sub.GetValue();
+            KeyEventHandler escape = (s, e) =>
+            {
+                if (e.KeyCode == Keys.Escape) closePopUp?.Invoke();
+            };
             EventHandler closed = null;
             closed = (s, e) =>
             {
+                closePopUp = null;
+                popUpCell = null;
+                Application.RemoveMessageFilter(filter);
                 sub.ValueChanged -= changed;
                 sub.CloseUp -= closed;
+                host.KeyDown -= escape;
+                host.KeyPreview = keyPreview;
                 if (host == control) host.Hide();
                 else
                 {
@@ -119,16 +314,43 @@ namespace FarPoint.Win.Spread
                     host.Close();
                 }
             };
+            closePopUp = () => closed(sub, EventArgs.Empty);
+            popUpCell = Tuple.Create(sheet, row, column);
             sub.ValueChanged += changed;
             sub.CloseUp += closed;
+            host.KeyDown += escape;
+            Application.AddMessageFilter(filter);
             host.Show(FindForm());
         }
 
-        /// <summary>F4 opens the active cell's sub-editor.</summary>
+        /// <summary>Closes the open sub-editor when a mouse button goes down outside it and outside the grid (which handles its own clicks).</summary>
+        private class OutsideClickFilter : IMessageFilter
+        {
+            private readonly FpSpread grid;
+            private readonly Form host;
+
+            public OutsideClickFilter(FpSpread grid, Form host)
+            {
+                this.grid = grid;
+                this.host = host;
+            }
+
+            public bool PreFilterMessage(ref Message m)
+            {
+                const int WM_NCLBUTTONDOWN = 0xA1, WM_LBUTTONDOWN = 0x201, WM_RBUTTONDOWN = 0x204;
+                if (m.Msg != WM_LBUTTONDOWN && m.Msg != WM_RBUTTONDOWN && m.Msg != WM_NCLBUTTONDOWN) return false;
+                var target = Control.FromChildHandle(m.HWnd);
+                if (target != null && target != host && !host.Contains(target) && target != grid && !grid.Contains(target)) grid.closePopUp?.Invoke();
+                return false;
+            }
+        }
+
+        /// <summary>F2 edits the active cell; F4 opens its sub-editor.</summary>
         protected override void OnKeyDown(KeyEventArgs e)
         {
             base.OnKeyDown(e);
             var sheet = ActiveSheet;
+            if (e.KeyCode == Keys.F2 && editor == null) StartEdit(null);
             if (e.KeyCode != Keys.F4 || sheet == null || sheet.OperationMode == OperationMode.ReadOnly) return;
             if (sheet.GetCellType(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is EditBaseCellType edit && edit.SubEditor != null)
                 OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, GetCellRectangle(0, 0, sheet.ActiveRowIndex, sheet.ActiveColumnIndex), edit.SubEditor);

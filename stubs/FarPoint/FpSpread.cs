@@ -149,8 +149,8 @@ namespace FarPoint.Win.Spread
     {
         private static readonly ColumnHeaderRenderer plainHeader = new ColumnHeaderRenderer();
         private static readonly GeneralCellType plainCell = new GeneralCellType();
-        private readonly VScrollBar vScroll = new VScrollBar { Dock = DockStyle.Right };
-        private readonly HScrollBar hScroll = new HScrollBar { Dock = DockStyle.Bottom };
+        private readonly VScrollBar vScroll = new VScrollBar();
+        private readonly HScrollBar hScroll = new HScrollBar();
         private int activeSheetIndex;
 
         /// <summary>One laid-out line: a sheet's column header (Row -1) or one of its rows.</summary>
@@ -159,6 +159,7 @@ namespace FarPoint.Win.Spread
             public SheetView Sheet;
             public int Row, X, Y, Height;
             public Rectangle Clip;
+            public bool Fixed;
         }
 
         public FpSpread()
@@ -201,8 +202,20 @@ namespace FarPoint.Win.Spread
         /// <summary>Paints the look of selected blocks; null paints none.</summary>
         public ISelectionRenderer SelectionRenderer { get; set; } = new DefaultSelectionRenderer();
 
-        /// <summary>The strip of sheet tabs at the bottom, shown when there are several sheets.</summary>
-        private int TabStripHeight => Sheets.Count > 1 ? 20 : 0;
+        /// <summary>Sheet tabs are shown when there are several sheets.</summary>
+        private bool HasTabs => Sheets.Count > 1;
+
+        /// <summary>The line at the bottom: the sheet tabs at its left (TabStripRatio of it when the horizontal scroll bar shares it), the scroll bar at its right.</summary>
+        private int BottomBar => hScroll.Visible || HasTabs ? SystemInformation.HorizontalScrollBarHeight : 0;
+
+        private int TabStripWidth
+        {
+            get
+            {
+                int width = ClientSize.Width - (vScroll.Visible ? vScroll.Width : 0);
+                return !HasTabs ? 0 : hScroll.Visible ? (int)(width * TabStripRatio) : width;
+            }
+        }
 
         private Rectangle TabRectangle(int index)
         {
@@ -211,15 +224,16 @@ namespace FarPoint.Win.Spread
                 for (int i = 0; ; i++)
                 {
                     int w = TextRenderer.MeasureText(g, Sheets[i].SheetName ?? "", Font).Width + 16;
-                    if (i == index) return new Rectangle(x, ClientSize.Height - (hScroll.Visible ? hScroll.Height : 0) - TabStripHeight, w, TabStripHeight);
+                    if (i == index) return new Rectangle(x, ClientSize.Height - BottomBar, w, BottomBar);
                     x += w;
                 }
         }
 
         private void PaintTabs(Graphics g)
         {
-            if (TabStripHeight == 0) return;
+            if (!HasTabs) return;
             var strip = TabRectangle(0);
+            g.SetClip(new Rectangle(0, strip.Y, TabStripWidth, strip.Height));
             g.FillRectangle(SystemBrushes.Control, 0, strip.Y, ClientSize.Width, strip.Height);
             for (int i = 0; i < Sheets.Count; i++)
             {
@@ -229,6 +243,7 @@ namespace FarPoint.Win.Spread
                 g.DrawRectangle(SystemPens.ControlDark, tab.X, tab.Y, tab.Width - 1, tab.Height - 1);
                 TextRenderer.DrawText(g, Sheets[i].SheetName, Font, tab, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
             }
+            g.ResetClip();
         }
 
         public SheetView ActiveSheet => activeSheetIndex < Sheets.Count ? Sheets[activeSheetIndex] : null;
@@ -336,7 +351,11 @@ namespace FarPoint.Win.Spread
             bool h = Shown(HorizontalScrollBarPolicy, width > ClientSize.Width - (v ? vScroll.Width : 0));
             if (vScroll.Visible != v) vScroll.Visible = v;
             if (hScroll.Visible != h) hScroll.Visible = h;
-            int view = Math.Max(1, ClientSize.Height - (h ? hScroll.Height : 0) - top - TabStripHeight);
+            int bar = BottomBar, view = Math.Max(1, ClientSize.Height - bar - top);
+            var vBounds = new Rectangle(ClientSize.Width - SystemInformation.VerticalScrollBarWidth, 0, SystemInformation.VerticalScrollBarWidth, ClientSize.Height - bar);
+            var hBounds = new Rectangle(TabStripWidth, ClientSize.Height - bar, ClientSize.Width - (v ? vBounds.Width : 0) - TabStripWidth, bar);
+            if (vScroll.Bounds != vBounds) vScroll.Bounds = vBounds;
+            if (hScroll.Bounds != hBounds) hScroll.Bounds = hBounds;
             vScroll.Maximum = Math.Max(0, content - top);
             vScroll.LargeChange = view;
             vScroll.SmallChange = 20;
@@ -346,30 +365,40 @@ namespace FarPoint.Win.Spread
             hScroll.Value = h ? Math.Max(0, Math.Min(hScroll.Value, hScroll.Maximum - hScroll.LargeChange + 1)) : 0;
             var area = new Rectangle(0, top, ClientSize.Width - (v ? vScroll.Width : 0), view);
             var split = rowViewports.Count > 1 ? Math.Min(view, rowViewports[0].Height > 0 ? rowViewports[0].Height : view / 2) : view;
-            var first = new Rectangle(area.X, area.Y, area.Width, split);
-            var placed = new List<Line>();
-            for (int i = 0; i < lines.Count; i++)
+            // Row bands: the first follows the scroll bar, the second shows the sheet from its own top row.
+            var rowBands = new List<Tuple<Rectangle, int, int>> { Tuple.Create(new Rectangle(area.X, area.Y, area.Width, split), 0, -vScroll.Value) };
+            int from = lines.FindIndex(l => l.Sheet == ActiveSheet && l.Row == (rowViewports.Count > 1 ? rowViewports[1].TopRow : -2));
+            if (from >= 0)
+                rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y + split + 2, area.Width, Math.Max(0, view - split - 2)), from, area.Y + split + 2 - lines[from].Y));
+            // Column bands: the first follows the scroll bar, the second shows the sheet from its own left column.
+            var columnBands = new List<Tuple<int, int, int>> { Tuple.Create(0, area.Width, -hScroll.Value) };
+            if (columnViewportLeft.Count > 1 && ActiveSheet != null)
             {
-                var line = lines[i];
-                bool fixedHeader = i == 0 && top > 0;
-                if (!fixedHeader) line.Y -= vScroll.Value;
-                line.X -= hScroll.Value;
-                line.Clip = fixedHeader ? new Rectangle(0, 0, area.Width, top) : first;
-                placed.Add(line);
+                int half = area.Width / 2, left = ActiveSheet.RowHeaderWidth;
+                for (int c = 0; c < columnViewportLeft[1] && c < ActiveSheet.ColumnCount; c++) left += ActiveSheet.GetColumnWidth(c);
+                columnBands[0] = Tuple.Create(0, half, -hScroll.Value);
+                columnBands.Add(Tuple.Create(half + 2, area.Width - half - 2, half + 2 - left));
             }
-            if (rowViewports.Count > 1)
+            var placed = new List<Line>();
+            foreach (var band in columnBands)
             {
-                // The second row viewport shows the sheet from its own top row, below the first.
-                var second = new Rectangle(area.X, area.Y + split + 2, area.Width, Math.Max(0, view - split - 2));
-                int from = lines.FindIndex(l => l.Sheet == ActiveSheet && l.Row == rowViewports[1].TopRow);
-                for (int i = Math.Max(0, from); from >= 0 && i < lines.Count; i++)
+                if (top > 0)
                 {
-                    var line = lines[i];
-                    line.Y += second.Y - lines[from].Y;
-                    line.X -= hScroll.Value;
-                    line.Clip = second;
-                    placed.Add(line);
+                    var header = lines[0];
+                    header.X += band.Item3;
+                    header.Clip = new Rectangle(band.Item1, 0, band.Item2, top);
+                    header.Fixed = true;
+                    placed.Add(header);
                 }
+                foreach (var rows in rowBands)
+                    for (int i = Math.Max(rows.Item2, top > 0 ? 1 : 0); i < lines.Count; i++)
+                    {
+                        var line = lines[i];
+                        line.Y += rows.Item3;
+                        line.X += band.Item3;
+                        line.Clip = Rectangle.Intersect(rows.Item1, new Rectangle(band.Item1, rows.Item1.Y, band.Item2, rows.Item1.Height));
+                        placed.Add(line);
+                    }
             }
             return placed;
         }
@@ -383,11 +412,11 @@ namespace FarPoint.Win.Spread
         private readonly List<RowViewport> rowViewports = new List<RowViewport> { new RowViewport() };
         private readonly List<int> columnViewportLeft = new List<int> { 0 };
 
-        /// <summary>Adds a row viewport and a column viewport at the given indexes where there are none yet.</summary>
+        /// <summary>Adds a row viewport and a column viewport, at the given indexes or, past the last, at the end.</summary>
         public void AddViewport(int rowViewportIndex, int columnViewportIndex)
         {
-            while (rowViewports.Count <= rowViewportIndex) rowViewports.Add(new RowViewport());
-            while (columnViewportLeft.Count <= columnViewportIndex) columnViewportLeft.Add(0);
+            rowViewports.Insert(Math.Min(rowViewportIndex, rowViewports.Count), new RowViewport());
+            columnViewportLeft.Insert(Math.Min(columnViewportIndex, columnViewportLeft.Count), 0);
             Invalidate();
         }
 
@@ -403,8 +432,12 @@ namespace FarPoint.Win.Spread
             Invalidate();
         }
 
-        /// <summary>Kept for the column viewport; the stand-in shows one column band, scrolled by the scroll bar.</summary>
-        public void SetViewportLeftColumn(int columnViewportIndex, int column) => columnViewportLeft[columnViewportIndex] = column;
+        /// <summary>The first column a column viewport shows; the first viewport follows the scroll bar.</summary>
+        public void SetViewportLeftColumn(int columnViewportIndex, int column)
+        {
+            columnViewportLeft[columnViewportIndex] = column;
+            Invalidate();
+        }
 
         private static int SheetWidth(SheetView sheet)
         {
@@ -436,9 +469,15 @@ namespace FarPoint.Win.Spread
         /// <summary>The rectangle of a cell of the active sheet among lines already placed.</summary>
         private Rectangle CellRectangle(List<Line> lines, int row, int column)
         {
+            var found = Rectangle.Empty;
             foreach (var line in lines)
-                if (line.Sheet == ActiveSheet && line.Row == row) return CellBounds(line, column);
-            return Rectangle.Empty;
+                if (line.Sheet == ActiveSheet && line.Row == row)
+                {
+                    var rect = CellBounds(line, column);
+                    if (line.Clip.IntersectsWith(rect)) return rect;
+                    if (found.IsEmpty) found = rect;
+                }
+            return found;
         }
 
         /// <summary>The sheet, row and column of the data cell under a point (a span's first cell for any cell of the span), or null.</summary>
@@ -487,18 +526,17 @@ namespace FarPoint.Win.Spread
             var g = e.Graphics;
             var lines = PlaceLines();
             int top = FixedTop;
-            var area = new Rectangle(0, top, ClientSize.Width - (vScroll.Visible ? vScroll.Width : 0), ClientSize.Height - (hScroll.Visible ? hScroll.Height : 0) - top - TabStripHeight);
+            var area = new Rectangle(0, top, ClientSize.Width - (vScroll.Visible ? vScroll.Width : 0), ClientSize.Height - BottomBar - top);
             if (ActiveSheet != null)
                 using (var gray = new SolidBrush(ActiveSheet.GrayAreaBackColor)) g.FillRectangle(gray, 0, 0, area.Right, area.Bottom);
-            for (int i = top > 0 ? 1 : 0; i < lines.Count; i++)
+            foreach (var line in lines)
             {
-                var clip = Rectangle.Intersect(lines[i].Clip, area);
-                if (lines[i].Y + lines[i].Height < clip.Top || lines[i].Y > clip.Bottom) continue;
+                var clip = line.Fixed ? line.Clip : Rectangle.Intersect(line.Clip, area);
+                if (line.Y + line.Height < clip.Top || line.Y > clip.Bottom) continue;
                 g.SetClip(clip);
-                PaintLine(g, lines[i], clip);
+                PaintLine(g, line, clip);
             }
             g.ResetClip();
-            if (top > 0) PaintLine(g, lines[0], ClientRectangle);
             g.SetClip(area);
             PlaceControls(lines, area);
             PaintControlPictures(lines, g);
@@ -621,6 +659,7 @@ namespace FarPoint.Win.Spread
             var renderer = Renderer(sheet, r, c);
             bool selected = sheet.Models.Selection.IsSelected(r, c);
             renderer.PaintCell(g, rect, appearance, sheet.GetValue(r, c), selected, sheet.OperationMode == OperationMode.ReadOnly, 1f);
+            if (sheet == ActiveSheet && r == sheet.ActiveRowIndex && c == sheet.ActiveColumnIndex) (renderer as BaseCellType)?.PaintButtons(g, rect);
             using (var pen = new Pen(Color.LightGray))
             {
                 if (sheet.HorizontalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1);
@@ -657,10 +696,11 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseDown(MouseEventArgs e)
         {
             base.OnMouseDown(e);
+            EndEdit(true);
             Focus();
             if (AnnotationDown(e)) return;
-            for (int i = 0; i < Sheets.Count && TabStripHeight > 0; i++)
-                if (TabRectangle(i).Contains(e.Location))
+            for (int i = 0; i < Sheets.Count && HasTabs; i++)
+                if (TabRectangle(i).Contains(e.Location) && e.X < TabStripWidth)
                 {
                     ActiveSheetIndex = i;
                     return;
@@ -675,6 +715,13 @@ namespace FarPoint.Win.Spread
                         return;
                     }
             var cell = CellAt(e.Location);
+            if (closePopUp != null)
+            {
+                // A click on the grid closes the open sub-editor; on its own cell, that is all it does.
+                bool same = Equals(cell, popUpCell);
+                closePopUp();
+                if (same) return;
+            }
             if (cell == null || cell.Item1 != ActiveSheet || e.Clicks > 1) return;
             var args = new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false);
             CellClick?.Invoke(this, args);
@@ -718,8 +765,10 @@ namespace FarPoint.Win.Spread
         {
             base.OnMouseDoubleClick(e);
             var cell = CellAt(e.Location);
-            if (cell != null && cell.Item1 == ActiveSheet)
-                CellDoubleClick?.Invoke(this, new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false));
+            if (cell == null || cell.Item1 != ActiveSheet) return;
+            var args = new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false);
+            CellDoubleClick?.Invoke(this, args);
+            if (!args.Cancel && e.Button == MouseButtons.Left && cell.Item2 == ActiveSheet.ActiveRowIndex && cell.Item3 == ActiveSheet.ActiveColumnIndex) StartEdit(null);
         }
 
         private readonly ToolTip tip = new ToolTip();

@@ -39,9 +39,10 @@ namespace FarPoint.Win.Spread
             return map;
         }
 
-        /// <summary>A key mapped to SpreadActions.None is taken here, so nothing else acts on it.</summary>
+        /// <summary>Keys that end an edit go to it; a key mapped to SpreadActions.None is taken here, so nothing else acts on it.</summary>
         protected override bool ProcessCmdKey(ref Message msg, Keys keyData)
         {
+            if (EditKey(keyData)) return true;
             foreach (var map in inputMaps.Values)
                 if (map.TryGet(keyData, out var action) && action == SpreadActions.None) return true;
             return base.ProcessCmdKey(ref msg, keyData);

@@ -59,18 +59,25 @@ namespace FarPoint.Win.Spread
         public WaveSelectionRenderer() : base(HatchStyle.Wave) { }
     }
 
-    /// <summary>The highlight colour at the block's centre, fading out to its edges.</summary>
+    /// <summary>The highlight colour at the block's centre, fading out to its edges, framed.</summary>
     public class PathGradientSelectionRenderer : ISelectionRenderer
     {
         public void PaintSelection(Graphics g, int x, int y, int width, int height)
         {
             if (width <= 0 || height <= 0) return;
+            // The gradient is made on a square and stretched over the block: drawn straight on a
+            // long block, Mono's path gradient fills only a circle at its centre.
             using (var path = new GraphicsPath())
             {
-                path.AddRectangle(new Rectangle(x, y, width, height));
+                path.AddRectangle(new Rectangle(0, 0, 100, 100));
                 using (var brush = new PathGradientBrush(path) { CenterColor = Color.FromArgb(160, SystemColors.Highlight), SurroundColors = new[] { Color.FromArgb(0, SystemColors.Highlight) } })
+                {
+                    brush.TranslateTransform(x, y);
+                    brush.ScaleTransform(width / 100f, height / 100f);
                     g.FillRectangle(brush, x, y, width, height);
+                }
             }
+            using (var frame = new Pen(SystemColors.Highlight)) g.DrawRectangle(frame, x, y, width - 1, height - 1);
         }
     }
 }

@@ -130,7 +130,7 @@ namespace FarPoint.Win.Spread
             DefaultStyle.ForeColor = SystemColors.WindowText;
             AlternatingRows = new AlternatingRows();
             GrayAreaBackColor = SystemColors.ControlDark;
-            ColumnHeaderVisible = RowHeaderVisible = true;
+            ColumnHeaderVisible = RowHeaderVisible = Protect = true;
             PrintInfo = new PrintInfo();
             customFunctions.Clear();
             Charts.Clear();
@@ -156,6 +156,9 @@ namespace FarPoint.Win.Spread
         public Columns Columns { get; private set; }
         public Rows Rows { get; private set; }
         public OperationMode OperationMode { get; set; }
+
+        /// <summary>While set, locked cells refuse editing.</summary>
+        public bool Protect { get; set; }
         public GridLine HorizontalGridLine { get; set; }
         public GridLine VerticalGridLine { get; set; }
         public bool DataAutoHeadings { get; set; }

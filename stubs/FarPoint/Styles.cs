@@ -22,6 +22,15 @@ namespace FarPoint.Win.Spread
         public CellHorizontalAlignment HorizontalAlignment { get; set; }
         public CellVerticalAlignment VerticalAlignment { get; set; }
 
+        private bool? locked;
+
+        /// <summary>Whether the cells may not be edited while their sheet is protected.</summary>
+        public bool Locked
+        {
+            get => locked ?? false;
+            set => locked = value;
+        }
+
         /// <summary>Clears every setting.</summary>
         public void Reset()
         {
@@ -31,6 +40,7 @@ namespace FarPoint.Win.Spread
             CellType = null;
             Border = null;
             Editor = null;
+            locked = null;
             HorizontalAlignment = CellHorizontalAlignment.General;
             VerticalAlignment = CellVerticalAlignment.General;
         }
@@ -45,6 +55,7 @@ namespace FarPoint.Win.Spread
             CellType = other.CellType ?? CellType;
             Border = other.Border ?? Border;
             Editor = other.Editor ?? Editor;
+            locked = other.locked ?? locked;
             if (other.HorizontalAlignment != CellHorizontalAlignment.General) HorizontalAlignment = other.HorizontalAlignment;
             if (other.VerticalAlignment != CellVerticalAlignment.General) VerticalAlignment = other.VerticalAlignment;
         }

@@ -1,6 +1,7 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): the calendar control of the
-// library family. The month view is Windows Forms' own MonthCalendar; the calendar keeps the current
-// date and its limits, and raises DaySelected, MonthChanged and YearChanged when the user picks a day.
+// library family, a plain month view: arrows to the previous and next month, the day names, and six
+// weeks of days. It keeps the current date and its limits; a click on a day raises DaySelected, the
+// arrows MonthChanged and YearChanged, and two clicks on one day DoubleClick.
 using System;
 using System.Drawing;
 using System.Windows.Forms;
@@ -52,12 +53,13 @@ namespace FarPoint.PluginCalendar.WinForms
     /// <summary>A day of the month view, as GetElementUnderMouse finds it.</summary>
     public class DayElement : IElement
     {
-        public ElementState State => ElementState.Normal;
+        internal DayElement(ElementState state) => State = state;
+        public ElementState State { get; }
         public void OnPaintBackground(Graphics g, Rectangle rect) { }
         public void OnPaint(Graphics g, Rectangle rect) { }
     }
 
-    /// <summary>A date marked every year, given as "MMdd"; the month view shows it in bold.</summary>
+    /// <summary>A date marked every year, given as "MMdd"; the month view shows it in bold on its back colour.</summary>
     public class RecurringDateElement
     {
         public RecurringDateElement(string monthDay) => MonthDay = monthDay;
@@ -65,20 +67,21 @@ namespace FarPoint.PluginCalendar.WinForms
         public Color BackColor { get; set; }
     }
 
-    public class FpCalendar : UserControl
+    public class FpCalendar : Control
     {
-        // At Mono's default 8.25 pt font a month needs more than the 200 pixels callers give the
-        // calendar, and Mono then draws no days; at 8 pt it fits.
-        private readonly MonthCalendar view = new MonthCalendar { MaxSelectionCount = 1, Dock = DockStyle.Fill, Font = new Font(FontFamily.GenericSansSerif, 8f) };
+        private const int HeaderHeight = 22, NamesHeight = 16;
         private readonly ElementWithButtons monthElement = new ElementWithButtons(), yearElement = new ElementWithButtons();
-        private DateTime current = DateTime.Today;
-        private bool setting;
+        private readonly System.Collections.Generic.List<RecurringDateElement> recurring = new System.Collections.Generic.List<RecurringDateElement>();
+        private DateTime current = DateTime.Today, shown = new DateTime(DateTime.Today.Year, DateTime.Today.Month, 1);
+        private Point mouse;
+        private DateTime lastClickDay;
+        private int lastClickTime;
 
         public FpCalendar()
         {
-            Controls.Add(view);
-            view.DateSelected += (s, e) => Pick(e.Start);
-            view.DoubleClick += (s, e) => OnDoubleClick(e);
+            SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.ResizeRedraw | ControlStyles.UserPaint, true);
+            SetStyle(ControlStyles.StandardDoubleClick, false);
+            BackColor = SystemColors.Window;
         }
 
         public event DaySelectedEventHandler DaySelected;
@@ -89,24 +92,9 @@ namespace FarPoint.PluginCalendar.WinForms
         public SingleLineHeader SingleLineHeader { get; set; }
         public string[] DayNames { get; set; }
         public string[] MonthNames { get; set; }
-
-        public DayOfWeek FirstDayOfWeek
-        {
-            get => (DayOfWeek)(((int)view.FirstDayOfWeek + 1) % 7);
-            set => view.FirstDayOfWeek = (Day)(((int)value + 6) % 7);
-        }
-
-        public DateTime DateMin
-        {
-            get => view.MinDate;
-            set => view.MinDate = value;
-        }
-
-        public DateTime DateMax
-        {
-            get => view.MaxDate;
-            set => view.MaxDate = value;
-        }
+        public DayOfWeek FirstDayOfWeek { get; set; }
+        public DateTime DateMin { get; set; } = new DateTime(1753, 1, 1);
+        public DateTime DateMax { get; set; } = new DateTime(9998, 12, 31);
 
         /// <summary>The date the calendar holds; setting it shows its month.</summary>
         public DateTime CurrentDate
@@ -115,45 +103,125 @@ namespace FarPoint.PluginCalendar.WinForms
             set
             {
                 current = value.Date;
-                setting = true;
-                view.SetDate(current);
-                setting = false;
+                shown = new DateTime(current.Year, current.Month, 1);
+                Invalidate();
             }
         }
 
-        public int Year => current.Year;
-        public int Month => current.Month;
+        /// <summary>The year and month shown.</summary>
+        public int Year => shown.Year;
+        public int Month => shown.Month;
 
         public object GetMonthElement() => monthElement;
         public object GetYearElement() => yearElement;
 
         public void AddRecurringDateElement(RecurringDateElement element)
         {
-            int month = int.Parse(element.MonthDay.Substring(0, 2)), day = int.Parse(element.MonthDay.Substring(2, 2));
-            view.AddAnnuallyBoldedDate(new DateTime(2000, month, day));
-            view.UpdateBoldedDates();
+            recurring.Add(element);
+            Invalidate();
         }
 
-        /// <summary>The day under the mouse, or null where there is none.</summary>
-        public IElement GetElementUnderMouse() =>
-            view.HitTest(view.PointToClient(Cursor.Position)).HitArea == MonthCalendar.HitArea.Date ? new DayElement() : null;
+        private Rectangle PreviousArrow => new Rectangle(2, 2, HeaderHeight - 4, HeaderHeight - 4);
+        private Rectangle NextArrow => new Rectangle(Width - HeaderHeight + 2, 2, HeaderHeight - 4, HeaderHeight - 4);
+        private DateTime FirstShownDay => shown.AddDays(-(((int)shown.DayOfWeek - (int)FirstDayOfWeek + 7) % 7));
 
-        /// <summary>A day the user picks: DaySelected may refuse it; a new year or month is told first.</summary>
+        private Rectangle DayRectangle(int index)
+        {
+            int w = Width / 7, h = (Height - HeaderHeight - NamesHeight) / 6;
+            return new Rectangle(index % 7 * w, HeaderHeight + NamesHeight + index / 7 * h, w, h);
+        }
+
+        /// <summary>The day shown at a point, or null.</summary>
+        private DateTime? DayAt(Point p)
+        {
+            for (int i = 0; i < 42; i++)
+                if (DayRectangle(i).Contains(p)) return FirstShownDay.AddDays(i);
+            return null;
+        }
+
+        /// <summary>The day under the mouse, or null where there is none; a day outside DateMin..DateMax is disabled.</summary>
+        public IElement GetElementUnderMouse()
+        {
+            var day = DayAt(mouse);
+            if (day == null) return null;
+            return new DayElement(day < DateMin.Date || day > DateMax.Date ? ElementState.Disabled : ElementState.Normal);
+        }
+
+        /// <summary>Shows another month, telling MonthChanged and, where the year changes, YearChanged.</summary>
+        private void Show(DateTime month)
+        {
+            var before = shown;
+            shown = new DateTime(month.Year, month.Month, 1);
+            Invalidate();
+            if (shown.Month != before.Month) MonthChanged?.Invoke(this, new MonthChangedEventArgs(shown.Month));
+            if (shown.Year != before.Year) YearChanged?.Invoke(this, new YearChangedEventArgs(shown.Year));
+        }
+
+        /// <summary>A day the user picks: DaySelected may refuse it; its month is shown.</summary>
         private void Pick(DateTime day)
         {
-            if (setting) return;
             var args = new DaySelectedEventArgs(day);
             DaySelected?.Invoke(this, args);
-            if (args.Cancel)
+            if (args.Cancel) return;
+            current = day;
+            if (day.Year != shown.Year || day.Month != shown.Month) Show(day);
+            Invalidate();
+        }
+
+        protected override void OnMouseMove(MouseEventArgs e)
+        {
+            mouse = e.Location;
+            base.OnMouseMove(e);
+        }
+
+        /// <summary>The arrows show the previous or next month; a day is picked; a second click on it soon after is a double click.</summary>
+        protected override void OnMouseDown(MouseEventArgs e)
+        {
+            mouse = e.Location;
+            base.OnMouseDown(e);
+            if (e.Button != MouseButtons.Left) return;
+            if (PreviousArrow.Contains(e.Location)) Show(shown.AddMonths(-1));
+            else if (NextArrow.Contains(e.Location)) Show(shown.AddMonths(1));
+            else if (DayAt(e.Location) is DateTime day)
             {
-                CurrentDate = current;
-                return;
+                bool twice = day == lastClickDay && unchecked(Environment.TickCount - lastClickTime) <= SystemInformation.DoubleClickTime;
+                lastClickDay = twice ? DateTime.MinValue : day;
+                lastClickTime = Environment.TickCount;
+                if (day != current) Pick(day);
+                if (twice) OnDoubleClick(EventArgs.Empty);
             }
-            var before = current;
-            current = day.Date;
-            if (day.Year != before.Year) YearChanged?.Invoke(this, new YearChangedEventArgs(day.Year));
-            if (day.Month != before.Month) MonthChanged?.Invoke(this, new MonthChangedEventArgs(day.Month));
-            CurrentDate = new DateTime(current.Year, current.Month, day.Day);
+        }
+
+        protected override void OnPaint(PaintEventArgs e)
+        {
+            var g = e.Graphics;
+            var culture = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat;
+            g.FillRectangle(SystemBrushes.Control, 0, 0, Width, HeaderHeight);
+            ControlPaint.DrawScrollButton(g, PreviousArrow, ScrollButton.Left, ButtonState.Flat);
+            ControlPaint.DrawScrollButton(g, NextArrow, ScrollButton.Right, ButtonState.Flat);
+            var month = MonthNames != null && MonthNames.Length >= 12 ? MonthNames[shown.Month - 1] : culture.GetMonthName(shown.Month);
+            TextRenderer.DrawText(g, month + " " + shown.Year, Font, new Rectangle(0, 0, Width, HeaderHeight), SystemColors.ControlText,
+                TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+            for (int i = 0; i < 7; i++)
+            {
+                int d = ((int)FirstDayOfWeek + i) % 7;
+                var name = DayNames != null && DayNames.Length >= 7 ? DayNames[d] : culture.AbbreviatedDayNames[d];
+                TextRenderer.DrawText(g, name, Font, new Rectangle(DayRectangle(i).X, HeaderHeight, DayRectangle(i).Width, NamesHeight), SystemColors.GrayText,
+                    TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+            }
+            using (var bold = new Font(Font, FontStyle.Bold))
+                for (int i = 0; i < 42; i++)
+                {
+                    var day = FirstShownDay.AddDays(i);
+                    var rect = DayRectangle(i);
+                    var marked = recurring.Find(r => r.MonthDay == day.ToString("MMdd"));
+                    var back = day == current ? SystemColors.Highlight : marked != null && !marked.BackColor.IsEmpty ? marked.BackColor : BackColor;
+                    using (var brush = new SolidBrush(back)) g.FillRectangle(brush, rect);
+                    var fore = day == current ? SystemColors.HighlightText : day.Month != shown.Month || day < DateMin.Date || day > DateMax.Date ? SystemColors.GrayText : ForeColor;
+                    TextRenderer.DrawText(g, day.Day.ToString(), marked != null ? bold : Font, rect, fore, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+                    if (day == DateTime.Today) g.DrawRectangle(Pens.Red, rect.X, rect.Y, rect.Width - 1, rect.Height - 1);
+                }
+            base.OnPaint(e);
         }
     }
 }

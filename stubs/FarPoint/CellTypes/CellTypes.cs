@@ -6,10 +6,70 @@ using System.Windows.Forms;
 
 namespace FarPoint.Win.Spread.CellType
 {
-    /// <summary>The root of the cell types: paints the value's text on the cell's back colour.</summary>
-    public abstract class BaseCellType : IRenderer
+    /// <summary>
+    /// The root of the cell types: paints the value's text on the cell's back colour, and is the
+    /// editor a cell is typed into: a plain text box whose text becomes the value through Parse.
+    /// </summary>
+    public abstract class BaseCellType : IRenderer, IEditor
     {
         internal virtual string Format(object value) => value is DBNull ? null : value?.ToString();
+
+        /// <summary>The value typed text stands for; a FormatException where the type can't read it.</summary>
+        internal virtual object Parse(string text) => text.Length == 0 ? null : text;
+
+        /// <summary>The text an editor starts from: the value as it is shown.</summary>
+        internal virtual string EditText(object value) => Format(value);
+
+        /// <summary>Whether cells of the type are typed into (a check box, say, is clicked instead).</summary>
+        internal virtual bool Editable => true;
+
+        /// <summary>The active cell's own parts (a drop-down or spin button), painted over it.</summary>
+        internal virtual void PaintButtons(Graphics g, Rectangle r) { }
+
+        internal TextBoxBase Editor;
+
+        public event EventHandler EditingStopped;
+        public event EventHandler EditingCanceled;
+
+        /// <summary>A text box in the cell's font and colours, or null where the type is not typed into.</summary>
+        public virtual Control GetEditorControl(Appearance appearance, float zoomFactor)
+        {
+            if (!Editable) return null;
+            Editor = Editor ?? NewEditor();
+            Editor.Font = appearance?.Font ?? Control.DefaultFont;
+            if (appearance != null && appearance.BackColor.A == 255) Editor.BackColor = appearance.BackColor;
+            return Editor;
+        }
+
+        internal virtual TextBoxBase NewEditor() => new TextBox { BorderStyle = BorderStyle.None, AutoSize = false };
+
+        public virtual void SetEditorValue(object value) => Editor.Text = value as string ?? EditText(value) ?? "";
+        public virtual object GetEditorValue() => Parse(Editor.Text);
+
+        public virtual void StartEditing(EventArgs e, bool selectAll, bool autoClipboard)
+        {
+            if (selectAll) Editor.SelectAll();
+            else Editor.Select(Editor.TextLength, 0);
+        }
+
+        public virtual bool StopEditing()
+        {
+            EditingStopped?.Invoke(this, EventArgs.Empty);
+            return true;
+        }
+
+        public virtual void CancelEditing() => EditingCanceled?.Invoke(this, EventArgs.Empty);
+        public virtual bool IsReservedKey(KeyEventArgs e) => false;
+        public virtual bool IsValid(object value) => true;
+        public virtual Cursor GetReservedCursor(object o) => null;
+
+        /// <summary>Empty: the text box fills the cell.</summary>
+        public virtual Size GetPreferredSize(Control editor) => Size.Empty;
+
+        /// <summary>Whether a point of the cell belongs to the type (a button, say): null where it does not.</summary>
+        public virtual object IsReservedLocation(Graphics g, int x, int y, Rectangle rc, Appearance appearance, object value, float zoomFactor) => null;
+
+        public virtual void ShowSubEditor() { }
 
         /// <summary>Numbers stand at the right, other text at the left, unless the style aligns them.</summary>
         internal virtual bool AlignsRight(object value) =>
@@ -23,7 +83,8 @@ namespace FarPoint.Win.Spread.CellType
             using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
             var text = Format(value);
             if (string.IsNullOrEmpty(text)) return;
-            var flags = TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix;
+            var flags = TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix | TextFormatFlags.NoPadding;
+            r = new Rectangle(r.X + 1, r.Y, r.Width - 2, r.Height);
             switch (appearance.HorizontalAlignment)
             {
                 case CellHorizontalAlignment.Center: flags |= TextFormatFlags.HorizontalCenter; break;
@@ -48,6 +109,10 @@ namespace FarPoint.Win.Spread.CellType
     {
         public FarPoint.Win.Picture BackgroundImage { get; set; }
 
+        /// <summary>Typed text that reads as a number becomes one; other text stays text.</summary>
+        internal override object Parse(string text) =>
+            double.TryParse(text, NumberStyles.Float | NumberStyles.AllowThousands, CultureInfo.CurrentCulture, out var d) ? d : base.Parse(text);
+
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
             using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
@@ -68,18 +133,21 @@ namespace FarPoint.Win.Spread.CellType
         public LeadingZero LeadingZero { get; set; }
         public bool SpinButton { get; set; }
 
-        /// <summary>With SpinButton, a small up/down button at the right of the cell.</summary>
-        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        /// <summary>With SpinButton, a small up/down button at the right of the active cell.</summary>
+        internal override void PaintButtons(Graphics g, Rectangle r)
         {
-            if (!SpinButton || r.Width < 24)
-            {
-                base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
-                return;
-            }
-            base.PaintCell(g, new Rectangle(r.X, r.Y, r.Width - 12, r.Height), appearance, value, isSelected, isLocked, zoomFactor);
+            if (!SpinButton || r.Width < 24) return;
             ControlPaint.DrawScrollButton(g, r.Right - 12, r.Y, 12, r.Height / 2, ScrollButton.Up, ButtonState.Flat);
             ControlPaint.DrawScrollButton(g, r.Right - 12, r.Y + r.Height / 2, 12, r.Height - r.Height / 2, ScrollButton.Down, ButtonState.Flat);
         }
+
+        /// <summary>A number as the culture writes it, with or without its group, currency and percent signs.</summary>
+        internal override object Parse(string text) =>
+            text.Trim().Length == 0 ? null : (object)double.Parse(text.Replace(CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, ""), NumberStyles.Any, CultureInfo.CurrentCulture);
+
+        internal override string EditText(object value) =>
+            value is IConvertible c && c.GetTypeCode() >= TypeCode.SByte && c.GetTypeCode() <= TypeCode.Decimal
+                ? Convert.ToDouble(value, CultureInfo.CurrentCulture).ToString(CultureInfo.CurrentCulture) : base.EditText(value);
 
         internal override bool AlignsRight(object value) => true;
         public override bool CanOverflow() => false;
@@ -130,13 +198,41 @@ namespace FarPoint.Win.Spread.CellType
         void SetValue(object value);
     }
 
+    /// <summary>
+    /// What a cell is edited with: the grid places its control over the cell, hands it the value,
+    /// and takes GetEditorValue back when the edit ends; EditingStopped and EditingCanceled from
+    /// the editor end it too.
+    /// </summary>
+    public interface IEditor
+    {
+        event EventHandler EditingStopped;
+        event EventHandler EditingCanceled;
+        bool StopEditing();
+        void CancelEditing();
+        bool IsReservedKey(KeyEventArgs e);
+        bool IsValid(object value);
+        Cursor GetReservedCursor(object o);
+        Control GetEditorControl(Appearance appearance, float zoomFactor);
+        object GetEditorValue();
+        Size GetPreferredSize(Control editor);
+        void SetEditorValue(object value);
+        object IsReservedLocation(Graphics g, int x, int y, Rectangle r, Appearance appearance, object value, float zoomFactor);
+        void StartEditing(EventArgs e, bool selectAll, bool autoClipboard);
+        void ShowSubEditor();
+    }
+
     /// <summary>A cell type edited as text, or through its sub-editor where one is set.</summary>
     public class EditBaseCellType : BaseCellType
     {
         public ISubEditor SubEditor { get; set; }
 
-        /// <summary>Whether a point of the cell belongs to the type (a button, say): null where it does not.</summary>
-        public virtual object IsReservedLocation(Graphics g, int x, int y, Rectangle rc, Appearance appearance, object value, float zoomFactor) => null;
+        /// <summary>With a sub-editor, typed text goes through it: its SetValue reads the text, its GetValue gives the value.</summary>
+        public override object GetEditorValue()
+        {
+            if (SubEditor == null) return base.GetEditorValue();
+            SubEditor.SetValue(Editor.Text);
+            return SubEditor.GetValue();
+        }
     }
 
     /// <summary>Plain text.</summary>
@@ -165,6 +261,7 @@ namespace FarPoint.Win.Spread.CellType
         }
 
         internal override bool AlignsRight(object value) => false;
+        internal override bool Editable => false;
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
@@ -181,6 +278,7 @@ namespace FarPoint.Win.Spread.CellType
     public class FPDateTimeCellType : BaseCellType
     {
         internal override string Format(object value) => value is DateTime d ? d.ToString("d", CultureInfo.CurrentCulture) : base.Format(value);
+        internal override object Parse(string text) => text.Trim().Length == 0 ? null : (object)DateTime.Parse(text, CultureInfo.CurrentCulture);
         internal override bool AlignsRight(object value) => false;
     }
 

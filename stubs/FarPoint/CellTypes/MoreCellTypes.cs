@@ -19,6 +19,7 @@ namespace FarPoint.Win.Spread.CellType
     public class CheckBoxCellType : BaseCellType
     {
         internal override string Format(object value) => null;
+        internal override bool Editable => false;
         public override bool CanOverflow() => false;
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
@@ -33,7 +34,7 @@ namespace FarPoint.Win.Spread.CellType
 
     /// <summary>
     /// A date (or time) in one of the culture's formats. With a sub-editor, a button at the right
-    /// of the cell opens it.
+    /// of the active cell opens it.
     /// </summary>
     public class DateTimeCellType : EditBaseCellType
     {
@@ -44,18 +45,13 @@ namespace FarPoint.Win.Spread.CellType
         public override object IsReservedLocation(Graphics g, int x, int y, Rectangle rc, Appearance appearance, object value, float zoomFactor) =>
             SubEditor != null && Button(rc).Contains(x, y) ? this : null;
 
-        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        internal override void PaintButtons(Graphics g, Rectangle r)
         {
-            if (SubEditor == null)
-            {
-                base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
-                return;
-            }
-            base.PaintCell(g, new Rectangle(r.X, r.Y, r.Width - Button(r).Width, r.Height), appearance, value, isSelected, isLocked, zoomFactor);
-            ControlPaint.DrawComboButton(g, Button(r), ButtonState.Normal);
+            if (SubEditor != null) ControlPaint.DrawComboButton(g, Button(r), ButtonState.Normal);
         }
 
         internal override bool AlignsRight(object value) => false;
+        internal override object Parse(string text) => text.Trim().Length == 0 ? null : (object)DateTime.Parse(text, CultureInfo.CurrentCulture);
 
         internal override string Format(object value)
         {
@@ -90,6 +86,19 @@ namespace FarPoint.Win.Spread.CellType
 
         internal override bool AlignsRight(object value) => false;
 
+        /// <summary>The editor is a masked text box; the value is what was typed into the mask's places.</summary>
+        internal override TextBoxBase NewEditor() => new MaskedTextBox { BorderStyle = BorderStyle.None, TextMaskFormat = MaskFormat.ExcludePromptAndLiterals };
+
+        public override Control GetEditorControl(Appearance appearance, float zoomFactor)
+        {
+            var box = (MaskedTextBox)base.GetEditorControl(appearance, zoomFactor);
+            box.Mask = Mask;
+            box.PromptChar = MaskChar;
+            return box;
+        }
+
+        internal override string EditText(object value) => base.Format(value);
+
         internal override string Format(object value)
         {
             var text = base.Format(value);
@@ -108,6 +117,7 @@ namespace FarPoint.Win.Spread.CellType
         public LinkArea LinkArea { get; set; }
 
         internal override string Format(object value) => Text ?? base.Format(value);
+        internal override bool Editable => false;
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
@@ -126,6 +136,7 @@ namespace FarPoint.Win.Spread.CellType
         public RadioOrientation Orientation { get; set; }
 
         internal override string Format(object value) => null;
+        internal override bool Editable => false;
         public override bool CanOverflow() => false;
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
