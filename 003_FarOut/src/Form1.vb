@@ -146,20 +146,20 @@ Partial Public Class Form1
 
         Me.FpSpread1.Sheets(3).Cells(17, 1).Text = "合计"
 
-        Me.FpSpread1.Sheets(3).Cells(17, 2).Formula = "Sum(R4C:R15C)"
-        Me.FpSpread1.Sheets(3).Cells(17, 3).Formula = "Sum(R4C:R15C)"
-        Me.FpSpread1.Sheets(3).Cells(17, 4).Formula = "Sum(R4C:R15C)"
-        Me.FpSpread1.Sheets(3).Cells(17, 5).Formula = "Sum(R4C:R15C)"
-        Me.FpSpread1.Sheets(3).Cells(17, 6).Formula = "Sum(R4C:R15C)"
-        Me.FpSpread1.Sheets(3).Cells(17, 7).Formula = "Sum(R4C:R15C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 2).Formula = "Sum(R5C:R16C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 3).Formula = "Sum(R5C:R16C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 4).Formula = "Sum(R5C:R16C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 5).Formula = "Sum(R5C:R16C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 6).Formula = "Sum(R5C:R16C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 7).Formula = "Sum(R5C:R16C)"
         ' The totals row applies TB to the summed H, 2B, 3B and HR of row 17 rather than adding
         ' column 8.
         Me.FpSpread1.Sheets(3).Cells(17, 8).Formula = "TB(RC[-4], RC[-3], RC[-2], RC[-1])"
-        Me.FpSpread1.Sheets(3).Cells(17, 9).Formula = "Sum(R4C:R15C)"
-        Me.FpSpread1.Sheets(3).Cells(17, 10).Formula = "Sum(R4C:R15C)"
-        Me.FpSpread1.Sheets(3).Cells(17, 11).Formula = "Sum(R4C:R15C)"
-        Me.FpSpread1.Sheets(3).Cells(17, 12).Formula = "Sum(R4C:R15C)"
-        Me.FpSpread1.Sheets(3).Cells(17, 13).Formula = "Sum(R4C:R15C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 9).Formula = "Sum(R5C:R16C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 10).Formula = "Sum(R5C:R16C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 11).Formula = "Sum(R5C:R16C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 12).Formula = "Sum(R5C:R16C)"
+        Me.FpSpread1.Sheets(3).Cells(17, 13).Formula = "Sum(R5C:R16C)"
         ' Totals-row rates are ratios of the totals, not averages of the player rates.
         Me.FpSpread1.Sheets(3).Cells(17, 14).Formula = "RC[-10]/RC[-12]"
         Me.FpSpread1.Sheets(3).Cells(17, 15).Formula = "(RC[-11]+RC[-5])/(RC[-13]+RC[-5])"
@@ -442,7 +442,7 @@ Partial Public Class Form1
         Dim sorts(1) As SortInfo
         sorts(0) = New SortInfo(col, False, System.Collections.Comparer.Default)
         ' Sorts by rows, moving whole rows across columns 1-16 so each name keeps its own stats.
-        Me.FpSpread1.Sheets(3).SortRange(4, 1, 11, 16, True, sorts)
+        Me.FpSpread1.Sheets(3).SortRange(4, 1, 12, 16, True, sorts)
         sortedCol = col
         ' Highlight marks which column the sheet is now sorted on.
         Me.FpSpread1.Sheets(3).Cells(4, col, 15, col).BackColor = Color.LightGray

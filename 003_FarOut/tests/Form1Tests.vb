@@ -107,21 +107,34 @@ Public Class Form1Tests
         Assert.Equal((128 + 26) / (451 + 26), CDbl(sheet.Cells(4, 15).Value), 9)
         Assert.Equal(227 / 451, CDbl(sheet.Cells(4, 16).Value), 9)
         Assert.Equal("0.284", sheet.Cells(4, 14).Text)
-        Assert.Equal(3108.0, CDbl(sheet.Cells(17, 2).Value))
-        Assert.Equal(844.0, CDbl(sheet.Cells(17, 4).Value))
+        ' The totals add up all twelve players, E. Wilson (row 15) included: 3182 AB and 860 H.
+        For Each column As Integer In New Integer() {2, 4}
+            Dim sum As Double = 0
+            For r As Integer = 4 To 15
+                sum += CDbl(sheet.Cells(r, column).Value)
+            Next
+            Assert.Equal(sum, CDbl(sheet.Cells(17, column).Value))
+        Next
+        Assert.Equal(3182.0, CDbl(sheet.Cells(17, 2).Value))
+        Assert.Equal(860.0, CDbl(sheet.Cells(17, 4).Value))
+
+        ClickCell(spread, 3, 14)
+
+        Dim averages As New List(Of Double)
+        For r As Integer = 4 To 15
+            averages.Add(CDbl(sheet.Cells(r, 14).Value))
+        Next
+        Assert.Equal(averages.OrderByDescending(Function(v) v), averages)
+        ' E. Wilson (.216) now sorts above T. Zeile (.202).
+        Assert.Equal("E. Wilson", sheet.Cells(14, 1).Text)
+        Assert.Equal("T. Zeile", sheet.Cells(15, 1).Text)
+        Assert.Equal(Color.LightGray, sheet.Cells(15, 14).BackColor)
+        Assert.Equal(Color.Empty, sheet.Cells(4, 2).BackColor)
 
         ClickCell(spread, 3, 10)
 
-        Dim walks As New List(Of Integer)
-        For r As Integer = 4 To 14
-            walks.Add(CInt(sheet.Cells(r, 10).Value))
-        Next
-        Assert.Equal(walks.OrderByDescending(Function(v) v), walks)
         Assert.Equal("J. Giambi", sheet.Cells(4, 1).Text)
         Assert.Equal(190.0, CDbl(sheet.Cells(4, 8).Value))
-        Assert.Equal(Color.LightGray, sheet.Cells(15, 10).BackColor)
-        Assert.Equal(Color.Empty, sheet.Cells(4, 2).BackColor)
-        Assert.Equal("E. Wilson", sheet.Cells(15, 1).Text)
     End Sub
 
     <Fact>
