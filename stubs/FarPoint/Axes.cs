@@ -57,6 +57,12 @@ namespace FarPoint.Win.Spread
 
         public bool Resizable { get; set; } = true;
 
+        public bool Locked
+        {
+            get => sheet.StyleModel.Direct(-1, Index).Locked;
+            set { for (int i = Index; i <= last; i++) sheet.StyleModel.Direct(-1, i).Locked = value; }
+        }
+
         /// <summary>The column's heading in the column header.</summary>
         public string Label
         {
@@ -131,7 +137,15 @@ namespace FarPoint.Win.Spread
         }
 
         public Column this[int index] => new Column(sheet, axis, index, index);
-        public int Count => sheet.ColumnCount;
+
+        public int Count
+        {
+            get => sheet.ColumnCount;
+            set => sheet.ColumnCount = value;
+        }
+
+        /// <summary>Inserts empty columns at an index.</summary>
+        public void Add(int index, int count) => sheet.AddColumns(index, count);
         public Column this[int index, int index2] => new Column(sheet, axis, index, index2);
         public Column Default => new Column(sheet, axis, -1, -1);
     }

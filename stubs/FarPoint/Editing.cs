@@ -58,6 +58,9 @@ namespace FarPoint.Win.Spread
     public partial class FpSpread
     {
         public event EditorNotifyEventHandler ComboCloseUp;
+
+        /// <summary>A check box or button cell was clicked (a check box after its value changed).</summary>
+        public event EditorNotifyEventHandler ButtonClicked;
         public event EventHandler EditModeOn;
         public event EventHandler EditModeOff;
         public event EditorNotifyEventHandler EditChange;
@@ -193,11 +196,8 @@ namespace FarPoint.Win.Spread
                     return true;
                 case Keys.Tab:
                     EndEdit(true);
-                    if (ActiveSheet.ActiveColumnIndex + 1 < ActiveSheet.ColumnCount)
-                    {
-                        ActiveSheet.SetActiveCell(ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex + 1);
+                    if (ActiveSheet.ActiveColumnIndex + 1 < ActiveSheet.ColumnCount && MoveActiveCell(ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex + 1))
                         ActiveSheet.Models.Selection.SetSelection(ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, 1, 1);
-                    }
                     return true;
                 case Keys.Escape:
                     EndEdit(false);
@@ -227,6 +227,12 @@ namespace FarPoint.Win.Spread
             if (type is CheckBoxCellType)
             {
                 sheet.Cells[row, column].Value = !CheckBoxCellType.IsChecked(sheet.GetValue(row, column));
+                ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), null, row, column));
+                return true;
+            }
+            if (type is ButtonCellType)
+            {
+                ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), null, row, column));
                 return true;
             }
             if (type is MultiOptionCellType options && options.Items.Length > 0)

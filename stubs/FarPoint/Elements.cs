@@ -25,6 +25,8 @@ namespace FarPoint.Win
         private readonly HorizontalAlignment horizontal;
         private readonly VerticalAlignment vertical;
 
+        private readonly int tolerance;
+
         public Picture(Image image, RenderStyle style, Color transparentColor, HorizontalAlignment horizontalAlignment, VerticalAlignment verticalAlignment)
         {
             this.image = image;
@@ -34,12 +36,19 @@ namespace FarPoint.Win
             vertical = verticalAlignment;
         }
 
+        /// <summary>A centred picture whose colours within the tolerance of the transparent colour are left out.</summary>
+        public Picture(Image image, RenderStyle style, Color transparentColor, int transparencyTolerance)
+            : this(image, style, transparentColor, HorizontalAlignment.Center, VerticalAlignment.Center) => tolerance = transparencyTolerance;
+
+        private static Color Shift(Color c, int by) =>
+            Color.FromArgb(System.Math.Max(0, System.Math.Min(255, c.R + by)), System.Math.Max(0, System.Math.Min(255, c.G + by)), System.Math.Max(0, System.Math.Min(255, c.B + by)));
+
         internal void Paint(Graphics g, Rectangle rect)
         {
             if (image == null) return;
             using (var attributes = new System.Drawing.Imaging.ImageAttributes())
             {
-                attributes.SetColorKey(transparent, transparent);
+                if (!transparent.IsEmpty) attributes.SetColorKey(Shift(transparent, -tolerance), Shift(transparent, tolerance));
                 if (style == RenderStyle.Stretch)
                 {
                     g.DrawImage(image, rect, 0, 0, image.Width, image.Height, GraphicsUnit.Pixel, attributes);

@@ -69,6 +69,27 @@ namespace FarPoint.Win.Spread
         public bool RowHeader { get; }
     }
 
+    public delegate void LeaveCellEventHandler(object sender, LeaveCellEventArgs e);
+
+    /// <summary>The active cell is about to move from Row, Column to NewRow, NewColumn; Cancel keeps it.</summary>
+    public class LeaveCellEventArgs : CancelEventArgs
+    {
+        public LeaveCellEventArgs(SpreadView view, int row, int column, int newRow, int newColumn)
+        {
+            View = view;
+            Row = row;
+            Column = column;
+            NewRow = newRow;
+            NewColumn = newColumn;
+        }
+
+        public SpreadView View { get; }
+        public int Row { get; }
+        public int Column { get; }
+        public int NewRow { get; }
+        public int NewColumn { get; }
+    }
+
     public delegate void ActiveSheetChangingEventHandler(object sender, ActiveSheetChangingEventArgs e);
 
     /// <summary>The sheet about to become active; Cancel keeps the current one.</summary>
@@ -113,17 +134,34 @@ namespace FarPoint.Win.Spread
         public object Renderer { get; set; }
     }
 
-    /// <summary>Draws the active cell's focus frame in one colour and width; the stand-in keeps it and draws no frame.</summary>
-    public class SolidFocusIndicatorRenderer
+    /// <summary>Draws the frame that marks the active cell; the sides say which edges of the cell to draw.</summary>
+    public interface IFocusIndicatorRenderer
     {
+        void Paint(Graphics g, int x, int y, int width, int height, bool left, bool top, bool right, bool bottom);
+    }
+
+    /// <summary>Draws the active cell's focus frame in one colour and width.</summary>
+    public class SolidFocusIndicatorRenderer : IFocusIndicatorRenderer
+    {
+        private readonly Color color;
+        private readonly int thickness;
+
         public SolidFocusIndicatorRenderer(Color color, int thickness)
         {
-            Color = color;
-            Thickness = thickness;
+            this.color = color;
+            this.thickness = thickness;
         }
 
-        internal Color Color { get; }
-        internal int Thickness { get; }
+        public void Paint(Graphics g, int x, int y, int width, int height, bool left, bool top, bool right, bool bottom)
+        {
+            using (var brush = new SolidBrush(color))
+            {
+                if (left) g.FillRectangle(brush, x, y, thickness, height);
+                if (top) g.FillRectangle(brush, x, y, width, thickness);
+                if (right) g.FillRectangle(brush, x + width - thickness, y, thickness, height);
+                if (bottom) g.FillRectangle(brush, x, y + height - thickness, width, thickness);
+            }
+        }
     }
 
     /// <summary>The visible part of the grid (its one viewport).</summary>
@@ -134,6 +172,13 @@ namespace FarPoint.Win.Spread
         internal SpreadView(FpSpread spread) => this.spread = spread;
 
         public SheetViewCollection Sheets => spread.Sheets;
+
+        /// <summary>The grid's focus frame renderer.</summary>
+        public IFocusIndicatorRenderer FocusRenderer
+        {
+            get => spread.FocusRenderer;
+            set => spread.FocusRenderer = value;
+        }
 
         /// <summary>The width left for cells: the control less the row header and a shown vertical scroll bar.</summary>
         public int GetViewportWidth(int columnViewportIndex) => spread.CellAreaWidth;
@@ -260,7 +305,7 @@ namespace FarPoint.Win.Spread
         public ScrollBarPolicy VerticalScrollBarPolicy { get; set; }
         public SplitBoxPolicy ColumnSplitBoxPolicy { get; set; }
         public SplitBoxPolicy RowSplitBoxPolicy { get; set; }
-        public SolidFocusIndicatorRenderer FocusRenderer { get; set; }
+        public IFocusIndicatorRenderer FocusRenderer { get; set; }
         public TipAppearance TextTipAppearance { get; set; }
         public bool AllowUserFormulas { get; set; }
         public BorderCollapse BorderCollapse { get; set; }
@@ -282,6 +327,21 @@ namespace FarPoint.Win.Spread
             if (!tabs.TryGetValue(index, out var tab)) tabs[index] = tab = new SheetTab(this);
             return tab;
         }
+
+        /// <summary>Binds the active sheet to a data source.</summary>
+        public object DataSource
+        {
+            get => ActiveSheet?.DataSource;
+            set => ActiveSheet.DataSource = value;
+        }
+
+        public string DataMember
+        {
+            get => ActiveSheet?.DataMember;
+            set => ActiveSheet.DataMember = value;
+        }
+
+        public bool EditModePermanent { get; set; }
 
         /// <summary>Lets a selected block be picked up at its border: the cursor shows it there.</summary>
         public bool AllowDragDrop { get; set; }
@@ -539,11 +599,17 @@ namespace FarPoint.Win.Spread
             g.ResetClip();
             g.SetClip(area);
             PlaceControls(lines, area);
+            PlaceShapes();
             PaintControlPictures(lines, g);
             if (ActiveSheet != null)
                 foreach (var chart in ActiveSheet.Charts)
                     chart.Paint(g, Font, new Point(ActiveSheet.RowHeaderWidth - hScroll.Value, top - vScroll.Value));
             PaintSelection(lines, g);
+            if (FocusRenderer != null && ActiveSheet != null)
+            {
+                var focus = CellRectangle(lines, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex);
+                if (!focus.IsEmpty) FocusRenderer.Paint(g, focus.X, focus.Y, focus.Width, focus.Height, true, true, true, true);
+            }
             g.ResetClip();
             PaintTabs(g);
             PaintAnnotations(g);
@@ -722,18 +788,53 @@ namespace FarPoint.Win.Spread
                 closePopUp();
                 if (same) return;
             }
+            if (cell == null && e.Clicks == 1) HeaderClick(lines, e);
             if (cell == null || cell.Item1 != ActiveSheet || e.Clicks > 1) return;
             var args = new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false);
             CellClick?.Invoke(this, args);
-            if (args.Cancel || e.Button != MouseButtons.Left) return;
-            ActiveSheet.SetActiveCell(cell.Item2, cell.Item3);
-            if (ActiveSheet.OperationMode == OperationMode.RowMode)
+            if (args.Cancel || e.Button != MouseButtons.Left || !MoveActiveCell(cell.Item2, cell.Item3)) return;
+            var mode = ActiveSheet.OperationMode;
+            if (mode == OperationMode.RowMode || mode == OperationMode.SingleSelect || mode == OperationMode.MultiSelect || mode == OperationMode.ExtendedSelect)
             {
                 ActiveSheet.Models.Selection.SetSelection(cell.Item2, 0, 1, ActiveSheet.ColumnCount);
+                if (mode == OperationMode.RowMode) StartEditor(ActiveSheet, cell.Item2, cell.Item3, e.Location);
                 return;
             }
             ActiveSheet.Models.Selection.SetSelection(cell.Item2, cell.Item3, 1, 1);
             if (!StartEditor(ActiveSheet, cell.Item2, cell.Item3, e.Location)) dragFrom = cell;
+        }
+
+        public event LeaveCellEventHandler LeaveCell;
+
+        /// <summary>Makes a cell of the active sheet the active cell as a user's move does: LeaveCell first, which may cancel it.</summary>
+        private bool MoveActiveCell(int row, int column)
+        {
+            var sheet = ActiveSheet;
+            if (row == sheet.ActiveRowIndex && column == sheet.ActiveColumnIndex) return true;
+            var leave = new LeaveCellEventArgs(GetRootWorkbook(), sheet.ActiveRowIndex, sheet.ActiveColumnIndex, row, column);
+            LeaveCell?.Invoke(this, leave);
+            if (leave.Cancel) return false;
+            sheet.SetActiveCell(row, column);
+            return true;
+        }
+
+        /// <summary>A click on the active sheet's column header raises CellClick for that header cell.</summary>
+        private void HeaderClick(List<Line> lines, MouseEventArgs e)
+        {
+            foreach (var line in lines)
+            {
+                if (!line.Fixed || !line.Clip.Contains(e.Location)) continue;
+                var sheet = line.Sheet;
+                int row = 0;
+                for (int y = line.Y + sheet.ColumnHeader.Axis.GetSize(0); row < sheet.ColumnHeader.RowCount - 1 && e.Y >= y; y += sheet.ColumnHeader.Axis.GetSize(++row)) { }
+                int x = line.X + sheet.RowHeaderWidth;
+                for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
+                    if (e.X >= x && e.X < x + sheet.GetColumnWidth(c))
+                    {
+                        CellClick?.Invoke(this, new CellClickEventArgs(GetRootWorkbook(), row, c, e.X, e.Y, e.Button, true, false));
+                        return;
+                    }
+            }
         }
 
         /// <summary>The cell where a left-button drag that selects a block began.</summary>

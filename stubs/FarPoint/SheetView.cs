@@ -51,8 +51,11 @@ namespace FarPoint.Win.Spread
     /// <summary>The column header band of a sheet.</summary>
     public class ColumnHeader
     {
+        private readonly SheetView sheet;
+
         internal ColumnHeader(SheetView sheet)
         {
+            this.sheet = sheet;
             Cells = new Cells(sheet, Store);
             Columns = sheet.Columns;
             Axis = new DefaultSheetAxisModel(20) { Sheet = sheet };
@@ -69,13 +72,22 @@ namespace FarPoint.Win.Spread
         public int RowCount { get; set; } = 1;
         public StyleInfo DefaultStyle { get; } = new StyleInfo();
         public Cells Cells { get; }
+
+        public bool Visible
+        {
+            get => sheet.ColumnHeaderVisible;
+            set => sheet.ColumnHeaderVisible = value;
+        }
     }
 
     /// <summary>The row header band of a sheet.</summary>
     public class RowHeader
     {
+        private readonly SheetView sheet;
+
         internal RowHeader(SheetView sheet)
         {
+            this.sheet = sheet;
             Cells = new Cells(sheet, Store);
             Axis = new DefaultSheetAxisModel(40) { Sheet = sheet };
             Columns = new Columns(sheet, Axis);
@@ -87,6 +99,12 @@ namespace FarPoint.Win.Spread
         public Cells Cells { get; }
         public Columns Columns { get; }
         public HeaderAutoText AutoText { get; set; } = HeaderAutoText.Numbers;
+
+        public bool Visible
+        {
+            get => sheet.RowHeaderVisible;
+            set => sheet.RowHeaderVisible = value;
+        }
     }
 
     /// <summary>The cell where the two header bands meet.</summary>
@@ -164,8 +182,19 @@ namespace FarPoint.Win.Spread
         public bool DataAutoHeadings { get; set; }
         public bool DataAutoSizeColumns { get; set; }
         public bool DataAutoCellTypes { get; set; }
-        public bool ColumnHeaderVisible { get; set; }
-        public bool RowHeaderVisible { get; set; }
+        private bool columnHeaderVisible, rowHeaderVisible;
+
+        public bool ColumnHeaderVisible
+        {
+            get => columnHeaderVisible;
+            set { columnHeaderVisible = value; Invalidate(); }
+        }
+
+        public bool RowHeaderVisible
+        {
+            get => rowHeaderVisible;
+            set { rowHeaderVisible = value; Invalidate(); }
+        }
         private DefaultSheetSelectionModel Selection => (DefaultSheetSelectionModel)Models.Selection;
 
         /// <summary>The selected block at that index, or null.</summary>
@@ -333,7 +362,7 @@ namespace FarPoint.Win.Spread
         internal int GetColumnWidth(int column)
         {
             var d = Models.Data as DefaultSheetDataModel;
-            if (DataAutoSizeColumns && d?.View != null && !columnAxis.IsSet(column) && column < d.View.Table.Columns.Count)
+            if (DataAutoSizeColumns && d?.View != null && !columnAxis.IsSet(column) && d.GetColumnName(column) != null)
             {
                 var font = DefaultStyle.Font ?? Owner?.Font ?? System.Windows.Forms.Control.DefaultFont;
                 int width = System.Windows.Forms.TextRenderer.MeasureText(GetColumnLabel(column) ?? "", font).Width;
@@ -358,7 +387,7 @@ namespace FarPoint.Win.Spread
 
         /// <summary>The style a data cell is drawn with.</summary>
         internal StyleInfo GetStyle(int row, int column) => Models.Style.GetCompositeInfo(row, column, -1, null);
-        internal CellRange FindSpan(int row, int column) => ((DefaultSheetSpanModel)Models.Span).Find(row, column);
+        internal CellRange FindSpan(int row, int column) => ((DefaultSheetSpanModel)Models.Span).Find(row, column) ?? FindMerge(row, column);
         internal AxisInfo FindRow(int row) => rowAxis.Find(row);
         internal AxisInfo FindColumn(int column) => columnAxis.Find(column);
 

@@ -118,6 +118,12 @@ Namespace Global.System.Data.OleDb
             Add(p)
             Return p
         End Function
+
+        Public Function AddWithValue(ByVal name As String, ByVal value As Object) As OleDbParameter
+            Dim p As OleDbParameter = Add(name, OleDbType.VarWChar)
+            p.Value = value
+            Return p
+        End Function
     End Class
 
     Public Class OleDbCommand
@@ -190,6 +196,10 @@ Namespace Global.System.Data.OleDb
 
         Public Sub New(ByVal selectCommandText As String, ByVal selectConnection As OleDbConnection)
             SelectCommand = New OleDbCommand(selectCommandText, selectConnection)
+        End Sub
+
+        Public Sub New(ByVal selectCommand As OleDbCommand)
+            Me.SelectCommand = selectCommand
         End Sub
 
         Public Property SelectCommand() As OleDbCommand

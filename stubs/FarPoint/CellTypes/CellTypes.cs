@@ -20,6 +20,9 @@ namespace FarPoint.Win.Spread.CellType
         /// <summary>The text an editor starts from: the value as it is shown.</summary>
         internal virtual string EditText(object value) => Format(value);
 
+        /// <summary>Whether long text breaks into lines at word ends.</summary>
+        internal virtual bool Wraps => false;
+
         /// <summary>Whether cells of the type are typed into (a check box, say, is clicked instead).</summary>
         internal virtual bool Editable => true;
 
@@ -83,7 +86,7 @@ namespace FarPoint.Win.Spread.CellType
             using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
             var text = Format(value);
             if (string.IsNullOrEmpty(text)) return;
-            var flags = TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix | TextFormatFlags.NoPadding;
+            var flags = TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix | TextFormatFlags.NoPadding | (Wraps ? TextFormatFlags.WordBreak : 0);
             r = new Rectangle(r.X + 1, r.Y, r.Width - 2, r.Height);
             switch (appearance.HorizontalAlignment)
             {
@@ -108,6 +111,8 @@ namespace FarPoint.Win.Spread.CellType
     public class GeneralCellType : BaseCellType
     {
         public FarPoint.Win.Picture BackgroundImage { get; set; }
+        public bool WordWrap { get; set; }
+        internal override bool Wraps => WordWrap;
 
         /// <summary>Typed text that reads as a number becomes one; other text stays text.</summary>
         internal override object Parse(string text) =>

@@ -15,9 +15,11 @@ namespace FarPoint.Win.Spread.CellType
 {
     public enum DateTimeFormat { ShortDate, LongDate, ShortTime, LongTime, ShortDateWithTime, UserDefined }
 
-    /// <summary>A check box, ticked when the value is true; a click toggles it.</summary>
+    /// <summary>A check box, ticked when the value is true, with its caption beside it; a click toggles it.</summary>
     public class CheckBoxCellType : BaseCellType
     {
+        public string Caption { get; set; }
+
         internal override string Format(object value) => null;
         internal override bool Editable => false;
         public override bool CanOverflow() => false;
@@ -25,8 +27,11 @@ namespace FarPoint.Win.Spread.CellType
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
             base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
-            var box = new Rectangle(r.X + (r.Width - 13) / 2, r.Y + (r.Height - 13) / 2, 13, 13);
+            var box = new Rectangle(string.IsNullOrEmpty(Caption) ? r.X + (r.Width - 13) / 2 : r.X + 2, r.Y + (r.Height - 13) / 2, 13, 13);
             ControlPaint.DrawCheckBox(g, box, IsChecked(value) ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
+            if (!string.IsNullOrEmpty(Caption))
+                TextRenderer.DrawText(g, Caption, appearance.Font ?? Control.DefaultFont, new Rectangle(box.Right + 3, r.Y, r.Right - box.Right - 3, r.Height), appearance.ForeColor,
+                    TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix);
         }
 
         internal static bool IsChecked(object value) => value is bool b ? b : value != null && !(value is DBNull) && Convert.ToString(value) == "1";
@@ -152,6 +157,43 @@ namespace FarPoint.Win.Spread.CellType
                 TextRenderer.DrawText(g, Items[i], appearance.Font ?? Control.DefaultFont, new Rectangle(part.X + 16, part.Y, part.Width - 16, part.Height), appearance.ForeColor,
                     TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
             }
+        }
+    }
+}
+
+namespace FarPoint.Win.Spread.CellType
+{
+    /// <summary>A picture: the value is an Image, drawn centred in the cell.</summary>
+    public class ImageCellType : BaseCellType
+    {
+        internal override string Format(object value) => null;
+        internal override bool Editable => false;
+        public override bool CanOverflow() => false;
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
+            if (value is Image image) g.DrawImage(image, r.X + (r.Width - image.Width) / 2, r.Y + (r.Height - image.Height) / 2, image.Width, image.Height);
+        }
+    }
+
+    /// <summary>A push button with a picture and a text on it; a click raises the grid's ButtonClicked.</summary>
+    public class ButtonCellType : BaseCellType
+    {
+        public Image Picture { get; set; }
+        public string Text { get; set; }
+
+        internal override string Format(object value) => Text;
+        internal override bool Editable => false;
+        internal override bool AlignsRight(object value) => false;
+        public override bool CanOverflow() => false;
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            ControlPaint.DrawButton(g, r, ButtonState.Normal);
+            if (Picture != null) g.DrawImage(Picture, r.X + (r.Width - Picture.Width) / 2, r.Y + (r.Height - Picture.Height) / 2, Picture.Width, Picture.Height);
+            if (!string.IsNullOrEmpty(Text))
+                TextRenderer.DrawText(g, Text, appearance.Font ?? Control.DefaultFont, r, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
         }
     }
 }

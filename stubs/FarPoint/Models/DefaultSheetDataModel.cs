@@ -46,7 +46,10 @@ namespace FarPoint.Win.Spread.Model
         private readonly Dictionary<(int, int), object> values = new Dictionary<(int, int), object>();
         private object dataSource;
         private string dataMember;
-        private int rowCount, columnCount, extraRows, extraColumns;
+        private int rowCount, columnCount, extraRows;
+
+        /// <summary>For a bound sheet: the table column each sheet column shows, -1 for an unbound column.</summary>
+        private List<int> columns;
 
         public DefaultSheetDataModel(int rowCount, int columnCount)
         {
@@ -75,7 +78,7 @@ namespace FarPoint.Win.Spread.Model
 
         private void Bind()
         {
-            extraRows = extraColumns = 0;
+            extraRows = 0;
             switch (dataSource)
             {
                 case DataSet set:
@@ -91,11 +94,14 @@ namespace FarPoint.Win.Spread.Model
                     View = null;
                     break;
             }
+            columns = new List<int>();
+            for (int c = 0; View != null && c < View.Table.Columns.Count; c++) columns.Add(c);
             OnChanged(new SheetDataModelEventArgs(-1, -1, -1, -1, SheetDataModelEventType.ModelChanged));
         }
 
+        private int TableColumn(int column) => View != null && column >= 0 && column < columns.Count ? columns[column] : -1;
+
         private int BoundRows => View.Count + (View.AllowNew ? 1 : 0);
-        private int BoundColumns => View.Table.Columns.Count;
 
         /// <summary>Rows beyond the bound ones are kept here, as in an unbound sheet.</summary>
         public int RowCount
@@ -106,21 +112,29 @@ namespace FarPoint.Win.Spread.Model
 
         public int ColumnCount
         {
-            get => View == null ? columnCount : BoundColumns + extraColumns;
-            set { if (View == null) columnCount = value; else extraColumns = System.Math.Max(0, value - BoundColumns); }
+            get => View == null ? columnCount : columns.Count;
+            set
+            {
+                if (View == null) columnCount = value;
+                else
+                {
+                    while (columns.Count < value) columns.Add(-1);
+                    if (columns.Count > value) columns.RemoveRange(value, columns.Count - value);
+                }
+            }
         }
 
-        private bool IsBound(int row, int column) => View != null && row < View.Count && column < BoundColumns;
+        private bool IsBound(int row, int column) => View != null && row < View.Count && TableColumn(column) >= 0;
 
         public object GetValue(int row, int column)
         {
-            if (IsBound(row, column)) return View[row][column];
+            if (IsBound(row, column)) return View[row][TableColumn(column)];
             return values.TryGetValue((row, column), out var value) ? value : null;
         }
 
         public void SetValue(int row, int column, object value)
         {
-            if (IsBound(row, column)) View[row][column] = value ?? System.DBNull.Value;
+            if (IsBound(row, column)) View[row][TableColumn(column)] = value ?? System.DBNull.Value;
             else values[(row, column)] = value;
             OnChanged(new SheetDataModelEventArgs(row, column, 1, 1, SheetDataModelEventType.CellsUpdated));
         }
@@ -149,6 +163,37 @@ namespace FarPoint.Win.Spread.Model
 
         /// <summary>The heading a bound column shows: its data column's name.</summary>
         internal string GetColumnName(int column) =>
-            View != null && column < View.Table.Columns.Count ? View.Table.Columns[column].ColumnName : null;
+            TableColumn(column) >= 0 ? View.Table.Columns[TableColumn(column)].ColumnName : null;
+
+        /// <summary>
+        /// Inserts (delta above 0) or removes (below 0) rows or columns at an index: the values
+        /// beyond move with them. A bound sheet's removed rows are deleted from its view; its
+        /// inserted columns are unbound.
+        /// </summary>
+        internal void Move(bool rows, int at, int delta, System.Func<int, int?> map)
+        {
+            var moved = new Dictionary<(int, int), object>();
+            foreach (var pair in values)
+            {
+                var index = map(rows ? pair.Key.Item1 : pair.Key.Item2);
+                if (index != null) moved[rows ? (index.Value, pair.Key.Item2) : (pair.Key.Item1, index.Value)] = pair.Value;
+            }
+            values.Clear();
+            foreach (var pair in moved) values[pair.Key] = pair.Value;
+            if (View == null)
+            {
+                if (rows) rowCount = System.Math.Max(0, rowCount + delta);
+                else columnCount = System.Math.Max(0, columnCount + delta);
+            }
+            else if (!rows)
+            {
+                for (int i = 0; i < delta; i++) columns.Insert(System.Math.Min(at, columns.Count), -1);
+                if (delta < 0 && at < columns.Count) columns.RemoveRange(at, System.Math.Min(-delta, columns.Count - at));
+            }
+            else if (delta < 0)
+                for (int i = System.Math.Min(at - delta, View.Count) - 1; i >= at; i--) View[i].Delete();
+            else extraRows += delta;
+            OnChanged(new SheetDataModelEventArgs(-1, -1, -1, -1, SheetDataModelEventType.ModelChanged));
+        }
     }
 }

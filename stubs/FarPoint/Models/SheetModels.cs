@@ -57,6 +57,8 @@ namespace FarPoint.Win.Spread.Model
 
         internal bool IsSet(int index) => Find(index)?.Size != null;
 
+        internal void Move(System.Func<int, int?> map) => Structure.Rekey(items, map);
+
         /// <summary>The size shown: 0 when hidden, else its own size or the default.</summary>
         public int GetSize(int index)
         {
@@ -98,6 +100,18 @@ namespace FarPoint.Win.Spread.Model
 
         /// <summary>The span that covers a cell, or null.</summary>
         internal CellRange Find(int row, int column) => spans.Find(s => s.Contains(row, column));
+
+        /// <summary>Moves the spans' first rows (or columns) as the map says; a span whose first cell goes is dropped.</summary>
+        internal void Move(bool rows, System.Func<int, int?> map)
+        {
+            for (int i = spans.Count - 1; i >= 0; i--)
+            {
+                var s = spans[i];
+                var index = map(rows ? s.Row : s.Column);
+                if (index == null) spans.RemoveAt(i);
+                else spans[i] = rows ? new CellRange(index.Value, s.Column, s.RowCount, s.ColumnCount) : new CellRange(s.Row, index.Value, s.RowCount, s.ColumnCount);
+            }
+        }
     }
 
     /// <summary>The selected blocks of a sheet; the anchor is where the last block began, the lead where it ends.</summary>
@@ -184,6 +198,8 @@ namespace FarPoint.Win.Spread.Model
     {
         private readonly Dictionary<(int, int), StyleInfo> direct = new Dictionary<(int, int), StyleInfo>();
         internal SheetView Sheet;
+
+        internal void Move(bool rows, System.Func<int, int?> map) => Structure.Rekey(direct, rows, map);
 
         /// <summary>The sheet's own default style, the (-1, -1) entry.</summary>
         internal StyleInfo Default => Direct(-1, -1);

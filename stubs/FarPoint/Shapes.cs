@@ -1,0 +1,116 @@
+// Part of the stand-in for the grid control library (shared/STANDIN.md): the drawing space, shapes
+// laid over a sheet. A shape is a control placed over the sheet's cells at its Left and Top (counted
+// from the first cell) while its sheet is shown; it paints its back colour, its background picture,
+// its border and then its own foreground, and hands a mouse press to DoMouseDown.
+using System.Collections;
+using System.Collections.Generic;
+using System.Drawing;
+using System.Windows.Forms;
+
+namespace FarPoint.Win.Spread.DrawingSpace
+{
+    /// <summary>A shape over a sheet.</summary>
+    public class PSShape : Control
+    {
+        public PSShape()
+        {
+            SetStyle(ControlStyles.SupportsTransparentBackColor | ControlStyles.OptimizedDoubleBuffer | ControlStyles.AllPaintingInWmPaint | ControlStyles.UserPaint, true);
+        }
+
+        /// <summary>Where the shape stands over the sheet's cells, as it was set when the shape was added.</summary>
+        internal Point SheetLocation;
+
+        public new Picture BackgroundImage { get; set; }
+        public IBorder Border { get; set; }
+        public Sizing CanSize { get; set; }
+        public bool CanRotate { get; set; }
+        public int ShapeOutlineThickness { get; set; }
+
+        /// <summary>A mouse press on the shape.</summary>
+        public virtual void DoMouseDown(object sender, MouseEventArgs e) { }
+
+        protected virtual void PaintSpecialForeground(Graphics g, Rectangle r) { }
+
+        protected override void OnMouseDown(MouseEventArgs e)
+        {
+            base.OnMouseDown(e);
+            DoMouseDown(this, e);
+        }
+
+        protected override void OnPaint(PaintEventArgs e)
+        {
+            var r = ClientRectangle;
+            BackgroundImage?.Paint(e.Graphics, r);
+            if (ShapeOutlineThickness > 0)
+                using (var pen = new Pen(ForeColor, ShapeOutlineThickness)) e.Graphics.DrawRectangle(pen, r.X, r.Y, r.Width - 1, r.Height - 1);
+            Border?.Paint(e.Graphics, r.X, r.Y, r.Width, r.Height);
+            PaintSpecialForeground(e.Graphics, r);
+            base.OnPaint(e);
+        }
+    }
+
+    /// <summary>A rectangle shape.</summary>
+    public class RectangleShape : PSShape { }
+
+    /// <summary>The shapes of a sheet.</summary>
+    public class DrawingContainer
+    {
+        public ShapeCollection ContainedObjects { get; } = new ShapeCollection();
+    }
+
+    public class ShapeCollection : IEnumerable
+    {
+        internal readonly List<PSShape> Items = new List<PSShape>();
+
+        public int Count => Items.Count;
+        public PSShape this[int index] => Items[index];
+        public IEnumerator GetEnumerator() => Items.GetEnumerator();
+    }
+}
+
+namespace FarPoint.Win.Spread
+{
+    using FarPoint.Win.Spread.DrawingSpace;
+
+    public partial class SheetView
+    {
+        public DrawingContainer DrawingContainer { get; } = new DrawingContainer();
+
+        /// <summary>Lays a shape over the sheet at its Left and Top, counted from the first cell.</summary>
+        public void AddShape(PSShape shape)
+        {
+            shape.SheetLocation = shape.Location;
+            DrawingContainer.ContainedObjects.Items.Add(shape);
+            Owner?.Controls.Add(shape);
+            shape.BringToFront();
+            Invalidate();
+        }
+
+        /// <summary>Takes the shape of that name off the sheet.</summary>
+        public void RemoveShape(string name)
+        {
+            foreach (var shape in DrawingContainer.ContainedObjects.Items.FindAll(s => s.Name == name))
+            {
+                DrawingContainer.ContainedObjects.Items.Remove(shape);
+                shape.Parent?.Controls.Remove(shape);
+            }
+            Invalidate();
+        }
+    }
+
+    public partial class FpSpread
+    {
+        /// <summary>Moves the active sheet's shapes over their cells and hides the other sheets' shapes.</summary>
+        private void PlaceShapes()
+        {
+            foreach (SheetView sheet in Sheets)
+                foreach (var shape in sheet.DrawingContainer.ContainedObjects.Items)
+                {
+                    bool show = sheet == ActiveSheet;
+                    var at = new Point(shape.SheetLocation.X + sheet.RowHeaderWidth - hScroll.Value, shape.SheetLocation.Y + sheet.ColumnHeaderHeight - vScroll.Value);
+                    if (show && shape.Location != at) shape.Location = at;
+                    if (shape.Visible != show) shape.Visible = show;
+                }
+        }
+    }
+}

@@ -1,0 +1,133 @@
+// Part of the stand-in for the grid control library (shared/STANDIN.md): inserting and removing rows
+// and columns (every setting beyond moves with them), finding the last row with data, and merging
+// equal neighbouring values of a column into one cell.
+using System;
+using System.Collections.Generic;
+using FarPoint.Win.Spread.Model;
+
+namespace FarPoint.Win.Spread.Model
+{
+    public enum MergePolicy { None, Always, Restricted }
+}
+
+namespace FarPoint.Win.Spread
+{
+    public enum NonEmptyItemFlag { Data, Style, Tag }
+
+    internal static class Structure
+    {
+        /// <summary>Moves the row (or column) part of each key as the map says; null drops the entry. -1 (all rows or columns) stays.</summary>
+        public static void Rekey<T>(Dictionary<(int, int), T> items, bool rows, Func<int, int?> map)
+        {
+            var moved = new Dictionary<(int, int), T>();
+            foreach (var pair in items)
+            {
+                int part = rows ? pair.Key.Item1 : pair.Key.Item2;
+                var index = part < 0 ? part : map(part);
+                if (index != null) moved[rows ? (index.Value, pair.Key.Item2) : (pair.Key.Item1, index.Value)] = pair.Value;
+            }
+            items.Clear();
+            foreach (var pair in moved) items[pair.Key] = pair.Value;
+        }
+
+        public static void Rekey<T>(Dictionary<int, T> items, Func<int, int?> map)
+        {
+            var moved = new Dictionary<int, T>();
+            foreach (var pair in items)
+            {
+                var index = pair.Key < 0 ? pair.Key : map(pair.Key);
+                if (index != null) moved[index.Value] = pair.Value;
+            }
+            items.Clear();
+            foreach (var pair in moved) items[pair.Key] = pair.Value;
+        }
+    }
+
+    public partial class SheetView
+    {
+        private readonly Dictionary<int, MergePolicy> columnMerges = new Dictionary<int, MergePolicy>();
+
+        /// <summary>Inserts (count above 0) or removes (below 0) rows or columns at an index; what lies beyond moves with them.</summary>
+        private void Move(bool rows, int at, int count)
+        {
+            Func<int, int?> map = i => i < at ? i : count < 0 && i < at - count ? (int?)null : i + count;
+            DataCells.Move(rows, map);
+            (rows ? rowAxis : columnAxis).Move(map);
+            StyleModel.Move(rows, map);
+            ((DefaultSheetSpanModel)Models.Span).Move(rows, map);
+            if (rows) RowHeader.Store.Move(true, map);
+            else
+            {
+                ColumnHeader.Store.Move(false, map);
+                ColumnHeader.Spans.Move(false, map);
+                Structure.Rekey(columnMerges, map);
+            }
+            ((DefaultSheetDataModel)Models.Data).Move(rows, at, count, map);
+            Models.Selection.ClearSelection();
+            Invalidate();
+        }
+
+        public void AddColumns(int column, int count) => Move(false, column, count);
+        public void AddRows(int row, int count) => Move(true, row, count);
+        public void RemoveRows(int row, int count) => Move(true, row, -count);
+
+        /// <summary>The last row holding a value, or -1.</summary>
+        public int GetLastNonEmptyRow(NonEmptyItemFlag flag)
+        {
+            for (int r = RowCount - 1; r >= 0; r--)
+                if (RowHasData(r)) return r;
+            return -1;
+        }
+
+        /// <summary>How many rows hold a value.</summary>
+        public int NonEmptyRowCount
+        {
+            get
+            {
+                int count = 0;
+                for (int r = 0; r < RowCount; r++)
+                    if (RowHasData(r)) count++;
+                return count;
+            }
+        }
+
+        private bool RowHasData(int row)
+        {
+            for (int c = 0; c < ColumnCount; c++)
+            {
+                var value = Models.Data.GetValue(row, c);
+                if (value != null && !(value is DBNull)) return true;
+            }
+            return false;
+        }
+
+        /// <summary>Lets equal neighbouring values of a column (every column for -1) show as one cell.</summary>
+        public void SetColumnMerge(int column, MergePolicy policy)
+        {
+            columnMerges[column] = policy;
+            Invalidate();
+        }
+
+        private MergePolicy ColumnMerge(int column) =>
+            columnMerges.TryGetValue(column, out var policy) ? policy : columnMerges.TryGetValue(-1, out policy) ? policy : MergePolicy.None;
+
+        /// <summary>
+        /// The rows a merged column joins around a cell: the run of equal text it stands in
+        /// (Restricted keeps within the run of the column to the left), or null.
+        /// </summary>
+        private CellRange FindMerge(int row, int column)
+        {
+            var policy = ColumnMerge(column);
+            if (policy == MergePolicy.None || row >= RowCount) return null;
+            var text = GetText(row, column);
+            if (string.IsNullOrEmpty(text)) return null;
+            int first = row, last = row;
+            var left = policy == MergePolicy.Restricted && column > 0 ? FindMerge(row, column - 1) : null;
+            int low = left?.Row ?? (policy == MergePolicy.Restricted && column > 0 ? row : 0);
+            int high = left != null ? left.Row + left.RowCount - 1 : policy == MergePolicy.Restricted && column > 0 ? row : RowCount - 1;
+            while (first > low && GetText(first - 1, column) == text) first--;
+            while (last < high && GetText(last + 1, column) == text) last++;
+            return last > first ? new CellRange(first, column, last - first + 1, 1) : null;
+        }
+    }
+}
