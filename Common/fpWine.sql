@@ -72,11 +72,11 @@ INSERT INTO Employees VALUES (3, 'Cara', 'Diaz');
 CREATE TABLE Customers (ID INTEGER PRIMARY KEY, CompanyName TEXT, ContactName TEXT, ContactTitle TEXT, Address TEXT,
   Address2 TEXT, City TEXT, Region TEXT, PostalCode TEXT, Country TEXT, Phone TEXT, Fax TEXT, email TEXT, discount CURRENCY);
 INSERT INTO Customers VALUES (1, 'Acme Bistro', 'Alan Hart', 'Owner', '12 Vine St', '', 'Seattle', 'WA', '98101', 'USA', '206-555-0101', '206-555-0102', 'alan@acme.example', 0);
-INSERT INTO Customers VALUES (2, 'Bayside Grill', 'Beth Ross', 'Manager', '40 Harbor Rd', 'Suite 2', 'San Diego', 'CA', '92101', 'USA', '619-555-0110', '', 'beth@bayside.example', 5);
+INSERT INTO Customers VALUES (2, 'Bayside Grill', 'Beth Ross', 'Manager', '40 Harbor Rd', 'Suite 2', 'San Diego', 'CA', '92101', 'USA', '619-555-0110', '', 'beth@bayside.example', 0.05);
 INSERT INTO Customers VALUES (3, 'Corner Cellar', 'Carl Young', 'Buyer', '7 Main St', '', 'Portland', 'OR', '97201', 'USA', '503-555-0120', '503-555-0121', 'carl@cornercellar.example', 0);
-INSERT INTO Customers VALUES (4, 'Downtown Deli', 'Dana Wu', 'Owner', '88 King St', '', 'Vancouver', 'BC', 'V6B 1A1', 'Canada', '604-555-0130', '', 'dana@downtowndeli.example', 2.5);
+INSERT INTO Customers VALUES (4, 'Downtown Deli', 'Dana Wu', 'Owner', '88 King St', '', 'Vancouver', 'BC', 'V6B 1A1', 'Canada', '604-555-0130', '', 'dana@downtowndeli.example', 0.025);
 INSERT INTO Customers VALUES (5, 'Elm Street Cafe', 'Ed Park', 'Chef', '3 Elm St', '', 'Boston', 'MA', '02108', 'USA', '617-555-0140', '', 'ed@elmstreet.example', 0);
-INSERT INTO Customers VALUES (6, 'Fairview Hotel', 'Fay Moore', 'Purchasing', '1 Fairview Ave', 'Floor 3', 'Chicago', 'IL', '60601', 'USA', '312-555-0150', '312-555-0151', 'fay@fairview.example', 10);
+INSERT INTO Customers VALUES (6, 'Fairview Hotel', 'Fay Moore', 'Purchasing', '1 Fairview Ave', 'Floor 3', 'Chicago', 'IL', '60601', 'USA', '312-555-0150', '312-555-0151', 'fay@fairview.example', 0.1);
 INSERT INTO Customers VALUES (7, 'Acorn Market', 'Abe Stone', 'Manager', '19 Oak Ln', '', 'Denver', 'CO', '80202', 'USA', '303-555-0160', '', 'abe@acorn.example', 0);
 CREATE TABLE Orders (OrderID INTEGER PRIMARY KEY, CustomerID INT, SalesPerson TEXT, OrderDate DATETIME, ShipMethod TEXT, Freight CURRENCY, ShipCompany TEXT, ShipName TEXT, ShipAddress TEXT, ShipAddress2 TEXT, ShipCity TEXT, ShipRegion TEXT, ShipPostalCode TEXT, ShipCountry TEXT, ShipPhone TEXT, BillCompany TEXT, BillName TEXT, BillAddress TEXT, BillAddress2 TEXT, BillCity TEXT, BillRegion TEXT, BillPostalCode TEXT, BillCountry TEXT, BillPhone TEXT, PaymentMethod TEXT, PaymentNumber TEXT, CardExpDate TEXT, CardholderName TEXT, OrderSubTotal CURRENCY, OrderTotal CURRENCY, AmtPaid CURRENCY, BalanceDue CURRENCY, OrderTax CURRENCY);
 CREATE TABLE OrderDetails (OrderNum INT, ProductID INT, Description TEXT, UnitPrice CURRENCY, LineTotal CURRENCY, Quantity INT, Discount CURRENCY);

@@ -1,3 +1,5 @@
+Imports System.Data.OleDb
+
 ''' <summary>Which database the data classes read: the Access file, or a SQL Server database through stored procedures.</summary>
 Public Enum DBType
     Access
@@ -22,6 +24,19 @@ Public MustInherit Class bizObj
     Protected Function GenerateDataTable(ByVal ds As DataSet) As DataTable
         If ds.Tables.Count = 0 Then Return New DataTable()
         Return ds.Tables(0)
+    End Function
+
+    ''' <summary>The rows an Access command selects; Fill opens and closes the connection itself.</summary>
+    Protected Function Fill(ByVal cmd As OleDbCommand) As DataTable
+        Dim DS As New DataSet
+        Dim da As New OleDbDataAdapter(cmd)
+        Try
+            da.Fill(DS)
+        Finally
+            cmd.Connection.Close()
+            da.Dispose()
+        End Try
+        Return GenerateDataTable(DS)
     End Function
 
     ''' <summary>A money value as text that Access reads whatever the culture: a point before the decimals.</summary>

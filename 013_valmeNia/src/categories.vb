@@ -37,19 +37,4 @@ Public Class Categories
         cmd.Parameters.Add("@mainCategoryID", OleDbType.Integer).Value = mainCategoryID
         Return Fill(cmd)
     End Function
-
-    ''' <summary>
-    ''' Fills a DataSet from the command; Fill opens and closes the connection itself.
-    ''' </summary>
-    Private Function Fill(ByVal cmd As OleDbCommand) As DataTable
-        Dim DS As New DataSet
-        Dim da As New OleDbDataAdapter(cmd)
-        Try
-            da.Fill(DS)
-        Finally
-            cmd.Connection.Close()
-            da.Dispose()
-        End Try
-        Return GenerateDataTable(DS)
-    End Function
 End Class

@@ -24,7 +24,7 @@ Public Class FindCust
     InitializeComponent()
 
     'Add any initialization after the InitializeComponent() call
-    objFrm = objfrm
+    Me.objFrm = objfrm
     Me.BackColor = objfrm.fmrBackColor
   End Sub
 

@@ -144,7 +144,7 @@ Public Class invoice
         End With
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         PrintSpread(True)
     End Sub
     Public Sub PrintSpread(ByVal showpreview As Boolean)
@@ -168,7 +168,7 @@ Public Class invoice
         ssInvoice.PrintSheet(0)
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         PrintSpread(False)
     End Sub
 End Class

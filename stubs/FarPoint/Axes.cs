@@ -57,6 +57,27 @@ namespace FarPoint.Win.Spread
 
         public bool Resizable { get; set; } = true;
 
+        /// <summary>A formula for every cell of the column, written for its first row: each row reads its references that many rows down.</summary>
+        public string Formula
+        {
+            get => Info.Formula ?? "";
+            set => SetAll(i => i.Formula = string.IsNullOrEmpty(value) ? null : value);
+        }
+
+        /// <summary>Whether a click on the column's header sorts the sheet's rows by it (each click turning the order).</summary>
+        public bool AllowAutoSort
+        {
+            get => Info.AutoSort ?? axis.Default.AutoSort ?? false;
+            set => SetAll(i => i.AutoSort = value);
+        }
+
+        /// <summary>The named style the column is based on.</summary>
+        public string StyleName
+        {
+            get => sheet.StyleModel.Direct(-1, Index).Parent;
+            set { for (int i = Index; i <= last; i++) sheet.StyleModel.Direct(-1, i).Parent = value; sheet.Invalidate(); }
+        }
+
         public bool Locked
         {
             get => sheet.StyleModel.Direct(-1, Index).Locked;
@@ -89,38 +110,65 @@ namespace FarPoint.Win.Spread
         }
     }
 
-    /// <summary>A row, or the default of all rows (index -1).</summary>
+    /// <summary>A row or a run of rows, or the default of all rows (index -1). Setting a property sets it on each.</summary>
     public class Row
     {
         private readonly SheetView sheet;
         private readonly DefaultSheetAxisModel axis;
+        private readonly int last;
 
-        internal Row(SheetView sheet, DefaultSheetAxisModel axis, int index)
+        internal Row(SheetView sheet, DefaultSheetAxisModel axis, int index, int last)
         {
             this.sheet = sheet;
             this.axis = axis;
             Index = index;
+            this.last = last;
         }
 
         public int Index { get; }
         private AxisInfo Info => axis.Get(Index);
 
+        private void SetAll(System.Action<AxisInfo> set)
+        {
+            for (int i = Index; i <= last; i++) set(axis.Get(i));
+            sheet.Invalidate();
+        }
+
+        private void SetStyles(System.Action<StyleInfo> set)
+        {
+            for (int i = Index; i <= last; i++) set(sheet.StyleModel.Direct(i, -1));
+            sheet.Invalidate();
+        }
+
         public int Height
         {
             get => axis.GetSize(Index);
-            set { Info.Size = value; sheet.Invalidate(); }
+            set => SetAll(i => i.Size = value);
+        }
+
+        public bool Visible
+        {
+            get => Info.Visible;
+            set => SetAll(i => i.Visible = value);
         }
 
         public Color BackColor
         {
             get => Info.BackColor;
-            set { Info.BackColor = value; sheet.Invalidate(); }
+            set => SetAll(i => i.BackColor = value);
         }
 
         public CellHorizontalAlignment HorizontalAlignment
         {
             get => sheet.StyleModel.Direct(Index, -1).HorizontalAlignment;
-            set { sheet.StyleModel.Direct(Index, -1).HorizontalAlignment = value; sheet.Invalidate(); }
+            set => SetStyles(s => s.HorizontalAlignment = value);
+        }
+
+        /// <summary>The named style the row is based on.</summary>
+        public string StyleName
+        {
+            get => sheet.StyleModel.Direct(Index, -1).Parent;
+            set => SetStyles(s => s.Parent = value);
         }
     }
 
@@ -162,9 +210,10 @@ namespace FarPoint.Win.Spread
             this.axis = axis;
         }
 
-        public Row this[int index] => new Row(sheet, axis, index);
+        public Row this[int index] => new Row(sheet, axis, index, index);
+        public Row this[int index, int index2] => new Row(sheet, axis, index, index2);
         public int Count => sheet.RowCount;
-        public Row Default => new Row(sheet, axis, -1);
+        public Row Default => new Row(sheet, axis, -1, -1);
 
         public IEnumerator GetEnumerator()
         {

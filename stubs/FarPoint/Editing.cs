@@ -59,6 +59,9 @@ namespace FarPoint.Win.Spread
     {
         public event EditorNotifyEventHandler ComboCloseUp;
 
+        /// <summary>The user picked another item in a combo cell's list; EditingControl is the list.</summary>
+        public event EditorNotifyEventHandler ComboSelChange;
+
         /// <summary>A check box or button cell was clicked (a check box after its value changed).</summary>
         public event EditorNotifyEventHandler ButtonClicked;
         public event EventHandler EditModeOn;
@@ -114,7 +117,7 @@ namespace FarPoint.Win.Spread
             var cellEditor = sheet.GetStyle(row, column).Editor as IEditor ?? sheet.GetCellType(row, column) ?? plainCell;
             var control = cellEditor.GetEditorControl(CellAppearance(sheet, row, column), 1f);
             if (control == null) return false;
-            var formula = sheet.DataCells.Find(row, column)?.Formula;
+            var formula = sheet.GetFormula(row, column);
             cellEditor.SetEditorValue(typed ?? (formula != null && AllowUserFormulas ? "=" + formula : sheet.GetValue(row, column)));
             var rect = GetCellRectangle(0, 0, row, column);
             var size = cellEditor.GetPreferredSize(control);
@@ -147,6 +150,13 @@ namespace FarPoint.Win.Spread
 
         private void OnEditorStopped(object sender, EventArgs e) => EndEdit(true);
         private void OnEditorCanceled(object sender, EventArgs e) => EndEdit(false);
+
+        /// <summary>Ends the edit in progress, keeping what was typed.</summary>
+        public bool StopCellEditing()
+        {
+            EndEdit(true);
+            return true;
+        }
 
         /// <summary>Ends the edit; with commit, the editor's value (or a typed formula) goes into the cell.</summary>
         private void EndEdit(bool commit)
@@ -248,6 +258,7 @@ namespace FarPoint.Win.Spread
                 box.Items.AddRange(combo.Items);
                 int index = combo.IndexOf(sheet.GetValue(row, column));
                 box.SelectedIndex = index < combo.Items.Length ? index : -1;
+                box.SelectedIndexChanged += (s, e) => ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
                 box.DropDownClosed += (s, e) =>
                 {
                     sheet.Cells[row, column].Value = combo.ValueOf(box.SelectedIndex);

@@ -3,6 +3,9 @@ namespace FarPoint.Win
 {
     /// <summary>Whether the grid draws with the system's themed look; the stand-in always paints plainly.</summary>
     public enum VisualStyles { Auto, On, Off }
+
+    /// <summary>How a cell's text runs: across, turned, or one letter under the other (TopDown).</summary>
+    public enum TextOrientation { TextHorizontal, TextHorizontalFlipped, TextVertical, TextVerticalFlipped, TextTopDown, TextTopDownRTL, TextRotateCustom }
 }
 
 namespace FarPoint.Win.Spread
@@ -17,6 +20,9 @@ namespace FarPoint.Win.Spread
     public enum TextTipPolicy { Off, Floating, Fixed, FixedFocusOnly }
 
     public enum ScrollBarPolicy { AsNeeded, Always, Never }
+
+    /// <summary>Which scroll bars show a tip while they are dragged; the stand-in keeps the setting.</summary>
+    public enum ScrollTipPolicy { Off, Horizontal, Vertical, Both }
 }
 
 namespace FarPoint.Win.Spread.Model

@@ -294,6 +294,7 @@ namespace FarPoint.Win.Spread
         public SheetView ActiveSheet => activeSheetIndex < Sheets.Count ? Sheets[activeSheetIndex] : null;
 
         public string About { get; set; }
+        public ScrollTipPolicy ScrollTipPolicy { get; set; }
         public bool RetainSelectionBlock { get; set; }
         public double TabStripRatio { get; set; } = 0.5;
         public object InterfaceRenderer { get; set; }
@@ -636,8 +637,25 @@ namespace FarPoint.Win.Spread
                     for (int i = hr + 1; span != null && i < Math.Min(header.RowCount, hr + span.RowCount); i++) rect.Height += header.Axis.GetSize(i);
                     if (rect.Width == 0 || rect.Height == 0) continue;
                     var info = header.Store.Find(hr, c);
-                    PaintHeader(g, rect, header.DefaultStyle, info, hr == header.RowCount - 1 ? sheet.GetColumnLabel(c) : info?.Value?.ToString(), Font);
+                    PaintHeader(g, rect, header.GetStyle(hr, c), info, hr == header.RowCount - 1 ? sheet.GetColumnLabel(c) : info?.Value?.ToString(), Font);
                 }
+            }
+        }
+
+        /// <summary>The row header cells of a row, one per column of the band; a span's first cell covers the whole span.</summary>
+        private void PaintRowHeader(Graphics g, SheetView sheet, int row, Rectangle head)
+        {
+            var header = sheet.RowHeader;
+            int x = head.X;
+            for (int hc = 0; hc < header.ColumnCount; x += header.Axis.GetSize(hc), hc++)
+            {
+                var span = header.Spans.Find(row, hc);
+                if (span != null && (span.Row != row || span.Column != hc)) continue;
+                var rect = new Rectangle(x, head.Y, header.Axis.GetSize(hc), head.Height);
+                for (int i = hc + 1; span != null && i < Math.Min(header.ColumnCount, hc + span.ColumnCount); i++) rect.Width += header.Axis.GetSize(i);
+                for (int i = row + 1; span != null && i < Math.Min(sheet.RowCount, row + span.RowCount); i++) rect.Height += sheet.GetRowHeight(i);
+                if (rect.Width == 0 || rect.Height == 0) continue;
+                PaintHeader(g, rect, header.GetStyle(row, hc), header.Store.Find(row, hc), sheet.GetRowLabel(row, hc), header.Axis.Find(hc)?.Font ?? Font);
             }
         }
 
@@ -667,7 +685,7 @@ namespace FarPoint.Win.Spread
             int r = line.Row;
             if (head.Width > 0)
             {
-                PaintHeader(g, head, sheet.RowHeader.DefaultStyle, sheet.RowHeader.Store.Find(r, 0), sheet.GetRowLabel(r), sheet.RowHeader.Axis.Find(0)?.Font ?? Font);
+                PaintRowHeader(g, sheet, r, head);
                 if (sheet.HasChildRows(r))
                 {
                     var box = new Rectangle(head.X + 3, head.Y + (head.Height - 9) / 2, 8, 8);
@@ -726,13 +744,12 @@ namespace FarPoint.Win.Spread
             bool selected = sheet.Models.Selection.IsSelected(r, c);
             renderer.PaintCell(g, rect, appearance, sheet.GetValue(r, c), selected, sheet.OperationMode == OperationMode.ReadOnly, 1f);
             if (sheet == ActiveSheet && r == sheet.ActiveRowIndex && c == sheet.ActiveColumnIndex) (renderer as BaseCellType)?.PaintButtons(g, rect);
-            using (var pen = new Pen(Color.LightGray))
-            {
+            using (var pen = new Pen(First(sheet.HorizontalGridLine.Color, Color.LightGray)))
                 if (sheet.HorizontalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1);
+            using (var pen = new Pen(First(sheet.VerticalGridLine.Color, Color.LightGray)))
                 if (sheet.VerticalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1);
-            }
             (info?.Border ?? style.Border)?.Paint(g, rect.X, rect.Y, rect.Width, rect.Height);
-            if (!string.IsNullOrEmpty(info?.Note))
+            if (!string.IsNullOrEmpty(sheet.Models.Data.GetNote(r, c)))
                 g.FillPolygon(Brushes.Red, new[] { new Point(rect.Right - 6, rect.Top), new Point(rect.Right, rect.Top), new Point(rect.Right, rect.Top + 6) });
         }
 
@@ -750,6 +767,8 @@ namespace FarPoint.Win.Spread
                 BackColor = First(info?.BackColor, style.BackColor, SystemColors.Control),
                 ForeColor = First(info?.ForeColor, style.ForeColor, SystemColors.ControlText),
                 Font = info?.Font ?? style.Font ?? font ?? Font,
+                HorizontalAlignment = style.HorizontalAlignment,
+                VerticalAlignment = style.VerticalAlignment,
             };
             ((IRenderer)info?.CellType ?? (IRenderer)style.CellType ?? style.Renderer ?? plainHeader).PaintCell(g, rect, appearance, label, false, true, 1f);
         }
@@ -831,7 +850,9 @@ namespace FarPoint.Win.Spread
                 for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
                     if (e.X >= x && e.X < x + sheet.GetColumnWidth(c))
                     {
-                        CellClick?.Invoke(this, new CellClickEventArgs(GetRootWorkbook(), row, c, e.X, e.Y, e.Button, true, false));
+                        var args = new CellClickEventArgs(GetRootWorkbook(), row, c, e.X, e.Y, e.Button, true, false);
+                        CellClick?.Invoke(this, args);
+                        if (!args.Cancel && e.Button == MouseButtons.Left && sheet.Columns[c].AllowAutoSort) sheet.AutoSort(c);
                         return;
                     }
             }

@@ -33,6 +33,7 @@ namespace FarPoint.Win.Spread
             {
                 if (data != null) data.Changed -= OnDataChanged;
                 data = value;
+                if (data is DefaultSheetDataModel model) model.Sheet = sheet;
                 if (data != null) data.Changed += OnDataChanged;
                 sheet.Invalidate();
             }
@@ -42,6 +43,12 @@ namespace FarPoint.Win.Spread
 
         public ISheetStyleModel Style { get; }
         public ISheetSpanModel ColumnHeaderSpan => sheet.ColumnHeader.Spans;
+        public ISheetSpanModel RowHeaderSpan => sheet.RowHeader.Spans;
+        public ISheetStyleModel ColumnHeaderStyle => sheet.ColumnHeader.StyleModel;
+        public ISheetStyleModel RowHeaderStyle => sheet.RowHeader.StyleModel;
+        public ISheetDataModel ColumnHeaderData => new HeaderDataModel(sheet, true);
+        public ISheetDataModel RowHeaderData => new HeaderDataModel(sheet, false);
+        public DefaultSheetAxisModel ColumnHeaderRowAxis => sheet.ColumnHeader.Axis;
         public ISheetSpanModel Span { get; }
         public ISheetSelectionModel Selection { get; }
         public DefaultSheetAxisModel ColumnAxis { get; }
@@ -60,11 +67,23 @@ namespace FarPoint.Win.Spread
             Columns = sheet.Columns;
             Axis = new DefaultSheetAxisModel(20) { Sheet = sheet };
             Rows = new Rows(sheet, Axis);
+            Spans = new DefaultSheetSpanModel { Sheet = sheet };
+            StyleModel = new DefaultSheetStyleModel { Sheet = sheet };
         }
 
         internal readonly CellStore Store = new CellStore();
         internal readonly DefaultSheetAxisModel Axis;
-        internal readonly DefaultSheetSpanModel Spans = new DefaultSheetSpanModel();
+        internal readonly DefaultSheetSpanModel Spans;
+        internal readonly DefaultSheetStyleModel StyleModel;
+
+        /// <summary>The style a header cell is drawn with: the band's default, then what its style model sets.</summary>
+        internal StyleInfo GetStyle(int row, int column)
+        {
+            var style = new StyleInfo();
+            style.Merge(DefaultStyle);
+            style.Merge(StyleModel.GetCompositeInfo(row, column, -1, null));
+            return style;
+        }
         public Columns Columns { get; }
         public Rows Rows { get; }
 
@@ -91,10 +110,25 @@ namespace FarPoint.Win.Spread
             Cells = new Cells(sheet, Store);
             Axis = new DefaultSheetAxisModel(40) { Sheet = sheet };
             Columns = new Columns(sheet, Axis);
+            Spans = new DefaultSheetSpanModel { Sheet = sheet };
+            StyleModel = new DefaultSheetStyleModel { Sheet = sheet };
         }
 
         internal readonly CellStore Store = new CellStore();
         internal readonly DefaultSheetAxisModel Axis;
+        internal readonly DefaultSheetSpanModel Spans;
+        internal readonly DefaultSheetStyleModel StyleModel;
+
+        /// <summary>How many columns the row header band has; the row numbers stand in its last column.</summary>
+        public int ColumnCount { get; set; } = 1;
+
+        internal StyleInfo GetStyle(int row, int column)
+        {
+            var style = new StyleInfo();
+            style.Merge(DefaultStyle);
+            style.Merge(StyleModel.GetCompositeInfo(row, column, -1, null));
+            return style;
+        }
         public StyleInfo DefaultStyle { get; } = new StyleInfo();
         public Cells Cells { get; }
         public Columns Columns { get; }
@@ -105,6 +139,57 @@ namespace FarPoint.Win.Spread
             get => sheet.RowHeaderVisible;
             set => sheet.RowHeaderVisible = value;
         }
+    }
+
+    /// <summary>The values and notes of a header band, seen as a data model.</summary>
+    internal class HeaderDataModel : ISheetDataModel
+    {
+        private readonly SheetView sheet;
+        private readonly bool columnHeader;
+
+        public HeaderDataModel(SheetView sheet, bool columnHeader)
+        {
+            this.sheet = sheet;
+            this.columnHeader = columnHeader;
+        }
+
+        private CellStore Store => columnHeader ? sheet.ColumnHeader.Store : sheet.RowHeader.Store;
+
+        public int RowCount
+        {
+            get => columnHeader ? sheet.ColumnHeader.RowCount : sheet.RowCount;
+            set
+            {
+                if (columnHeader) sheet.ColumnHeader.RowCount = value;
+                else sheet.RowCount = value;
+                sheet.Invalidate();
+            }
+        }
+
+        public int ColumnCount
+        {
+            get => columnHeader ? sheet.ColumnCount : sheet.RowHeader.ColumnCount;
+            set
+            {
+                if (columnHeader) sheet.ColumnCount = value;
+                else sheet.RowHeader.ColumnCount = value;
+                sheet.Invalidate();
+            }
+        }
+
+        public object GetValue(int row, int column) => Store.Find(row, column)?.Value;
+
+        public void SetValue(int row, int column, object value)
+        {
+            Store.Get(row, column).Value = value;
+            sheet.Invalidate();
+        }
+
+        public string GetNote(int row, int column) => Store.Find(row, column)?.Note;
+        public void SetNote(int row, int column, string value) => Store.Get(row, column).Note = value;
+        public object GetTag(int row, int column) => Store.Find(row, column)?.Tag;
+        public void SetTag(int row, int column, object value) => Store.Get(row, column).Tag = value;
+        public event SheetDataModelEventHandler Changed { add { } remove { } }
     }
 
     /// <summary>The cell where the two header bands meet.</summary>
@@ -147,6 +232,7 @@ namespace FarPoint.Win.Spread
             DefaultStyle.BackColor = SystemColors.Window;
             DefaultStyle.ForeColor = SystemColors.WindowText;
             AlternatingRows = new AlternatingRows();
+            NamedStyles = new NamedStyleCollection { Sheet = this };
             GrayAreaBackColor = SystemColors.ControlDark;
             ColumnHeaderVisible = RowHeaderVisible = Protect = true;
             PrintInfo = new PrintInfo();
@@ -168,6 +254,11 @@ namespace FarPoint.Win.Spread
         public StyleInfo SheetCornerStyle => SheetCorner.DefaultStyle;
         public StyleInfo DefaultStyle { get; private set; }
         public AlternatingRows AlternatingRows { get; private set; }
+        public NamedStyleCollection NamedStyles { get; private set; }
+        public Row ActiveRow => Rows[ActiveRowIndex];
+        public Column ActiveColumn => Columns[ActiveColumnIndex];
+
+        public void SetValue(int row, int column, object value) => Cells[row, column].Value = value;
         public Color GrayAreaBackColor { get; set; }
         public string SheetName { get; set; }
         public ReferenceStyle ReferenceStyle { get; set; }
@@ -205,6 +296,8 @@ namespace FarPoint.Win.Spread
         /// <summary>The text of a block: cells joined by tabs, rows by line breaks.</summary>
         public string GetClip(int row, int column, int rowCount, int columnCount)
         {
+            if (rowCount < 0) rowCount = RowCount - row;
+            if (columnCount < 0) columnCount = ColumnCount - column;
             var lines = new List<string>();
             for (int r = row; r < row + rowCount; r++)
             {
@@ -300,17 +393,31 @@ namespace FarPoint.Win.Spread
                 for (int i = 0; i < width; i++)
                 {
                     var (r, c) = At(order[line], i);
-                    moved[line, i] = (Models.Data.GetValue(r, c), DataCells.Find(r, c)?.Formula);
+                    moved[line, i] = (GetFormula(r, c) == null ? Models.Data.GetValue(r, c) : null, GetFormula(r, c));
                 }
             for (int line = 0; line < lines; line++)
                 for (int i = 0; i < width; i++)
                 {
                     var (r, c) = At(line, i);
                     Models.Data.SetValue(r, c, moved[line, i].Item1);
-                    if (moved[line, i].Item2 != null || DataCells.Find(r, c)?.Formula != null) DataCells.Get(r, c).Formula = moved[line, i].Item2;
+                    if (moved[line, i].Item2 != null || GetFormula(r, c) != null) SetFormula(r, c, moved[line, i].Item2);
                 }
             Invalidate();
         }
+
+        private int autoSortColumn = -1;
+        private bool autoSortAscending;
+
+        /// <summary>Sorts every row by a column, ascending first and then each time the other way.</summary>
+        internal void AutoSort(int column)
+        {
+            autoSortAscending = column != autoSortColumn || !autoSortAscending;
+            autoSortColumn = column;
+            SortRange(0, 0, RowCount, ColumnCount, true, new[] { new SortInfo(column, autoSortAscending, null) });
+        }
+
+        /// <summary>The scale the sheet is shown at; the stand-in keeps it.</summary>
+        public float ZoomFactor { get; set; } = 1f;
 
         public int ActiveRowIndex { get; private set; }
         public int ActiveColumnIndex { get; private set; }
@@ -374,7 +481,15 @@ namespace FarPoint.Win.Spread
         }
 
         internal int GetRowHeight(int row) => rowAxis.GetSize(row);
-        internal int RowHeaderWidth => RowHeaderVisible ? RowHeader.Axis.GetSize(0) : 0;
+        internal int RowHeaderWidth
+        {
+            get
+            {
+                int width = 0;
+                for (int c = 0; RowHeaderVisible && c < RowHeader.ColumnCount; c++) width += RowHeader.Axis.GetSize(c);
+                return width;
+            }
+        }
         internal int ColumnHeaderHeight
         {
             get
@@ -400,11 +515,31 @@ namespace FarPoint.Win.Spread
 
         internal void Invalidate() => Owner?.Invalidate();
 
-        /// <summary>A cell's value: a formula's result where the cell holds one, else the model's value.</summary>
+        /// <summary>
+        /// A cell's value: a formula's result where the cell holds one (or its column does, its
+        /// relative references then counting from the cell's row), else the model's value.
+        /// </summary>
         public object GetValue(int row, int column)
         {
-            var formula = DataCells.Find(row, column)?.Formula;
-            return formula != null ? Evaluator.Evaluate(this, row, column, formula) : Models.Data.GetValue(row, column);
+            var formula = GetFormula(row, column);
+            if (formula != null) return Evaluator.Evaluate(this, row, column, formula);
+            var columnFormula = columnAxis.Find(column)?.Formula;
+            if (columnFormula != null && row < RowCount) return Evaluator.Evaluate(this, row, column, columnFormula, row);
+            return Models.Data.GetValue(row, column);
+        }
+
+        /// <summary>A data cell's own formula, held by the model where it can hold formulas; null where there is none.</summary>
+        internal string GetFormula(int row, int column)
+        {
+            var formula = Models.Data is IExpressionSupport expressions ? expressions.GetFormula(row, column) : DataCells.Find(row, column)?.Formula;
+            return string.IsNullOrEmpty(formula) ? null : formula;
+        }
+
+        internal void SetFormula(int row, int column, string formula)
+        {
+            if (Models.Data is IExpressionSupport expressions) expressions.SetFormula(row, column, formula);
+            else if (formula != null || DataCells.Find(row, column) != null) DataCells.Get(row, column).Formula = formula;
+            Invalidate();
         }
 
         internal BaseCellType GetCellType(int row, int column) =>
@@ -418,10 +553,14 @@ namespace FarPoint.Win.Spread
             return type != null ? type.Format(value) : value?.ToString();
         }
 
-        /// <summary>The label a column header cell of the last header row shows: a set value, else the bound column's name, else the column letter.</summary>
+        /// <summary>
+        /// The label a column header cell of the last header row shows: a set value (a span's from
+        /// its first cell), else the bound column's name, else the column letter.
+        /// </summary>
         internal string GetColumnLabel(int column)
         {
-            var set = ColumnHeader.Store.Find(ColumnHeader.RowCount - 1, column)?.Value;
+            var span = ColumnHeader.Spans.Find(ColumnHeader.RowCount - 1, column);
+            var set = (span != null ? ColumnHeader.Store.Find(span.Row, span.Column) : ColumnHeader.Store.Find(ColumnHeader.RowCount - 1, column))?.Value;
             if (set != null) return set.ToString();
             var name = DataAutoHeadings ? (Models.Data as DefaultSheetDataModel)?.GetColumnName(column) : null;
             if (name != null) return name;
@@ -430,11 +569,12 @@ namespace FarPoint.Win.Spread
             return letters;
         }
 
-        internal string GetRowLabel(int row)
+        /// <summary>What a row header cell shows: a set value, else in the band's last column the row number.</summary>
+        internal string GetRowLabel(int row, int column)
         {
-            var set = RowHeader.Store.Find(row, 0)?.Value;
+            var set = RowHeader.Store.Find(row, column)?.Value;
             if (set != null) return set.ToString();
-            return RowHeader.AutoText == HeaderAutoText.Blank ? null : (row + 1).ToString();
+            return RowHeader.AutoText == HeaderAutoText.Blank || column != RowHeader.ColumnCount - 1 ? null : (row + 1).ToString();
         }
 
         /// <summary>Whether any relation of the bound table has rows under this row.</summary>

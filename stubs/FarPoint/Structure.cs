@@ -55,11 +55,17 @@ namespace FarPoint.Win.Spread
             (rows ? rowAxis : columnAxis).Move(map);
             StyleModel.Move(rows, map);
             ((DefaultSheetSpanModel)Models.Span).Move(rows, map);
-            if (rows) RowHeader.Store.Move(true, map);
+            if (rows)
+            {
+                RowHeader.Store.Move(true, map);
+                RowHeader.Spans.Move(true, map);
+                RowHeader.StyleModel.Move(true, map);
+            }
             else
             {
                 ColumnHeader.Store.Move(false, map);
                 ColumnHeader.Spans.Move(false, map);
+                ColumnHeader.StyleModel.Move(false, map);
                 Structure.Rekey(columnMerges, map);
             }
             ((DefaultSheetDataModel)Models.Data).Move(rows, at, count, map);

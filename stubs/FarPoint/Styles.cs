@@ -24,6 +24,9 @@ namespace FarPoint.Win.Spread
 
         private bool? locked;
 
+        /// <summary>The named style this style is based on: what it does not set, the named style gives.</summary>
+        public string Parent { get; set; }
+
         /// <summary>Whether the cells may not be edited while their sheet is protected.</summary>
         public bool Locked
         {
@@ -41,6 +44,7 @@ namespace FarPoint.Win.Spread
             Border = null;
             Editor = null;
             locked = null;
+            Parent = null;
             HorizontalAlignment = CellHorizontalAlignment.General;
             VerticalAlignment = CellVerticalAlignment.General;
         }
@@ -56,6 +60,7 @@ namespace FarPoint.Win.Spread
             Border = other.Border ?? Border;
             Editor = other.Editor ?? Editor;
             locked = other.locked ?? locked;
+            Parent = other.Parent ?? Parent;
             if (other.HorizontalAlignment != CellHorizontalAlignment.General) HorizontalAlignment = other.HorizontalAlignment;
             if (other.VerticalAlignment != CellVerticalAlignment.General) VerticalAlignment = other.VerticalAlignment;
         }
@@ -114,5 +119,32 @@ namespace FarPoint.Win.Spread
                 else if (value > 0) _ = this[value - 1];
             }
         }
+    }
+
+    /// <summary>A style kept by name in a sheet's NamedStyles, which rows, columns and cells take through StyleName.</summary>
+    public class NamedStyle : StyleInfo
+    {
+        public NamedStyle(string name) => Name = name;
+        public string Name { get; set; }
+    }
+
+    /// <summary>The named styles of a sheet.</summary>
+    public class NamedStyleCollection : System.Collections.IEnumerable
+    {
+        private readonly List<NamedStyle> styles = new List<NamedStyle>();
+        internal SheetView Sheet;
+
+        public int Count => styles.Count;
+        public NamedStyle this[int index] => styles[index];
+        public NamedStyle this[string name] => styles.Find(s => s.Name == name);
+
+        public void Add(NamedStyle style)
+        {
+            styles.RemoveAll(s => s.Name == style.Name);
+            styles.Add(style);
+            Sheet?.Invalidate();
+        }
+
+        public System.Collections.IEnumerator GetEnumerator() => styles.GetEnumerator();
     }
 }

@@ -1,5 +1,5 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): the stand-in's own plain XML
-// file format for a grid's sheets: size, column widths, values with their types, formulas, spans,
+// file format for a grid's sheets: size, header visibility, column widths, values with their types, formulas, spans,
 // cell types (Number, Currency, Date) and the charts a sheet holds. Open reads it, Save writes it.
 using System;
 using System.Globalization;
@@ -29,6 +29,8 @@ namespace FarPoint.Win.Spread
                 sheet.ReferenceStyle = (string)s.Attribute("ReferenceStyle") == "R1C1" ? Model.ReferenceStyle.R1C1 : Model.ReferenceStyle.A1;
                 sheet.RowCount = (int)s.Attribute("Rows");
                 sheet.ColumnCount = (int)s.Attribute("Columns");
+                sheet.ColumnHeaderVisible = (bool?)s.Attribute("ColumnHeader") ?? true;
+                sheet.RowHeaderVisible = (bool?)s.Attribute("RowHeader") ?? true;
                 foreach (var c in s.Elements("Column")) sheet.Columns[(int)c.Attribute("Index")].Width = (int)c.Attribute("Width");
                 foreach (var c in s.Elements("Cell"))
                 {
@@ -56,18 +58,20 @@ namespace FarPoint.Win.Spread
             foreach (SheetView sheet in Sheets)
             {
                 var s = new XElement("Sheet", new XAttribute("Name", sheet.SheetName ?? ""), new XAttribute("ReferenceStyle", sheet.ReferenceStyle),
-                    new XAttribute("Rows", sheet.RowCount), new XAttribute("Columns", sheet.ColumnCount));
+                    new XAttribute("Rows", sheet.RowCount), new XAttribute("Columns", sheet.ColumnCount),
+                    new XAttribute("ColumnHeader", sheet.ColumnHeaderVisible), new XAttribute("RowHeader", sheet.RowHeaderVisible));
                 for (int c = 0; c < sheet.ColumnCount; c++)
                     if (sheet.FindColumn(c)?.Size != null) s.Add(new XElement("Column", new XAttribute("Index", c), new XAttribute("Width", sheet.GetColumnWidth(c))));
                 for (int r = 0; r < sheet.RowCount; r++)
                     for (int c = 0; c < sheet.ColumnCount; c++)
                     {
                         var info = sheet.DataCells.Find(r, c);
+                        var formula = sheet.GetFormula(r, c);
                         var value = sheet.Models.Data.GetValue(r, c);
-                        if (info?.Formula == null && value == null) continue;
+                        if (formula == null && value == null) continue;
                         var cell = new XElement("Cell", new XAttribute("Row", r), new XAttribute("Column", c));
                         if (info?.CellType != null) cell.Add(new XAttribute("CellType", NameOf(info.CellType)));
-                        if (info?.Formula != null) cell.Add(new XAttribute("Formula", info.Formula));
+                        if (formula != null) cell.Add(new XAttribute("Formula", formula));
                         else
                         {
                             cell.Add(new XAttribute("Type", value.GetType().Name));

@@ -3,7 +3,11 @@
 ' through Mono.Data.Sqlite. "Data Source=<folder>\X.mdb" opens <folder>/X.db, which is built from
 ' <folder>/X.sql when it is missing or older than the script.
 ' The Jet SQL stays as the parts wrote it; the only rewrites are for what SQLite reads otherwise:
-' "TOP n" becomes "LIMIT n", and True/False become -1/0 as Jet stores them.
+' "TOP n" becomes "LIMIT n", True/False become -1/0 as Jet stores them, and a + beside a string
+' literal, which joins text in Jet, becomes ||. Dates, whether bound as dates or as text in the
+' culture's form (as Jet reads text into a date column), are bound as ISO text (yyyy-MM-dd, with
+' the time where there is one), the form the .sql scripts store them in, so that they compare,
+' sort and read back as dates.
 Imports System.Data
 Imports System.IO
 Imports System.Text.RegularExpressions
@@ -154,13 +158,29 @@ Namespace Global.System.Data.OleDb
             For i As Integer = 0 To pieces.Length - 1 Step 2
                 pieces(i) = Regex.Replace(pieces(i), "\bTrue\b", "-1", RegexOptions.IgnoreCase)
                 pieces(i) = Regex.Replace(pieces(i), "\bFalse\b", "0", RegexOptions.IgnoreCase)
+                ' A + next to a string literal joins text, which SQLite writes ||.
+                If i > 0 Then pieces(i) = Regex.Replace(pieces(i), "^(\s*)\+", "$1||")
+                If i < pieces.Length - 1 Then pieces(i) = Regex.Replace(pieces(i), "\+(\s*)$", "||$1")
             Next
             sql = String.Join("'", pieces)
             Dim cmd As New SqliteCommand(sql, Connection.Sqlite)
             For Each p As OleDbParameter In Parameters
-                cmd.Parameters.Add(New SqliteParameter() With {.Value = If(p.Value, DBNull.Value)})
+                cmd.Parameters.Add(New SqliteParameter() With {.Value = Stored(p.Value)})
             Next
             Return cmd
+        End Function
+
+        ''' <summary>A parameter's value as SQLite stores it: dates (and text that is a whole date in the culture's form) as ISO text.</summary>
+        Private Shared Function Stored(ByVal value As Object) As Object
+            Dim day As DateTime
+            Dim text As String = TryCast(value, String)
+            If TypeOf value Is DateTime Then
+                day = CDate(value)
+            ElseIf text Is Nothing OrElse Not Regex.IsMatch(text, "^\d{1,4}[/.-]\d{1,2}[/.-]\d{1,4}( .+)?$") _
+                OrElse Not DateTime.TryParse(text, Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.None, day) Then
+                Return If(value, DBNull.Value)
+            End If
+            Return day.ToString(If(day.TimeOfDay = TimeSpan.Zero, "yyyy-MM-dd", "yyyy-MM-dd HH:mm:ss"), Globalization.CultureInfo.InvariantCulture)
         End Function
 
         ''' <summary>Runs the command on an open connection, opening and closing it around the call when it was closed.</summary>
@@ -214,14 +234,33 @@ Namespace Global.System.Data.OleDb
             Return Fill(dataSet, "Table")
         End Function
 
+        ''' <summary>
+        ''' Adds the rows of the select command to the table, adding the columns it lacks by name
+        ''' (a second column of one name gets a 1 behind it), as unchanged rows and with no keys
+        ''' or constraints taken from the tables the rows come from.
+        ''' </summary>
         Public Function Fill(ByVal dataTable As DataTable) As Integer
             Return SelectCommand.Run(
                 Function(cmd)
-                    Dim before As Integer = dataTable.Rows.Count
+                    Dim count As Integer = 0
                     Using reader As SqliteDataReader = cmd.ExecuteReader()
-                        dataTable.Load(reader, LoadOption.PreserveChanges)
+                        Dim names(reader.FieldCount - 1) As String
+                        For i As Integer = 0 To reader.FieldCount - 1
+                            names(i) = reader.GetName(i)
+                            If Array.IndexOf(names, names(i)) < i Then names(i) &= "1"
+                            If Not dataTable.Columns.Contains(names(i)) Then dataTable.Columns.Add(names(i), reader.GetFieldType(i))
+                        Next
+                        While reader.Read()
+                            Dim row As DataRow = dataTable.NewRow()
+                            For i As Integer = 0 To reader.FieldCount - 1
+                                row(names(i)) = reader.GetValue(i)
+                            Next
+                            dataTable.Rows.Add(row)
+                            row.AcceptChanges()
+                            count += 1
+                        End While
                     End Using
-                    Return dataTable.Rows.Count - before
+                    Return count
                 End Function)
         End Function
 

@@ -30,25 +30,30 @@ namespace FarPoint.Win.Spread
 
         private readonly SheetView sheet;
         private readonly string text;
-        private readonly int row, column;
+        private readonly int row, column, rowOffset;
         private int pos;
 
-        private Evaluator(SheetView sheet, int row, int column, string text)
+        private Evaluator(SheetView sheet, int row, int column, string text, int rowOffset)
         {
             this.sheet = sheet;
             this.row = row;
             this.column = column;
             this.text = text;
+            this.rowOffset = rowOffset;
         }
 
-        /// <summary>The value of the formula in a cell (whose place R1C1 references count from).</summary>
-        public static object Evaluate(SheetView sheet, int row, int column, string formula)
+        /// <summary>
+        /// The value of the formula in a cell (whose place R1C1 references count from). A1
+        /// references without $ before their row move down by rowOffset rows (a column's formula
+        /// written for its first row, read in another).
+        /// </summary>
+        public static object Evaluate(SheetView sheet, int row, int column, string formula, int rowOffset = 0)
         {
             if (depth > 64) return "#REF!";
             depth++;
             try
             {
-                var e = new Evaluator(sheet, row, column, formula.TrimStart('='));
+                var e = new Evaluator(sheet, row, column, formula.TrimStart('='), rowOffset);
                 var value = Single(e.Compare());
                 e.Skip();
                 return e.pos < e.text.Length ? "#NAME?" : value;
@@ -218,6 +223,7 @@ namespace FarPoint.Win.Spread
         /// <summary>An A1 reference such as B3 or $B$3, or on an R1C1 sheet one such as R4C2, RC[-4] or R4C.</summary>
         private Range Reference(string name)
         {
+            bool absoluteRow = System.Text.RegularExpressions.Regex.IsMatch(name, @"\$\d");
             name = name.Replace("$", "").ToUpperInvariant();
             if (sheet.ReferenceStyle == Model.ReferenceStyle.R1C1)
             {
@@ -229,7 +235,8 @@ namespace FarPoint.Win.Spread
             int i = 0, col = 0, number = 0;
             while (i < name.Length && name[i] >= 'A' && name[i] <= 'Z') col = col * 26 + (name[i++] - 'A' + 1);
             if (i == 0 || i == name.Length || !int.TryParse(name.Substring(i), out number)) throw new ArgumentException(name);
-            return new Range { Sheet = sheet, Row = number - 1, Column = col - 1, Row2 = number - 1, Column2 = col - 1 };
+            int r0 = number - 1 + (absoluteRow ? 0 : rowOffset);
+            return new Range { Sheet = sheet, Row = r0, Column = col - 1, Row2 = r0, Column2 = col - 1 };
         }
 
         /// <summary>One part of an R1C1 reference: empty is this cell's own, [n] is n away from it, n is the n-th (from 1).</summary>

@@ -100,8 +100,34 @@ namespace FarPoint.Win.Spread.CellType
                 case CellVerticalAlignment.Bottom: flags |= TextFormatFlags.Bottom; break;
                 default: flags |= TextFormatFlags.VerticalCenter; break;
             }
-            TextRenderer.DrawText(g, text, appearance.Font ?? Control.DefaultFont, r, appearance.ForeColor, flags);
+            var font = appearance.Font ?? Control.DefaultFont;
+            switch (Orientation)
+            {
+                case FarPoint.Win.TextOrientation.TextHorizontal:
+                    TextRenderer.DrawText(g, text, font, r, appearance.ForeColor, flags);
+                    break;
+                case FarPoint.Win.TextOrientation.TextTopDown:
+                case FarPoint.Win.TextOrientation.TextTopDownRTL:
+                    TextRenderer.DrawText(g, string.Join("\n", text.ToCharArray()), font, r, appearance.ForeColor,
+                        (flags & ~TextFormatFlags.Right & ~TextFormatFlags.EndEllipsis) | TextFormatFlags.HorizontalCenter);
+                    break;
+                default:
+                    // Turned text: drawn across a rectangle as long as the cell is high, then turned about the cell's centre.
+                    float angle = Orientation == FarPoint.Win.TextOrientation.TextVertical ? 270 : Orientation == FarPoint.Win.TextOrientation.TextVerticalFlipped ? 90 : Orientation == FarPoint.Win.TextOrientation.TextHorizontalFlipped ? 180 : -RotationAngle;
+                    var state = g.Save();
+                    g.TranslateTransform(r.X + r.Width / 2f, r.Y + r.Height / 2f);
+                    g.RotateTransform(angle);
+                    bool across = angle % 180 == 0;
+                    var turned = across ? new Rectangle(-r.Width / 2, -r.Height / 2, r.Width, r.Height) : new Rectangle(-r.Height / 2, -r.Width / 2, r.Height, r.Width);
+                    TextRenderer.DrawText(g, text, font, turned, appearance.ForeColor, (flags & ~TextFormatFlags.Right) | TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+                    g.Restore(state);
+                    break;
+            }
         }
+
+        /// <summary>How the text runs; text cell types set it.</summary>
+        internal virtual FarPoint.Win.TextOrientation Orientation => FarPoint.Win.TextOrientation.TextHorizontal;
+        internal virtual float RotationAngle => 0;
 
         public virtual bool CanBeOverflown() => true;
         public virtual bool CanOverflow() => true;
@@ -113,6 +139,9 @@ namespace FarPoint.Win.Spread.CellType
         public FarPoint.Win.Picture BackgroundImage { get; set; }
         public bool WordWrap { get; set; }
         internal override bool Wraps => WordWrap;
+
+        /// <summary>How text too long for the cell is cut; the stand-in always ends it with an ellipsis.</summary>
+        public StringTrimming StringTrim { get; set; } = StringTrimming.EllipsisCharacter;
 
         /// <summary>Typed text that reads as a number becomes one; other text stays text.</summary>
         internal override object Parse(string text) =>
@@ -168,10 +197,20 @@ namespace FarPoint.Win.Spread.CellType
         }
     }
 
+    /// <summary>Where a negative amount's sign and currency symbol go.</summary>
+    public enum CurrencyNegativeFormat
+    {
+        UseRegional, ParenthesesSymbolBefore, SignSymbolBefore, SymbolSignBefore, SymbolBeforeSignAfter, ParenthesesSymbolAfter,
+        SignSymbolAfter, SymbolSignAfter, SignBeforeSymbolAfter, SignBeforeSpaceSymbolAfter, SignSymbolSpaceBefore, SymbolSpaceSignBefore,
+        SymbolSpaceBeforeSignAfter, SpaceSymbolSignAfter, SignSpaceSymbolAfter, ParenthesesSymbolSpaceBefore, ParenthesesSpaceSymbolAfter,
+        Netherlands, NetherlandsNegativeRedNegative, NumBeforeSym, SymBeforeNumAfter, SymBeforeNumParens, ParenNegativeRedNegative
+    }
+
     /// <summary>A number shown as money: with the culture's currency symbol when ShowCurrencySymbol is set.</summary>
     public class CurrencyCellType : NumberCellType
     {
         public bool ShowCurrencySymbol { get; set; } = true;
+        public CurrencyNegativeFormat NegativeFormat { get; set; }
 
         internal override string Format(object value)
         {
@@ -240,8 +279,14 @@ namespace FarPoint.Win.Spread.CellType
         }
     }
 
-    /// <summary>Plain text.</summary>
-    public class TextCellType : EditBaseCellType { }
+    /// <summary>Plain text, running as TextOrientation says.</summary>
+    public class TextCellType : EditBaseCellType
+    {
+        public FarPoint.Win.TextOrientation TextOrientation { get; set; }
+        public int TextRotationAngle { get; set; }
+        internal override FarPoint.Win.TextOrientation Orientation => TextOrientation;
+        internal override float RotationAngle => TextRotationAngle;
+    }
 
     /// <summary>A list of items to pick from; the value is the item, its index or its data, as EditorValue says.</summary>
     public class ComboBoxCellType : EditBaseCellType

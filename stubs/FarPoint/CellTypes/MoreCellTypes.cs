@@ -73,14 +73,24 @@ namespace FarPoint.Win.Spread.CellType
         }
     }
 
-    /// <summary>A number shown as a percentage: the value as typed, with the percent sign.</summary>
+    /// <summary>A fraction shown as a percentage: 0.25 shows as 25%, and typed 25 (or 25%) is 0.25.</summary>
     public class PercentCellType : NumberCellType
     {
         internal override string Format(object value)
         {
-            var text = base.Format(value);
-            return text == null || !double.TryParse(text, NumberStyles.Any, CultureInfo.CurrentCulture, out _) ? text : text + CultureInfo.CurrentCulture.NumberFormat.PercentSymbol;
+            if (value is string s && !double.TryParse(s, NumberStyles.Any, CultureInfo.CurrentCulture, out _)) return s;
+            var text = value == null || value is DBNull ? null : base.Format(Convert.ToDouble(value, CultureInfo.CurrentCulture) * 100);
+            return text == null ? null : text + CultureInfo.CurrentCulture.NumberFormat.PercentSymbol;
         }
+
+        internal override object Parse(string text)
+        {
+            var number = base.Parse(text);
+            return number == null ? null : (object)((double)number / 100);
+        }
+
+        internal override string EditText(object value) =>
+            value is IConvertible c && c.GetTypeCode() >= TypeCode.SByte && c.GetTypeCode() <= TypeCode.Decimal ? base.EditText(Convert.ToDouble(value) * 100) : base.EditText(value);
     }
 
     /// <summary>Text laid into a mask: # stands for a digit, MaskChar shows where one is missing.</summary>

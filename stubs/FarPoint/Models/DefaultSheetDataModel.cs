@@ -27,23 +27,47 @@ namespace FarPoint.Win.Spread.Model
         public SheetDataModelEventType Type { get; }
     }
 
-    /// <summary>The source of a sheet's cell values and of its size.</summary>
+    /// <summary>The source of a sheet's cell values, notes and tags, and of its size.</summary>
     public interface ISheetDataModel
     {
         int RowCount { get; set; }
         int ColumnCount { get; set; }
         object GetValue(int row, int column);
         void SetValue(int row, int column, object value);
+        string GetNote(int row, int column);
+        void SetNote(int row, int column, string value);
+        object GetTag(int row, int column);
+        void SetTag(int row, int column, object value);
         event SheetDataModelEventHandler Changed;
+    }
+
+    /// <summary>A model that holds formulas; reading a formula cell's value computes it.</summary>
+    public interface IExpressionSupport
+    {
+        string GetFormula(int row, int column);
+        void SetFormula(int row, int column, string value);
+    }
+
+    /// <summary>A model that knows how far its data reaches.</summary>
+    public interface INonEmptyCells
+    {
+        /// <summary>The row after the last one holding a value or a formula.</summary>
+        int NonEmptyRowCount { get; }
     }
 
     /// <summary>
     /// Holds the values of an unbound sheet, or reads and writes the rows of the DataView that
     /// DataSource and DataMember name. A view that allows new rows shows one blank row at its end.
     /// </summary>
-    public class DefaultSheetDataModel : ISheetDataModel
+    public class DefaultSheetDataModel : ISheetDataModel, IExpressionSupport, INonEmptyCells
     {
         private readonly Dictionary<(int, int), object> values = new Dictionary<(int, int), object>();
+        private readonly Dictionary<(int, int), object> formulas = new Dictionary<(int, int), object>();
+        private readonly Dictionary<(int, int), object> notes = new Dictionary<(int, int), object>();
+        private readonly Dictionary<(int, int), object> tags = new Dictionary<(int, int), object>();
+
+        /// <summary>The sheet the model belongs to, whose cells its formulas refer to.</summary>
+        internal SheetView Sheet;
         private object dataSource;
         private string dataMember;
         private int rowCount, columnCount, extraRows;
@@ -126,8 +150,10 @@ namespace FarPoint.Win.Spread.Model
 
         private bool IsBound(int row, int column) => View != null && row < View.Count && TableColumn(column) >= 0;
 
+        /// <summary>A cell's value; a formula cell's is computed.</summary>
         public object GetValue(int row, int column)
         {
+            if (Sheet != null && formulas.TryGetValue((row, column), out var formula)) return Evaluator.Evaluate(Sheet, row, column, (string)formula);
             if (IsBound(row, column)) return View[row][TableColumn(column)];
             return values.TryGetValue((row, column), out var value) ? value : null;
         }
@@ -135,8 +161,35 @@ namespace FarPoint.Win.Spread.Model
         public void SetValue(int row, int column, object value)
         {
             if (IsBound(row, column)) View[row][TableColumn(column)] = value ?? System.DBNull.Value;
+            else if (value == null || value is System.DBNull) values.Remove((row, column));
             else values[(row, column)] = value;
             OnChanged(new SheetDataModelEventArgs(row, column, 1, 1, SheetDataModelEventType.CellsUpdated));
+        }
+
+        private void Set(Dictionary<(int, int), object> items, int row, int column, object value)
+        {
+            if (value == null || value as string == "") items.Remove((row, column));
+            else items[(row, column)] = value;
+            OnChanged(new SheetDataModelEventArgs(row, column, 1, 1, SheetDataModelEventType.CellsUpdated));
+        }
+
+        public string GetFormula(int row, int column) => formulas.TryGetValue((row, column), out var f) ? (string)f : "";
+        public void SetFormula(int row, int column, string value) => Set(formulas, row, column, value);
+        public string GetNote(int row, int column) => notes.TryGetValue((row, column), out var n) ? (string)n : null;
+        public void SetNote(int row, int column, string value) => Set(notes, row, column, value);
+        public object GetTag(int row, int column) => tags.TryGetValue((row, column), out var t) ? t : null;
+        public void SetTag(int row, int column, object value) => Set(tags, row, column, value);
+
+        public int NonEmptyRowCount
+        {
+            get
+            {
+                int last = View != null ? View.Count - 1 : -1;
+                foreach (var items in new[] { values, formulas })
+                    foreach (var pair in items)
+                        if (pair.Value != null && !(pair.Value is System.DBNull)) last = System.Math.Max(last, pair.Key.Item1);
+                return last + 1;
+            }
         }
 
         public int ChildRelationCount => View?.Table.ChildRelations.Count ?? 0;
@@ -172,14 +225,7 @@ namespace FarPoint.Win.Spread.Model
         /// </summary>
         internal void Move(bool rows, int at, int delta, System.Func<int, int?> map)
         {
-            var moved = new Dictionary<(int, int), object>();
-            foreach (var pair in values)
-            {
-                var index = map(rows ? pair.Key.Item1 : pair.Key.Item2);
-                if (index != null) moved[rows ? (index.Value, pair.Key.Item2) : (pair.Key.Item1, index.Value)] = pair.Value;
-            }
-            values.Clear();
-            foreach (var pair in moved) values[pair.Key] = pair.Value;
+            foreach (var items in new[] { values, formulas, notes, tags }) Structure.Rekey(items, rows, map);
             if (View == null)
             {
                 if (rows) rowCount = System.Math.Max(0, rowCount + delta);

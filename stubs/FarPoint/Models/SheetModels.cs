@@ -13,6 +13,8 @@ namespace FarPoint.Win.Spread
         public BaseCellType CellType;
         public Color BackColor;
         public Font Font;
+        public string Formula;
+        public bool? AutoSort;
     }
 }
 
@@ -58,6 +60,12 @@ namespace FarPoint.Win.Spread.Model
         internal bool IsSet(int index) => Find(index)?.Size != null;
 
         internal void Move(System.Func<int, int?> map) => Structure.Rekey(items, map);
+
+        /// <summary>On a sheet's column axis: lets equal neighbouring values of the column show as one cell.</summary>
+        public void SetMergePolicy(int index, MergePolicy policy)
+        {
+            if (Sheet != null && this == Sheet.Models.ColumnAxis) Sheet.SetColumnMerge(index, policy);
+        }
 
         /// <summary>The size shown: 0 when hidden, else its own size or the default.</summary>
         public int GetSize(int index)
@@ -227,13 +235,21 @@ namespace FarPoint.Win.Spread.Model
             return info;
         }
 
-        /// <summary>The style a cell is drawn with: the sheet's, then its column's, its row's and its own on top (index is not used).</summary>
+        /// <summary>
+        /// The style a cell is drawn with: the sheet's, then its column's, its row's and its own on
+        /// top, each over the named style it is based on (index is not used).
+        /// </summary>
         public StyleInfo GetCompositeInfo(int row, int column, int index, StyleInfo info)
         {
             info = info ?? new StyleInfo();
             info.Reset();
             foreach (var key in new[] { (-1, -1), (-1, column), (row, -1), (row, column) })
-                if (direct.TryGetValue(key, out var set)) info.Merge(set);
+                if (direct.TryGetValue(key, out var set))
+                {
+                    var named = set.Parent == null ? null : Sheet?.NamedStyles[set.Parent];
+                    if (named != null) info.Merge(named);
+                    info.Merge(set);
+                }
             return info;
         }
     }
