@@ -222,6 +222,9 @@ namespace FarPoint.Demo
                 // Find searches dtCustomers by its CustomerID key using the combo text just set
                 // from the order's Customer value.
                 DataRow rowCustomer = this.dtCustomers.Rows.Find(this.billCombo.Text);
+                // The combo's Text matches no item (it shows names), so its selection, which OK
+                // saves, is moved to the order's customer; the ship fields are set from the order below.
+                this.billCombo.SelectedIndex = this.dtCustomers.Rows.IndexOf(rowCustomer);
                 this.txtBillAddress.Text = rowCustomer["Address"].ToString();
                 this.txtBillCity.Text = rowCustomer["City"].ToString();
                 this.txtBillCountry.Text = rowCustomer["Country"].ToString();

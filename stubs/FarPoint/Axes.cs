@@ -61,7 +61,11 @@ namespace FarPoint.Win.Spread
         public string Formula
         {
             get => Info.Formula ?? "";
-            set => SetAll(i => i.Formula = string.IsNullOrEmpty(value) ? null : value);
+            set
+            {
+                SetAll(i => i.Formula = string.IsNullOrEmpty(value) ? null : value);
+                sheet.OnCellsChanged(new SheetDataModelEventArgs(-1, -1, -1, -1, SheetDataModelEventType.ModelChanged));
+            }
         }
 
         /// <summary>Whether a click on the column's header sorts the sheet's rows by it (each click turning the order).</summary>
@@ -194,6 +198,9 @@ namespace FarPoint.Win.Spread
 
         /// <summary>Inserts empty columns at an index.</summary>
         public void Add(int index, int count) => sheet.AddColumns(index, count);
+
+        /// <summary>Takes columns out; the ones beyond move left.</summary>
+        public void Remove(int index, int count) => sheet.RemoveColumns(index, count);
         public Column this[int index, int index2] => new Column(sheet, axis, index, index2);
         public Column Default => new Column(sheet, axis, -1, -1);
     }
@@ -214,6 +221,9 @@ namespace FarPoint.Win.Spread
         public Row this[int index, int index2] => new Row(sheet, axis, index, index2);
         public int Count => sheet.RowCount;
         public Row Default => new Row(sheet, axis, -1, -1);
+
+        /// <summary>Groups the count rows after a row under it: a box on the row's header folds them away and back.</summary>
+        public void AddRangeGroup(int index, int count) => sheet.AddRangeGroup(index, count);
 
         public IEnumerator GetEnumerator()
         {

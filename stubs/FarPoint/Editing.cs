@@ -252,6 +252,11 @@ namespace FarPoint.Win.Spread
                     : (at.Y - rect.Y) * options.Items.Length / Math.Max(1, rect.Height);
                 return true;
             }
+            if (type is MultiColumnComboBoxCellType multi)
+            {
+                OpenList(sheet, row, column, rect, multi);
+                return true;
+            }
             if (type is ComboBoxCellType combo)
             {
                 var box = new FpCombo { DropDownStyle = ComboBoxStyle.DropDownList, Bounds = rect, Font = Font };
@@ -297,10 +302,28 @@ namespace FarPoint.Win.Spread
             var control = sub.GetSubEditorControl();
             sub.SetValue(sheet.GetValue(row, column));
             var at = sub.GetLocation(rect);
+            EventHandler changed = (s, e) => sheet.Cells[row, column].Value = sub.GetValue();
+            EventHandler closed = (s, e) => closePopUp?.Invoke();
+            sub.ValueChanged += changed;
+            sub.CloseUp += closed;
+            OpenPopUp(control, at.IsEmpty ? PointToScreen(new Point(rect.Left, rect.Bottom)) : at, sub.GetPreferredSize(), Tuple.Create(sheet, row, column), () =>
+            {
+                sub.ValueChanged -= changed;
+                sub.CloseUp -= closed;
+            });
+        }
+
+        /// <summary>
+        /// Shows a pop-up control at a screen point and size, in a borderless window of its own (a
+        /// form shows itself), until closePopUp closes it: on Escape, a click outside it, or what
+        /// its owner decides; closing runs the owner's onClose.
+        /// </summary>
+        private void OpenPopUp(Control control, Point at, Size size, Tuple<SheetView, int, int> cell, Action onClose)
+        {
             var host = control as Form ?? new Form { FormBorderStyle = FormBorderStyle.None, ShowInTaskbar = false };
             host.StartPosition = FormStartPosition.Manual;
-            host.Location = at.IsEmpty ? PointToScreen(new Point(rect.Left, rect.Bottom)) : at;
-            host.Size = sub.GetPreferredSize();
+            host.Location = at;
+            host.Size = size;
             if (host != control)
             {
                 control.Dock = DockStyle.Fill;
@@ -309,19 +332,15 @@ namespace FarPoint.Win.Spread
             bool keyPreview = host.KeyPreview;
             host.KeyPreview = true;
             var filter = new OutsideClickFilter(this, host);
-            EventHandler changed = (s, e) => sheet.Cells[row, column].Value = sub.GetValue();
             KeyEventHandler escape = (s, e) =>
             {
                 if (e.KeyCode == Keys.Escape) closePopUp?.Invoke();
             };
-            EventHandler closed = null;
-            closed = (s, e) =>
+            closePopUp = () =>
             {
                 closePopUp = null;
                 popUpCell = null;
                 Application.RemoveMessageFilter(filter);
-                sub.ValueChanged -= changed;
-                sub.CloseUp -= closed;
                 host.KeyDown -= escape;
                 host.KeyPreview = keyPreview;
                 if (host == control) host.Hide();
@@ -330,14 +349,58 @@ namespace FarPoint.Win.Spread
                     host.Controls.Remove(control);
                     host.Close();
                 }
+                onClose();
             };
-            closePopUp = () => closed(sub, EventArgs.Empty);
-            popUpCell = Tuple.Create(sheet, row, column);
-            sub.ValueChanged += changed;
-            sub.CloseUp += closed;
+            popUpCell = cell;
             host.KeyDown += escape;
             Application.AddMessageFilter(filter);
             host.Show(FindForm());
+        }
+
+        public event EditorNotifyEventHandler ComboDropDown;
+
+        /// <summary>
+        /// Drops down a multi-column combo cell's list below the cell, with a GeneralEditor over the
+        /// cell whose SubEditor is the list (ComboDropDown hands it over first). A click on a row
+        /// of the list puts that row's DataColumnName field into the cell and raises ComboSelChange
+        /// with the list; a double click or Enter picks and closes it, and any close raises
+        /// ComboCloseUp with the editor.
+        /// </summary>
+        private void OpenList(SheetView sheet, int row, int column, Rectangle rect, MultiColumnComboBoxCellType combo)
+        {
+            closePopUp?.Invoke();
+            var editor = combo.GetDropDown();
+            var list = (FpSpread)editor.SubEditor;
+            editor.Text = sheet.GetText(row, column) ?? "";
+            editor.Bounds = rect;
+            Controls.Add(editor);
+            ComboDropDown?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), editor, row, column));
+            CellClickEventHandler click = (s, e) =>
+            {
+                list.ActiveSheet.SetActiveCell(e.Row, 0);
+                list.ActiveSheet.Models.Selection.SetSelection(e.Row, 0, 1, list.ActiveSheet.ColumnCount);
+                sheet.Cells[row, column].Value = combo.List[e.Row][combo.DataColumnName];
+                editor.Text = sheet.GetText(row, column) ?? "";
+                ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), list, row, column));
+            };
+            CellClickEventHandler pick = (s, e) => closePopUp?.Invoke();
+            KeyEventHandler enter = (s, e) =>
+            {
+                if (e.KeyCode == Keys.Enter) closePopUp?.Invoke();
+            };
+            list.CellClick += click;
+            list.CellDoubleClick += pick;
+            list.KeyDown += enter;
+            int rows = Math.Min(combo.MaxDrop, list.ActiveSheet.RowCount);
+            var size = new Size(combo.ListWidth > 0 ? combo.ListWidth : rect.Width, list.ActiveSheet.ColumnHeaderHeight + rows * list.ActiveSheet.GetRowHeight(0) + SystemInformation.HorizontalScrollBarHeight + 4);
+            OpenPopUp(list, PointToScreen(new Point(rect.Left, rect.Bottom)), size, Tuple.Create(sheet, row, column), () =>
+            {
+                list.CellClick -= click;
+                list.CellDoubleClick -= pick;
+                list.KeyDown -= enter;
+                ComboCloseUp?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), editor, row, column));
+                Controls.Remove(editor);
+            });
         }
 
         /// <summary>Closes the open sub-editor when a mouse button goes down outside it and outside the grid (which handles its own clicks).</summary>

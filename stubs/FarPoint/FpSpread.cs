@@ -493,6 +493,18 @@ namespace FarPoint.Win.Spread
             Invalidate();
         }
 
+        /// <summary>The first column a column viewport of a row viewport shows (the column bands are the same in each row band).</summary>
+        public void SetViewportLeftColumn(int rowViewportIndex, int columnViewportIndex, int column) => SetViewportLeftColumn(columnViewportIndex, column);
+
+        /// <summary>The viewport the keyboard works in; the stand-in keeps it.</summary>
+        public void SetActiveViewport(int rowViewportIndex, int columnViewportIndex, int subViewportIndex)
+        {
+            activeRowViewport = rowViewportIndex;
+            activeColumnViewport = columnViewportIndex;
+        }
+
+        private int activeRowViewport, activeColumnViewport;
+
         /// <summary>The first column a column viewport shows; the first viewport follows the scroll bar.</summary>
         public void SetViewportLeftColumn(int columnViewportIndex, int column)
         {
@@ -686,13 +698,14 @@ namespace FarPoint.Win.Spread
             if (head.Width > 0)
             {
                 PaintRowHeader(g, sheet, r, head);
-                if (sheet.HasChildRows(r))
+                var group = sheet.FindRangeGroup(r);
+                if (sheet.HasChildRows(r) || group != null)
                 {
                     var box = new Rectangle(head.X + 3, head.Y + (head.Height - 9) / 2, 8, 8);
                     g.FillRectangle(Brushes.White, box);
                     g.DrawRectangle(Pens.Black, box);
                     g.DrawLine(Pens.Black, box.X + 2, box.Y + 4, box.Right - 2, box.Y + 4);
-                    if (!sheet.IsRowExpanded(r)) g.DrawLine(Pens.Black, box.X + 4, box.Y + 2, box.X + 4, box.Bottom - 2);
+                    if (group != null ? !group.Expanded : !sheet.IsRowExpanded(r)) g.DrawLine(Pens.Black, box.X + 4, box.Y + 2, box.X + 4, box.Bottom - 2);
                 }
             }
             for (int c = 0; c < sheet.ColumnCount; c++)
@@ -793,11 +806,20 @@ namespace FarPoint.Win.Spread
             var lines = PlaceLines();
             if (e.Button == MouseButtons.Left)
                 foreach (var line in lines)
-                    if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.X && e.X < line.X + line.Sheet.RowHeaderWidth
-                        && e.Y >= FixedTop && line.Sheet.HasChildRows(line.Row))
+                    if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.X && e.X < line.X + line.Sheet.RowHeaderWidth && e.Y >= FixedTop)
                     {
-                        line.Sheet.ExpandRow(line.Row, !line.Sheet.IsRowExpanded(line.Row));
-                        return;
+                        var group = line.Sheet.FindRangeGroup(line.Row);
+                        if (group != null)
+                        {
+                            group.Expanded = !group.Expanded;
+                            Invalidate();
+                            return;
+                        }
+                        if (line.Sheet.HasChildRows(line.Row))
+                        {
+                            line.Sheet.ExpandRow(line.Row, !line.Sheet.IsRowExpanded(line.Row));
+                            return;
+                        }
                     }
             var cell = CellAt(e.Location);
             if (closePopUp != null)

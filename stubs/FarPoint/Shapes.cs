@@ -18,7 +18,7 @@ namespace FarPoint.Win.Spread.DrawingSpace
         }
 
         /// <summary>Where the shape stands over the sheet's cells, as it was set when the shape was added.</summary>
-        internal Point SheetLocation;
+        internal Point SheetLocation { get; set; }
 
         public new Picture BackgroundImage { get; set; }
         public IBorder Border { get; set; }

@@ -39,7 +39,11 @@ namespace FarPoint.Win.Spread
             }
         }
 
-        private void OnDataChanged(object sender, SheetDataModelEventArgs e) => sheet.Invalidate();
+        private void OnDataChanged(object sender, SheetDataModelEventArgs e)
+        {
+            sheet.Invalidate();
+            sheet.OnCellsChanged(e);
+        }
 
         public ISheetStyleModel Style { get; }
         public ISheetSpanModel ColumnHeaderSpan => sheet.ColumnHeader.Spans;
@@ -53,6 +57,21 @@ namespace FarPoint.Win.Spread
         public ISheetSelectionModel Selection { get; }
         public DefaultSheetAxisModel ColumnAxis { get; }
         public DefaultSheetAxisModel RowAxis { get; }
+    }
+
+    public delegate void SheetViewEventHandler(object sender, SheetViewEventArgs e);
+
+    /// <summary>Tells which cell of a sheet changed.</summary>
+    public class SheetViewEventArgs : System.EventArgs
+    {
+        public SheetViewEventArgs(int row, int column)
+        {
+            Row = row;
+            Column = column;
+        }
+
+        public int Row { get; }
+        public int Column { get; }
     }
 
     /// <summary>The column header band of a sheet.</summary>
@@ -89,6 +108,9 @@ namespace FarPoint.Win.Spread
 
         /// <summary>How many rows the header band has; the column labels stand in its last row.</summary>
         public int RowCount { get; set; } = 1;
+
+        /// <summary>What a column's label shows where none is set: its letters, or (Blank) nothing.</summary>
+        public HeaderAutoText AutoText { get; set; } = HeaderAutoText.Letters;
         public StyleInfo DefaultStyle { get; } = new StyleInfo();
         public Cells Cells { get; }
 
@@ -242,6 +264,7 @@ namespace FarPoint.Win.Spread
             HorizontalGridLine = VerticalGridLine = new GridLine(GridLineType.Flat);
             expandedRows.Clear();
             childViews.Clear();
+            formulaResults?.Clear();
             Invalidate();
         }
 
@@ -255,6 +278,64 @@ namespace FarPoint.Win.Spread
         public StyleInfo DefaultStyle { get; private set; }
         public AlternatingRows AlternatingRows { get; private set; }
         public NamedStyleCollection NamedStyles { get; private set; }
+
+        /// <summary>A cell's value changed: one set, or a formula's result that followed it.</summary>
+        public event SheetViewEventHandler CellChanged;
+
+        private readonly Dictionary<(int, int), object> formulaResults = new Dictionary<(int, int), object>();
+
+        internal void OnCellsChanged(SheetDataModelEventArgs e)
+        {
+            if (CellChanged == null) return;
+            if (e.Type == SheetDataModelEventType.CellsUpdated)
+                for (int r = e.Row; r < e.Row + e.RowCount; r++)
+                    for (int c = e.Column; c < e.Column + e.ColumnCount; c++) CellChanged(this, new SheetViewEventArgs(r, c));
+            var formulaCells = new List<(int, int)>((Models.Data as DefaultSheetDataModel)?.FormulaCells ?? new (int, int)[0]);
+            foreach (var column in columnAxis.Formulas)
+                for (int r = 0; r < RowCount; r++) formulaCells.Add((r, column));
+            foreach (var cell in formulaCells)
+            {
+                var value = GetValue(cell.Item1, cell.Item2);
+                if (formulaResults.TryGetValue(cell, out var before) && Equals(before, value)) continue;
+                formulaResults[cell] = value;
+                CellChanged(this, new SheetViewEventArgs(cell.Item1, cell.Item2));
+            }
+        }
+
+        public HeaderAutoText RowHeaderAutoText
+        {
+            get => RowHeader.AutoText;
+            set => RowHeader.AutoText = value;
+        }
+
+        /// <summary>How many selected blocks the sheet has.</summary>
+        public int SelectionCount => Models.Selection.Count;
+
+        public Cell ActiveCell => Cells[ActiveRowIndex, ActiveColumnIndex];
+
+        /// <summary>Columns kept in view at the left; the stand-in keeps the count.</summary>
+        public int FrozenColumnCount { get; set; }
+
+        /// <summary>Whether binding makes a column for each of the source's columns; otherwise BindDataColumn ties columns to fields.</summary>
+        public bool AutoGenerateColumns
+        {
+            get => ((DefaultSheetDataModel)Models.Data).AutoGenerateColumns;
+            set => ((DefaultSheetDataModel)Models.Data).AutoGenerateColumns = value;
+        }
+
+        /// <summary>Shows a field of the bound source in a column.</summary>
+        public void BindDataColumn(int column, string dataField)
+        {
+            ((DefaultSheetDataModel)Models.Data).BindDataColumn(column, dataField);
+            Invalidate();
+        }
+
+        /// <summary>Whether the bound sheet offers a new row at its end, which a value typed into it adds to the source.</summary>
+        public bool DataAllowAddNew
+        {
+            get => GetDataView(false)?.AllowNew ?? false;
+            set { if (GetDataView(false) != null) GetDataView(false).AllowNew = value; Invalidate(); }
+        }
         public Row ActiveRow => Rows[ActiveRowIndex];
         public Column ActiveColumn => Columns[ActiveColumnIndex];
 
@@ -480,7 +561,7 @@ namespace FarPoint.Win.Spread
             return columnAxis.GetSize(column);
         }
 
-        internal int GetRowHeight(int row) => rowAxis.GetSize(row);
+        internal int GetRowHeight(int row) => Folded(row) ? 0 : rowAxis.GetSize(row);
         internal int RowHeaderWidth
         {
             get
@@ -564,6 +645,7 @@ namespace FarPoint.Win.Spread
             if (set != null) return set.ToString();
             var name = DataAutoHeadings ? (Models.Data as DefaultSheetDataModel)?.GetColumnName(column) : null;
             if (name != null) return name;
+            if (ColumnHeader.AutoText == HeaderAutoText.Blank) return null;
             string letters = "";
             for (int c = column + 1; c > 0; c = (c - 1) / 26) letters = (char)('A' + (c - 1) % 26) + letters;
             return letters;

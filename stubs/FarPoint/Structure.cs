@@ -74,6 +74,27 @@ namespace FarPoint.Win.Spread
         }
 
         public void AddColumns(int column, int count) => Move(false, column, count);
+        public void RemoveColumns(int column, int count) => Move(false, column, -count);
+
+        /// <summary>A row range group: the rows after Start up to Start + Count, folded away while it is collapsed.</summary>
+        internal class RangeGroup
+        {
+            public int Start, Count;
+            public bool Expanded = true;
+        }
+
+        internal readonly List<RangeGroup> RowRangeGroups = new List<RangeGroup>();
+
+        internal void AddRangeGroup(int index, int count)
+        {
+            RowRangeGroups.Add(new RangeGroup { Start = index, Count = count });
+            Invalidate();
+        }
+
+        internal RangeGroup FindRangeGroup(int row) => RowRangeGroups.Find(g => g.Start == row && g.Count > 0);
+
+        /// <summary>Whether a collapsed range group folds a row away.</summary>
+        internal bool Folded(int row) => RowRangeGroups.Exists(g => !g.Expanded && row > g.Start && row <= g.Start + g.Count);
         public void AddRows(int row, int count) => Move(true, row, count);
         public void RemoveRows(int row, int count) => Move(true, row, -count);
 

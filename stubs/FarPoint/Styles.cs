@@ -109,6 +109,8 @@ namespace FarPoint.Win.Spread
             }
         }
 
+        public AlternatingRow Get(int index) => this[index];
+
         /// <summary>How many styles the stripe repeats.</summary>
         public int Count
         {

@@ -101,7 +101,7 @@ namespace FarPoint.Win.Spread.CellType
                 default: flags |= TextFormatFlags.VerticalCenter; break;
             }
             var font = appearance.Font ?? Control.DefaultFont;
-            switch (Orientation)
+            switch (TextRunning)
             {
                 case FarPoint.Win.TextOrientation.TextHorizontal:
                     TextRenderer.DrawText(g, text, font, r, appearance.ForeColor, flags);
@@ -113,7 +113,7 @@ namespace FarPoint.Win.Spread.CellType
                     break;
                 default:
                     // Turned text: drawn across a rectangle as long as the cell is high, then turned about the cell's centre.
-                    float angle = Orientation == FarPoint.Win.TextOrientation.TextVertical ? 270 : Orientation == FarPoint.Win.TextOrientation.TextVerticalFlipped ? 90 : Orientation == FarPoint.Win.TextOrientation.TextHorizontalFlipped ? 180 : -RotationAngle;
+                    float angle = TextRunning == FarPoint.Win.TextOrientation.TextVertical ? 270 : TextRunning == FarPoint.Win.TextOrientation.TextVerticalFlipped ? 90 : TextRunning == FarPoint.Win.TextOrientation.TextHorizontalFlipped ? 180 : -RotationAngle;
                     var state = g.Save();
                     g.TranslateTransform(r.X + r.Width / 2f, r.Y + r.Height / 2f);
                     g.RotateTransform(angle);
@@ -126,7 +126,7 @@ namespace FarPoint.Win.Spread.CellType
         }
 
         /// <summary>How the text runs; text cell types set it.</summary>
-        internal virtual FarPoint.Win.TextOrientation Orientation => FarPoint.Win.TextOrientation.TextHorizontal;
+        internal virtual FarPoint.Win.TextOrientation TextRunning => FarPoint.Win.TextOrientation.TextHorizontal;
         internal virtual float RotationAngle => 0;
 
         public virtual bool CanBeOverflown() => true;
@@ -167,6 +167,17 @@ namespace FarPoint.Win.Spread.CellType
         public LeadingZero LeadingZero { get; set; }
         public bool SpinButton { get; set; }
 
+        /// <summary>The range a typed value must lie in.</summary>
+        public double MinimumValue { get; set; } = double.MinValue;
+        public double MaximumValue { get; set; } = double.MaxValue;
+
+        /// <summary>The number typed, checked against the range.</summary>
+        internal object Check(object value)
+        {
+            if (value is double d && (d < MinimumValue || d > MaximumValue)) throw new FormatException();
+            return value;
+        }
+
         /// <summary>With SpinButton, a small up/down button at the right of the active cell.</summary>
         internal override void PaintButtons(Graphics g, Rectangle r)
         {
@@ -177,7 +188,7 @@ namespace FarPoint.Win.Spread.CellType
 
         /// <summary>A number as the culture writes it, with or without its group, currency and percent signs.</summary>
         internal override object Parse(string text) =>
-            text.Trim().Length == 0 ? null : (object)double.Parse(text.Replace(CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, ""), NumberStyles.Any, CultureInfo.CurrentCulture);
+            Check(text.Trim().Length == 0 ? null : (object)double.Parse(text.Replace(CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, ""), NumberStyles.Any, CultureInfo.CurrentCulture));
 
         internal override string EditText(object value) =>
             value is IConvertible c && c.GetTypeCode() >= TypeCode.SByte && c.GetTypeCode() <= TypeCode.Decimal
@@ -212,12 +223,15 @@ namespace FarPoint.Win.Spread.CellType
         public bool ShowCurrencySymbol { get; set; } = true;
         public CurrencyNegativeFormat NegativeFormat { get; set; }
 
+        /// <summary>The symbol shown; null shows the culture's.</summary>
+        public string CurrencySymbol { get; set; }
+
         internal override string Format(object value)
         {
             var text = base.Format(value);
             if (!ShowCurrencySymbol || text == null || !double.TryParse(text, NumberStyles.Any, CultureInfo.CurrentCulture, out _)) return text;
-            var format = CultureInfo.CurrentCulture.NumberFormat;
-            return text.StartsWith("-") ? "-" + format.CurrencySymbol + text.Substring(1) : format.CurrencySymbol + text;
+            var symbol = CurrencySymbol ?? CultureInfo.CurrentCulture.NumberFormat.CurrencySymbol;
+            return text.StartsWith("-") ? "-" + symbol + text.Substring(1) : symbol + text;
         }
     }
 }
@@ -284,7 +298,7 @@ namespace FarPoint.Win.Spread.CellType
     {
         public FarPoint.Win.TextOrientation TextOrientation { get; set; }
         public int TextRotationAngle { get; set; }
-        internal override FarPoint.Win.TextOrientation Orientation => TextOrientation;
+        internal override FarPoint.Win.TextOrientation TextRunning => TextOrientation;
         internal override float RotationAngle => TextRotationAngle;
     }
 

@@ -85,8 +85,8 @@ namespace FarPoint.Win.Spread.CellType
 
         internal override object Parse(string text)
         {
-            var number = base.Parse(text);
-            return number == null ? null : (object)((double)number / 100);
+            var number = text.Trim().Length == 0 ? null : (object)(double.Parse(text.Replace(CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, ""), NumberStyles.Any, CultureInfo.CurrentCulture) / 100);
+            return Check(number);
         }
 
         internal override string EditText(object value) =>
@@ -204,6 +204,67 @@ namespace FarPoint.Win.Spread.CellType
             if (Picture != null) g.DrawImage(Picture, r.X + (r.Width - Picture.Width) / 2, r.Y + (r.Height - Picture.Height) / 2, Picture.Width, Picture.Height);
             if (!string.IsNullOrEmpty(Text))
                 TextRenderer.DrawText(g, Text, appearance.Font ?? Control.DefaultFont, r, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+        }
+    }
+}
+
+namespace FarPoint.Win.Spread.CellType
+{
+    /// <summary>The control over a cell while its drop-down is open; SubEditor is the drop-down itself.</summary>
+    public class GeneralEditor : TextBox
+    {
+        public GeneralEditor() => ReadOnly = true;
+        public Control SubEditor { get; internal set; }
+    }
+
+    /// <summary>
+    /// A list of a data source's rows to pick from, in a grid of their own that drops down below
+    /// the cell: the cell keeps the picked row's DataColumnName field and shows its ColumnEditName
+    /// field.
+    /// </summary>
+    public class MultiColumnComboBoxCellType : BaseCellType
+    {
+        private GeneralEditor dropDown;
+
+        public string ColumnEditName { get; set; }
+        public string DataColumnName { get; set; }
+        public int ListWidth { get; set; }
+        public int MaxDrop { get; set; } = 8;
+        public object DataSourceList { get; set; }
+
+        /// <summary>The source's rows, in the order the list shows them.</summary>
+        internal System.Data.DataView List =>
+            DataSourceList is System.Data.DataView view ? view : DataSourceList is System.Data.DataTable table ? table.DefaultView
+            : DataSourceList is System.Data.DataSet set && set.Tables.Count > 0 ? set.Tables[0].DefaultView : null;
+
+        /// <summary>The editor and its list grid, made the first time the list drops down and kept after.</summary>
+        internal GeneralEditor GetDropDown()
+        {
+            if (dropDown != null) return dropDown;
+            var sheet = new SheetView { OperationMode = OperationMode.SingleSelect };
+            sheet.DataSource = new System.Data.DataView(List.Table, List.RowFilter, List.Sort, List.RowStateFilter) { AllowNew = false };
+            var list = new FpSpread();
+            list.Sheets.Add(sheet);
+            return dropDown = new GeneralEditor { SubEditor = list };
+        }
+
+        internal override bool Editable => false;
+        internal override bool AlignsRight(object value) => false;
+
+        internal override string Format(object value)
+        {
+            var rows = List;
+            if (rows == null || value == null || value is DBNull || DataColumnName == null || ColumnEditName == null) return base.Format(value);
+            foreach (System.Data.DataRowView row in rows)
+                if (Equals(row[DataColumnName], value) || Convert.ToString(row[DataColumnName]) == Convert.ToString(value)) return Convert.ToString(row[ColumnEditName]);
+            return base.Format(value);
+        }
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            var button = new Rectangle(r.Right - SystemInformation.VerticalScrollBarWidth, r.Y, SystemInformation.VerticalScrollBarWidth, r.Height);
+            base.PaintCell(g, new Rectangle(r.X, r.Y, r.Width - button.Width, r.Height), appearance, value, isSelected, isLocked, zoomFactor);
+            ControlPaint.DrawComboButton(g, button, ButtonState.Normal);
         }
     }
 }

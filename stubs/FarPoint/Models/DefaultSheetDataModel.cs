@@ -118,9 +118,28 @@ namespace FarPoint.Win.Spread.Model
                     View = null;
                     break;
             }
+            if (watched != null) watched.ListChanged -= OnListChanged;
+            watched = View;
+            if (View != null) View.ListChanged += OnListChanged;
             columns = new List<int>();
-            for (int c = 0; View != null && c < View.Table.Columns.Count; c++) columns.Add(c);
+            for (int c = 0; View != null && c < (AutoGenerateColumns ? View.Table.Columns.Count : columnCount); c++) columns.Add(AutoGenerateColumns ? c : -1);
             OnChanged(new SheetDataModelEventArgs(-1, -1, -1, -1, SheetDataModelEventType.ModelChanged));
+        }
+
+        private DataView watched;
+
+        /// <summary>A change of the bound rows made elsewhere shows on the sheet.</summary>
+        private void OnListChanged(object sender, System.ComponentModel.ListChangedEventArgs e) =>
+            OnChanged(new SheetDataModelEventArgs(-1, -1, -1, -1, SheetDataModelEventType.ModelChanged));
+
+        /// <summary>Whether binding makes a column for each of the source's columns.</summary>
+        public bool AutoGenerateColumns { get; set; } = true;
+
+        /// <summary>Ties a column of the sheet to a field of the bound source.</summary>
+        internal void BindDataColumn(int column, string dataField)
+        {
+            while (columns.Count <= column) columns.Add(-1);
+            columns[column] = View?.Table.Columns.IndexOf(dataField) ?? -1;
         }
 
         private int TableColumn(int column) => View != null && column >= 0 && column < columns.Count ? columns[column] : -1;
@@ -160,7 +179,14 @@ namespace FarPoint.Win.Spread.Model
 
         public void SetValue(int row, int column, object value)
         {
-            if (IsBound(row, column)) View[row][TableColumn(column)] = value ?? System.DBNull.Value;
+            if (View != null && View.AllowNew && row == View.Count && TableColumn(column) >= 0)
+            {
+                // A value put into the new row at the end adds a row to the source.
+                var added = View.AddNew();
+                added[TableColumn(column)] = value ?? System.DBNull.Value;
+                added.EndEdit();
+            }
+            else if (IsBound(row, column)) View[row][TableColumn(column)] = value ?? System.DBNull.Value;
             else if (value == null || value is System.DBNull) values.Remove((row, column));
             else values[(row, column)] = value;
             OnChanged(new SheetDataModelEventArgs(row, column, 1, 1, SheetDataModelEventType.CellsUpdated));
@@ -172,6 +198,8 @@ namespace FarPoint.Win.Spread.Model
             else items[(row, column)] = value;
             OnChanged(new SheetDataModelEventArgs(row, column, 1, 1, SheetDataModelEventType.CellsUpdated));
         }
+
+        internal IEnumerable<(int, int)> FormulaCells => formulas.Keys;
 
         public string GetFormula(int row, int column) => formulas.TryGetValue((row, column), out var f) ? (string)f : "";
         public void SetFormula(int row, int column, string value) => Set(formulas, row, column, value);

@@ -61,6 +61,16 @@ namespace FarPoint.Win.Spread.Model
 
         internal void Move(System.Func<int, int?> map) => Structure.Rekey(items, map);
 
+        /// <summary>The columns (or rows) that hold a formula of their own.</summary>
+        internal IEnumerable<int> Formulas
+        {
+            get
+            {
+                foreach (var pair in items)
+                    if (pair.Value.Formula != null) yield return pair.Key;
+            }
+        }
+
         /// <summary>On a sheet's column axis: lets equal neighbouring values of the column show as one cell.</summary>
         public void SetMergePolicy(int index, MergePolicy policy)
         {

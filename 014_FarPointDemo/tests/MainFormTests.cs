@@ -1,0 +1,189 @@
+using System;
+using System.Collections.Generic;
+using System.Data;
+using System.Drawing;
+using System.Linq;
+using System.Reflection;
+using System.Windows.Forms;
+using FarPoint.Win.Spread;
+using FarPoint.Win.Spread.CellType;
+using Microsoft.Win32;
+using Mono.Data.Sqlite;
+using Xunit;
+
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
+namespace FarPoint.Demo.Tests
+{
+    /// <summary>
+    /// The order window as the main window opens it, over Common/nwind.sql: entering an order,
+    /// picking its products, editing one, and its invoice.
+    /// </summary>
+    public class MainFormTests : IDisposable
+    {
+        private readonly MainForm main = new MainForm();
+
+        public MainFormTests()
+        {
+            main.Show();
+            Application.DoEvents();
+        }
+
+        public void Dispose() => main.Dispose();
+
+        private static T Field<T>(object owner, string name) =>
+            (T)owner.GetType().GetField(name, BindingFlags.NonPublic | BindingFlags.Instance).GetValue(owner);
+
+        private static void Raise(object target, string method, EventArgs e) =>
+            target.GetType().GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(target, new object[] { e });
+
+        private static MouseEventArgs At(FpSpread spread, int row, int column, int clicks = 1)
+        {
+            var cell = spread.GetCellRectangle(0, 0, row, column);
+            return new MouseEventArgs(MouseButtons.Left, clicks, cell.X + cell.Width / 2, cell.Y + cell.Height / 2, 0);
+        }
+
+        private static void ClickCell(FpSpread spread, int row, int column)
+        {
+            Raise(spread, "OnMouseDown", At(spread, row, column));
+            Raise(spread, "OnMouseUp", At(spread, row, column));
+        }
+
+        /// <summary>Runs an action, closing each modal window it opens (a message box, a dialog); returns their texts.</summary>
+        private static List<string> Answering(Action action)
+        {
+            var captions = new List<string>();
+            using (var timer = new Timer { Interval = 50 })
+            {
+                timer.Tick += (s, e) =>
+                {
+                    foreach (var open in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToList())
+                    {
+                        captions.Add(open.Text);
+                        open.Close();
+                    }
+                };
+                timer.Start();
+                action();
+                Application.DoEvents();
+            }
+            return captions;
+        }
+
+        private Orders Open(string button)
+        {
+            ((ToolStripButton)Field<ToolStrip>(main, "toolStrip1").Items[button]).PerformClick();
+            Application.DoEvents();
+            return main.MdiChildren.OfType<Orders>().Last();
+        }
+
+        /// <summary>Drops down a line's product list and picks a product by its name with a click and a double click.</summary>
+        private static List<string> PickProduct(Orders form, int row, string product)
+        {
+            var lines = Field<FpSpread>(form, "listSpread");
+            return Answering(() =>
+            {
+                ClickCell(lines, row, 0);
+                var list = (FpSpread)lines.Controls.OfType<GeneralEditor>().Single().SubEditor;
+                int item = Enumerable.Range(0, list.ActiveSheet.RowCount).Single(r => list.ActiveSheet.Cells[r, 1].Text == product);
+                ClickCell(list, item, 1);
+                Raise(list, "OnMouseDoubleClick", At(list, item, 1, 2));
+            });
+        }
+
+        private static DataTable Query(string sql)
+        {
+            string folder = (string)Registry.ClassesRoot.OpenSubKey("FarPoint.Win.Spread\\Common").GetValue("v52005");
+            using (var cn = new SqliteConnection("Data Source=" + folder + "nwind.db"))
+            {
+                cn.Open();
+                var table = new DataTable();
+                using (var reader = new SqliteCommand(sql, cn).ExecuteReader()) table.Load(reader);
+                return table;
+            }
+        }
+
+        [Fact]
+        public void ANewOrderIsSavedWithItsDetailsAndListed()
+        {
+            var form = Open("btnNew");
+            Field<ComboBox>(form, "billCombo").SelectedIndex = 1;
+            Field<ComboBox>(form, "salesCombo").SelectedIndex = 2;
+            Field<RadioButton>(form, "radioUnited").Checked = true;
+            PickProduct(form, 0, "Barley Tea");
+            PickProduct(form, 1, "Fig Jam");
+            Assert.Equal(new[] { "新订单" }, Answering(() => Field<Button>(form, "btnOK").PerformClick()));
+
+            var order = Query("SELECT OrderID, CustomerID, EmployeeID, ShipVia, ShipName FROM Orders ORDER BY OrderID DESC LIMIT 1").Rows[0];
+            Assert.Equal("BOLTS", order["CustomerID"]);
+            Assert.Equal(3, Convert.ToInt32(order["EmployeeID"]));
+            Assert.Equal(2, Convert.ToInt32(order["ShipVia"]));
+            var details = Query("SELECT ProductID, UnitPrice, Quantity, Discount FROM [Order Details] WHERE OrderID = " + order["OrderID"] + " ORDER BY ProductID");
+            Assert.Equal(new[] { 2.0, 19, 1, 0, 6, 25, 1, 0 }, details.Rows.Cast<DataRow>().SelectMany(r => r.ItemArray.Select(Convert.ToDouble)));
+
+            var listed = main.Controls.OfType<FpSpread>().Single().ActiveSheet;
+            int last = listed.RowCount - 1;
+            Assert.Equal(Convert.ToInt32(order["OrderID"]), Convert.ToInt32(listed.GetValue(last, 0)));
+            Assert.Equal("BOLTS", listed.GetValue(last, 1));
+        }
+
+        [Fact]
+        public void AProductFillsItsLineAndTheSubtotalAndTheSameProductTwiceIsRefused()
+        {
+            var form = Open("btnNew");
+            var sheet = Field<FpSpread>(form, "listSpread").ActiveSheet;
+            PickProduct(form, 0, "Honey Cake");
+            Assert.Equal(40.0, Convert.ToDouble(sheet.GetValue(0, 1)));
+            Assert.Equal(1, Convert.ToInt32(sheet.GetValue(0, 2)));
+            Assert.Equal(0, Convert.ToInt32(sheet.GetValue(0, 3)));
+            Assert.Equal(40.0, Convert.ToDouble(sheet.GetValue(0, 4)));
+            Assert.Equal(40m.ToString("C"), Field<TextBox>(form, "txtSub").Text);
+
+            Assert.Equal(new[] { "选择重复" }, PickProduct(form, 1, "Honey Cake"));
+            Assert.Equal("", sheet.Cells[1, 0].Text);
+            Assert.Equal("", sheet.Cells[1, 1].Text);
+        }
+
+        [Fact]
+        public void AnEditedQuantityIsSavedAndCancelAsksFirst()
+        {
+            var listed = main.Controls.OfType<FpSpread>().Single();
+            ClickCell(listed, 2, 1);
+            var form = Open("btnEdit");
+            var lines = Field<FpSpread>(form, "listSpread");
+            ClickCell(lines, 0, 2);
+            Raise(lines, "OnKeyPress", new KeyPressEventArgs('7'));
+            lines.EditingControl.Text = "7";
+            typeof(FpSpread).GetMethod("ProcessCmdKey", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(lines, new object[] { new Message(), Keys.Enter });
+            Assert.Equal(new[] { "确定" }, Answering(() => Field<Button>(form, "btnCancel").PerformClick()));
+
+            Assert.Equal(new[] { "保存修改" }, Answering(() => Field<Button>(form, "btnOK").PerformClick()));
+            Assert.Equal(7, Convert.ToInt32(Query("SELECT Quantity FROM [Order Details] WHERE OrderID = 10250 ORDER BY ProductID").Rows[0][0]));
+            Assert.Equal("BOLTS", Query("SELECT CustomerID FROM Orders WHERE OrderID = 10250").Rows[0][0]);
+        }
+
+        [Fact]
+        public void TheInvoiceShowsTheOrdersAddressesAndLines()
+        {
+            ClickCell(main.Controls.OfType<FpSpread>().Single(), 0, 1);
+            var form = Open("btnEdit");
+            Invoice invoice = null;
+            Answering(() =>
+            {
+                using (var timer = new Timer { Interval = 20 })
+                {
+                    timer.Tick += (s, e) => invoice = invoice ?? Application.OpenForms.OfType<Invoice>().FirstOrDefault();
+                    timer.Start();
+                    Field<Button>(form, "btnPrint").PerformClick();
+                }
+            });
+
+            var sheet = Field<FpSpread>(invoice, "invoiceSpread").ActiveSheet;
+            Assert.Equal("1 First St", sheet.Cells[3, 0].Text);
+            Assert.Equal("Berlin", sheet.Cells[4, 3].Text);
+            Assert.Equal("10248", sheet.Cells[7, 1].Text);
+            Assert.Equal("Apple Juice", sheet.Cells[12, 1].Text);
+            Assert.Equal("Barley Tea", sheet.Cells[13, 1].Text);
+        }
+    }
+}
