@@ -784,6 +784,17 @@ namespace FarPoint.Win.ResourcePortal
       }
 
       /// <summary>
+      /// Editing B3 of the RegularExpression sheet (index 16) starts with the pattern typed into
+      /// B2, so the check made when the edit ends follows B2, as the header text says.
+      /// </summary>
+      private void fpSpread1_EditModeOn(object sender, System.EventArgs e)
+      {
+         FarPoint.Win.Spread.SheetView sheet = this.fpSpread1.ActiveSheet;
+         if (this.fpSpread1.ActiveSheetIndex == 16 && sheet.ActiveRowIndex == 2 && sheet.ActiveColumnIndex == 1)
+            ((RegularExpressionCellType)sheet.Cells[2, 1].CellType).RegularExpression = sheet.Cells[1, 1].Text;
+      }
+
+      /// <summary>
       /// Runs once when the form loads. It first turns off inserting tabs from the tab strip,
       /// because the handlers address sheets by fixed index (15, 18 and the switch cases) and
       /// assume exactly these twenty sheets. Then it fills every tab.

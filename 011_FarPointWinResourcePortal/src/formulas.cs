@@ -82,7 +82,7 @@ namespace FarPoint.Win.ResourcePortal
 			fpSpread1.AllowUserFormulas = true;
 			aCurrency.DecimalPlaces = 2;
 			aCurrency.FixedPoint = true;
-			aCurrency.LeadingZero = CellType.LeadingZero.UseRegional;
+			aCurrency.LeadingZero = FarPoint.Win.Spread.CellType.LeadingZero.UseRegional;
 
 
 			// assign formulas
@@ -304,7 +304,7 @@ namespace FarPoint.Win.ResourcePortal
 			fpSpread1.Sheets[sheet].Cells[row, col].Value = amt;
 			currency.DecimalPlaces = 2;
 			currency.FixedPoint = true;
-			currency.LeadingZero = CellType.LeadingZero.UseRegional;
+			currency.LeadingZero = FarPoint.Win.Spread.CellType.LeadingZero.UseRegional;
 			fpSpread1.Sheets[sheet].Cells[row, col].CellType = currency;
 		}
 		/// <summary>

@@ -31,10 +31,10 @@ namespace FarPoint.Win.Spread
             sheet.Invalidate();
         }
 
-        public int Width
+        public float Width
         {
             get => axis.GetSize(Index);
-            set => SetAll(i => i.Size = value);
+            set => SetAll(i => i.Size = (int)value);
         }
 
         public bool Visible
@@ -144,10 +144,10 @@ namespace FarPoint.Win.Spread
             sheet.Invalidate();
         }
 
-        public int Height
+        public float Height
         {
             get => axis.GetSize(Index);
-            set => SetAll(i => i.Size = value);
+            set => SetAll(i => i.Size = (int)value);
         }
 
         public bool Visible
@@ -189,6 +189,7 @@ namespace FarPoint.Win.Spread
         }
 
         public Column this[int index] => new Column(sheet, axis, index, index);
+        public Column Get(int index) => this[index];
 
         public int Count
         {
@@ -219,7 +220,11 @@ namespace FarPoint.Win.Spread
 
         public Row this[int index] => new Row(sheet, axis, index, index);
         public Row this[int index, int index2] => new Row(sheet, axis, index, index2);
-        public int Count => sheet.RowCount;
+        public int Count
+        {
+            get => sheet.RowCount;
+            set => sheet.RowCount = value;
+        }
         public Row Default => new Row(sheet, axis, -1, -1);
 
         /// <summary>Groups the count rows after a row under it: a box on the row's header folds them away and back.</summary>

@@ -6,11 +6,41 @@ using System;
 using System.Drawing;
 using System.Windows.Forms;
 using FarPoint.Win.Spread.CellType;
+using FarPoint.Win.Spread.Model;
 
 namespace FarPoint.Win
 {
-    /// <summary>The list editor of combo cells.</summary>
-    public class FpCombo : ComboBox { }
+    /// <summary>The list editor of combo cells: pictures beside the items, or the looks of a list box, where its cell type has them.</summary>
+    public class FpCombo : ComboBox
+    {
+        private ImageList images;
+
+        internal void Show(ImageList images, ListBox looks)
+        {
+            this.images = images;
+            if (images == null && looks == null) return;
+            DrawMode = DrawMode.OwnerDrawFixed;
+            if (looks == null) return;
+            ItemHeight = looks.ItemHeight;
+            BackColor = looks.BackColor;
+            ForeColor = looks.ForeColor;
+        }
+
+        protected override void OnDrawItem(DrawItemEventArgs e)
+        {
+            e.DrawBackground();
+            if (e.Index < 0) return;
+            int x = e.Bounds.X + 2;
+            if (images != null && e.Index < images.Images.Count)
+            {
+                var image = images.Images[e.Index];
+                e.Graphics.DrawImage(image, x, e.Bounds.Y + (e.Bounds.Height - image.Height) / 2, image.Width, image.Height);
+                x += image.Width + 4;
+            }
+            TextRenderer.DrawText(e.Graphics, Items[e.Index].ToString(), Font, new Rectangle(x, e.Bounds.Y, e.Bounds.Right - x, e.Bounds.Height),
+                (e.State & DrawItemState.Selected) != 0 ? SystemColors.HighlightText : ForeColor, TextFormatFlags.VerticalCenter | TextFormatFlags.NoPrefix);
+        }
+    }
 }
 
 namespace FarPoint.Win.Spread
@@ -55,9 +85,40 @@ namespace FarPoint.Win.Spread
         public EditError EditError { get; }
     }
 
+    public delegate void SubEditorOpeningEventHandler(object sender, SubEditorOpeningEventArgs e);
+
+    /// <summary>A cell's drop-down is about to open: SubEditor is the control it shows (the list grid of a multi-column combo).</summary>
+    public class SubEditorOpeningEventArgs : EventArgs
+    {
+        public SubEditorOpeningEventArgs(SpreadView view, Control subEditor, int row, int column)
+        {
+            View = view;
+            SubEditor = subEditor;
+            Row = row;
+            Column = column;
+        }
+
+        public SpreadView View { get; }
+        public Control SubEditor { get; }
+        public int Row { get; }
+        public int Column { get; }
+        public bool Cancel { get; set; }
+    }
+
+    public delegate void ErrorEventHandler(object sender, ErrorEventArgs e);
+
+    /// <summary>What went wrong inside the grid; the stand-in raises no such errors.</summary>
+    public class ErrorEventArgs : EventArgs
+    {
+        public ErrorEventArgs(string message) => Message = message;
+        public string Message { get; }
+    }
+
     public partial class FpSpread
     {
         public event EditorNotifyEventHandler ComboCloseUp;
+        public event SubEditorOpeningEventHandler SubEditorOpening;
+        public event ErrorEventHandler Error;
 
         /// <summary>The user picked another item in a combo cell's list; EditingControl is the list.</summary>
         public event EditorNotifyEventHandler ComboSelChange;
@@ -127,8 +188,9 @@ namespace FarPoint.Win.Spread
             editRow = row;
             editColumn = column;
             editStartText = typed == null ? control.Text : null;
+            editChanged = false;
             EditingControl = control;
-            control.TextChanged += OnEditChanged;
+            Watch(control, true);
             control.LostFocus += OnEditorLostFocus;
             cellEditor.EditingStopped += OnEditorStopped;
             cellEditor.EditingCanceled += OnEditorCanceled;
@@ -140,7 +202,33 @@ namespace FarPoint.Win.Spread
             return true;
         }
 
-        private void OnEditChanged(object sender, EventArgs e) =>
+        /// <summary>Hooks (or unhooks) EditChange to the editor's change: a list's choice, a slider's move, or else its text.</summary>
+        private void Watch(Control control, bool on)
+        {
+            if (control is ComboBox list)
+            {
+                if (on) list.SelectedIndexChanged += OnEditChanged;
+                else list.SelectedIndexChanged -= OnEditChanged;
+            }
+            else if (control is TrackBar slider)
+            {
+                if (on) slider.ValueChanged += OnEditChanged;
+                else slider.ValueChanged -= OnEditChanged;
+            }
+            else if (on) control.TextChanged += OnEditChanged;
+            else control.TextChanged -= OnEditChanged;
+        }
+
+        /// <summary>Whether the editor reported a change since the edit began.</summary>
+        private bool editChanged;
+
+        private void OnEditChanged(object sender, EventArgs e)
+        {
+            editChanged = true;
+            OnEditChange();
+        }
+
+        private void OnEditChange() =>
             EditChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), EditingControl, editRow, editColumn));
 
         private void OnEditorLostFocus(object sender, EventArgs e)
@@ -166,11 +254,11 @@ namespace FarPoint.Win.Spread
             var control = EditingControl;
             editor = null;
             EditingControl = null;
-            control.TextChanged -= OnEditChanged;
+            Watch(control, false);
             control.LostFocus -= OnEditorLostFocus;
             cellEditor.EditingStopped -= OnEditorStopped;
             cellEditor.EditingCanceled -= OnEditorCanceled;
-            if (commit && control.Text != editStartText) Commit(cellEditor, control.Text);
+            if (commit && (control.Text != editStartText || editChanged)) Commit(cellEditor, control.Text);
             bool focused = control.ContainsFocus;
             Controls.Remove(control);
             if (focused) Focus();
@@ -234,22 +322,52 @@ namespace FarPoint.Win.Spread
             if (sheet.OperationMode == OperationMode.ReadOnly) return false;
             var rect = GetCellRectangle(0, 0, row, column);
             var type = sheet.GetCellType(row, column);
-            if (type is CheckBoxCellType)
+            if (type is CheckBoxCellType check)
             {
-                sheet.Cells[row, column].Value = !CheckBoxCellType.IsChecked(sheet.GetValue(row, column));
-                ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), null, row, column));
+                var value = check.NextValue(sheet.GetValue(row, column));
+                sheet.Cells[row, column].Value = value;
+                var box = new FpCheckBox { ThreeState = check.ThreeState, Checked = CheckBoxCellType.IsChecked(value) };
+                ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
                 return true;
             }
-            if (type is ButtonCellType)
+            if (type is ButtonCellType button)
             {
+                if (button.TwoState) sheet.Cells[row, column].Value = ButtonCellType.IsDown(sheet.GetValue(row, column)) ? 0 : 1;
                 ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), null, row, column));
                 return true;
             }
             if (type is MultiOptionCellType options && options.Items.Length > 0)
             {
-                sheet.Cells[row, column].Value = options.Orientation == RadioOrientation.Horizontal
-                    ? (at.X - rect.X) * options.Items.Length / Math.Max(1, rect.Width)
-                    : (at.Y - rect.Y) * options.Items.Length / Math.Max(1, rect.Height);
+                int chosen = options.ItemAt(rect, at);
+                sheet.Cells[row, column].Value = chosen;
+                var editor = new FpMultiOption { Value = chosen, VisualStyles = sheet.Cells[row, column].VisualStyles };
+                ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), editor, row, column));
+                return true;
+            }
+            if (type is HyperLinkCellType link)
+            {
+                string target;
+                using (var g = CreateGraphics()) target = link.TargetAt(g, rect, at, sheet.GetValue(row, column), CellAppearance(sheet, row, column));
+                ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), new FpHyperlink { Text = link.Text }, row, column));
+                if (!string.IsNullOrEmpty(target))
+                    try { System.Diagnostics.Process.Start(target); }
+                    catch (Exception e) when (e is System.ComponentModel.Win32Exception || e is InvalidOperationException || e is System.IO.FileNotFoundException) { }
+                return true;
+            }
+            if (type is ListBoxCellType list)
+            {
+                var value = list.ValueAt(rect, at, CellAppearance(sheet, row, column));
+                if (value != null) sheet.Cells[row, column].Value = value;
+                return true;
+            }
+            if (type is ColorPickerCellType picker && picker.Style != ColorPickerStyle.DisplayOnly)
+            {
+                if (StartEdit(null) && EditingControl is FpColorPicker colors) colors.DroppedDown = true;
+                return true;
+            }
+            if (type is SliderCellType slider)
+            {
+                if (StartEdit(null) && EditingControl is FpSlider track) track.Value = slider.ValueAt(rect, at);
                 return true;
             }
             if (type is MultiColumnComboBoxCellType multi)
@@ -260,14 +378,18 @@ namespace FarPoint.Win.Spread
             if (type is ComboBoxCellType combo)
             {
                 var box = new FpCombo { DropDownStyle = ComboBoxStyle.DropDownList, Bounds = rect, Font = Font };
-                box.Items.AddRange(combo.Items);
+                var items = combo.ListItems;
+                box.Items.AddRange(items);
+                box.Show(combo.ImageList, combo.ListControl as ListBox);
                 int index = combo.IndexOf(sheet.GetValue(row, column));
-                box.SelectedIndex = index < combo.Items.Length ? index : -1;
+                box.SelectedIndex = index < items.Length ? index : -1;
+                combo.Open = box;
                 box.SelectedIndexChanged += (s, e) => ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
                 box.DropDownClosed += (s, e) =>
                 {
                     sheet.Cells[row, column].Value = combo.ValueOf(box.SelectedIndex);
                     ComboCloseUp?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
+                    combo.Open = null;
                     Controls.Remove(box);
                     box.Dispose();
                 };
@@ -371,15 +493,21 @@ namespace FarPoint.Win.Spread
             closePopUp?.Invoke();
             var editor = combo.GetDropDown();
             var list = (FpSpread)editor.SubEditor;
+            var opening = new SubEditorOpeningEventArgs(GetRootWorkbook(), list, row, column);
+            SubEditorOpening?.Invoke(this, opening);
+            if (opening.Cancel) return;
             editor.Text = sheet.GetText(row, column) ?? "";
             editor.Bounds = rect;
             Controls.Add(editor);
             ComboDropDown?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), editor, row, column));
             CellClickEventHandler click = (s, e) =>
             {
+                // A grouping model shows heading rows, which pick nothing.
+                int picked = list.ActiveSheet.Models.Data is GroupDataModel groups ? groups.TargetRow(e.Row) : e.Row;
+                if (picked < 0) return;
                 list.ActiveSheet.SetActiveCell(e.Row, 0);
                 list.ActiveSheet.Models.Selection.SetSelection(e.Row, 0, 1, list.ActiveSheet.ColumnCount);
-                sheet.Cells[row, column].Value = combo.List[e.Row][combo.DataColumnName];
+                sheet.Cells[row, column].Value = combo.Picked = combo.List[picked][combo.ValueColumn];
                 editor.Text = sheet.GetText(row, column) ?? "";
                 ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), list, row, column));
             };

@@ -5,7 +5,7 @@ using System.Drawing;
 namespace FarPoint.Win
 {
     public enum RenderStyle { Normal, Stretch, Tile, StretchAndScale }
-    public enum HorizontalAlignment { Left, Center, Right }
+    public enum HorizontalAlignment { Left, Center, Right, Justify, Distributed }
     public enum VerticalAlignment { Top, Center, Bottom }
 
     /// <summary>Something that paints itself in a rectangle.</summary>
@@ -35,6 +35,10 @@ namespace FarPoint.Win
             horizontal = horizontalAlignment;
             vertical = verticalAlignment;
         }
+
+        public Picture(Image image) : this(image, RenderStyle.Normal) { }
+
+        public Picture(Image image, RenderStyle style) : this(image, style, Color.Empty, HorizontalAlignment.Center, VerticalAlignment.Center) { }
 
         /// <summary>A centred picture whose colours within the tolerance of the transparent colour are left out.</summary>
         public Picture(Image image, RenderStyle style, Color transparentColor, int transparencyTolerance)

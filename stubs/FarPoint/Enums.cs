@@ -6,6 +6,36 @@ namespace FarPoint.Win
 
     /// <summary>How a cell's text runs: across, turned, or one letter under the other (TopDown).</summary>
     public enum TextOrientation { TextHorizontal, TextHorizontalFlipped, TextVertical, TextVerticalFlipped, TextTopDown, TextTopDownRTL, TextRotateCustom }
+
+    /// <summary>Where a button's or check box's text stands beside its picture.</summary>
+    public enum ButtonTextAlign { TextRightPictLeft, TextLeftPictRight, TextTopPictBottom, TextBottomPictTop }
+
+    /// <summary>The states of a check box that each may have their own picture.</summary>
+    public enum CheckBoxPictureIndex { AllUnchecked, UncheckedIndeterminate, AllChecked, CheckedIndeterminate, AllGrayed, AllIndeterminate }
+
+    /// <summary>The states of an option button that each may have their own picture.</summary>
+    public enum RadioPictureType { Up, UpFocused, Down, DownFocused }
+
+    /// <summary>How a button's face is filled: one colour, or a gradient of its two colours.</summary>
+    public enum BackStyle { Normal, Gradient }
+
+    /// <summary>The side a combo's drop-down button stands on.</summary>
+    public enum ButtonAlign { Right, Left }
+
+    /// <summary>How typing in a combo finds an item; the stand-in keeps the setting.</summary>
+    public enum AutoSearch { None, SingleCharacter, MultipleCharacter }
+
+    /// <summary>Which way a progress bar fills.</summary>
+    public enum ProgressOrientation { Right, Left, Up, Down }
+
+    /// <summary>How a progress bar's fill is drawn: a plain bar, a bar of its two colours, or over its pictures.</summary>
+    public enum ProgressStyle { Horizontal, Vertical, Background, BackgroundPicture }
+
+    /// <summary>What a progress bar writes on itself.</summary>
+    public enum ProgressTextStyle { None, PercentComplete, TextCompleted, Text }
+
+    /// <summary>How a slider lies; a timeline has no track, only its ticks.</summary>
+    public enum SliderOrientation { Horizontal, Vertical, HorizontalTimeline, VerticalTimeline }
 }
 
 namespace FarPoint.Win.Spread
@@ -23,6 +53,15 @@ namespace FarPoint.Win.Spread
 
     /// <summary>Which scroll bars show a tip while they are dragged; the stand-in keeps the setting.</summary>
     public enum ScrollTipPolicy { Off, Horizontal, Vertical, Both }
+
+    /// <summary>Whether the sheet follows a scroll bar's thumb while it is dragged; the stand-in always does.</summary>
+    public enum ScrollBarTrackPolicy { Off, Horizontal, Vertical, Both }
+
+    /// <summary>What of a selected block is drawn; the stand-in draws selections as its renderer says.</summary>
+    public enum SelectionBlockOptions { None, Cells, Rows, Columns, Sheet }
+
+    /// <summary>Where a vertical scroll tip shows the row number: before the row's contents, after them, or not at all.</summary>
+    public enum ScrollingContentRowNumberPolicy { None, WhenFirstRowInWindow, WhenLastRowInWindow }
 }
 
 namespace FarPoint.Win.Spread.Model

@@ -203,6 +203,9 @@ namespace FarPoint.Win.Spread
         {
             public SheetView Sheet;
             public int Row, X, Y, Height;
+
+            /// <summary>The height of the row's preview band, at the foot of the line.</summary>
+            public int Preview;
             public Rectangle Clip;
             public bool Fixed;
         }
@@ -217,6 +220,9 @@ namespace FarPoint.Win.Spread
             vScroll.ValueChanged += (s, e) => Invalidate();
             hScroll.ValueChanged += (s, e) => Invalidate();
             hover.Tick += (s, e) => ShowTextTip();
+            vScroll.Scroll += (s, e) => ShowScrollTip(e, true);
+            hScroll.Scroll += (s, e) => ShowScrollTip(e, false);
+            Controls.Add(scrollTip);
             Controls.Add(vScroll);
             Controls.Add(hScroll);
         }
@@ -262,16 +268,19 @@ namespace FarPoint.Win.Spread
             }
         }
 
+        /// <summary>The two arrows at the start of the tab strip that page it by one tab.</summary>
+        private Rectangle TabArrow(int direction) => new Rectangle(direction < 0 ? 0 : 16, ClientSize.Height - BottomBar, 16, BottomBar);
+
+        /// <summary>A tab's place in the strip; a tab before LeftTab has no width.</summary>
         private Rectangle TabRectangle(int index)
         {
-            int x = 0;
+            int x = 32;
             using (var g = CreateGraphics())
-                for (int i = 0; ; i++)
-                {
-                    int w = TextRenderer.MeasureText(g, Sheets[i].SheetName ?? "", Font).Width + 16;
-                    if (i == index) return new Rectangle(x, ClientSize.Height - BottomBar, w, BottomBar);
-                    x += w;
-                }
+            {
+                for (int i = leftTab; i < index; i++) x += TextRenderer.MeasureText(g, Sheets[i].SheetName ?? "", Font).Width + 16;
+                int w = index < leftTab ? 0 : TextRenderer.MeasureText(g, Sheets[index].SheetName ?? "", Font).Width + 16;
+                return new Rectangle(x, ClientSize.Height - BottomBar, w, BottomBar);
+            }
         }
 
         private void PaintTabs(Graphics g)
@@ -280,7 +289,9 @@ namespace FarPoint.Win.Spread
             var strip = TabRectangle(0);
             g.SetClip(new Rectangle(0, strip.Y, TabStripWidth, strip.Height));
             g.FillRectangle(SystemBrushes.Control, 0, strip.Y, ClientSize.Width, strip.Height);
-            for (int i = 0; i < Sheets.Count; i++)
+            ControlPaint.DrawScrollButton(g, TabArrow(-1), ScrollButton.Left, leftTab > 0 ? ButtonState.Flat : ButtonState.Inactive);
+            ControlPaint.DrawScrollButton(g, TabArrow(1), ScrollButton.Right, leftTab < Sheets.Count - 1 ? ButtonState.Flat : ButtonState.Inactive);
+            for (int i = leftTab; i < Sheets.Count; i++)
             {
                 var tab = TabRectangle(i);
                 var back = tabs.TryGetValue(i, out var set) && !set.BackColor.IsEmpty ? set.BackColor : SystemColors.Control;
@@ -294,7 +305,23 @@ namespace FarPoint.Win.Spread
         public SheetView ActiveSheet => activeSheetIndex < Sheets.Count ? Sheets[activeSheetIndex] : null;
 
         public string About { get; set; }
+
+        /// <summary>Which scroll bars show a tip while dragged: the vertical one the top row (as the active sheet's ScrollingContentInfo says), the horizontal one the left column.</summary>
         public ScrollTipPolicy ScrollTipPolicy { get; set; }
+        public ScrollBarTrackPolicy ScrollBarTrackPolicy { get; set; }
+        public SelectionBlockOptions SelectionBlockOptions { get; set; }
+
+        /// <summary>Whether the tab strip offers a tab that adds a sheet; the stand-in offers none.</summary>
+        public bool TabStripInsertTab { get; set; }
+
+        private int leftTab;
+
+        /// <summary>The first tab the tab strip shows; the arrows at its left move it by one.</summary>
+        public int LeftTab
+        {
+            get => leftTab;
+            set { leftTab = Math.Max(0, Math.Min(value, Sheets.Count - 1)); Invalidate(); }
+        }
         public bool RetainSelectionBlock { get; set; }
         public double TabStripRatio { get; set; } = 0.5;
         public object InterfaceRenderer { get; set; }
@@ -388,10 +415,12 @@ namespace FarPoint.Win.Spread
                 lines.Add(new Line { Sheet = sheet, Row = -1, X = x, Y = y, Height = sheet.ColumnHeaderHeight });
                 y += sheet.ColumnHeaderHeight;
             }
+            int preview = sheet.PreviewRowInfo.Visible ? (sheet.DefaultStyle.Font ?? sheet.Owner?.Font ?? Control.DefaultFont).Height + 4 : 0;
             for (int r = 0, n = sheet.RowCount; r < n; r++)
             {
-                lines.Add(new Line { Sheet = sheet, Row = r, X = x, Y = y, Height = sheet.GetRowHeight(r) });
-                y += sheet.GetRowHeight(r);
+                int band = sheet.GetRowHeight(r) > 0 ? preview : 0;
+                lines.Add(new Line { Sheet = sheet, Row = r, X = x, Y = y, Height = sheet.GetRowHeight(r) + band, Preview = band });
+                y += sheet.GetRowHeight(r) + band;
                 foreach (var child in sheet.GetExpandedChildren(r))
                     LayLines(child, x + sheet.RowHeaderWidth, ref y, lines);
             }
@@ -525,7 +554,7 @@ namespace FarPoint.Win.Spread
             var sheet = line.Sheet;
             int x = line.X + sheet.RowHeaderWidth;
             for (int c = 0; c < column; c++) x += sheet.GetColumnWidth(c);
-            var rect = new Rectangle(x, line.Y, sheet.GetColumnWidth(column), line.Height);
+            var rect = new Rectangle(x, line.Y, sheet.GetColumnWidth(column), line.Height - line.Preview);
             var span = sheet.FindSpan(line.Row, column);
             if (span != null && span.Row == line.Row && span.Column == column)
             {
@@ -721,6 +750,35 @@ namespace FarPoint.Win.Spread
                 g.SetClip(area);
                 c += covered;
             }
+            if (line.Preview > 0) PaintPreview(g, line);
+        }
+
+        /// <summary>The preview band of a row: the text of its preview column across the row's cells.</summary>
+        private void PaintPreview(Graphics g, Line line)
+        {
+            var sheet = line.Sheet;
+            var info = sheet.PreviewRowInfo;
+            var band = new Rectangle(line.X + sheet.RowHeaderWidth, line.Y + line.Height - line.Preview, SheetWidth(sheet) - sheet.RowHeaderWidth, line.Preview);
+            using (var back = new SolidBrush(info.BackColor)) g.FillRectangle(back, band);
+            using (var pen = new Pen(First(sheet.HorizontalGridLine.Color, Color.LightGray))) g.DrawLine(pen, band.Left, band.Bottom - 1, band.Right - 1, band.Bottom - 1);
+            var flags = TextFormatFlags.VerticalCenter | TextFormatFlags.NoPrefix | TextFormatFlags.EndEllipsis;
+            if (info.HorizontalAlignment == FarPoint.Win.HorizontalAlignment.Center) flags |= TextFormatFlags.HorizontalCenter;
+            else if (info.HorizontalAlignment == FarPoint.Win.HorizontalAlignment.Right) flags |= TextFormatFlags.Right;
+            var text = sheet.GetText(line.Row, info.ColumnIndex) ?? "";
+            if (info.HorizontalAlignment >= FarPoint.Win.HorizontalAlignment.Justify)
+            {
+                // Justified and distributed text spreads its characters evenly over the band.
+                float step = text.Length > 1 ? (band.Width - 8f - TextRenderer.MeasureText(text, sheet.DefaultStyle.Font ?? Font).Width) / (text.Length - 1) : 0;
+                float x = band.X + 4;
+                foreach (var ch in text)
+                {
+                    var size = TextRenderer.MeasureText(g, ch.ToString(), sheet.DefaultStyle.Font ?? Font, Size.Empty, TextFormatFlags.NoPadding);
+                    TextRenderer.DrawText(g, ch.ToString(), sheet.DefaultStyle.Font ?? Font, new Point((int)x, band.Y + (band.Height - size.Height) / 2), info.ForeColor, TextFormatFlags.NoPadding);
+                    x += size.Width + Math.Max(0, step);
+                }
+                return;
+            }
+            TextRenderer.DrawText(g, text, sheet.DefaultStyle.Font ?? Font, Rectangle.Inflate(band, -4, 0), info.ForeColor, flags);
         }
 
         /// <summary>With AllowCellOverflow, how many empty cells to the right a cell's text runs into.</summary>
@@ -755,13 +813,22 @@ namespace FarPoint.Win.Spread
             appearance.Font = info?.Font ?? sheet.FindColumn(c)?.Font ?? style.Font ?? Font;
             var renderer = Renderer(sheet, r, c);
             bool selected = sheet.Models.Selection.IsSelected(r, c);
-            renderer.PaintCell(g, rect, appearance, sheet.GetValue(r, c), selected, sheet.OperationMode == OperationMode.ReadOnly, 1f);
+            // The content stands inside the border's inset and the cell's padding.
+            var border = info?.Border ?? style.Border;
+            var inset = border?.Inset;
+            var padding = info?.Padding;
+            var content = Rectangle.FromLTRB(rect.Left + (inset?.Left ?? 0) + (padding?.Left ?? 0), rect.Top + (inset?.Top ?? 0) + (padding?.Top ?? 0),
+                rect.Right - (inset?.Right ?? 0) - (padding?.Right ?? 0), rect.Bottom - (inset?.Bottom ?? 0) - (padding?.Bottom ?? 0));
+            if (content != rect)
+                using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, rect);
+            if (content.Width > 0 && content.Height > 0)
+                renderer.PaintCell(g, content, appearance, sheet.GetValue(r, c), selected, sheet.OperationMode == OperationMode.ReadOnly, 1f);
             if (sheet == ActiveSheet && r == sheet.ActiveRowIndex && c == sheet.ActiveColumnIndex) (renderer as BaseCellType)?.PaintButtons(g, rect);
             using (var pen = new Pen(First(sheet.HorizontalGridLine.Color, Color.LightGray)))
                 if (sheet.HorizontalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1);
             using (var pen = new Pen(First(sheet.VerticalGridLine.Color, Color.LightGray)))
                 if (sheet.VerticalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1);
-            (info?.Border ?? style.Border)?.Paint(g, rect.X, rect.Y, rect.Width, rect.Height);
+            border?.Paint(g, rect.X, rect.Y, rect.Width, rect.Height);
             if (!string.IsNullOrEmpty(sheet.Models.Data.GetNote(r, c)))
                 g.FillPolygon(Brushes.Red, new[] { new Point(rect.Right - 6, rect.Top), new Point(rect.Right, rect.Top), new Point(rect.Right, rect.Top + 6) });
         }
@@ -797,7 +864,13 @@ namespace FarPoint.Win.Spread
             EndEdit(true);
             Focus();
             if (AnnotationDown(e)) return;
-            for (int i = 0; i < Sheets.Count && HasTabs; i++)
+            for (int direction = -1; direction <= 1 && HasTabs; direction += 2)
+                if (TabArrow(direction).Contains(e.Location))
+                {
+                    LeftTab += direction;
+                    return;
+                }
+            for (int i = leftTab; i < Sheets.Count && HasTabs; i++)
                 if (TabRectangle(i).Contains(e.Location) && e.X < TabStripWidth)
                 {
                     ActiveSheetIndex = i;
@@ -977,6 +1050,61 @@ namespace FarPoint.Win.Spread
             }
             lines.Add(current);
             return string.Join("\n", lines);
+        }
+
+        /// <summary>The tip beside a scroll bar's thumb while it is dragged.</summary>
+        private readonly Label scrollTip = new Label { Visible = false, AutoSize = true, BorderStyle = BorderStyle.FixedSingle, BackColor = SystemColors.Info, ForeColor = SystemColors.InfoText };
+
+        /// <summary>
+        /// While a scroll bar that ScrollTipPolicy names is dragged, shows beside its thumb the row
+        /// (or column) that will come to the top (or left): for rows, the cells that the active
+        /// sheet's ScrollingContentInfo names, with the row number first, last or not at all, and no
+        /// higher than its MaxHeight; without it, the row number. The tip goes when the drag ends.
+        /// </summary>
+        private void ShowScrollTip(ScrollEventArgs e, bool vertical)
+        {
+            var sheet = ActiveSheet;
+            bool wanted = vertical ? ScrollTipPolicy == ScrollTipPolicy.Vertical || ScrollTipPolicy == ScrollTipPolicy.Both
+                : ScrollTipPolicy == ScrollTipPolicy.Horizontal || ScrollTipPolicy == ScrollTipPolicy.Both;
+            if (e.Type == ScrollEventType.EndScroll || e.Type != ScrollEventType.ThumbTrack || !wanted || sheet == null)
+            {
+                scrollTip.Visible = false;
+                return;
+            }
+            var text = new List<string>();
+            int maxHeight = 0;
+            if (vertical)
+            {
+                int row = 0;
+                foreach (var line in LayLines())
+                    if (line.Sheet == sheet && line.Row >= 0 && line.Y + line.Height - FixedTop > e.NewValue)
+                    {
+                        row = line.Row;
+                        break;
+                    }
+                var content = sheet.ScrollingContentInfo;
+                var number = (content == null ? "Row: " : "") + sheet.GetRowLabel(row, sheet.RowHeader.ColumnCount - 1);
+                if (content == null || content.RowNumberPolicy == ScrollingContentRowNumberPolicy.WhenFirstRowInWindow) text.Add(number);
+                foreach (var index in (content?.ColumnIndices ?? "").Split(','))
+                    if (int.TryParse(index.Trim(), out int c) && c < sheet.ColumnCount) text.Add((sheet.GetColumnLabel(c) ?? "") + ": " + (sheet.GetText(row, c) ?? ""));
+                if (content != null && content.RowNumberPolicy == ScrollingContentRowNumberPolicy.WhenLastRowInWindow) text.Add(number);
+                maxHeight = content?.MaxHeight ?? 0;
+            }
+            else
+            {
+                int x = 0, column = 0;
+                for (; column < sheet.ColumnCount - 1 && x + sheet.GetColumnWidth(column) <= e.NewValue; column++) x += sheet.GetColumnWidth(column);
+                text.Add("Column: " + sheet.GetColumnLabel(column));
+            }
+            scrollTip.MaximumSize = new Size(0, maxHeight);
+            scrollTip.Text = string.Join("\n", text);
+            var bar = vertical ? (ScrollBar)vScroll : hScroll;
+            float at = bar.Maximum > 0 ? (float)e.NewValue / bar.Maximum : 0;
+            scrollTip.Location = vertical
+                ? new Point(Math.Max(0, vScroll.Left - scrollTip.Width - 2), Math.Min(vScroll.Bottom - scrollTip.Height, (int)(at * vScroll.Height)))
+                : new Point(Math.Min(hScroll.Right - scrollTip.Width, hScroll.Left + (int)(at * hScroll.Width)), Math.Max(0, hScroll.Top - scrollTip.Height - 2));
+            scrollTip.Visible = true;
+            scrollTip.BringToFront();
         }
 
         protected override void OnMouseWheel(MouseEventArgs e)

@@ -53,6 +53,7 @@ namespace FarPoint.Win.Spread
         public ISheetDataModel ColumnHeaderData => new HeaderDataModel(sheet, true);
         public ISheetDataModel RowHeaderData => new HeaderDataModel(sheet, false);
         public DefaultSheetAxisModel ColumnHeaderRowAxis => sheet.ColumnHeader.Axis;
+        public DefaultSheetAxisModel RowHeaderColumnAxis => sheet.RowHeader.Axis;
         public ISheetSpanModel Span { get; }
         public ISheetSelectionModel Selection { get; }
         public DefaultSheetAxisModel ColumnAxis { get; }
@@ -214,6 +215,44 @@ namespace FarPoint.Win.Spread
         public event SheetDataModelEventHandler Changed { add { } remove { } }
     }
 
+    /// <summary>
+    /// A band under each row of a sheet that shows the text of one of its cells (the cell of
+    /// ColumnIndex) across the whole row, in its own colours and alignment.
+    /// </summary>
+    public class PreviewRowInfo
+    {
+        private readonly SheetView sheet;
+        private bool visible;
+        private int columnIndex;
+        private Color backColor = SystemColors.Window, foreColor = SystemColors.WindowText;
+        private FarPoint.Win.HorizontalAlignment horizontalAlignment;
+
+        internal PreviewRowInfo(SheetView sheet) => this.sheet = sheet;
+
+        private T Set<T>(T value)
+        {
+            sheet.Invalidate();
+            return value;
+        }
+
+        public bool Visible { get => visible; set => visible = Set(value); }
+        public int ColumnIndex { get => columnIndex; set => columnIndex = Set(value); }
+        public Color BackColor { get => backColor; set => backColor = Set(value); }
+        public Color ForeColor { get => foreColor; set => foreColor = Set(value); }
+        public FarPoint.Win.HorizontalAlignment HorizontalAlignment { get => horizontalAlignment; set => horizontalAlignment = Set(value); }
+    }
+
+    /// <summary>What a vertical scroll tip shows while the bar is dragged: the top row's cells of these columns, and where its row number goes.</summary>
+    public class ScrollingContentInfo
+    {
+        /// <summary>The columns, by index, separated by commas.</summary>
+        public string ColumnIndices { get; set; } = "";
+
+        /// <summary>The tip's greatest height; longer contents are cut off.</summary>
+        public int MaxHeight { get; set; }
+        public ScrollingContentRowNumberPolicy RowNumberPolicy { get; set; }
+    }
+
     /// <summary>The cell where the two header bands meet.</summary>
     public class SheetCorner
     {
@@ -258,6 +297,7 @@ namespace FarPoint.Win.Spread
             GrayAreaBackColor = SystemColors.ControlDark;
             ColumnHeaderVisible = RowHeaderVisible = Protect = true;
             PrintInfo = new PrintInfo();
+            PreviewRowInfo = new PreviewRowInfo(this);
             customFunctions.Clear();
             Charts.Clear();
             DataAutoHeadings = DataAutoSizeColumns = DataAutoCellTypes = true;
@@ -307,6 +347,25 @@ namespace FarPoint.Win.Spread
             get => RowHeader.AutoText;
             set => RowHeader.AutoText = value;
         }
+
+        public HeaderAutoText ColumnHeaderAutoText
+        {
+            get => ColumnHeader.AutoText;
+            set { ColumnHeader.AutoText = value; Invalidate(); }
+        }
+
+        public PreviewRowInfo PreviewRowInfo { get; private set; }
+        public ScrollingContentInfo ScrollingContentInfo { get; set; }
+
+        /// <summary>Rows kept in view at the bottom; the stand-in keeps the count.</summary>
+        public int FrozenTrailingRowCount { get; set; }
+
+        /// <summary>Whether the sheet is drawn with the system's themed look; the stand-in keeps it.</summary>
+        public VisualStyles VisualStyles { get; set; }
+
+        /// <summary>Whether rows may be grouped by dragging headings to a group bar, and whether that bar shows; the stand-in keeps both.</summary>
+        public bool AllowGroup { get; set; }
+        public bool GroupBarVisible { get; set; }
 
         /// <summary>How many selected blocks the sheet has.</summary>
         public int SelectionCount => Models.Selection.Count;
@@ -416,15 +475,33 @@ namespace FarPoint.Win.Spread
         internal FarPoint.CalcEngine.FunctionInfo FindCustomFunction(string name) =>
             customFunctions.TryGetValue(name, out var f) ? f : null;
 
-        /// <summary>The width that shows the column's heading and every cell's text whole.</summary>
-        public int GetPreferredColumnWidth(int column)
+        /// <summary>The width that shows the column's heading and every cell whole.</summary>
+        public int GetPreferredColumnWidth(int column) => GetPreferredColumnWidth(column, false);
+
+        /// <summary>The width that shows every cell of the column whole, and its heading unless ignoreHeaders.</summary>
+        public int GetPreferredColumnWidth(int column, bool ignoreHeaders)
         {
             var font = DefaultStyle.Font ?? Owner?.Font ?? System.Windows.Forms.Control.DefaultFont;
-            int width = System.Windows.Forms.TextRenderer.MeasureText(GetColumnLabel(column) ?? "", font).Width;
+            int width = ignoreHeaders ? 0 : System.Windows.Forms.TextRenderer.MeasureText(GetColumnLabel(column) ?? "", font).Width + 4;
             for (int r = 0; r < RowCount; r++)
-                width = System.Math.Max(width, System.Windows.Forms.TextRenderer.MeasureText(GetText(r, column) ?? "",
-                    DataCells.Find(r, column)?.Font ?? columnAxis.Find(column)?.Font ?? font).Width);
-            return width + 4;
+                if (FindSpan(r, column) == null) width = System.Math.Max(width, GetPreferredCellSize(r, column).Width);
+            return width;
+        }
+
+        /// <summary>The size that shows a cell whole, as its cell type measures it, with its border and padding.</summary>
+        public Size GetPreferredCellSize(int row, int column)
+        {
+            var info = DataCells.Find(row, column);
+            var font = info?.Font ?? columnAxis.Find(column)?.Font ?? DefaultStyle.Font ?? Owner?.Font ?? System.Windows.Forms.Control.DefaultFont;
+            var appearance = new Appearance { Font = font };
+            var type = (FarPoint.Win.Spread.CellType.IRenderer)GetCellType(row, column) ?? new GeneralCellType();
+            Size size;
+            using (var bitmap = new Bitmap(1, 1))
+            using (var g = Graphics.FromImage(bitmap)) size = type.GetPreferredSize(g, Size.Empty, appearance, GetValue(row, column), 1f);
+            var inset = (info?.Border ?? GetStyle(row, column).Border)?.Inset;
+            var padding = info?.Padding;
+            return new Size(size.Width + 4 + (inset?.Left + inset?.Right ?? 0) + (padding?.Left + padding?.Right ?? 0),
+                size.Height + (inset?.Top + inset?.Bottom ?? 0) + (padding?.Top + padding?.Bottom ?? 0));
         }
 
         /// <summary>The height that shows each cell of the row in its font.</summary>
@@ -541,7 +618,8 @@ namespace FarPoint.Win.Spread
         /// <summary>The DataView the sheet is bound to.</summary>
         public DataView GetDataView(bool create) => (Models.Data as DefaultSheetDataModel)?.View;
 
-        public void SetColumnWidth(int column, int width) => Columns[column].Width = width;
+        public void SetColumnWidth(int column, float width) => Columns[column].Width = width;
+        public void SetRowHeight(int row, float height) => Rows[row].Height = height;
 
         /// <summary>
         /// A column's width; a bound column with no width of its own is sized to its heading and
@@ -643,7 +721,8 @@ namespace FarPoint.Win.Spread
             var span = ColumnHeader.Spans.Find(ColumnHeader.RowCount - 1, column);
             var set = (span != null ? ColumnHeader.Store.Find(span.Row, span.Column) : ColumnHeader.Store.Find(ColumnHeader.RowCount - 1, column))?.Value;
             if (set != null) return set.ToString();
-            var name = DataAutoHeadings ? (Models.Data as DefaultSheetDataModel)?.GetColumnName(column) : null;
+            var bound = Models.Data as DefaultSheetDataModel ?? (Models.Data as GroupDataModel)?.TargetModel as DefaultSheetDataModel;
+            var name = DataAutoHeadings ? bound?.GetColumnName(column) : null;
             if (name != null) return name;
             if (ColumnHeader.AutoText == HeaderAutoText.Blank) return null;
             string letters = "";

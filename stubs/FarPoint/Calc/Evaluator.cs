@@ -1,5 +1,6 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): a small formula evaluator.
-// It reads A1 or R1C1 references (as the sheet's ReferenceStyle says) and ranges, numbers,
+// It reads A1 or R1C1 references (as the sheet's ReferenceStyle says), each alone or after the
+// name of another sheet of the grid and "!", and ranges, numbers,
 // strings, + - * / ^ &, comparisons, parentheses, the built-in functions below and the custom
 // functions a sheet was given. Results are computed each time a formula cell is read, so they
 // follow the cells they refer to.
@@ -196,10 +197,19 @@ namespace FarPoint.Win.Spread
             }
             if (name.Equals("TRUE", StringComparison.OrdinalIgnoreCase)) return true;
             if (name.Equals("FALSE", StringComparison.OrdinalIgnoreCase)) return false;
-            var range = Reference(name);
+            var target = sheet;
+            if (Take("!"))
+            {
+                target = null;
+                for (int i = 0; sheet.Owner != null && i < sheet.Owner.Sheets.Count; i++)
+                    if (string.Equals(sheet.Owner.Sheets[i].SheetName, name, StringComparison.OrdinalIgnoreCase)) target = sheet.Owner.Sheets[i];
+                if (target == null) throw new ArgumentException(name);
+                name = Name();
+            }
+            var range = Reference(name, target);
             if (Take(":"))
             {
-                var end = Reference(Name());
+                var end = Reference(Name(), target);
                 range.Row2 = end.Row;
                 range.Column2 = end.Column;
                 if (range.Row2 < range.Row) { int t = range.Row; range.Row = range.Row2; range.Row2 = t; }
@@ -221,7 +231,7 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>An A1 reference such as B3 or $B$3, or on an R1C1 sheet one such as R4C2, RC[-4] or R4C.</summary>
-        private Range Reference(string name)
+        private Range Reference(string name, SheetView target)
         {
             bool absoluteRow = System.Text.RegularExpressions.Regex.IsMatch(name, @"\$\d");
             name = name.Replace("$", "").ToUpperInvariant();
@@ -230,13 +240,13 @@ namespace FarPoint.Win.Spread
                 var m = System.Text.RegularExpressions.Regex.Match(name, @"^R(\[-?\d+\]|\d+)?C(\[-?\d+\]|\d+)?$");
                 if (!m.Success) throw new ArgumentException(name);
                 int r = Axis(m.Groups[1].Value, row), c = Axis(m.Groups[2].Value, column);
-                return new Range { Sheet = sheet, Row = r, Column = c, Row2 = r, Column2 = c };
+                return new Range { Sheet = target, Row = r, Column = c, Row2 = r, Column2 = c };
             }
             int i = 0, col = 0, number = 0;
             while (i < name.Length && name[i] >= 'A' && name[i] <= 'Z') col = col * 26 + (name[i++] - 'A' + 1);
             if (i == 0 || i == name.Length || !int.TryParse(name.Substring(i), out number)) throw new ArgumentException(name);
             int r0 = number - 1 + (absoluteRow ? 0 : rowOffset);
-            return new Range { Sheet = sheet, Row = r0, Column = col - 1, Row2 = r0, Column2 = col - 1 };
+            return new Range { Sheet = target, Row = r0, Column = col - 1, Row2 = r0, Column2 = col - 1 };
         }
 
         /// <summary>One part of an R1C1 reference: empty is this cell's own, [n] is n away from it, n is the n-th (from 1).</summary>

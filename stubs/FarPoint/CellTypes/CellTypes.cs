@@ -85,14 +85,19 @@ namespace FarPoint.Win.Spread.CellType
         {
             using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
             var text = Format(value);
-            if (string.IsNullOrEmpty(text)) return;
+            if (!string.IsNullOrEmpty(text)) PaintText(g, r, appearance, text, AlignsRight(value));
+        }
+
+        /// <summary>Draws text in a cell as its alignment, wrapping and orientation say.</summary>
+        internal void PaintText(Graphics g, Rectangle r, Appearance appearance, string text, bool alignsRight)
+        {
             var flags = TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix | TextFormatFlags.NoPadding | (Wraps ? TextFormatFlags.WordBreak : 0);
             r = new Rectangle(r.X + 1, r.Y, r.Width - 2, r.Height);
             switch (appearance.HorizontalAlignment)
             {
                 case CellHorizontalAlignment.Center: flags |= TextFormatFlags.HorizontalCenter; break;
                 case CellHorizontalAlignment.Right: flags |= TextFormatFlags.Right; break;
-                case CellHorizontalAlignment.General: if (AlignsRight(value)) flags |= TextFormatFlags.Right; break;
+                case CellHorizontalAlignment.General: if (alignsRight) flags |= TextFormatFlags.Right; break;
             }
             switch (appearance.VerticalAlignment)
             {
@@ -143,9 +148,19 @@ namespace FarPoint.Win.Spread.CellType
         /// <summary>How text too long for the cell is cut; the stand-in always ends it with an ellipsis.</summary>
         public StringTrimming StringTrim { get; set; } = StringTrimming.EllipsisCharacter;
 
+        /// <summary>Whether typed text that reads as a date becomes one; the stand-in keeps the setting.</summary>
+        public bool IsDateFormat { get; set; }
+
+        /// <summary>Where set, numbers show as its "N" format writes them, with its signs and separators.</summary>
+        public NumberFormatInfo NumberFormat { get; set; }
+
         /// <summary>Typed text that reads as a number becomes one; other text stays text.</summary>
         internal override object Parse(string text) =>
             double.TryParse(text, NumberStyles.Float | NumberStyles.AllowThousands, CultureInfo.CurrentCulture, out var d) ? d : base.Parse(text);
+
+        internal override string Format(object value) =>
+            NumberFormat != null && value is IConvertible c && c.GetTypeCode() >= TypeCode.SByte && c.GetTypeCode() <= TypeCode.Decimal
+                ? Convert.ToDouble(value, CultureInfo.InvariantCulture).ToString("N", NumberFormat) : base.Format(value);
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
@@ -156,9 +171,18 @@ namespace FarPoint.Win.Spread.CellType
         }
     }
 
+    /// <summary>How a negative number shows its sign: the culture's way, a minus sign, or parentheses (with the sign inside them too).</summary>
+    public enum NegativeFormat { UseRegional, NegativeSign, Parentheses, ParenthesesWithSign }
+
+    /// <summary>How a fraction's denominator is chosen: the nearest fraction up to 64ths in lowest terms, or always 64ths.</summary>
+    public enum FractionDenominatorPrecision { UpToSixtyFourths, Even_64 }
+
     /// <summary>
-    /// Shows a number with a fixed count of decimals, grouped when ShowSeparator is set; a
-    /// fraction shows its leading zero unless LeadingZero is No.
+    /// Shows a number with a fixed count of decimals, grouped when ShowSeparator is set, with its
+    /// own separators where they are set; a fraction shows its leading zero unless LeadingZero is
+    /// No. In FractionMode it shows as a whole number and a fraction. A negative number shows as
+    /// NegativeFormat says, in red with NegativeRed; text too wide for the cell shows as a row of
+    /// OverflowCharacter where one is set.
     /// </summary>
     public class NumberCellType : EditBaseCellType
     {
@@ -166,6 +190,22 @@ namespace FarPoint.Win.Spread.CellType
         public bool ShowSeparator { get; set; }
         public LeadingZero LeadingZero { get; set; }
         public bool SpinButton { get; set; }
+
+        /// <summary>Whether a calculator drops down from the cell; the stand-in keeps the setting.</summary>
+        public bool DropDownButton { get; set; }
+
+        /// <summary>Whether the count of decimals is fixed; the stand-in always shows DecimalPlaces of them.</summary>
+        public bool FixedPoint { get; set; } = true;
+        public bool NegativeRed { get; set; }
+        public NegativeFormat NegativeFormat { get; set; }
+
+        /// <summary>The decimal and group separators shown; null shows the culture's.</summary>
+        public string DecimalSeparator { get; set; }
+        public string Separator { get; set; }
+        public char OverflowCharacter { get; set; }
+        public bool FractionMode { get; set; }
+        public bool FractionConvertWholeNumbers { get; set; }
+        public FractionDenominatorPrecision FractionDenominatorPrecision { get; set; }
 
         /// <summary>The range a typed value must lie in.</summary>
         public double MinimumValue { get; set; } = double.MinValue;
@@ -197,14 +237,63 @@ namespace FarPoint.Win.Spread.CellType
         internal override bool AlignsRight(object value) => true;
         public override bool CanOverflow() => false;
 
+        /// <summary>The culture's number format with the cell type's own separators.</summary>
+        internal NumberFormatInfo Numbers
+        {
+            get
+            {
+                var numbers = (NumberFormatInfo)CultureInfo.CurrentCulture.NumberFormat.Clone();
+                if (DecimalSeparator != null) numbers.NumberDecimalSeparator = DecimalSeparator;
+                if (Separator != null) numbers.NumberGroupSeparator = Separator;
+                return numbers;
+            }
+        }
+
+        /// <summary>The number without its sign, as the cell shows it.</summary>
+        internal virtual string Digits(double d)
+        {
+            if (FractionMode) return Fraction(Math.Abs(d));
+            var text = Math.Abs(d).ToString((ShowSeparator ? "N" : "F") + DecimalPlaces, Numbers);
+            if (LeadingZero == LeadingZero.No && Math.Abs(d) < 1 && d != 0) text = text.Substring(1);
+            return text;
+        }
+
+        /// <summary>25.75 as "25 3/4" (or "103/4" with FractionConvertWholeNumbers, "25 48/64" with Even_64).</summary>
+        private string Fraction(double d)
+        {
+            int whole = (int)Math.Floor(d), denominator = 64, numerator = (int)Math.Round((d - whole) * 64);
+            if (FractionDenominatorPrecision != FractionDenominatorPrecision.Even_64)
+                while (denominator > 1 && numerator % 2 == 0) { numerator /= 2; denominator /= 2; }
+            if (numerator == 0) return whole.ToString(CultureInfo.CurrentCulture);
+            if (FractionConvertWholeNumbers) return (whole * denominator + numerator) + "/" + denominator;
+            return (whole > 0 ? whole + " " : "") + numerator + "/" + denominator;
+        }
+
+        internal virtual string Negative(string digits) =>
+            NegativeFormat == NegativeFormat.Parentheses ? "(" + digits + ")" : NegativeFormat == NegativeFormat.ParenthesesWithSign ? "(-" + digits + ")" : "-" + digits;
+
         internal override string Format(object value)
         {
             if (value == null || value is DBNull) return null;
             if (value is string s && !double.TryParse(s, out _)) return s;
             double d = Convert.ToDouble(value, CultureInfo.CurrentCulture);
-            var text = d.ToString((ShowSeparator ? "N" : "F") + DecimalPlaces, CultureInfo.CurrentCulture);
-            if (LeadingZero == LeadingZero.No && Math.Abs(d) < 1 && d != 0) text = text.Replace("0" + CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator, CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator);
-            return text;
+            var digits = Digits(d);
+            return d < 0 && digits.Trim('0', '.', ',', ' ', '/').Length > 0 ? Negative(digits) : digits;
+        }
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            var look = appearance;
+            if (NegativeRed && value != null && !(value is DBNull) && double.TryParse(Convert.ToString(value, CultureInfo.CurrentCulture), NumberStyles.Any, CultureInfo.CurrentCulture, out var d) && d < 0)
+                look = new Appearance { BackColor = appearance.BackColor, ForeColor = Color.Red, Font = appearance.Font, HorizontalAlignment = appearance.HorizontalAlignment, VerticalAlignment = appearance.VerticalAlignment };
+            var text = Format(value);
+            var font = appearance.Font ?? Control.DefaultFont;
+            if (OverflowCharacter != '\0' && text != null && TextRenderer.MeasureText(text, font).Width > r.Width - 2)
+            {
+                int count = Math.Max(0, (r.Width - 2) / Math.Max(1, TextRenderer.MeasureText(OverflowCharacter.ToString(), font, Size.Empty, TextFormatFlags.NoPadding).Width));
+                value = new string(OverflowCharacter, count);
+            }
+            base.PaintCell(g, r, look, value, isSelected, isLocked, zoomFactor);
         }
     }
 
@@ -217,21 +306,41 @@ namespace FarPoint.Win.Spread.CellType
         Netherlands, NetherlandsNegativeRedNegative, NumBeforeSym, SymBeforeNumAfter, SymBeforeNumParens, ParenNegativeRedNegative
     }
 
-    /// <summary>A number shown as money: with the culture's currency symbol when ShowCurrencySymbol is set.</summary>
+    /// <summary>Where a positive amount's currency symbol goes: before the number, or after it (the "Back" formats).</summary>
+    public enum CurrencyPositiveFormat { UseRegional, DollarBack, PortugalBack }
+
+    /// <summary>
+    /// A number shown as money: with the currency symbol (CurrencySymbol, or the culture's) when
+    /// ShowCurrencySymbol is set, after the number for a "Back" PositiveFormat. A negative amount
+    /// is in parentheses for the NegativeFormats that name them, else signed, and in red for those
+    /// that name red.
+    /// </summary>
     public class CurrencyCellType : NumberCellType
     {
         public bool ShowCurrencySymbol { get; set; } = true;
-        public CurrencyNegativeFormat NegativeFormat { get; set; }
+        public new CurrencyNegativeFormat NegativeFormat { get; set; }
+        public CurrencyPositiveFormat PositiveFormat { get; set; }
 
         /// <summary>The symbol shown; null shows the culture's.</summary>
         public string CurrencySymbol { get; set; }
 
-        internal override string Format(object value)
+        private string Symbol => ShowCurrencySymbol ? CurrencySymbol ?? CultureInfo.CurrentCulture.NumberFormat.CurrencySymbol : "";
+
+        internal override string Digits(double d)
         {
-            var text = base.Format(value);
-            if (!ShowCurrencySymbol || text == null || !double.TryParse(text, NumberStyles.Any, CultureInfo.CurrentCulture, out _)) return text;
-            var symbol = CurrencySymbol ?? CultureInfo.CurrentCulture.NumberFormat.CurrencySymbol;
-            return text.StartsWith("-") ? "-" + symbol + text.Substring(1) : symbol + text;
+            var digits = base.Digits(d);
+            return PositiveFormat == CurrencyPositiveFormat.UseRegional ? Symbol + digits : digits + (PositiveFormat == CurrencyPositiveFormat.PortugalBack ? " " : "") + Symbol;
+        }
+
+        internal override string Negative(string digits) =>
+            NegativeFormat.ToString().Contains("Paren") ? "(" + digits + ")" : "-" + digits;
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            bool red = NegativeRed;
+            if (NegativeFormat.ToString().EndsWith("RedNegative")) NegativeRed = true;
+            base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
+            NegativeRed = red;
         }
     }
 }
@@ -239,7 +348,12 @@ namespace FarPoint.Win.Spread.CellType
 namespace FarPoint.Win.Spread.CellType
 {
     public enum LeadingZero { UseRegional, No, Yes }
-    public enum EditorValue { Item, Index, ItemData }
+
+    /// <summary>What a list cell keeps as its value: the item's text, its index, or its ItemData.</summary>
+    public enum EditorValue { String, Index, ItemData }
+
+    /// <summary>Which characters may be typed into a text cell; the stand-in keeps the setting.</summary>
+    public enum CharacterSet { AlphaNumericExtended }
 
     /// <summary>
     /// A drop-down editor of a cell type: the grid shows its control below the cell, gives it the
@@ -293,35 +407,112 @@ namespace FarPoint.Win.Spread.CellType
         }
     }
 
-    /// <summary>Plain text, running as TextOrientation says.</summary>
+    /// <summary>
+    /// Plain text, running as TextOrientation says, wrapped with WordWrap. Its editor takes the
+    /// casing, password character, length and auto-completion set on it; a password cell shows
+    /// its password character in place of each letter.
+    /// </summary>
     public class TextCellType : EditBaseCellType
     {
         public FarPoint.Win.TextOrientation TextOrientation { get; set; }
         public int TextRotationAngle { get; set; }
+        public bool WordWrap { get; set; }
+        public bool Multiline { get; set; }
+        public ScrollBars ScrollBars { get; set; }
+        public int MaxLength { get; set; } = 255;
+        public char PasswordChar { get; set; }
+        public CharacterCasing CharacterCasing { get; set; }
+        public CharacterSet CharacterSet { get; set; }
+
+        /// <summary>How text too long for the cell is cut; the stand-in always ends it with an ellipsis.</summary>
+        public StringTrimming StringTrim { get; set; } = StringTrimming.EllipsisCharacter;
+        public AutoCompleteStringCollection AutoCompleteCustomSource { get; } = new AutoCompleteStringCollection();
+        public AutoCompleteMode AutoCompleteMode { get; set; }
+        public AutoCompleteSource AutoCompleteSource { get; set; } = AutoCompleteSource.None;
+
         internal override FarPoint.Win.TextOrientation TextRunning => TextOrientation;
         internal override float RotationAngle => TextRotationAngle;
+        internal override bool Wraps => WordWrap;
+
+        internal override string Format(object value)
+        {
+            var text = base.Format(value);
+            return PasswordChar != '\0' && text != null ? new string(PasswordChar, text.Length) : text;
+        }
+
+        internal override string EditText(object value) => base.Format(value);
+
+        internal override object Parse(string text) =>
+            base.Parse(CharacterCasing == CharacterCasing.Upper ? text.ToUpper() : CharacterCasing == CharacterCasing.Lower ? text.ToLower() : text);
+
+        public override Control GetEditorControl(Appearance appearance, float zoomFactor)
+        {
+            var box = (TextBox)base.GetEditorControl(appearance, zoomFactor);
+            box.CharacterCasing = CharacterCasing;
+            box.PasswordChar = PasswordChar;
+            box.MaxLength = MaxLength;
+            box.Multiline = Multiline;
+            box.WordWrap = WordWrap;
+            box.ScrollBars = ScrollBars;
+            box.AutoCompleteMode = AutoCompleteMode;
+            box.AutoCompleteSource = AutoCompleteSource;
+            box.AutoCompleteCustomSource = AutoCompleteCustomSource;
+            return box;
+        }
     }
 
-    /// <summary>A list of items to pick from; the value is the item, its index or its data, as EditorValue says.</summary>
+    /// <summary>
+    /// A list of items to pick from; the value is the item, its index or its ItemData, as
+    /// EditorValue says. The list that drops down shows the ImageList's pictures beside the items;
+    /// a ListControl set on it lends the list its items, colours and item height.
+    /// </summary>
     public class ComboBoxCellType : EditBaseCellType
     {
         public string[] Items { get; set; } = new string[0];
+        public string[] ItemData { get; set; }
         public EditorValue EditorValue { get; set; }
+        public ButtonAlign ButtonAlign { get; set; }
+
+        /// <summary>How typing finds an item; the stand-in keeps the setting.</summary>
+        public AutoSearch AutoSearch { get; set; }
+        public Control ListControl { get; set; }
+        public ImageList ImageList { get; set; }
+
+        /// <summary>The list open on a cell of this type, whose choice GetEditorValue gives.</summary>
+        internal FpCombo Open;
+
+        /// <summary>The items the list shows: the ListControl's where it is a list box.</summary>
+        internal string[] ListItems
+        {
+            get
+            {
+                if (!(ListControl is ListBox list)) return Items;
+                var items = new string[list.Items.Count];
+                for (int i = 0; i < items.Length; i++) items[i] = list.Items[i].ToString();
+                return items;
+            }
+        }
 
         internal int IndexOf(object value)
         {
             if (value == null || value is DBNull) return -1;
             if (EditorValue == EditorValue.Index) return Convert.ToInt32(value, CultureInfo.InvariantCulture);
-            return Array.IndexOf(Items, value.ToString());
+            if (EditorValue == EditorValue.ItemData && ItemData != null) return Array.IndexOf(ItemData, value.ToString());
+            return Array.IndexOf(ListItems, value.ToString());
         }
 
         internal object ValueOf(int index) =>
-            index < 0 ? null : EditorValue == EditorValue.Index ? (object)index : Items[index];
+            index < 0 ? null : EditorValue == EditorValue.Index ? (object)index
+            : EditorValue == EditorValue.ItemData && ItemData != null && index < ItemData.Length ? ItemData[index] : ListItems[index];
+
+        /// <summary>While the list is open, the value of the item picked in it.</summary>
+        public override object GetEditorValue() => Open != null ? ValueOf(Open.SelectedIndex) : base.GetEditorValue();
 
         internal override string Format(object value)
         {
             int i = IndexOf(value);
-            return i >= 0 && i < Items.Length ? Items[i] : base.Format(value);
+            var items = ListItems;
+            return i >= 0 && i < items.Length ? items[i] : EditorValue == EditorValue.Index ? null : base.Format(value);
         }
 
         internal override bool AlignsRight(object value) => false;
@@ -329,8 +520,10 @@ namespace FarPoint.Win.Spread.CellType
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
-            var button = new Rectangle(r.Right - SystemInformation.VerticalScrollBarWidth, r.Y, SystemInformation.VerticalScrollBarWidth, r.Height);
-            base.PaintCell(g, new Rectangle(r.X, r.Y, r.Width - button.Width, r.Height), appearance, value, isSelected, isLocked, zoomFactor);
+            int width = SystemInformation.VerticalScrollBarWidth;
+            bool left = ButtonAlign == ButtonAlign.Left;
+            var button = new Rectangle(left ? r.X : r.Right - width, r.Y, width, r.Height);
+            base.PaintCell(g, new Rectangle(left ? r.X + width : r.X, r.Y, r.Width - width, r.Height), appearance, value, isSelected, isLocked, zoomFactor);
             ControlPaint.DrawComboButton(g, button, ButtonState.Normal);
         }
     }

@@ -13,28 +13,101 @@ namespace FarPoint.Win
 
 namespace FarPoint.Win.Spread.CellType
 {
-    public enum DateTimeFormat { ShortDate, LongDate, ShortTime, LongTime, ShortDateWithTime, UserDefined }
+    public enum DateTimeFormat { ShortDate, LongDate, ShortTime, LongTime, ShortDateWithTime, UserDefined, ShortDateTime, LongDateTime, TimeOnly, UserDefinedLongDateTime }
 
-    /// <summary>A check box, ticked when the value is true, with its caption beside it; a click toggles it.</summary>
+    /// <summary>
+    /// A check box, ticked when the value is true (or 1), with its caption beside it where
+    /// TextAlign puts it (TextTrue or TextFalse instead where set). A three-state box shows 2 as
+    /// grayed. A picture set for a state is drawn in place of the box. A click moves it on to its
+    /// next state.
+    /// </summary>
     public class CheckBoxCellType : BaseCellType
     {
         public string Caption { get; set; }
+        public string TextTrue { get; set; }
+        public string TextFalse { get; set; }
+        public bool ThreeState { get; set; }
+        public ButtonTextAlign TextAlign { get; set; }
+        public PictureSet<CheckBoxPictureIndex> Picture { get; } = new PictureSet<CheckBoxPictureIndex>();
 
         internal override string Format(object value) => null;
         internal override bool Editable => false;
         public override bool CanOverflow() => false;
 
+        /// <summary>The value after a click: unchecked, checked, then (three-state) grayed.</summary>
+        internal object NextValue(object value)
+        {
+            if (!ThreeState) return !IsChecked(value);
+            return IsGrayed(value) ? 0 : IsChecked(value) ? 2 : (object)1;
+        }
+
+        private static bool IsGrayed(object value) => Convert.ToString(value) == "2";
+
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
             base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
-            var box = new Rectangle(string.IsNullOrEmpty(Caption) ? r.X + (r.Width - 13) / 2 : r.X + 2, r.Y + (r.Height - 13) / 2, 13, 13);
-            ControlPaint.DrawCheckBox(g, box, IsChecked(value) ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
-            if (!string.IsNullOrEmpty(Caption))
-                TextRenderer.DrawText(g, Caption, appearance.Font ?? Control.DefaultFont, new Rectangle(box.Right + 3, r.Y, r.Right - box.Right - 3, r.Height), appearance.ForeColor,
-                    TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix);
+            bool on = IsChecked(value), grayed = ThreeState && IsGrayed(value);
+            var caption = (on ? TextTrue : TextFalse) ?? Caption;
+            var picture = Picture[grayed ? CheckBoxPictureIndex.AllGrayed : on ? CheckBoxPictureIndex.AllChecked : CheckBoxPictureIndex.AllUnchecked];
+            var size = picture?.Size ?? new Size(13, 13);
+            var parts = ButtonLayout.Place(r, size, caption, appearance, TextAlign);
+            if (picture != null) g.DrawImage(picture, parts.Item1);
+            else ControlPaint.DrawCheckBox(g, parts.Item1, grayed ? ButtonState.Checked | ButtonState.Inactive | ButtonState.Flat : on ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
+            if (!string.IsNullOrEmpty(caption))
+                TextRenderer.DrawText(g, caption, appearance.Font ?? Control.DefaultFont, parts.Item2, appearance.ForeColor, parts.Item3 | TextFormatFlags.EndEllipsis | TextFormatFlags.NoPrefix);
+        }
+
+        public override Size GetPreferredSize(Graphics g, Size size, Appearance appearance, object value, float zoomFactor)
+        {
+            var text = TextRenderer.MeasureText(Caption ?? TextTrue ?? "", appearance?.Font ?? Control.DefaultFont);
+            return TextAlign == ButtonTextAlign.TextTopPictBottom || TextAlign == ButtonTextAlign.TextBottomPictTop
+                ? new Size(Math.Max(13, text.Width), 13 + text.Height) : new Size(17 + text.Width, Math.Max(13, text.Height));
         }
 
         internal static bool IsChecked(object value) => value is bool b ? b : value != null && !(value is DBNull) && Convert.ToString(value) == "1";
+    }
+
+    /// <summary>Pictures of a check box or option button, one for each state; a state with none shows the plain look.</summary>
+    public class PictureSet<TState>
+    {
+        private readonly System.Collections.Generic.Dictionary<TState, Image> images = new System.Collections.Generic.Dictionary<TState, Image>();
+
+        public Image this[TState state]
+        {
+            get => images.TryGetValue(state, out var image) ? image : null;
+            set => images[state] = value;
+        }
+    }
+
+    /// <summary>Where a button's picture (or box) and its text go in a cell, as ButtonTextAlign says.</summary>
+    internal static class ButtonLayout
+    {
+        /// <summary>The picture's rectangle, the text's rectangle, and the flags that align the text there.</summary>
+        public static Tuple<Rectangle, Rectangle, TextFormatFlags> Place(Rectangle r, Size picture, string text, Appearance appearance, ButtonTextAlign align)
+        {
+            var textSize = string.IsNullOrEmpty(text) ? Size.Empty : TextRenderer.MeasureText(text, appearance.Font ?? Control.DefaultFont);
+            bool stacked = align == ButtonTextAlign.TextTopPictBottom || align == ButtonTextAlign.TextBottomPictTop;
+            int width = stacked ? Math.Max(picture.Width, textSize.Width) : picture.Width + (textSize.Width > 0 ? 3 + textSize.Width : 0);
+            int height = stacked ? picture.Height + textSize.Height : Math.Max(picture.Height, textSize.Height);
+            int x = appearance.HorizontalAlignment == CellHorizontalAlignment.Center || textSize.Width == 0 ? r.X + (r.Width - width) / 2
+                : appearance.HorizontalAlignment == CellHorizontalAlignment.Right ? r.Right - width - 2 : r.X + 2;
+            int y = appearance.VerticalAlignment == CellVerticalAlignment.Top ? r.Y + 1 : appearance.VerticalAlignment == CellVerticalAlignment.Bottom ? r.Bottom - height - 1 : r.Y + (r.Height - height) / 2;
+            switch (align)
+            {
+                case ButtonTextAlign.TextLeftPictRight:
+                    return Tuple.Create(new Rectangle(x + width - picture.Width, r.Y + (r.Height - picture.Height) / 2, picture.Width, picture.Height),
+                        new Rectangle(x, r.Y, width - picture.Width, r.Height), TextFormatFlags.VerticalCenter);
+                case ButtonTextAlign.TextTopPictBottom:
+                    return Tuple.Create(new Rectangle(x + (width - picture.Width) / 2, y + textSize.Height, picture.Width, picture.Height),
+                        new Rectangle(x, y, width, textSize.Height), TextFormatFlags.HorizontalCenter);
+                case ButtonTextAlign.TextBottomPictTop:
+                    return Tuple.Create(new Rectangle(x + (width - picture.Width) / 2, y, picture.Width, picture.Height),
+                        new Rectangle(x, y + picture.Height, width, textSize.Height), TextFormatFlags.HorizontalCenter);
+                default:
+                    return Tuple.Create(new Rectangle(x, r.Y + (r.Height - picture.Height) / 2, picture.Width, picture.Height),
+                        new Rectangle(x + picture.Width + 3, r.Y, Math.Max(0, r.Right - x - picture.Width - 3), r.Height), TextFormatFlags.VerticalCenter);
+            }
+        }
     }
 
     /// <summary>
@@ -44,6 +117,16 @@ namespace FarPoint.Win.Spread.CellType
     public class DateTimeCellType : EditBaseCellType
     {
         public DateTimeFormat DateTimeFormat { get; set; } = DateTimeFormat.ShortDate;
+
+        /// <summary>The .NET date format a UserDefined cell shows its value in.</summary>
+        public string UserDefinedFormat { get; set; }
+
+        /// <summary>What the editor's calendar, spin button and empty cells start from; the stand-in keeps these settings.</summary>
+        public DateTime DateDefault { get; set; }
+        public DateTime TimeDefault { get; set; }
+        public Color CalendarSurroundingDaysColor { get; set; }
+        public bool DropDownButton { get; set; }
+        public bool SpinButton { get; set; }
 
         private static Rectangle Button(Rectangle r) => new Rectangle(r.Right - SystemInformation.VerticalScrollBarWidth, r.Y, SystemInformation.VerticalScrollBarWidth, r.Height);
 
@@ -67,15 +150,25 @@ namespace FarPoint.Win.Spread.CellType
                 case DateTimeFormat.LongDate: return d.ToString("D", CultureInfo.CurrentCulture);
                 case DateTimeFormat.ShortTime: return d.ToString("t", CultureInfo.CurrentCulture);
                 case DateTimeFormat.LongTime: return d.ToString("T", CultureInfo.CurrentCulture);
-                case DateTimeFormat.ShortDateWithTime: return d.ToString("g", CultureInfo.CurrentCulture);
+                case DateTimeFormat.ShortDateWithTime:
+                case DateTimeFormat.ShortDateTime: return d.ToString("g", CultureInfo.CurrentCulture);
+                case DateTimeFormat.LongDateTime:
+                case DateTimeFormat.UserDefinedLongDateTime: return d.ToString("F", CultureInfo.CurrentCulture);
+                case DateTimeFormat.TimeOnly: return d.ToString("T", CultureInfo.CurrentCulture);
+                case DateTimeFormat.UserDefined: return d.ToString(UserDefinedFormat ?? "d", CultureInfo.CurrentCulture);
                 default: return d.ToString("d", CultureInfo.CurrentCulture);
             }
         }
     }
 
+    /// <summary>How a negative percentage shows; the stand-in writes a minus sign for each.</summary>
+    public enum PercentNegativeFormat { UseRegional, PositiveSign }
+
     /// <summary>A fraction shown as a percentage: 0.25 shows as 25%, and typed 25 (or 25%) is 0.25.</summary>
     public class PercentCellType : NumberCellType
     {
+        public new PercentNegativeFormat NegativeFormat { get; set; }
+
         internal override string Format(object value)
         {
             if (value is string s && !double.TryParse(s, NumberStyles.Any, CultureInfo.CurrentCulture, out _)) return s;
@@ -93,19 +186,39 @@ namespace FarPoint.Win.Spread.CellType
             value is IConvertible c && c.GetTypeCode() >= TypeCode.SByte && c.GetTypeCode() <= TypeCode.Decimal ? base.EditText(Convert.ToDouble(value) * 100) : base.EditText(value);
     }
 
-    /// <summary>Text laid into a mask: # stands for a digit, MaskChar shows where one is missing.</summary>
+    /// <summary>
+    /// Text laid into a mask: # stands for a digit, MaskChar shows where one is missing. With
+    /// CustomMaskCharacters, each digit n of the mask stands for one of the characters of the nth
+    /// string instead, and the text is typed into a plain text box and checked when it is stored.
+    /// </summary>
     public class MaskCellType : EditBaseCellType
     {
         public string Mask { get; set; } = "";
         public char MaskChar { get; set; } = '_';
+        public string[] CustomMaskCharacters { get; set; }
+
+        private bool Custom => CustomMaskCharacters != null;
+
+        internal override object Parse(string text)
+        {
+            if (Custom && text.Length > 0)
+                for (int i = 0; i < Mask.Length; i++)
+                {
+                    int set = Mask[i] - '0';
+                    if (set < 0 || set >= CustomMaskCharacters.Length) continue;
+                    if (i >= text.Length || CustomMaskCharacters[set].IndexOf(text[i]) < 0) throw new FormatException();
+                }
+            return base.Parse(text);
+        }
 
         internal override bool AlignsRight(object value) => false;
 
         /// <summary>The editor is a masked text box; the value is what was typed into the mask's places.</summary>
-        internal override TextBoxBase NewEditor() => new MaskedTextBox { BorderStyle = BorderStyle.None, TextMaskFormat = MaskFormat.ExcludePromptAndLiterals };
+        internal override TextBoxBase NewEditor() => Custom ? base.NewEditor() : new MaskedTextBox { BorderStyle = BorderStyle.None, TextMaskFormat = MaskFormat.ExcludePromptAndLiterals };
 
         public override Control GetEditorControl(Appearance appearance, float zoomFactor)
         {
+            if (Custom) return base.GetEditorControl(appearance, zoomFactor);
             var box = (MaskedTextBox)base.GetEditorControl(appearance, zoomFactor);
             box.Mask = Mask;
             box.PromptChar = MaskChar;
@@ -117,55 +230,150 @@ namespace FarPoint.Win.Spread.CellType
         internal override string Format(object value)
         {
             var text = base.Format(value);
-            if (string.IsNullOrEmpty(text) || string.IsNullOrEmpty(Mask)) return text;
+            if (string.IsNullOrEmpty(text) || string.IsNullOrEmpty(Mask) || Custom) return text;
             var provider = new MaskedTextProvider(Mask) { PromptChar = MaskChar };
             provider.Set(text);
             return provider.ToDisplayString();
         }
     }
 
-    /// <summary>A link: its Text (or the value) underlined in blue.</summary>
+    /// <summary>
+    /// A link: its Text (or the value) over its background picture, blue and underlined where a
+    /// link lies: over LinkAreas (each going to the Links entry of the same index), or LinkArea,
+    /// or the whole text. A click raises the grid's ButtonClicked and opens the target of the link
+    /// under it.
+    /// </summary>
     public class HyperLinkCellType : BaseCellType
     {
         public string Link { get; set; }
         public string Text { get; set; }
         public LinkArea LinkArea { get; set; }
+        public LinkArea[] LinkAreas { get; set; }
+        public string[] Links { get; set; }
+        public Picture BackgroundImage { get; set; }
 
         internal override string Format(object value) => Text ?? base.Format(value);
         internal override bool Editable => false;
 
+        /// <summary>The linked stretches of a text: LinkAreas, else LinkArea (the whole text where it is empty).</summary>
+        private LinkArea[] Areas(string text)
+        {
+            if (LinkAreas != null && LinkAreas.Length > 0) return LinkAreas;
+            return new[] { LinkArea.IsEmpty && LinkArea.Start == 0 ? new LinkArea(0, text.Length) : LinkArea };
+        }
+
+        /// <summary>The text's stretches in order, each with the index of its link area or -1.</summary>
+        private System.Collections.Generic.List<Tuple<string, int>> Pieces(string text)
+        {
+            var pieces = new System.Collections.Generic.List<Tuple<string, int>>();
+            var areas = Areas(text);
+            int at = 0;
+            for (int i = 0; i < areas.Length; i++)
+            {
+                int start = Math.Min(Math.Max(areas[i].Start, at), text.Length), end = Math.Min(text.Length, areas[i].Start + areas[i].Length);
+                if (start > at) pieces.Add(Tuple.Create(text.Substring(at, start - at), -1));
+                if (end > start) pieces.Add(Tuple.Create(text.Substring(start, end - start), i));
+                at = Math.Max(at, end);
+            }
+            if (at < text.Length) pieces.Add(Tuple.Create(text.Substring(at), -1));
+            return pieces;
+        }
+
+        private static int Width(Graphics g, string text, Font font) => TextRenderer.MeasureText(g, text, font, Size.Empty, TextFormatFlags.NoPadding | TextFormatFlags.NoPrefix).Width;
+
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
-            using (var underlined = new Font(appearance.Font ?? Control.DefaultFont, FontStyle.Underline))
+            using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
+            BackgroundImage?.Paint(g, r);
+            var text = Format(value);
+            if (string.IsNullOrEmpty(text)) return;
+            var font = appearance.Font ?? Control.DefaultFont;
+            using (var underlined = new Font(font, FontStyle.Underline))
             {
-                var look = new Appearance { BackColor = appearance.BackColor, ForeColor = Color.Blue, Font = underlined, HorizontalAlignment = appearance.HorizontalAlignment, VerticalAlignment = appearance.VerticalAlignment };
-                base.PaintCell(g, r, look, value, isSelected, isLocked, zoomFactor);
+                var origin = TextOrigin(g, r, text, appearance);
+                foreach (var piece in Pieces(text))
+                {
+                    var pieceFont = piece.Item2 >= 0 ? underlined : font;
+                    TextRenderer.DrawText(g, piece.Item1, pieceFont, origin, piece.Item2 >= 0 ? Color.Blue : appearance.ForeColor, TextFormatFlags.NoPadding | TextFormatFlags.NoPrefix);
+                    origin.X += Width(g, piece.Item1, pieceFont);
+                }
             }
+        }
+
+        /// <summary>Where the text starts, as the cell's alignment places it.</summary>
+        private static Point TextOrigin(Graphics g, Rectangle r, string text, Appearance appearance)
+        {
+            var font = appearance.Font ?? Control.DefaultFont;
+            int width = Width(g, text, font), height = font.Height;
+            int x = appearance.HorizontalAlignment == CellHorizontalAlignment.Center ? r.X + (r.Width - width) / 2 : appearance.HorizontalAlignment == CellHorizontalAlignment.Right ? r.Right - width - 1 : r.X + 1;
+            int y = appearance.VerticalAlignment == CellVerticalAlignment.Top ? r.Y : appearance.VerticalAlignment == CellVerticalAlignment.Bottom ? r.Bottom - height : r.Y + (r.Height - height) / 2;
+            return new Point(x, y);
+        }
+
+        /// <summary>The target of the link at a point of the cell: the Links entry of the area under it, or Link.</summary>
+        internal string TargetAt(Graphics g, Rectangle r, Point at, object value, Appearance appearance)
+        {
+            var text = Format(value) ?? "";
+            if (LinkAreas == null || Links == null || LinkAreas.Length == 0) return Link;
+            int x = TextOrigin(g, r, text, appearance).X;
+            foreach (var piece in Pieces(text))
+            {
+                int width = Width(g, piece.Item1, appearance.Font ?? Control.DefaultFont);
+                if (at.X >= x && at.X < x + width) return piece.Item2 >= 0 && piece.Item2 < Links.Length ? Links[piece.Item2] : null;
+                x += width;
+            }
+            return null;
         }
     }
 
-    /// <summary>A row (or column) of option buttons, one per item; the value is the chosen index.</summary>
+    /// <summary>
+    /// A row (or column) of option buttons, one per item; the value is the chosen index. A picture
+    /// set for the up or down state is drawn in place of the button; the text stands beside it, or
+    /// above or below it as TextAlign says, with an ampersand marking an access key where
+    /// UseMnemonic is set.
+    /// </summary>
     public class MultiOptionCellType : BaseCellType
     {
+        private PictureSet<RadioPictureType> picture = new PictureSet<RadioPictureType>();
+
         public string[] Items { get; set; } = new string[0];
-        public RadioOrientation Orientation { get; set; }
+        public RadioOrientation Orientation { get; set; } = RadioOrientation.Vertical;
+        public ButtonTextAlign TextAlign { get; set; }
+        public bool UseMnemonic { get; set; }
+
+        /// <summary>The pictures of the states; setting null clears them.</summary>
+        public PictureSet<RadioPictureType> Picture
+        {
+            get => picture;
+            set => picture = value ?? new PictureSet<RadioPictureType>();
+        }
 
         internal override string Format(object value) => null;
         internal override bool Editable => false;
         public override bool CanOverflow() => false;
 
+        /// <summary>The item at a point of the cell.</summary>
+        internal int ItemAt(Rectangle r, Point at) =>
+            Orientation == RadioOrientation.Horizontal ? (at.X - r.X) * Items.Length / Math.Max(1, r.Width) : (at.Y - r.Y) * Items.Length / Math.Max(1, r.Height);
+
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
             base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
             int chosen = value == null || value is DBNull ? -1 : Convert.ToInt32(value, CultureInfo.InvariantCulture);
+            var look = new Appearance { Font = appearance.Font, HorizontalAlignment = CellHorizontalAlignment.Center, VerticalAlignment = CellVerticalAlignment.Center };
             for (int i = 0; i < Items.Length; i++)
             {
                 var part = Orientation == RadioOrientation.Horizontal
                     ? new Rectangle(r.X + i * r.Width / Items.Length, r.Y, r.Width / Items.Length, r.Height)
                     : new Rectangle(r.X, r.Y + i * r.Height / Items.Length, r.Width, r.Height / Items.Length);
-                ControlPaint.DrawRadioButton(g, part.X + 2, part.Y + (part.Height - 12) / 2, 12, 12, i == chosen ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
-                TextRenderer.DrawText(g, Items[i], appearance.Font ?? Control.DefaultFont, new Rectangle(part.X + 16, part.Y, part.Width - 16, part.Height), appearance.ForeColor,
-                    TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
+                var image = Picture[i == chosen ? RadioPictureType.Down : RadioPictureType.Up];
+                var text = Items[i];
+                look.HorizontalAlignment = TextAlign == ButtonTextAlign.TextTopPictBottom || TextAlign == ButtonTextAlign.TextBottomPictTop ? CellHorizontalAlignment.Center : CellHorizontalAlignment.Left;
+                var parts = ButtonLayout.Place(part, image?.Size ?? new Size(12, 12), text, look, TextAlign);
+                if (image != null) g.DrawImage(image, parts.Item1);
+                else ControlPaint.DrawRadioButton(g, parts.Item1, i == chosen ? ButtonState.Checked | ButtonState.Flat : ButtonState.Flat);
+                TextRenderer.DrawText(g, text, appearance.Font ?? Control.DefaultFont, parts.Item2, appearance.ForeColor,
+                    parts.Item3 | TextFormatFlags.EndEllipsis | (UseMnemonic ? 0 : TextFormatFlags.NoPrefix));
             }
         }
     }
@@ -173,37 +381,89 @@ namespace FarPoint.Win.Spread.CellType
 
 namespace FarPoint.Win.Spread.CellType
 {
-    /// <summary>A picture: the value is an Image, drawn centred in the cell.</summary>
+    /// <summary>A picture: the value is an Image, drawn centred in the cell, or stretched over it with RenderStyle.Stretch.</summary>
     public class ImageCellType : BaseCellType
     {
+        private readonly RenderStyle style;
+
+        public ImageCellType() { }
+
+        public ImageCellType(RenderStyle style) => this.style = style;
+
         internal override string Format(object value) => null;
         internal override bool Editable => false;
         public override bool CanOverflow() => false;
 
+        public override Size GetPreferredSize(Graphics g, Size size, Appearance appearance, object value, float zoomFactor) =>
+            value is Image image ? image.Size : Size.Empty;
+
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
             base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
-            if (value is Image image) g.DrawImage(image, r.X + (r.Width - image.Width) / 2, r.Y + (r.Height - image.Height) / 2, image.Width, image.Height);
+            if (value is Image image && style == RenderStyle.Stretch) g.DrawImage(image, r);
+            else if (value is Image centred) g.DrawImage(centred, r.X + (r.Width - centred.Width) / 2, r.Y + (r.Height - centred.Height) / 2, centred.Width, centred.Height);
         }
     }
 
-    /// <summary>A push button with a picture and a text on it; a click raises the grid's ButtonClicked.</summary>
+    /// <summary>
+    /// A push button with a picture and a text on it, on a face of ButtonColor (a gradient to
+    /// ButtonColor2 with BackStyle.Gradient); its text runs as TextOrientation says. A click raises
+    /// the grid's ButtonClicked; a TwoState button also toggles its value between 0 (up) and 1
+    /// (down), and shows TextDown and PictureDown while down.
+    /// </summary>
     public class ButtonCellType : BaseCellType
     {
         public Image Picture { get; set; }
+        public Image PictureDown { get; set; }
         public string Text { get; set; }
+        public string TextDown { get; set; }
+        public Color TextColor { get; set; }
+        public Color ButtonColor { get; set; }
+        public Color ButtonColor2 { get; set; }
+        public BackStyle BackgroundStyle { get; set; }
+        public System.Drawing.Drawing2D.LinearGradientMode GradientMode { get; set; }
+        public bool UseVisualStyleBackColor { get; set; }
+        public bool TwoState { get; set; }
+        public FarPoint.Win.TextOrientation TextOrientation { get; set; }
+        public int TextRotationAngle { get; set; }
+        public ButtonTextAlign TextAlign { get; set; }
 
         internal override string Format(object value) => Text;
         internal override bool Editable => false;
         internal override bool AlignsRight(object value) => false;
+        internal override FarPoint.Win.TextOrientation TextRunning => TextOrientation;
+        internal override float RotationAngle => TextRotationAngle;
         public override bool CanOverflow() => false;
+
+        internal static bool IsDown(object value) => CheckBoxCellType.IsChecked(value);
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
-            ControlPaint.DrawButton(g, r, ButtonState.Normal);
-            if (Picture != null) g.DrawImage(Picture, r.X + (r.Width - Picture.Width) / 2, r.Y + (r.Height - Picture.Height) / 2, Picture.Width, Picture.Height);
-            if (!string.IsNullOrEmpty(Text))
-                TextRenderer.DrawText(g, Text, appearance.Font ?? Control.DefaultFont, r, SystemColors.ControlText, TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter);
+            bool down = TwoState && IsDown(value);
+            var face = ButtonColor.IsEmpty ? SystemColors.Control : ButtonColor;
+            if (BackgroundStyle == BackStyle.Gradient && r.Width > 0 && r.Height > 0)
+                using (var brush = new System.Drawing.Drawing2D.LinearGradientBrush(r, face, ButtonColor2.IsEmpty ? face : ButtonColor2, GradientMode)) g.FillRectangle(brush, r);
+            else
+                using (var brush = new SolidBrush(face)) g.FillRectangle(brush, r);
+            ControlPaint.DrawBorder3D(g, r, down ? Border3DStyle.Sunken : Border3DStyle.Raised);
+            var picture = down && PictureDown != null ? PictureDown : Picture;
+            var text = down && TextDown != null ? TextDown : Text;
+            var inner = Rectangle.Inflate(r, -2, -2);
+            if (picture != null)
+            {
+                bool beside = !string.IsNullOrEmpty(text) && TextAlign == ButtonTextAlign.TextRightPictLeft;
+                g.DrawImage(picture, beside ? inner.X + 2 : inner.X + (inner.Width - picture.Width) / 2, inner.Y + (inner.Height - picture.Height) / 2, picture.Width, picture.Height);
+                if (beside) inner = Rectangle.FromLTRB(inner.X + picture.Width + 4, inner.Y, inner.Right, inner.Bottom);
+            }
+            if (string.IsNullOrEmpty(text)) return;
+            var look = new Appearance
+            {
+                ForeColor = TextColor.IsEmpty ? SystemColors.ControlText : TextColor,
+                Font = appearance.Font,
+                HorizontalAlignment = CellHorizontalAlignment.Center,
+                VerticalAlignment = CellVerticalAlignment.Center,
+            };
+            PaintText(g, inner, look, text, false);
         }
     }
 }
@@ -219,8 +479,8 @@ namespace FarPoint.Win.Spread.CellType
 
     /// <summary>
     /// A list of a data source's rows to pick from, in a grid of their own that drops down below
-    /// the cell: the cell keeps the picked row's DataColumnName field and shows its ColumnEditName
-    /// field.
+    /// the cell: the cell keeps the picked row's DataColumnName field (the first field where none
+    /// is named) and shows its ColumnEditName field (the kept field where none is named).
     /// </summary>
     public class MultiColumnComboBoxCellType : BaseCellType
     {
@@ -251,12 +511,20 @@ namespace FarPoint.Win.Spread.CellType
         internal override bool Editable => false;
         internal override bool AlignsRight(object value) => false;
 
+        /// <summary>The value of the row last picked in the list.</summary>
+        internal object Picked;
+
+        public override object GetEditorValue() => Picked;
+
+        /// <summary>The field the cell keeps.</summary>
+        internal string ValueColumn => DataColumnName ?? List?.Table.Columns[0].ColumnName;
+
         internal override string Format(object value)
         {
             var rows = List;
-            if (rows == null || value == null || value is DBNull || DataColumnName == null || ColumnEditName == null) return base.Format(value);
+            if (rows == null || value == null || value is DBNull || ColumnEditName == null) return base.Format(value);
             foreach (System.Data.DataRowView row in rows)
-                if (Equals(row[DataColumnName], value) || Convert.ToString(row[DataColumnName]) == Convert.ToString(value)) return Convert.ToString(row[ColumnEditName]);
+                if (Equals(row[ValueColumn], value) || Convert.ToString(row[ValueColumn]) == Convert.ToString(value)) return Convert.ToString(row[ColumnEditName]);
             return base.Format(value);
         }
 

@@ -84,9 +84,9 @@ namespace FarPoint.Win.Spread.Model
             return info != null && !info.Visible ? 0 : info?.Size ?? Default.Size.Value;
         }
 
-        public void SetSize(int index, int size)
+        public void SetSize(int index, float size)
         {
-            Get(index).Size = size;
+            Get(index).Size = (int)size;
             Sheet?.Invalidate();
         }
     }
