@@ -11,6 +11,23 @@ INSERT INTO Customers VALUES ('EMBER', 'Ember Goods', 'Ida Jones', 'Sales Agent'
 INSERT INTO Customers VALUES ('FJORD', 'Fjord Imports', 'Kai Lund', 'Marketing Manager', '6 Sixth St', 'Bergen', NULL, '5003', 'Norway', '55-6000', NULL);
 INSERT INTO Customers VALUES ('GROVE', 'Grove Grocers', 'Lena Moss', 'Owner', '7 Seventh St', 'London', NULL, 'EC1A', 'UK', '020-7000', '020-7001');
 INSERT INTO Customers VALUES ('HARBR', 'Harbor Deli', 'Max Nord', 'Order Administrator', '8 Eighth St', 'Lisbon', NULL, '1100', 'Portugal', '21-8000', NULL);
+INSERT INTO Customers VALUES ('IRONS', 'Iron Works Cafe', 'Nils Ostby', 'Sales Representative', '9 Ninth St', 'Stockholm', NULL, '11120', 'Sweden', '08-9000', NULL);
+INSERT INTO Customers VALUES ('JADEC', 'Jade Corner', 'Olga Petrova', 'Owner', '10 Tenth St', 'Paris', NULL, '75001', 'France', '01-1010', '01-1011');
+INSERT INTO Customers VALUES ('KELPS', 'Kelp and Co', 'Paul Quist', 'Sales Associate', '11 Eleventh St', 'Dublin', NULL, 'D01', 'Ireland', '01-1110', NULL);
+INSERT INTO Customers VALUES ('LARCH', 'Larch Pantry', 'Rita Sund', 'Marketing Assistant', '12 Twelfth St', 'Vienna', NULL, '1010', 'Austria', '01-1210', NULL);
+INSERT INTO Customers VALUES ('MAPLE', 'Maple Market', 'Sam Tell', 'Accounting Manager', '13 Thirteenth St', 'Toronto', 'ON', 'M5H', 'Canada', '416-1310', '416-1311');
+INSERT INTO Customers VALUES ('NORTH', 'Northern Stores', 'Tove Ulf', 'Sales Manager', '14 Fourteenth St', 'Helsinki', NULL, '00100', 'Finland', '09-1410', NULL);
+INSERT INTO Customers VALUES ('OLIVE', 'Olive Hall', 'Uma Vik', 'Owner', '15 Fifteenth St', 'Rome', NULL, '00118', 'Italy', '06-1510', NULL);
+INSERT INTO Customers VALUES ('PIKES', 'Pike Provisions', 'Vera West', 'Sales Representative', '16 Sixteenth St', 'Portland', 'OR', '97201', 'USA', '503-1610', NULL);
+INSERT INTO Customers VALUES ('QUAYS', 'Quay Foods', 'Walt Xu', 'Order Administrator', '17 Seventeenth St', 'Hamburg', NULL, '20095', 'Germany', '040-1710', '040-1711');
+INSERT INTO Customers VALUES ('RIVER', 'River Trading', 'Xena Young', 'Sales Agent', '18 Eighteenth St', 'Madrid', NULL, '28002', 'Spain', '91-1810', NULL);
+INSERT INTO Customers VALUES ('STONE', 'Stone Bakery', 'Yuri Zeller', 'Owner', '19 Nineteenth St', 'Bern', NULL, '3011', 'Switzerland', '031-1910', NULL);
+INSERT INTO Customers VALUES ('TIDAL', 'Tidal Fish', 'Zoe Adler', 'Marketing Manager', '20 Twentieth St', 'Oslo', NULL, '0151', 'Norway', '22-2010', NULL);
+INSERT INTO Customers VALUES ('UPLND', 'Upland Farms', 'Abe Brun', 'Sales Representative', '21 Birch St', 'Denver', 'CO', '80202', 'USA', '303-2110', '303-2111');
+INSERT INTO Customers VALUES ('VALES', 'Vale Dairy', 'Bea Cole', 'Accountant', '22 Birch St', 'Lyon', NULL, '69002', 'France', '04-2210', NULL);
+INSERT INTO Customers VALUES ('WHEAT', 'Wheat and Barley', 'Cy Dunn', 'Sales Manager', '23 Birch St', 'Brussels', NULL, '1000', 'Belgium', '02-2310', NULL);
+INSERT INTO Customers VALUES ('YEWTR', 'Yew Tree Inn', 'Dora Eck', 'Owner', '24 Birch St', 'London', NULL, 'EC2A', 'UK', '020-2410', NULL);
+INSERT INTO Customers VALUES ('ZESTY', 'Zesty Spices', 'Dan Falk', 'Sales Agent', '25 Birch St', 'Mexico City', NULL, '05000', 'Mexico', '55-2510', NULL);
 CREATE TABLE Employees (EmployeeID INT PRIMARY KEY, LastName TEXT, FirstName TEXT, Title TEXT, TitleOfCourtesy TEXT,
   BirthDate DATETIME, HireDate DATETIME, Address TEXT, City TEXT, Region TEXT, PostalCode TEXT, Country TEXT,
   HomePhone TEXT, Extension TEXT, Notes TEXT, ReportsTo INT);

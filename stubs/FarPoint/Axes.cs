@@ -57,6 +57,9 @@ namespace FarPoint.Win.Spread
 
         public bool Resizable { get; set; } = true;
 
+        /// <summary>The width that shows the column's heading and cells whole.</summary>
+        public float GetPreferredWidth() => sheet.GetPreferredColumnWidth(Index);
+
         /// <summary>A formula for every cell of the column, written for its first row: each row reads its references that many rows down.</summary>
         public string Formula
         {
@@ -73,6 +76,13 @@ namespace FarPoint.Win.Spread
         {
             get => Info.AutoSort ?? axis.Default.AutoSort ?? false;
             set => SetAll(i => i.AutoSort = value);
+        }
+
+        /// <summary>Whether the column's header offers a drop-down list of its values to filter the rows by.</summary>
+        public bool AllowAutoFilter
+        {
+            get => Info.AutoFilter;
+            set => SetAll(i => i.AutoFilter = value);
         }
 
         /// <summary>The named style the column is based on.</summary>
@@ -166,6 +176,13 @@ namespace FarPoint.Win.Spread
         {
             get => sheet.StyleModel.Direct(Index, -1).HorizontalAlignment;
             set => SetStyles(s => s.HorizontalAlignment = value);
+        }
+
+        /// <summary>The border drawn around each cell of the row that has none of its own.</summary>
+        public IBorder Border
+        {
+            get => sheet.StyleModel.Direct(Index, -1).Border;
+            set => SetStyles(s => s.Border = value);
         }
 
         /// <summary>The named style the row is based on.</summary>

@@ -176,6 +176,12 @@ namespace FarPoint.Win.Spread
                 return false;
             }
             var cellEditor = sheet.GetStyle(row, column).Editor as IEditor ?? sheet.GetCellType(row, column) ?? plainCell;
+            if (cellEditor is BaseCellType cellType)
+            {
+                cellType.EditSheet = sheet;
+                cellType.EditRow = row;
+                cellType.EditColumn = column;
+            }
             var control = cellEditor.GetEditorControl(CellAppearance(sheet, row, column), 1f);
             if (control == null) return false;
             var formula = sheet.GetFormula(row, column);
@@ -238,6 +244,12 @@ namespace FarPoint.Win.Spread
 
         private void OnEditorStopped(object sender, EventArgs e) => EndEdit(true);
         private void OnEditorCanceled(object sender, EventArgs e) => EndEdit(false);
+
+        /// <summary>Starts editing the active cell (with the text selected where selectAll is set).</summary>
+        public bool StartCellEditing(EventArgs e, bool selectAll) => StartEdit(null);
+
+        /// <summary>Whether an edit started by typing replaces the cell's text; the stand-in always starts from what is typed.</summary>
+        public bool EditModeReplace { get; set; }
 
         /// <summary>Ends the edit in progress, keeping what was typed.</summary>
         public bool StopCellEditing()

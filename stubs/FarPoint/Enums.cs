@@ -11,10 +11,10 @@ namespace FarPoint.Win
     public enum ButtonTextAlign { TextRightPictLeft, TextLeftPictRight, TextTopPictBottom, TextBottomPictTop }
 
     /// <summary>The states of a check box that each may have their own picture.</summary>
-    public enum CheckBoxPictureIndex { AllUnchecked, UncheckedIndeterminate, AllChecked, CheckedIndeterminate, AllGrayed, AllIndeterminate }
+    public enum CheckBoxPictureIndex { AllUnchecked, UncheckedIndeterminate, AllChecked, CheckedIndeterminate, AllGrayed, AllIndeterminate, FalseNormal, FalsePressed, TrueNormal, TruePressed, IndeterminateNormal, IndeterminatePressed }
 
     /// <summary>The states of an option button that each may have their own picture.</summary>
-    public enum RadioPictureType { Up, UpFocused, Down, DownFocused }
+    public enum RadioPictureType { Up, UpFocused, Down, DownFocused, Normal, Disabled, Checked, DisabledChecked }
 
     /// <summary>How a button's face is filled: one colour, or a gradient of its two colours.</summary>
     public enum BackStyle { Normal, Gradient }
@@ -26,16 +26,21 @@ namespace FarPoint.Win
     public enum AutoSearch { None, SingleCharacter, MultipleCharacter }
 
     /// <summary>Which way a progress bar fills.</summary>
-    public enum ProgressOrientation { Right, Left, Up, Down }
+    public enum ProgressOrientation { Right, Left, Up, Down, East = Right, North = Up, South = Down }
 
     /// <summary>How a progress bar's fill is drawn: a plain bar, a bar of its two colours, or over its pictures.</summary>
-    public enum ProgressStyle { Horizontal, Vertical, Background, BackgroundPicture }
+    public enum ProgressStyle { Horizontal, Vertical, Background, BackgroundPicture, Solid = Horizontal, Picture = BackgroundPicture, InvertedProportional }
 
     /// <summary>What a progress bar writes on itself.</summary>
-    public enum ProgressTextStyle { None, PercentComplete, TextCompleted, Text }
+    public enum ProgressTextStyle { None, PercentComplete, TextCompleted, Text, Percent = PercentComplete, Proportional = PercentComplete, CustomText = Text }
 
     /// <summary>How a slider lies; a timeline has no track, only its ticks.</summary>
-    public enum SliderOrientation { Horizontal, Vertical, HorizontalTimeline, VerticalTimeline }
+    public enum SliderOrientation { Horizontal, Vertical, HorizontalTimeline, VerticalTimeline, HorizontalInverted, VerticalInverted }
+}
+
+namespace FarPoint.Win.SuperEdit
+{
+    public enum AcceptsArrowKeys { None, Both, LeftRight, UpDown }
 }
 
 namespace FarPoint.Win.Spread
@@ -61,7 +66,7 @@ namespace FarPoint.Win.Spread
     public enum SelectionBlockOptions { None, Cells, Rows, Columns, Sheet }
 
     /// <summary>Where a vertical scroll tip shows the row number: before the row's contents, after them, or not at all.</summary>
-    public enum ScrollingContentRowNumberPolicy { None, WhenFirstRowInWindow, WhenLastRowInWindow }
+    public enum ScrollingContentRowNumberPolicy { None, WhenFirstRowInWindow, WhenLastRowInWindow, Never = None, First = WhenFirstRowInWindow, Last = WhenLastRowInWindow }
 }
 
 namespace FarPoint.Win.Spread.Model

@@ -32,6 +32,45 @@ namespace FarPoint.Win.Spread
             return Sheets.Count > 0;
         }
 
+        /// <summary>Writes the grid's sheets to an Excel (.xls) file, each as a worksheet with its values, formulas, column widths and spans; false where the file can't be written.</summary>
+        public bool SaveExcel(string fileName)
+        {
+            var book = new NPOI.HSSF.UserModel.HSSFWorkbook();
+            foreach (SheetView sheet in Sheets)
+            {
+                var target = book.CreateSheet(string.IsNullOrEmpty(sheet.SheetName) ? "Sheet" + (book.NumberOfSheets + 1) : sheet.SheetName);
+                for (int c = 0; c < sheet.ColumnCount; c++) target.SetColumnWidth(c, Math.Min(255 * 256, sheet.GetColumnWidth(c) * 256 / 7));
+                for (int r = 0; r < sheet.RowCount; r++)
+                {
+                    IRow row = null;
+                    for (int c = 0; c < sheet.ColumnCount; c++)
+                    {
+                        var formula = sheet.GetFormula(r, c);
+                        var value = sheet.Models.Data.GetValue(r, c);
+                        if (formula == null && (value == null || value is DBNull)) continue;
+                        var cell = (row = row ?? target.CreateRow(r)).CreateCell(c);
+                        if (formula != null) cell.SetCellFormula(formula);
+                        else if (value is DateTime date) cell.SetCellValue(date);
+                        else if (value is bool flag) cell.SetCellValue(flag);
+                        else if (value is IConvertible number && !(value is string) && !(value is char)) cell.SetCellValue(Convert.ToDouble(number, System.Globalization.CultureInfo.InvariantCulture));
+                        else cell.SetCellValue(Convert.ToString(value, System.Globalization.CultureInfo.InvariantCulture));
+                        var span = sheet.FindSpan(r, c);
+                        if (span != null && span.Row == r && span.Column == c && (span.RowCount > 1 || span.ColumnCount > 1))
+                            target.AddMergedRegion(new NPOI.SS.Util.CellRangeAddress(r, r + span.RowCount - 1, c, c + span.ColumnCount - 1));
+                    }
+                }
+            }
+            try
+            {
+                using (var stream = File.Create(fileName)) book.Write(stream);
+            }
+            catch (Exception e) when (e is IOException || e is UnauthorizedAccessException || e is ArgumentException)
+            {
+                return false;
+            }
+            return true;
+        }
+
         private static void Load(SheetView sheet, ISheet source)
         {
             int columns = 1;

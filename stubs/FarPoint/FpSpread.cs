@@ -102,6 +102,25 @@ namespace FarPoint.Win.Spread
     public enum SplitBoxPolicy { AsNeeded, Always, Never }
     public enum BorderCollapse { Collapse, Separate }
 
+    public enum TabStripPolicy { AsNeeded, Always, Never }
+
+    /// <summary>The grid's tab strip: a sheet's tab by its index, and whether tabs may be renamed.</summary>
+    public class TabStrip
+    {
+        private readonly FpSpread spread;
+
+        internal TabStrip(FpSpread spread) => this.spread = spread;
+
+        public SheetTab this[int index] => spread.Tab(index);
+
+        /// <summary>Whether a double click on a tab lets the user rename its sheet.</summary>
+        public bool Editable
+        {
+            get => spread.TabsEditable;
+            set => spread.TabsEditable = value;
+        }
+    }
+
     /// <summary>A sheet's tab in the tab strip: its back colour.</summary>
     public class SheetTab
     {
@@ -124,7 +143,7 @@ namespace FarPoint.Win.Spread
         public Color ForeColor { get; set; }
         public Font Font { get; set; }
     }
-    public enum CursorType { Normal }
+    public enum CursorType { Normal, OtherCursor }
 
     /// <summary>One of the grid's scroll bars; the stand-in keeps the renderer it is given and draws plain bars.</summary>
     public class FpScrollBar
@@ -182,7 +201,26 @@ namespace FarPoint.Win.Spread
 
         /// <summary>The width left for cells: the control less the row header and a shown vertical scroll bar.</summary>
         public int GetViewportWidth(int columnViewportIndex) => spread.CellAreaWidth;
+
+        /// <summary>Whether the active cell is being edited.</summary>
+        public bool EditMode
+        {
+            get => spread.EditMode;
+            set => spread.EditMode = value;
+        }
+
+        public ScrollBarTrackPolicy ScrollBarTrackPolicy
+        {
+            get => spread.ScrollBarTrackPolicy;
+            set => spread.ScrollBarTrackPolicy = value;
+        }
+
+        /// <summary>Which button cells are drawn as buttons (the stand-in draws them all); it keeps the setting.</summary>
+        public ButtonDrawModes ButtonDrawMode { get; set; }
     }
+
+    [Flags]
+    public enum ButtonDrawModes { Always = 0, CurrentCell = 1, CurrentColumn = 2, CurrentRow = 4 }
 
     /// <summary>
     /// The grid control. It shows the active sheet: a column header band, then each row with its
@@ -243,6 +281,7 @@ namespace FarPoint.Win.Spread
                 vScroll.Value = hScroll.Value = 0;
                 Invalidate();
                 ActiveSheetChanged?.Invoke(this, EventArgs.Empty);
+                OnActiveCellChanged();
             }
         }
 
@@ -253,8 +292,8 @@ namespace FarPoint.Win.Spread
         /// <summary>Paints the look of selected blocks; null paints none.</summary>
         public ISelectionRenderer SelectionRenderer { get; set; } = new DefaultSelectionRenderer();
 
-        /// <summary>Sheet tabs are shown when there are several sheets.</summary>
-        private bool HasTabs => Sheets.Count > 1;
+        /// <summary>Sheet tabs are shown when there are several sheets, or always or never as TabStripPolicy says.</summary>
+        private bool HasTabs => tabStripPolicy == TabStripPolicy.Always || (tabStripPolicy == TabStripPolicy.AsNeeded && Sheets.Count > 1);
 
         /// <summary>The line at the bottom: the sheet tabs at its left (TabStripRatio of it when the horizontal scroll bar shares it), the scroll bar at its right.</summary>
         private int BottomBar => hScroll.Visible || HasTabs ? SystemInformation.HorizontalScrollBarHeight : 0;
@@ -306,6 +345,13 @@ namespace FarPoint.Win.Spread
 
         public string About { get; set; }
 
+        /// <summary>The scale the active sheet is shown at; setting it zooms every sheet.</summary>
+        public float ZoomFactor
+        {
+            get => ActiveSheet?.ZoomFactor ?? 1f;
+            set { foreach (SheetView sheet in Sheets) sheet.ZoomFactor = value; }
+        }
+
         /// <summary>Which scroll bars show a tip while dragged: the vertical one the top row (as the active sheet's ScrollingContentInfo says), the horizontal one the left column.</summary>
         public ScrollTipPolicy ScrollTipPolicy { get; set; }
         public ScrollBarTrackPolicy ScrollBarTrackPolicy { get; set; }
@@ -349,12 +395,24 @@ namespace FarPoint.Win.Spread
 
         private readonly Dictionary<int, SheetTab> tabs = new Dictionary<int, SheetTab>();
 
-        /// <summary>The tab of a sheet in the tab strip.</summary>
-        public SheetTab TabStrip(int index)
+        /// <summary>The tab strip: its tabs by sheet index, and whether a double click renames a sheet.</summary>
+        public TabStrip TabStrip => new TabStrip(this);
+
+        internal SheetTab Tab(int index)
         {
             if (!tabs.TryGetValue(index, out var tab)) tabs[index] = tab = new SheetTab(this);
             return tab;
         }
+
+        /// <summary>Whether the tab strip shows: always, never, or (AsNeeded) when there are several sheets.</summary>
+        public TabStripPolicy TabStripPolicy
+        {
+            get => tabStripPolicy;
+            set { tabStripPolicy = value; Invalidate(); }
+        }
+
+        private TabStripPolicy tabStripPolicy;
+        internal bool TabsEditable;
 
         /// <summary>Binds the active sheet to a data source.</summary>
         public object DataSource
@@ -369,6 +427,7 @@ namespace FarPoint.Win.Spread
             set => ActiveSheet.DataMember = value;
         }
 
+        /// <summary>Whether a cell is edited as soon as it is clicked.</summary>
         public bool EditModePermanent { get; set; }
 
         /// <summary>Lets a selected block be picked up at its border: the cursor shows it there.</summary>
@@ -398,12 +457,15 @@ namespace FarPoint.Win.Spread
 
         internal int CellAreaWidth => ClientSize.Width - (ActiveSheet?.RowHeaderWidth ?? 0) - (vScroll.Visible ? vScroll.Width : 0);
 
-        private int FixedTop => ActiveSheet?.ColumnHeaderHeight ?? 0;
+        private int FixedTop => TitleHeight + GroupBarHeight + (ActiveSheet?.ColumnHeaderHeight ?? 0);
+
+        /// <summary>The height of the active sheet's column footer band.</summary>
+        private int FooterHeight => ActiveSheet?.ColumnFooter.Height ?? 0;
 
         private List<Line> LayLines()
         {
             var lines = new List<Line>();
-            int y = 0;
+            int y = TitleHeight + GroupBarHeight;
             if (ActiveSheet != null) LayLines(ActiveSheet, 0, ref y, lines);
             return lines;
         }
@@ -441,7 +503,7 @@ namespace FarPoint.Win.Spread
             bool h = Shown(HorizontalScrollBarPolicy, width > ClientSize.Width - (v ? vScroll.Width : 0));
             if (vScroll.Visible != v) vScroll.Visible = v;
             if (hScroll.Visible != h) hScroll.Visible = h;
-            int bar = BottomBar, view = Math.Max(1, ClientSize.Height - bar - top);
+            int bar = BottomBar, view = Math.Max(1, ClientSize.Height - bar - top - FooterHeight);
             var vBounds = new Rectangle(ClientSize.Width - SystemInformation.VerticalScrollBarWidth, 0, SystemInformation.VerticalScrollBarWidth, ClientSize.Height - bar);
             var hBounds = new Rectangle(TabStripWidth, ClientSize.Height - bar, ClientSize.Width - (v ? vBounds.Width : 0) - TabStripWidth, bar);
             if (vScroll.Bounds != vBounds) vScroll.Bounds = vBounds;
@@ -455,36 +517,50 @@ namespace FarPoint.Win.Spread
             hScroll.Value = h ? Math.Max(0, Math.Min(hScroll.Value, hScroll.Maximum - hScroll.LargeChange + 1)) : 0;
             var area = new Rectangle(0, top, ClientSize.Width - (v ? vScroll.Width : 0), view);
             var split = rowViewports.Count > 1 ? Math.Min(view, rowViewports[0].Height > 0 ? rowViewports[0].Height : view / 2) : view;
-            // Row bands: the first follows the scroll bar, the second shows the sheet from its own top row.
-            var rowBands = new List<Tuple<Rectangle, int, int>> { Tuple.Create(new Rectangle(area.X, area.Y, area.Width, split), 0, -vScroll.Value) };
+            // Frozen rows stay under the header; the rest scroll under them.
+            int frozenRows = ActiveSheet == null ? 0 : Math.Min(ActiveSheet.FrozenRowCount, ActiveSheet.RowCount), frozenHeight = 0, frozenLast = -1;
+            for (int i = 0; i < lines.Count && frozenRows > 0; i++)
+                if (lines[i].Sheet == ActiveSheet && lines[i].Row >= 0 && lines[i].Row < frozenRows)
+                {
+                    frozenHeight += lines[i].Height;
+                    frozenLast = i;
+                }
+            // Row bands (clip, first and last line, offset): the first follows the scroll bar, the second shows the sheet from its own top row.
+            var rowBands = new List<Tuple<Rectangle, int, int, int>> { Tuple.Create(new Rectangle(area.X, area.Y + frozenHeight, area.Width, Math.Max(0, split - frozenHeight)), 0, lines.Count - 1, -vScroll.Value) };
+            if (frozenLast >= 0) rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y, area.Width, Math.Min(frozenHeight, split)), 0, frozenLast, 0));
             int from = lines.FindIndex(l => l.Sheet == ActiveSheet && l.Row == (rowViewports.Count > 1 ? rowViewports[1].TopRow : -2));
             if (from >= 0)
-                rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y + split + 2, area.Width, Math.Max(0, view - split - 2)), from, area.Y + split + 2 - lines[from].Y));
-            // Column bands: the first follows the scroll bar, the second shows the sheet from its own left column.
-            var columnBands = new List<Tuple<int, int, int>> { Tuple.Create(0, area.Width, -hScroll.Value) };
+                rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y + split + 2, area.Width, Math.Max(0, view - split - 2)), from, lines.Count - 1, area.Y + split + 2 - lines[from].Y));
+            // Column bands (left, width, offset): the first follows the scroll bar (after the frozen columns, which a band of their own keeps still), a viewport's shows the sheet from its own left column.
+            int frozenWidth = 0;
+            for (int c = 0; ActiveSheet != null && c < Math.Min(ActiveSheet.FrozenColumnCount, ActiveSheet.ColumnCount); c++) frozenWidth += ActiveSheet.GetColumnWidth(c);
+            if (frozenWidth > 0) frozenWidth += ActiveSheet.RowHeaderWidth;
+            var columnBands = new List<Tuple<int, int, int>> { Tuple.Create(frozenWidth, area.Width - frozenWidth, -hScroll.Value) };
+            if (frozenWidth > 0) columnBands.Add(Tuple.Create(0, Math.Min(frozenWidth, area.Width), 0));
             if (columnViewportLeft.Count > 1 && ActiveSheet != null)
             {
-                int half = area.Width / 2, left = ActiveSheet.RowHeaderWidth;
+                int half = columnViewportWidth[0] > 0 ? Math.Min(area.Width, columnViewportWidth[0] + ActiveSheet.RowHeaderWidth) : area.Width / 2, left = ActiveSheet.RowHeaderWidth;
                 for (int c = 0; c < columnViewportLeft[1] && c < ActiveSheet.ColumnCount; c++) left += ActiveSheet.GetColumnWidth(c);
                 columnBands[0] = Tuple.Create(0, half, -hScroll.Value);
                 columnBands.Add(Tuple.Create(half + 2, area.Width - half - 2, half + 2 - left));
             }
             var placed = new List<Line>();
+            bool header = lines.Count > 0 && lines[0].Row < 0;
             foreach (var band in columnBands)
             {
-                if (top > 0)
+                if (header)
                 {
-                    var header = lines[0];
-                    header.X += band.Item3;
-                    header.Clip = new Rectangle(band.Item1, 0, band.Item2, top);
-                    header.Fixed = true;
-                    placed.Add(header);
+                    var headerLine = lines[0];
+                    headerLine.X += band.Item3;
+                    headerLine.Clip = new Rectangle(band.Item1, 0, band.Item2, top);
+                    headerLine.Fixed = true;
+                    placed.Add(headerLine);
                 }
                 foreach (var rows in rowBands)
-                    for (int i = Math.Max(rows.Item2, top > 0 ? 1 : 0); i < lines.Count; i++)
+                    for (int i = Math.Max(rows.Item2, header ? 1 : 0); i <= rows.Item3; i++)
                     {
                         var line = lines[i];
-                        line.Y += rows.Item3;
+                        line.Y += rows.Item4;
                         line.X += band.Item3;
                         line.Clip = Rectangle.Intersect(rows.Item1, new Rectangle(band.Item1, rows.Item1.Y, band.Item2, rows.Item1.Height));
                         placed.Add(line);
@@ -501,12 +577,41 @@ namespace FarPoint.Win.Spread
 
         private readonly List<RowViewport> rowViewports = new List<RowViewport> { new RowViewport() };
         private readonly List<int> columnViewportLeft = new List<int> { 0 };
+        private readonly List<int> columnViewportWidth = new List<int> { 0 };
+
+        public int GetActiveRowViewportIndex() => activeRowViewport;
+        public int GetActiveColumnViewportIndex() => activeColumnViewport;
+
+        /// <summary>The area the cells of a viewport take in the control (the whole cell area for the first).</summary>
+        public Rectangle GetViewportRectangle(int rowViewportIndex, int columnViewportIndex)
+        {
+            PlaceLines();
+            int top = FixedTop, left = ActiveSheet?.RowHeaderWidth ?? 0;
+            return new Rectangle(left, top, Math.Max(0, ClientSize.Width - left - (vScroll.Visible ? vScroll.Width : 0)), Math.Max(0, ClientSize.Height - top - BottomBar - FooterHeight));
+        }
+
+        /// <summary>The width of a column viewport (0 for half of the area).</summary>
+        public void SetViewportPreferredWidth(int columnViewportIndex, int width)
+        {
+            columnViewportWidth[columnViewportIndex] = width;
+            Invalidate();
+        }
 
         /// <summary>Adds a row viewport and a column viewport, at the given indexes or, past the last, at the end.</summary>
         public void AddViewport(int rowViewportIndex, int columnViewportIndex)
         {
-            rowViewports.Insert(Math.Min(rowViewportIndex, rowViewports.Count), new RowViewport());
-            columnViewportLeft.Insert(Math.Min(columnViewportIndex, columnViewportLeft.Count), 0);
+            // -1 adds no viewport that way; the one added becomes the active one.
+            if (rowViewportIndex >= 0)
+            {
+                rowViewports.Insert(Math.Min(rowViewportIndex, rowViewports.Count), new RowViewport());
+                activeRowViewport = Math.Min(rowViewportIndex + 1, rowViewports.Count - 1);
+            }
+            if (columnViewportIndex >= 0)
+            {
+                columnViewportLeft.Insert(Math.Min(columnViewportIndex, columnViewportLeft.Count), 0);
+                columnViewportWidth.Insert(Math.Min(columnViewportIndex, columnViewportWidth.Count), 0);
+                activeColumnViewport = Math.Min(columnViewportIndex + 1, columnViewportLeft.Count - 1);
+            }
             Invalidate();
         }
 
@@ -628,7 +733,7 @@ namespace FarPoint.Win.Spread
             var g = e.Graphics;
             var lines = PlaceLines();
             int top = FixedTop;
-            var area = new Rectangle(0, top, ClientSize.Width - (vScroll.Visible ? vScroll.Width : 0), ClientSize.Height - BottomBar - top);
+            var area = new Rectangle(0, top, ClientSize.Width - (vScroll.Visible ? vScroll.Width : 0), ClientSize.Height - BottomBar - top - FooterHeight);
             if (ActiveSheet != null)
                 using (var gray = new SolidBrush(ActiveSheet.GrayAreaBackColor)) g.FillRectangle(gray, 0, 0, area.Right, area.Bottom);
             foreach (var line in lines)
@@ -647,12 +752,16 @@ namespace FarPoint.Win.Spread
                 foreach (var chart in ActiveSheet.Charts)
                     chart.Paint(g, Font, new Point(ActiveSheet.RowHeaderWidth - hScroll.Value, top - vScroll.Value));
             PaintSelection(lines, g);
+            PaintStickyNotes(g, lines);
             if (FocusRenderer != null && ActiveSheet != null)
             {
                 var focus = CellRectangle(lines, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex);
                 if (!focus.IsEmpty) FocusRenderer.Paint(g, focus.X, focus.Y, focus.Width, focus.Height, true, true, true, true);
             }
             g.ResetClip();
+            PaintTitles(g);
+            PaintGroupBar(g);
+            PaintColumnFooter(g, area);
             PaintTabs(g);
             PaintAnnotations(g);
             if (borderStyle == BorderStyle.Fixed3D) ControlPaint.DrawBorder3D(g, ClientRectangle, Border3DStyle.Sunken);
@@ -666,19 +775,20 @@ namespace FarPoint.Win.Spread
             var header = sheet.ColumnHeader;
             if (corner.Width > 0) PaintHeader(g, corner, sheet.SheetCorner.DefaultStyle, null, null, null);
             int y = line.Y;
-            for (int hr = 0; hr < header.RowCount; y += header.Axis.GetSize(hr), hr++)
+            for (int hr = 0; hr < header.RowCount; y += sheet.Zoom(header.Axis.GetSize(hr)), hr++)
             {
                 int x = corner.Right;
                 for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
                 {
                     var span = header.Spans.Find(hr, c);
                     if (span != null && (span.Row != hr || span.Column != c)) continue;
-                    var rect = new Rectangle(x, y, sheet.GetColumnWidth(c), header.Axis.GetSize(hr));
+                    var rect = new Rectangle(x, y, sheet.GetColumnWidth(c), sheet.Zoom(header.Axis.GetSize(hr)));
                     for (int i = c + 1; span != null && i < Math.Min(sheet.ColumnCount, c + span.ColumnCount); i++) rect.Width += sheet.GetColumnWidth(i);
-                    for (int i = hr + 1; span != null && i < Math.Min(header.RowCount, hr + span.RowCount); i++) rect.Height += header.Axis.GetSize(i);
+                    for (int i = hr + 1; span != null && i < Math.Min(header.RowCount, hr + span.RowCount); i++) rect.Height += sheet.Zoom(header.Axis.GetSize(i));
                     if (rect.Width == 0 || rect.Height == 0) continue;
                     var info = header.Store.Find(hr, c);
-                    PaintHeader(g, rect, header.GetStyle(hr, c), info, hr == header.RowCount - 1 ? sheet.GetColumnLabel(c) : info?.Value?.ToString(), Font);
+                    PaintHeader(g, rect, header.GetStyle(hr, c), info, hr == header.RowCount - 1 ? sheet.GetColumnLabel(c) : info?.Value?.ToString(), sheet.Zoom(Font));
+                    if (hr == header.RowCount - 1 && sheet.AutoFilters(c)) PaintFilterButton(g, rect, sheet.RowFilter.GetColumnFilterBy(c) != null);
                 }
             }
         }
@@ -688,15 +798,15 @@ namespace FarPoint.Win.Spread
         {
             var header = sheet.RowHeader;
             int x = head.X;
-            for (int hc = 0; hc < header.ColumnCount; x += header.Axis.GetSize(hc), hc++)
+            for (int hc = 0; hc < header.ColumnCount; x += sheet.Zoom(header.Axis.GetSize(hc)), hc++)
             {
                 var span = header.Spans.Find(row, hc);
                 if (span != null && (span.Row != row || span.Column != hc)) continue;
-                var rect = new Rectangle(x, head.Y, header.Axis.GetSize(hc), head.Height);
-                for (int i = hc + 1; span != null && i < Math.Min(header.ColumnCount, hc + span.ColumnCount); i++) rect.Width += header.Axis.GetSize(i);
+                var rect = new Rectangle(x, head.Y, sheet.Zoom(header.Axis.GetSize(hc)), head.Height);
+                for (int i = hc + 1; span != null && i < Math.Min(header.ColumnCount, hc + span.ColumnCount); i++) rect.Width += sheet.Zoom(header.Axis.GetSize(i));
                 for (int i = row + 1; span != null && i < Math.Min(sheet.RowCount, row + span.RowCount); i++) rect.Height += sheet.GetRowHeight(i);
                 if (rect.Width == 0 || rect.Height == 0) continue;
-                PaintHeader(g, rect, header.GetStyle(row, hc), header.Store.Find(row, hc), sheet.GetRowLabel(row, hc), header.Axis.Find(hc)?.Font ?? Font);
+                PaintHeader(g, rect, header.GetStyle(row, hc), header.Store.Find(row, hc), sheet.GetRowLabel(row, hc), sheet.Zoom(header.Axis.Find(hc)?.Font ?? Font));
             }
         }
 
@@ -810,7 +920,13 @@ namespace FarPoint.Win.Spread
             var appearance = style.GetAppearance(null);
             appearance.BackColor = First(info?.BackColor, sheet.FindRow(r)?.BackColor, sheet.FindColumn(c)?.BackColor, stripe?.BackColor, style.BackColor);
             appearance.ForeColor = First(info?.ForeColor, stripe?.ForeColor, style.ForeColor, SystemColors.WindowText);
-            appearance.Font = info?.Font ?? sheet.FindColumn(c)?.Font ?? style.Font ?? Font;
+            appearance.Font = sheet.Zoom(info?.Font ?? sheet.FindColumn(c)?.Font ?? style.Font ?? Font);
+            var filtered = (sheet.RowFilter as StyleRowFilter)?.StyleOf(r);
+            if (filtered != null)
+            {
+                appearance.BackColor = First(filtered.BackColor, appearance.BackColor);
+                appearance.ForeColor = First(filtered.ForeColor, appearance.ForeColor);
+            }
             var renderer = Renderer(sheet, r, c);
             bool selected = sheet.Models.Selection.IsSelected(r, c);
             // The content stands inside the border's inset and the cell's padding.
@@ -861,6 +977,7 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseDown(MouseEventArgs e)
         {
             base.OnMouseDown(e);
+            if (e.Y < TitleHeight || GroupBarClick(e.Location)) return;
             EndEdit(true);
             Focus();
             if (AnnotationDown(e)) return;
@@ -877,6 +994,7 @@ namespace FarPoint.Win.Spread
                     return;
                 }
             var lines = PlaceLines();
+            if (StartDrag(lines, e)) return;
             if (e.Button == MouseButtons.Left)
                 foreach (var line in lines)
                     if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.X && e.X < line.X + line.Sheet.RowHeaderWidth && e.Y >= FixedTop)
@@ -891,6 +1009,14 @@ namespace FarPoint.Win.Spread
                         if (line.Sheet.HasChildRows(line.Row))
                         {
                             line.Sheet.ExpandRow(line.Row, !line.Sheet.IsRowExpanded(line.Row));
+                            return;
+                        }
+                        if (line.Sheet == ActiveSheet && MoveActiveCell(line.Row, 0))
+                        {
+                            // A click on a row header selects the row (Shift extends the selection from the active row).
+                            var rows = (ModifierKeys & Keys.Shift) != 0 ? ActiveSheet.GetSelection(0) : null;
+                            int first = Math.Min(rows?.Row ?? line.Row, line.Row), end = Math.Max(rows != null ? rows.Row + rows.RowCount - 1 : line.Row, line.Row);
+                            ActiveSheet.Models.Selection.SetSelection(first, 0, end - first + 1, ActiveSheet.ColumnCount);
                             return;
                         }
                     }
@@ -915,7 +1041,10 @@ namespace FarPoint.Win.Spread
                 return;
             }
             ActiveSheet.Models.Selection.SetSelection(cell.Item2, cell.Item3, 1, 1);
-            if (!StartEditor(ActiveSheet, cell.Item2, cell.Item3, e.Location)) dragFrom = cell;
+            if (StartEditor(ActiveSheet, cell.Item2, cell.Item3, e.Location)) return;
+            // In permanent edit mode the cell clicked is edited at once.
+            if (EditModePermanent) StartEdit(null);
+            else dragFrom = cell;
         }
 
         public event LeaveCellEventHandler LeaveCell;
@@ -940,14 +1069,24 @@ namespace FarPoint.Win.Spread
                 if (!line.Fixed || !line.Clip.Contains(e.Location)) continue;
                 var sheet = line.Sheet;
                 int row = 0;
-                for (int y = line.Y + sheet.ColumnHeader.Axis.GetSize(0); row < sheet.ColumnHeader.RowCount - 1 && e.Y >= y; y += sheet.ColumnHeader.Axis.GetSize(++row)) { }
+                for (int y = line.Y + sheet.Zoom(sheet.ColumnHeader.Axis.GetSize(0)); row < sheet.ColumnHeader.RowCount - 1 && e.Y >= y; y += sheet.Zoom(sheet.ColumnHeader.Axis.GetSize(++row))) { }
                 int x = line.X + sheet.RowHeaderWidth;
                 for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
                     if (e.X >= x && e.X < x + sheet.GetColumnWidth(c))
                     {
                         var args = new CellClickEventArgs(GetRootWorkbook(), row, c, e.X, e.Y, e.Button, true, false);
                         CellClick?.Invoke(this, args);
-                        if (!args.Cancel && e.Button == MouseButtons.Left && sheet.Columns[c].AllowAutoSort) sheet.AutoSort(c);
+                        if (args.Cancel || e.Button != MouseButtons.Left) return;
+                        if (sheet.AutoFilters(c) && e.X >= x + sheet.GetColumnWidth(c) - 16) OpenFilterList(sheet, c, new Rectangle(x, line.Y, sheet.GetColumnWidth(c), FixedTop));
+                        else if (sheet.Columns[c].AllowAutoSort) AutoSort(sheet, c);
+                        else if (sheet == ActiveSheet && row == sheet.ColumnHeader.RowCount - 1)
+                        {
+                            // A click on a column heading selects the column (Shift extends the selection from the active column).
+                            var columns = (ModifierKeys & Keys.Shift) != 0 ? sheet.GetSelection(0) : null;
+                            int first = Math.Min(columns?.Column ?? c, c), end = Math.Max(columns != null ? columns.Column + columns.ColumnCount - 1 : c, c);
+                            if (columns == null) MoveActiveCell(0, c);
+                            sheet.Models.Selection.SetSelection(0, first, sheet.RowCount, end - first + 1);
+                        }
                         return;
                     }
             }
@@ -958,6 +1097,7 @@ namespace FarPoint.Win.Spread
 
         protected override void OnMouseUp(MouseEventArgs e)
         {
+            EndDrag(e);
             dragFrom = null;
             AnnotationUp();
             base.OnMouseUp(e);
@@ -981,6 +1121,7 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseDoubleClick(MouseEventArgs e)
         {
             base.OnMouseDoubleClick(e);
+            if (EditStickyNote(e.Location)) return;
             var cell = CellAt(e.Location);
             if (cell == null || cell.Item1 != ActiveSheet) return;
             var args = new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false);
@@ -1026,7 +1167,8 @@ namespace FarPoint.Win.Spread
             hover.Stop();
             var cell = tipCell;
             if (cell == null) return;
-            var args = new TextTipFetchEventArgs(cell.Item1, cell.Item2, cell.Item3, !string.IsNullOrEmpty(cell.Item1.Cells[cell.Item2, cell.Item3].Note));
+            var args = new TextTipFetchEventArgs(cell.Item1, cell.Item2, cell.Item3, !string.IsNullOrEmpty(cell.Item1.Cells[cell.Item2, cell.Item3].Note)
+                && cell.Item1.GetStyle(cell.Item2, cell.Item3).NoteStyle != NoteStyle.StickyNote);
             args.ShowTip = args.FetchCellNote;
             TextTipFetch?.Invoke(this, args);
             if (args.ShowTip && !string.IsNullOrEmpty(args.TipText))

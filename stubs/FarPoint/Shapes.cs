@@ -50,7 +50,81 @@ namespace FarPoint.Win.Spread.DrawingSpace
     }
 
     /// <summary>A rectangle shape.</summary>
-    public class RectangleShape : PSShape { }
+    public class RectangleShape : PSShape
+    {
+        protected override void PaintSpecialForeground(Graphics g, Rectangle r)
+        {
+            using (var pen = new Pen(ForeColor)) g.DrawRectangle(pen, r.X, r.Y, r.Width - 1, r.Height - 1);
+        }
+    }
+
+    /// <summary>An arrow pointing right, filled with the back colour and outlined in the fore colour; the shape is the arrow alone.</summary>
+    public class ArrowShape : PSShape
+    {
+        private Point[] Arrow(Rectangle r)
+        {
+            int head = r.Width / 3, shaft = r.Height / 4;
+            return new[]
+            {
+                new Point(r.X, r.Y + shaft), new Point(r.Right - head, r.Y + shaft), new Point(r.Right - head, r.Y),
+                new Point(r.Right - 1, r.Y + r.Height / 2), new Point(r.Right - head, r.Bottom - 1),
+                new Point(r.Right - head, r.Bottom - 1 - shaft), new Point(r.X, r.Bottom - 1 - shaft),
+            };
+        }
+
+        protected override void OnResize(System.EventArgs e)
+        {
+            base.OnResize(e);
+            using (var path = new System.Drawing.Drawing2D.GraphicsPath())
+            {
+                path.AddPolygon(Arrow(new Rectangle(0, 0, Width + 1, Height + 1)));
+                Region = new Region(path);
+            }
+        }
+
+        protected override void PaintSpecialForeground(Graphics g, Rectangle r)
+        {
+            using (var pen = new Pen(ForeColor)) g.DrawPolygon(pen, Arrow(r));
+        }
+    }
+
+    /// <summary>
+    /// A small tool window whose buttons add a shape (a rectangle or an arrow) to the drawing
+    /// container it edits, over the grid's active sheet; each new shape stands a little lower
+    /// and to the right of the one before.
+    /// </summary>
+    public class DrawingToolbar : Form
+    {
+        private readonly FpSpread spread;
+        private int added;
+
+        public DrawingToolbar(FarPoint.Win.Spread.FpSpread spread, DrawingContainer container)
+        {
+            this.spread = spread;
+            Text = "Drawing";
+            FormBorderStyle = FormBorderStyle.FixedToolWindow;
+            ShowInTaskbar = false;
+            StartPosition = FormStartPosition.Manual;
+            ClientSize = new Size(150, 60);
+            var bar = new FlowLayoutPanel { Dock = DockStyle.Fill };
+            foreach (var kind in new[] { "Rectangle", "Arrow" })
+            {
+                var button = new Button { Text = kind, AutoSize = true };
+                button.Click += (s, e) => Add(kind == "Arrow" ? new ArrowShape { BackColor = Color.LightBlue } : (PSShape)new RectangleShape());
+                bar.Controls.Add(button);
+            }
+            Controls.Add(bar);
+        }
+
+        private void Add(PSShape shape)
+        {
+            added++;
+            shape.Name = "shape" + added;
+            shape.ForeColor = Color.Black;
+            shape.SetBounds(20 * added, 20 * added, 60, 30);
+            spread.ActiveSheet?.AddShape(shape);
+        }
+    }
 
     /// <summary>The shapes of a sheet.</summary>
     public class DrawingContainer
@@ -107,7 +181,7 @@ namespace FarPoint.Win.Spread
                 foreach (var shape in sheet.DrawingContainer.ContainedObjects.Items)
                 {
                     bool show = sheet == ActiveSheet;
-                    var at = new Point(shape.SheetLocation.X + sheet.RowHeaderWidth - hScroll.Value, shape.SheetLocation.Y + sheet.ColumnHeaderHeight - vScroll.Value);
+                    var at = new Point(shape.SheetLocation.X + sheet.RowHeaderWidth - hScroll.Value, shape.SheetLocation.Y + FixedTop - vScroll.Value);
                     if (show && shape.Location != at) shape.Location = at;
                     if (shape.Visible != show) shape.Visible = show;
                 }

@@ -54,6 +54,7 @@ namespace FarPoint.Win.Spread
         public ISheetDataModel RowHeaderData => new HeaderDataModel(sheet, false);
         public DefaultSheetAxisModel ColumnHeaderRowAxis => sheet.ColumnHeader.Axis;
         public DefaultSheetAxisModel RowHeaderColumnAxis => sheet.RowHeader.Axis;
+        public DefaultSheetAxisModel ColumnFooterRowAxis => sheet.ColumnFooter.Axis;
         public ISheetSpanModel Span { get; }
         public ISheetSelectionModel Selection { get; }
         public DefaultSheetAxisModel ColumnAxis { get; }
@@ -276,6 +277,8 @@ namespace FarPoint.Win.Spread
             Reset();
         }
 
+        public SheetView(string sheetName) : this() => SheetName = sheetName;
+
         /// <summary>Returns the sheet to a new, empty, unbound state.</summary>
         public void Reset()
         {
@@ -357,15 +360,87 @@ namespace FarPoint.Win.Spread
         public PreviewRowInfo PreviewRowInfo { get; private set; }
         public ScrollingContentInfo ScrollingContentInfo { get; set; }
 
+        /// <summary>Rows kept at the top while the others scroll.</summary>
+        public int FrozenRowCount
+        {
+            get => frozenRowCount;
+            set { frozenRowCount = value; Invalidate(); }
+        }
+
+        private int frozenRowCount;
+
+        /// <summary>Whether a user may edit a sticky note in place.</summary>
+        public bool AllowNoteEdit { get; set; }
+
+        /// <summary>How many rows the column header band has.</summary>
+        public int ColumnHeaderRowCount
+        {
+            get => ColumnHeader.RowCount;
+            set { ColumnHeader.RowCount = value; Invalidate(); }
+        }
+
+        /// <summary>The header row whose labels are the column names: the last.</summary>
+        public int ColumnHeaderAutoTextIndex
+        {
+            get => ColumnHeader.RowCount - 1;
+            set { }
+        }
+
+        /// <summary>The label of a column in a row of the column header: the one set there, else (in the last row) its name or letters.</summary>
+        public string GetColumnLabel(int headerRow, int column) =>
+            headerRow == ColumnHeader.RowCount - 1 ? GetColumnLabel(column) : ColumnHeader.Store.Find(headerRow, column)?.Value?.ToString();
+
+        /// <summary>How many columns, counted from the first, reach the last one holding a value.</summary>
+        public int NonEmptyColumnCount
+        {
+            get
+            {
+                for (int c = ColumnCount - 1; c >= 0; c--)
+                    for (int r = 0; r < RowCount; r++)
+                    {
+                        var value = GetValue(r, c);
+                        if (value != null && !(value is System.DBNull)) return c + 1;
+                    }
+                return 0;
+            }
+        }
+
+        /// <summary>Empties a block of cells: their values and formulas, and (unless dataOnly) what is set on them.</summary>
+        public void ClearRange(int row, int column, int rowCount, int columnCount, bool dataOnly)
+        {
+            for (int r = row; r < row + rowCount; r++)
+                for (int c = column; c < column + columnCount; c++)
+                {
+                    if (GetFormula(r, c) != null) SetFormula(r, c, null);
+                    Models.Data.SetValue(r, c, null);
+                    if (!dataOnly) DataCells.Remove(r, c);
+                }
+            Invalidate();
+        }
+
+        /// <summary>Sorts all the rows by the keys.</summary>
+        public void SortRows(int row, int count, SortInfo[] sortInfo) => SortRange(row, 0, count, ColumnCount, true, sortInfo);
+
+        /// <summary>Sorts the columns by the values in a row, up or down.</summary>
+        public void SortColumns(int row, bool ascending) =>
+            SortRange(0, 0, RowCount, ColumnCount, false, new[] { new SortInfo(row, ascending) });
+
         /// <summary>Rows kept in view at the bottom; the stand-in keeps the count.</summary>
         public int FrozenTrailingRowCount { get; set; }
 
         /// <summary>Whether the sheet is drawn with the system's themed look; the stand-in keeps it.</summary>
         public VisualStyles VisualStyles { get; set; }
 
-        /// <summary>Whether rows may be grouped by dragging headings to a group bar, and whether that bar shows; the stand-in keeps both.</summary>
+        /// <summary>Whether rows may be grouped by dragging a column's heading to the group bar, and whether that bar shows above the column header.</summary>
         public bool AllowGroup { get; set; }
-        public bool GroupBarVisible { get; set; }
+
+        public bool GroupBarVisible
+        {
+            get => groupBarVisible;
+            set { groupBarVisible = value; Invalidate(); }
+        }
+
+        private bool groupBarVisible;
 
         /// <summary>How many selected blocks the sheet has.</summary>
         public int SelectionCount => Models.Selection.Count;
@@ -574,8 +649,14 @@ namespace FarPoint.Win.Spread
             SortRange(0, 0, RowCount, ColumnCount, true, new[] { new SortInfo(column, autoSortAscending, null) });
         }
 
-        /// <summary>The scale the sheet is shown at; the stand-in keeps it.</summary>
-        public float ZoomFactor { get; set; } = 1f;
+        /// <summary>The scale the sheet is shown at: its sizes and fonts grow or shrink by it.</summary>
+        public float ZoomFactor
+        {
+            get => zoomFactor;
+            set { zoomFactor = value; Invalidate(); }
+        }
+
+        private float zoomFactor = 1f;
 
         public int ActiveRowIndex { get; private set; }
         public int ActiveColumnIndex { get; private set; }
@@ -585,6 +666,7 @@ namespace FarPoint.Win.Spread
             ActiveRowIndex = row;
             ActiveColumnIndex = column;
             Invalidate();
+            Owner?.OnActiveCellChanged();
         }
 
         /// <summary>For a child sheet: the relation and the parent row it shows.</summary>
@@ -636,16 +718,22 @@ namespace FarPoint.Win.Spread
                     width = System.Math.Max(width, System.Windows.Forms.TextRenderer.MeasureText(GetText(r, column) ?? "", DataCells.Find(r, column)?.Font ?? font).Width);
                 if (columnAxis.Find(column)?.Visible != false) columnAxis.Get(column).Size = System.Math.Min(width + 8, 300);
             }
-            return columnAxis.GetSize(column);
+            return Outlined(false, column) ? 0 : Zoom(columnAxis.GetSize(column));
         }
 
-        internal int GetRowHeight(int row) => Folded(row) ? 0 : rowAxis.GetSize(row);
+        internal int GetRowHeight(int row) => Folded(row) || FilteredAway(row) || Outlined(true, row) ? 0 : Zoom(rowAxis.GetSize(row));
+
+        /// <summary>A size as the sheet's zoom shows it.</summary>
+        internal int Zoom(int size) => ZoomFactor == 1f ? size : (int)(size * ZoomFactor);
+
+        /// <summary>A font as the sheet's zoom shows it.</summary>
+        internal Font Zoom(Font font) => ZoomFactor == 1f || font == null ? font : new Font(font.FontFamily, font.Size * ZoomFactor, font.Style, font.Unit);
         internal int RowHeaderWidth
         {
             get
             {
                 int width = 0;
-                for (int c = 0; RowHeaderVisible && c < RowHeader.ColumnCount; c++) width += RowHeader.Axis.GetSize(c);
+                for (int c = 0; RowHeaderVisible && c < RowHeader.ColumnCount; c++) width += Zoom(RowHeader.Axis.GetSize(c));
                 return width;
             }
         }
@@ -654,14 +742,14 @@ namespace FarPoint.Win.Spread
             get
             {
                 int height = 0;
-                for (int r = 0; ColumnHeaderVisible && r < ColumnHeader.RowCount; r++) height += ColumnHeader.Axis.GetSize(r);
+                for (int r = 0; ColumnHeaderVisible && r < ColumnHeader.RowCount; r++) height += Zoom(ColumnHeader.Axis.GetSize(r));
                 return height;
             }
         }
 
         /// <summary>The style a data cell is drawn with.</summary>
         internal StyleInfo GetStyle(int row, int column) => Models.Style.GetCompositeInfo(row, column, -1, null);
-        internal CellRange FindSpan(int row, int column) => ((DefaultSheetSpanModel)Models.Span).Find(row, column) ?? FindMerge(row, column);
+        internal CellRange FindSpan(int row, int column) => ((DefaultSheetSpanModel)Models.Span).Find(row, column) ?? FindMerge(row, column) ?? FindRowMerge(row, column);
         internal AxisInfo FindRow(int row) => rowAxis.Find(row);
         internal AxisInfo FindColumn(int column) => columnAxis.Find(column);
 
@@ -705,7 +793,7 @@ namespace FarPoint.Win.Spread
             DataCells.Find(row, column)?.CellType ?? columnAxis.Find(column)?.CellType ?? GetStyle(row, column).CellType;
 
         /// <summary>The text of a cell: its value as its cell type (or its column's) shows it.</summary>
-        internal string GetText(int row, int column)
+        public string GetText(int row, int column)
         {
             var type = GetCellType(row, column);
             var value = GetValue(row, column);

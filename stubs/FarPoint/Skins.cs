@@ -4,6 +4,8 @@
 using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
+using System.Windows.Forms;
+using System;
 
 namespace FarPoint.Win.Spread
 {
@@ -76,5 +78,110 @@ namespace FarPoint.Win.Spread
         };
 
         public static SheetSkin GetAt(int index) => skins[index];
+    }
+}
+
+namespace FarPoint.Win.Spread
+{
+    /// <summary>A skin for a whole grid: its colours set on each of its sheets and on the grid itself.</summary>
+    public class SpreadSkin
+    {
+        internal SpreadSkin(SheetSkin sheetSkin) => SheetSkin = sheetSkin;
+
+        internal SheetSkin SheetSkin { get; }
+        public string Name => SheetSkin.Name;
+
+        public void Apply(FpSpread spread)
+        {
+            SheetSkin.Apply(spread);
+            spread.BackColor = SheetSkin.BackColor;
+        }
+
+        public override string ToString() => Name;
+    }
+
+    /// <summary>The built-in grid skins, in the order of the sheet skins, the first thirteen of them.</summary>
+    public static class DefaultSpreadSkins
+    {
+        private static readonly List<SpreadSkin> skins = new List<SpreadSkin>();
+
+        static DefaultSpreadSkins()
+        {
+            for (int i = 0; i < 13; i++) skins.Add(new SpreadSkin(DefaultSkins.GetAt(i)));
+        }
+
+        public static IEnumerable Skins => skins;
+        public static SpreadSkin GetAt(int index) => skins[index];
+    }
+
+    /// <summary>
+    /// A plain skin window for a grid: in panel2, tabControl1 has a tab of the grid skins, one of
+    /// the sheet skins, and a custom tab that sets the cell, header and grid line colours; each
+    /// choice is applied to the grid at once.
+    /// </summary>
+    public class SpreadSkinsForm : Form
+    {
+        private readonly FpSpread spread;
+
+        public SpreadSkinsForm(FpSpread spread)
+        {
+            this.spread = spread;
+            Text = "Spread Skins";
+            ClientSize = new Size(360, 300);
+            FormBorderStyle = FormBorderStyle.FixedDialog;
+            MinimizeBox = MaximizeBox = ShowInTaskbar = false;
+            StartPosition = FormStartPosition.CenterParent;
+            var panel = new Panel { Name = "panel2", Dock = DockStyle.Fill };
+            var tabs = new TabControl { Name = "tabControl1", Dock = DockStyle.Fill };
+            var spreadSkins = new ListBox { Dock = DockStyle.Fill };
+            foreach (SpreadSkin skin in DefaultSpreadSkins.Skins) spreadSkins.Items.Add(skin);
+            spreadSkins.SelectedIndexChanged += (s, e) => ((SpreadSkin)spreadSkins.SelectedItem)?.Apply(spread);
+            var sheetSkins = new ListBox { Dock = DockStyle.Fill };
+            for (int i = 0; i < 14; i++) sheetSkins.Items.Add(DefaultSkins.GetAt(i).Name);
+            sheetSkins.SelectedIndexChanged += (s, e) => { if (sheetSkins.SelectedIndex >= 0 && spread.ActiveSheet != null) DefaultSkins.GetAt(sheetSkins.SelectedIndex).Apply(spread.ActiveSheet); };
+            var custom = new FlowLayoutPanel { Dock = DockStyle.Fill, FlowDirection = FlowDirection.TopDown, Padding = new Padding(8) };
+            custom.Controls.Add(ColorButton("Cell color...", c => spread.ActiveSheet.DefaultStyle.BackColor = c));
+            custom.Controls.Add(ColorButton("Header color...", c =>
+            {
+                spread.ActiveSheet.ColumnHeader.DefaultStyle.BackColor = c;
+                spread.ActiveSheet.RowHeader.DefaultStyle.BackColor = c;
+            }));
+            custom.Controls.Add(ColorButton("Grid line color...", c =>
+            {
+                spread.ActiveSheet.HorizontalGridLine = new GridLine(GridLineType.Flat, c);
+                spread.ActiveSheet.VerticalGridLine = new GridLine(GridLineType.Flat, c);
+            }));
+            tabs.TabPages.Add(Page("Spread", spreadSkins));
+            tabs.TabPages.Add(Page("Sheet", sheetSkins));
+            tabs.TabPages.Add(Page("Custom", custom));
+            panel.Controls.Add(tabs);
+            var close = new Button { Text = "OK", Dock = DockStyle.Bottom, DialogResult = DialogResult.OK };
+            Controls.Add(panel);
+            Controls.Add(close);
+            AcceptButton = close;
+        }
+
+        private static TabPage Page(string text, Control content)
+        {
+            var page = new TabPage(text);
+            page.Controls.Add(content);
+            return page;
+        }
+
+        /// <summary>A button that asks for a colour and hands it to an action on the grid's active sheet.</summary>
+        private Button ColorButton(string text, Action<Color> apply)
+        {
+            var button = new Button { Text = text, AutoSize = true };
+            button.Click += (s, e) =>
+            {
+                using (var dialog = new ColorDialog())
+                    if (dialog.ShowDialog(this) == DialogResult.OK && spread.ActiveSheet != null)
+                    {
+                        apply(dialog.Color);
+                        spread.Invalidate();
+                    }
+            };
+            return button;
+        }
     }
 }

@@ -3,6 +3,7 @@
 // equal neighbouring values of a column into one cell.
 using System;
 using System.Collections.Generic;
+using System.Linq;
 using FarPoint.Win.Spread.Model;
 
 namespace FarPoint.Win.Spread.Model
@@ -135,6 +136,30 @@ namespace FarPoint.Win.Spread
             Invalidate();
         }
 
+        private readonly Dictionary<int, MergePolicy> rowMerges = new Dictionary<int, MergePolicy>();
+
+        /// <summary>Lets equal neighbouring values of a row (every row for -1) show as one cell.</summary>
+        public void SetRowMerge(int row, MergePolicy policy)
+        {
+            rowMerges[row] = policy;
+            Invalidate();
+        }
+
+        private MergePolicy RowMerge(int row) =>
+            rowMerges.TryGetValue(row, out var policy) ? policy : rowMerges.TryGetValue(-1, out policy) ? policy : MergePolicy.None;
+
+        /// <summary>The columns a merged row joins around a cell: the run of equal text it stands in, or null.</summary>
+        private CellRange FindRowMerge(int row, int column)
+        {
+            if (RowMerge(row) == MergePolicy.None || column >= ColumnCount) return null;
+            var text = GetText(row, column);
+            if (string.IsNullOrEmpty(text)) return null;
+            int first = column, last = column;
+            while (first > 0 && GetText(row, first - 1) == text) first--;
+            while (last < ColumnCount - 1 && GetText(row, last + 1) == text) last++;
+            return last > first ? new CellRange(row, first, 1, last - first + 1) : null;
+        }
+
         private MergePolicy ColumnMerge(int column) =>
             columnMerges.TryGetValue(column, out var policy) ? policy : columnMerges.TryGetValue(-1, out policy) ? policy : MergePolicy.None;
 
@@ -156,5 +181,71 @@ namespace FarPoint.Win.Spread
             while (last < high && GetText(last + 1, column) == text) last++;
             return last > first ? new CellRange(first, column, last - first + 1, 1) : null;
         }
+    }
+}
+
+namespace FarPoint.Win.Spread
+{
+    /// <summary>An outline group of rows or columns: Start and Count, whether it is expanded, and how deep it lies within other groups (1 for the outermost).</summary>
+    public class RangeGroupInfo
+    {
+        internal RangeGroupInfo(bool rows, int start, int count)
+        {
+            IsRow = rows;
+            Start = start;
+            Count = count;
+        }
+
+        internal bool IsRow { get; }
+        public int Start { get; }
+        public int Count { get; }
+        public bool Expanded { get; internal set; } = true;
+        public int Level { get; internal set; }
+        internal int End => Start + Count - 1;
+    }
+
+    public partial class SheetView
+    {
+        private readonly List<RangeGroupInfo> outlines = new List<RangeGroupInfo>();
+
+        /// <summary>
+        /// Groups count rows (or columns) from index into an outline group, which an outline button
+        /// beside the headers folds away and shows again; groups within groups take deeper levels.
+        /// </summary>
+        public void AddRangeGroup(int index, int count, bool isRowGroup)
+        {
+            outlines.Add(new RangeGroupInfo(isRowGroup, index, count));
+            Relevel(isRowGroup);
+        }
+
+        public void RemoveRangeGroup(int index, int count, bool isRowGroup)
+        {
+            outlines.RemoveAll(g => g.IsRow == isRowGroup && g.Start == index && g.Count == count);
+            Relevel(isRowGroup);
+        }
+
+        private void Relevel(bool rows)
+        {
+            foreach (var group in outlines.FindAll(g => g.IsRow == rows))
+                group.Level = 1 + outlines.Count(o => o != group && o.IsRow == rows && o.Start <= group.Start && o.End >= group.End && (o.Start < group.Start || o.End > group.End || outlines.IndexOf(o) < outlines.IndexOf(group)));
+            Invalidate();
+        }
+
+        /// <summary>How many levels of outline groups the rows (or columns) have.</summary>
+        public int GetRangeGroupLevels(bool isRowGroup) => outlines.Where(g => g.IsRow == isRowGroup).Select(g => g.Level).DefaultIfEmpty(0).Max();
+
+        /// <summary>The outline groups of the rows (or columns) at a level.</summary>
+        public RangeGroupInfo[] GetRangeGroupInfo(int level, bool isRowGroup) => outlines.Where(g => g.IsRow == isRowGroup && g.Level == level).ToArray();
+
+        public void ExpandRangeGroup(RangeGroupInfo rangeGroupInfo, bool isRowGroup, bool expand)
+        {
+            rangeGroupInfo.Expanded = expand;
+            Invalidate();
+        }
+
+        /// <summary>Whether a collapsed outline group folds a row (or column) away.</summary>
+        internal bool Outlined(bool rows, int index) => outlines.Exists(g => g.IsRow == rows && !g.Expanded && index >= g.Start && index <= g.End);
+
+        internal IEnumerable<RangeGroupInfo> Outlines(bool rows) => outlines.Where(g => g.IsRow == rows);
     }
 }

@@ -6,8 +6,11 @@ using FarPoint.Win.Spread.CellType;
 
 namespace FarPoint.Win.Spread
 {
-    public enum CellHorizontalAlignment { General, Left, Center, Right }
-    public enum CellVerticalAlignment { General, Top, Center, Bottom }
+    public enum CellHorizontalAlignment { General, Left, Center, Right, Justify, Distributed }
+    public enum CellVerticalAlignment { General, Top, Center, Bottom, Justify, Distributed }
+
+    /// <summary>How a cell's note shows: as a tip while the mouse rests on the cell (pop-up), always beside the cell (sticky), or as its red mark alone with the tip.</summary>
+    public enum NoteStyle { Default, PopupNote, StickyNote, RedTriangle }
 
     /// <summary>A set of look settings; Color.Empty, null and General mean "not set here".</summary>
     public class StyleInfo
@@ -21,6 +24,9 @@ namespace FarPoint.Win.Spread
         public object Editor { get; set; }
         public CellHorizontalAlignment HorizontalAlignment { get; set; }
         public CellVerticalAlignment VerticalAlignment { get; set; }
+
+        /// <summary>How the notes of the cells show; unset (Default) shows them as pop-up notes.</summary>
+        public NoteStyle NoteStyle { get; set; }
 
         private bool? locked;
 
@@ -47,6 +53,7 @@ namespace FarPoint.Win.Spread
             Parent = null;
             HorizontalAlignment = CellHorizontalAlignment.General;
             VerticalAlignment = CellVerticalAlignment.General;
+            NoteStyle = NoteStyle.Default;
         }
 
         /// <summary>Takes over what is set in another style.</summary>
@@ -63,6 +70,7 @@ namespace FarPoint.Win.Spread
             Parent = other.Parent ?? Parent;
             if (other.HorizontalAlignment != CellHorizontalAlignment.General) HorizontalAlignment = other.HorizontalAlignment;
             if (other.VerticalAlignment != CellVerticalAlignment.General) VerticalAlignment = other.VerticalAlignment;
+            if (other.NoteStyle != NoteStyle.Default) NoteStyle = other.NoteStyle;
         }
 
         /// <summary>Fills (or makes, when null) the appearance a renderer is given from this style.</summary>
@@ -126,6 +134,7 @@ namespace FarPoint.Win.Spread
     /// <summary>A style kept by name in a sheet's NamedStyles, which rows, columns and cells take through StyleName.</summary>
     public class NamedStyle : StyleInfo
     {
+        public NamedStyle() { }
         public NamedStyle(string name) => Name = name;
         public string Name { get; set; }
     }

@@ -51,6 +51,14 @@ namespace FarPoint.Win.Spread
             return Sheets.Count > 0;
         }
 
+        /// <summary>Writes the grid's sheets in the stand-in's format (which holds only data); false where the file can't be written.</summary>
+        public bool Save(string fileName, bool dataOnly)
+        {
+            try { Save(fileName); }
+            catch (Exception e) when (e is IOException || e is UnauthorizedAccessException) { return false; }
+            return true;
+        }
+
         /// <summary>Writes the grid's sheets in the stand-in's format.</summary>
         public void Save(string fileName)
         {

@@ -176,7 +176,53 @@ Namespace SpreadWinDemoVB
             End Property
 
             Sub Paint(ByVal g As System.Drawing.Graphics, ByVal x As Integer, ByVal y As Integer, ByVal width As Integer, ByVal height As Integer) Implements IBorder.Paint
+                If width > 0 And height > 0 Then
+                    ' The matte band, as wide as the inset, on each side.
+                    Dim matPen As New Pen(_matteColor)
+                    Dim matIns As Integer = Inset.Bottom
+                    For i As Integer = 0 To Math.Min(matIns, width) - 1
+                        g.DrawLine(matPen, x + i, y, x + i, y + height - 1)
+                        g.DrawLine(matPen, x + width - 1 - i, y, x + width - 1 - i, y + height - 1)
+                    Next
+                    For i As Integer = 0 To Math.Min(matIns, height) - 1
+                        g.DrawLine(matPen, x, y + i, x + width - 1, y + i)
+                        g.DrawLine(matPen, x, y + height - 1 - i, x + width - 1, y + height - 1 - i)
+                    Next
+                    matPen.Dispose()
 
+                    Dim frameBrush As New SolidBrush(m_clr)
+                    Dim matteBrush As New SolidBrush(_matteColor)
+                    ' Bands of 3, 5 and 7 pixels, clamped to the cell.
+                    Dim t1 As Integer = Math.Min(3, width)
+                    Dim t2 As Integer = Math.Min(5, width)
+                    Dim t3 As Integer = Math.Min(7, width)
+                    Dim tt1 As Integer = Math.Min(3, height)
+                    Dim tt2 As Integer = Math.Min(5, height)
+                    Dim tt3 As Integer = Math.Min(7, height)
+
+                    ' A 5-pixel matte band, whose outer 3 pixels the frame line then covers.
+                    g.FillRectangle(matteBrush, x, y, t2, height)
+                    g.FillRectangle(matteBrush, x, y, width, tt2)
+                    g.FillRectangle(matteBrush, x + width - t2, y, t2, height)
+                    g.FillRectangle(matteBrush, x, y + height - tt2, width, tt2)
+                    g.FillRectangle(frameBrush, x, y, t1, height)
+                    g.FillRectangle(frameBrush, x, y, width, tt1)
+                    g.FillRectangle(frameBrush, x + width - t1, y, t1, height)
+                    g.FillRectangle(frameBrush, x, y + height - tt1, width, tt1)
+
+                    ' An L-shaped block at each corner.
+                    g.FillRectangle(frameBrush, x, y, t3, tt2)
+                    g.FillRectangle(frameBrush, x, y, t2, tt3)
+                    g.FillRectangle(frameBrush, x + width - t3, y, t3, tt2)
+                    g.FillRectangle(frameBrush, x + width - t2, y, t2, tt3)
+                    g.FillRectangle(frameBrush, x + width - t3, y + height - tt2, t3, tt2)
+                    g.FillRectangle(frameBrush, x + width - t2, y + height - tt3, t2, tt3)
+                    g.FillRectangle(frameBrush, x, y + height - tt2, t3, tt2)
+                    g.FillRectangle(frameBrush, x, y + height - tt3, t2, tt3)
+
+                    frameBrush.Dispose()
+                    matteBrush.Dispose()
+                End If
             End Sub
         End Class
 

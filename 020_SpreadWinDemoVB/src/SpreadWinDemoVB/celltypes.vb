@@ -289,6 +289,17 @@ Namespace SpreadWinDemoVB
         End Sub
 
         ''' <summary>
+        ''' Editing B3 of the RegularExpression sheet (index 16) starts with the pattern typed into
+        ''' B2, so the check made when the edit ends follows B2, as the description says.
+        ''' </summary>
+        Private Sub fpSpread1_EditModeOn(ByVal sender As Object, ByVal e As System.EventArgs) Handles fpSpread1.EditModeOn
+            Dim sheet As SheetView = fpSpread1.ActiveSheet
+            If fpSpread1.ActiveSheetIndex = 16 AndAlso sheet.ActiveRowIndex = 2 AndAlso sheet.ActiveColumnIndex = 1 Then
+                CType(sheet.Cells(2, 1).CellType, RegularExpressionCellType).RegularExpression = sheet.Cells(1, 1).Text
+            End If
+        End Sub
+
+        ''' <summary>
         ''' Each Init method fills only its own sheet, so their order does not matter.
         ''' </summary>
         Private Sub New_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -21,6 +21,10 @@ namespace FarPoint.Win
     public class FpButton : Button
     {
         public VisualStyles VisualStyles { get; set; }
+
+        /// <summary>The angle its text is turned by, and whether it wraps; the stand-in keeps both.</summary>
+        public double TextRotationAngle { get; set; }
+        public bool WordWrap { get; set; }
     }
 }
 

@@ -31,6 +31,10 @@ namespace FarPoint.Win.Spread.CellType
 
         internal TextBoxBase Editor;
 
+        /// <summary>The cell being edited, which the grid sets before it asks for the editor.</summary>
+        internal SheetView EditSheet;
+        internal int EditRow, EditColumn;
+
         public event EventHandler EditingStopped;
         public event EventHandler EditingCanceled;
 
@@ -138,11 +142,34 @@ namespace FarPoint.Win.Spread.CellType
         public virtual bool CanOverflow() => true;
     }
 
-    /// <summary>Shows any value as its text, over its background picture where one is set.</summary>
-    public class GeneralCellType : BaseCellType
+    /// <summary>
+    /// Shows any value as its text, over its background picture where one is set. Its editor
+    /// completes what is typed from AutoCompleteCustomSource and (with
+    /// AutoFillAutoCompleteCustomSource) the texts of the other cells of its column.
+    /// </summary>
+    public class GeneralCellType : EditBaseCellType
     {
-        public FarPoint.Win.Picture BackgroundImage { get; set; }
         public bool WordWrap { get; set; }
+        public AutoCompleteStringCollection AutoCompleteCustomSource { get; set; } = new AutoCompleteStringCollection();
+        public AutoCompleteMode AutoCompleteMode { get; set; }
+        public AutoCompleteSource AutoCompleteSource { get; set; } = AutoCompleteSource.None;
+        public bool AutoFillAutoCompleteCustomSource { get; set; }
+
+        public override Control GetEditorControl(Appearance appearance, float zoomFactor)
+        {
+            var box = (TextBox)base.GetEditorControl(appearance, zoomFactor);
+            var source = new AutoCompleteStringCollection();
+            foreach (string item in AutoCompleteCustomSource ?? new AutoCompleteStringCollection()) source.Add(item);
+            for (int r = 0; AutoFillAutoCompleteCustomSource && EditSheet != null && r < EditSheet.RowCount; r++)
+            {
+                var text = r == EditRow ? null : EditSheet.GetText(r, EditColumn);
+                if (!string.IsNullOrEmpty(text) && !source.Contains(text)) source.Add(text);
+            }
+            box.AutoCompleteMode = AutoCompleteMode;
+            box.AutoCompleteSource = AutoCompleteSource;
+            box.AutoCompleteCustomSource = source;
+            return box;
+        }
         internal override bool Wraps => WordWrap;
 
         /// <summary>How text too long for the cell is cut; the stand-in always ends it with an ellipsis.</summary>
@@ -162,20 +189,13 @@ namespace FarPoint.Win.Spread.CellType
             NumberFormat != null && value is IConvertible c && c.GetTypeCode() >= TypeCode.SByte && c.GetTypeCode() <= TypeCode.Decimal
                 ? Convert.ToDouble(value, CultureInfo.InvariantCulture).ToString("N", NumberFormat) : base.Format(value);
 
-        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
-        {
-            using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
-            BackgroundImage?.Paint(g, r);
-            base.PaintCell(g, r, new Appearance { BackColor = Color.Transparent, ForeColor = appearance.ForeColor, Font = appearance.Font,
-                HorizontalAlignment = appearance.HorizontalAlignment, VerticalAlignment = appearance.VerticalAlignment }, value, isSelected, isLocked, zoomFactor);
-        }
     }
 
     /// <summary>How a negative number shows its sign: the culture's way, a minus sign, or parentheses (with the sign inside them too).</summary>
-    public enum NegativeFormat { UseRegional, NegativeSign, Parentheses, ParenthesesWithSign }
+    public enum NegativeFormat { UseRegional, NegativeSign, Parentheses, ParenthesesWithSign, ModifiedParens, Minus }
 
-    /// <summary>How a fraction's denominator is chosen: the nearest fraction up to 64ths in lowest terms, or always 64ths.</summary>
-    public enum FractionDenominatorPrecision { UpToSixtyFourths, Even_64 }
+    /// <summary>How a fraction's denominator is chosen: the nearest fraction up to 64ths in lowest terms, or always 64ths (or 32nds).</summary>
+    public enum FractionDenominatorPrecision { UpToSixtyFourths, Even_64, ThirtyTwoths }
 
     /// <summary>
     /// Shows a number with a fixed count of decimals, grouped when ShowSeparator is set, with its
@@ -261,8 +281,9 @@ namespace FarPoint.Win.Spread.CellType
         /// <summary>25.75 as "25 3/4" (or "103/4" with FractionConvertWholeNumbers, "25 48/64" with Even_64).</summary>
         private string Fraction(double d)
         {
-            int whole = (int)Math.Floor(d), denominator = 64, numerator = (int)Math.Round((d - whole) * 64);
-            if (FractionDenominatorPrecision != FractionDenominatorPrecision.Even_64)
+            int whole = (int)Math.Floor(d), denominator = FractionDenominatorPrecision == FractionDenominatorPrecision.ThirtyTwoths ? 32 : 64;
+            int numerator = (int)Math.Round((d - whole) * denominator);
+            if (FractionDenominatorPrecision == FractionDenominatorPrecision.UpToSixtyFourths)
                 while (denominator > 1 && numerator % 2 == 0) { numerator /= 2; denominator /= 2; }
             if (numerator == 0) return whole.ToString(CultureInfo.CurrentCulture);
             if (FractionConvertWholeNumbers) return (whole * denominator + numerator) + "/" + denominator;
@@ -270,7 +291,8 @@ namespace FarPoint.Win.Spread.CellType
         }
 
         internal virtual string Negative(string digits) =>
-            NegativeFormat == NegativeFormat.Parentheses ? "(" + digits + ")" : NegativeFormat == NegativeFormat.ParenthesesWithSign ? "(-" + digits + ")" : "-" + digits;
+            NegativeFormat == NegativeFormat.Parentheses || NegativeFormat == NegativeFormat.ModifiedParens ? "(" + digits + ")"
+            : NegativeFormat == NegativeFormat.ParenthesesWithSign ? "(-" + digits + ")" : "-" + digits;
 
         internal override string Format(object value)
         {
@@ -307,7 +329,7 @@ namespace FarPoint.Win.Spread.CellType
     }
 
     /// <summary>Where a positive amount's currency symbol goes: before the number, or after it (the "Back" formats).</summary>
-    public enum CurrencyPositiveFormat { UseRegional, DollarBack, PortugalBack }
+    public enum CurrencyPositiveFormat { UseRegional, DollarBack, PortugalBack, SymBeforeNumAfter, NumBeforeSym }
 
     /// <summary>
     /// A number shown as money: with the currency symbol (CurrencySymbol, or the culture's) when
@@ -350,10 +372,10 @@ namespace FarPoint.Win.Spread.CellType
     public enum LeadingZero { UseRegional, No, Yes }
 
     /// <summary>What a list cell keeps as its value: the item's text, its index, or its ItemData.</summary>
-    public enum EditorValue { String, Index, ItemData }
+    public enum EditorValue { String, Index, ItemData, Text = String }
 
     /// <summary>Which characters may be typed into a text cell; the stand-in keeps the setting.</summary>
-    public enum CharacterSet { AlphaNumericExtended }
+    public enum CharacterSet { AlphaNumericExtended, Windows }
 
     /// <summary>
     /// A drop-down editor of a cell type: the grid shows its control below the cell, gives it the
@@ -393,10 +415,24 @@ namespace FarPoint.Win.Spread.CellType
         void ShowSubEditor();
     }
 
-    /// <summary>A cell type edited as text, or through its sub-editor where one is set.</summary>
+    /// <summary>A cell type edited as text, or through its sub-editor where one is set, drawn over its background picture.</summary>
     public class EditBaseCellType : BaseCellType
     {
         public ISubEditor SubEditor { get; set; }
+        public FarPoint.Win.Picture BackgroundImage { get; set; }
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            if (BackgroundImage == null)
+            {
+                base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
+                return;
+            }
+            using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
+            BackgroundImage.Paint(g, r);
+            var text = Format(value);
+            if (!string.IsNullOrEmpty(text)) PaintText(g, r, appearance, text, AlignsRight(value));
+        }
 
         /// <summary>With a sub-editor, typed text goes through it: its SetValue reads the text, its GetValue gives the value.</summary>
         public override object GetEditorValue()

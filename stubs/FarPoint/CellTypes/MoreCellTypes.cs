@@ -13,7 +13,7 @@ namespace FarPoint.Win
 
 namespace FarPoint.Win.Spread.CellType
 {
-    public enum DateTimeFormat { ShortDate, LongDate, ShortTime, LongTime, ShortDateWithTime, UserDefined, ShortDateTime, LongDateTime, TimeOnly, UserDefinedLongDateTime }
+    public enum DateTimeFormat { ShortDate, LongDate, ShortTime, LongTime, ShortDateWithTime, UserDefined, ShortDateTime, LongDateTime, TimeOnly, UserDefinedLongDateTime, LongDateWithTime }
 
     /// <summary>
     /// A check box, ticked when the value is true (or 1), with its caption beside it where
@@ -48,7 +48,8 @@ namespace FarPoint.Win.Spread.CellType
             base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
             bool on = IsChecked(value), grayed = ThreeState && IsGrayed(value);
             var caption = (on ? TextTrue : TextFalse) ?? Caption;
-            var picture = Picture[grayed ? CheckBoxPictureIndex.AllGrayed : on ? CheckBoxPictureIndex.AllChecked : CheckBoxPictureIndex.AllUnchecked];
+            var picture = grayed ? Picture[CheckBoxPictureIndex.AllGrayed] ?? Picture[CheckBoxPictureIndex.IndeterminateNormal]
+                : on ? Picture[CheckBoxPictureIndex.AllChecked] ?? Picture[CheckBoxPictureIndex.TrueNormal] : Picture[CheckBoxPictureIndex.AllUnchecked] ?? Picture[CheckBoxPictureIndex.FalseNormal];
             var size = picture?.Size ?? new Size(13, 13);
             var parts = ButtonLayout.Place(r, size, caption, appearance, TextAlign);
             if (picture != null) g.DrawImage(picture, parts.Item1);
@@ -128,6 +129,9 @@ namespace FarPoint.Win.Spread.CellType
         public bool DropDownButton { get; set; }
         public bool SpinButton { get; set; }
 
+        /// <summary>Which arrow keys the editor keeps for itself; the stand-in keeps the setting.</summary>
+        public FarPoint.Win.SuperEdit.AcceptsArrowKeys AcceptsArrowKeys { get; set; }
+
         private static Rectangle Button(Rectangle r) => new Rectangle(r.Right - SystemInformation.VerticalScrollBarWidth, r.Y, SystemInformation.VerticalScrollBarWidth, r.Height);
 
         public override object IsReservedLocation(Graphics g, int x, int y, Rectangle rc, Appearance appearance, object value, float zoomFactor) =>
@@ -162,12 +166,16 @@ namespace FarPoint.Win.Spread.CellType
     }
 
     /// <summary>How a negative percentage shows; the stand-in writes a minus sign for each.</summary>
-    public enum PercentNegativeFormat { UseRegional, PositiveSign }
+    public enum PercentNegativeFormat { UseRegional, PositiveSign, ModifiedParens }
 
     /// <summary>A fraction shown as a percentage: 0.25 shows as 25%, and typed 25 (or 25%) is 0.25.</summary>
     public class PercentCellType : NumberCellType
     {
         public new PercentNegativeFormat NegativeFormat { get; set; }
+
+        /// <summary>How much a click on the spin button adds to the fraction, or to its whole percent; the stand-in keeps the steps.</summary>
+        public float SpinDecimalIncrement { get; set; }
+        public float SpinIntegerIncrement { get; set; }
 
         internal override string Format(object value)
         {
@@ -366,7 +374,7 @@ namespace FarPoint.Win.Spread.CellType
                 var part = Orientation == RadioOrientation.Horizontal
                     ? new Rectangle(r.X + i * r.Width / Items.Length, r.Y, r.Width / Items.Length, r.Height)
                     : new Rectangle(r.X, r.Y + i * r.Height / Items.Length, r.Width, r.Height / Items.Length);
-                var image = Picture[i == chosen ? RadioPictureType.Down : RadioPictureType.Up];
+                var image = i == chosen ? Picture[RadioPictureType.Down] ?? Picture[RadioPictureType.Checked] : Picture[RadioPictureType.Up] ?? Picture[RadioPictureType.Normal];
                 var text = Items[i];
                 look.HorizontalAlignment = TextAlign == ButtonTextAlign.TextTopPictBottom || TextAlign == ButtonTextAlign.TextBottomPictTop ? CellHorizontalAlignment.Center : CellHorizontalAlignment.Left;
                 var parts = ButtonLayout.Place(part, image?.Size ?? new Size(12, 12), text, look, TextAlign);

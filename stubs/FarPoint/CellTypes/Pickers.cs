@@ -32,6 +32,43 @@ namespace FarPoint.Win
         }
     }
 
+    /// <summary>The editor of slider cells.</summary>
+    public class FpSlider : TrackBar { }
+}
+
+namespace FarPoint.Win.Spread.CellType.BarCode
+{
+    /// <summary>The margins around a bar code; the stand-in keeps nothing of them.</summary>
+    public class Quiet
+    {
+        public Quiet(string left, string right) { }
+    }
+
+    /// <summary>The size of a bar code; the stand-in keeps nothing of it.</summary>
+    public class BarSize
+    {
+        public BarSize(string width, string height) { }
+    }
+
+    // The kinds of bar code; the stand-in draws none of them.
+    public class Code39 { public Code39(string checkDigit) { } }
+    public class Code49 { public Code49(string mode) { } }
+    public class Code93 { }
+    public class Code128 { }
+    public class EAN128 { }
+    public class ITF { public ITF(string checkDigit) { } }
+    public class JAN8 { }
+    public class JAN13 { }
+    public class JapanesePostal { }
+    public class NW7 { }
+    public class PDF417 { public PDF417(string errorLevel) { } }
+    public class PostNet { }
+    public class QRCode { public QRCode(string version) { } }
+    public class UPC { public UPC(string checkDigit) { } }
+}
+
+namespace FarPoint.Win.Spread.CellType
+{
     /// <summary>
     /// The editor of colour cells: a list of the named colours, each drawn with its swatch; the
     /// cell's colour is added where it has no name. Picking one changes Color, which the grid
@@ -72,43 +109,6 @@ namespace FarPoint.Win
         }
     }
 
-    /// <summary>The editor of slider cells.</summary>
-    public class FpSlider : TrackBar { }
-}
-
-namespace FarPoint.Win.Spread.CellType.BarCode
-{
-    /// <summary>The margins around a bar code; the stand-in keeps nothing of them.</summary>
-    public class Quiet
-    {
-        public Quiet(string left, string right) { }
-    }
-
-    /// <summary>The size of a bar code; the stand-in keeps nothing of it.</summary>
-    public class BarSize
-    {
-        public BarSize(string width, string height) { }
-    }
-
-    // The kinds of bar code; the stand-in draws none of them.
-    public class Code39 { public Code39(string checkDigit) { } }
-    public class Code49 { public Code49(string mode) { } }
-    public class Code93 { }
-    public class Code128 { }
-    public class EAN128 { }
-    public class ITF { public ITF(string checkDigit) { } }
-    public class JAN8 { }
-    public class JAN13 { }
-    public class JapanesePostal { }
-    public class NW7 { }
-    public class PDF417 { public PDF417(string errorLevel) { } }
-    public class PostNet { }
-    public class QRCode { public QRCode(string version) { } }
-    public class UPC { public UPC(string checkDigit) { } }
-}
-
-namespace FarPoint.Win.Spread.CellType
-{
     /// <summary>A bar code: not rebuilt, the cell shows the text the code would encode, centred.</summary>
     public class BarCodeCellType : BaseCellType
     {
@@ -128,8 +128,8 @@ namespace FarPoint.Win.Spread.CellType
         }
     }
 
-    public enum ColorPickerStyle { Popup, DisplayOnly, FullCustom }
-    public enum UnknownTextStyle { String }
+    public enum ColorPickerStyle { Popup, DisplayOnly, FullCustom, Default, BrowserColor, ColorPalette }
+    public enum UnknownTextStyle { String, CaptionText }
 
     /// <summary>
     /// A colour: a swatch with the colour's name, or the Caption where one is set. A click opens
@@ -276,6 +276,7 @@ namespace FarPoint.Win.Spread.CellType
             using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
             BackgroundImage?.Paint(g, r);
             double part = Percent(value) / 100;
+            if (Style == ProgressStyle.InvertedProportional) part = 1 - part;
             var fill = r;
             switch (Orientation)
             {
@@ -330,7 +331,8 @@ namespace FarPoint.Win.Spread.CellType
 
         private FpSlider slider;
 
-        private bool Vertical => Orientation == SliderOrientation.Vertical || Orientation == SliderOrientation.VerticalTimeline;
+        private bool Vertical => Orientation == SliderOrientation.Vertical || Orientation == SliderOrientation.VerticalTimeline || Orientation == SliderOrientation.VerticalInverted;
+        private bool Inverted => Orientation == SliderOrientation.HorizontalInverted || Orientation == SliderOrientation.VerticalInverted;
         internal override string Format(object value) => null;
         public override bool CanOverflow() => false;
 
@@ -341,6 +343,7 @@ namespace FarPoint.Win.Spread.CellType
         internal int ValueAt(Rectangle r, Point at)
         {
             double part = Vertical ? 1 - (at.Y - r.Y) / (double)Math.Max(1, r.Height) : (at.X - r.X) / (double)Math.Max(1, r.Width);
+            if (Inverted) part = 1 - part;
             return Value((int)Math.Round(Minimum + Math.Max(0, Math.Min(1, part)) * (Maximum - Minimum)));
         }
 
@@ -364,6 +367,7 @@ namespace FarPoint.Win.Spread.CellType
             BackgroundImage?.Paint(g, r);
             var inner = Rectangle.Inflate(r, -KnobWidth, -KnobWidth);
             double part = Maximum > Minimum ? (Value(value) - Minimum) / (double)(Maximum - Minimum) : 0;
+            if (Inverted) part = 1 - part;
             bool timeline = Orientation == SliderOrientation.HorizontalTimeline || Orientation == SliderOrientation.VerticalTimeline;
             using (var track = new Pen(TrackColor, 3))
             using (var tick = new Pen(TickColor))

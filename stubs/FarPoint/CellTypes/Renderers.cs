@@ -14,7 +14,7 @@ namespace FarPoint.Win.Spread.CellType
     }
 
     /// <summary>A plain raised header cell with its label centred.</summary>
-    public class ColumnHeaderRenderer : IRenderer
+    public class ColumnHeaderRenderer : FarPoint.Win.FpButton, IRenderer
     {
         public Size GetPreferredSize(Graphics g, Size size, Appearance appearance, object value, float zoomFactor) => size;
 
@@ -40,4 +40,16 @@ namespace FarPoint.Win.Spread.CellType
 
     /// <summary>The sheet corner looks as a header cell does.</summary>
     public class CornerRenderer : ColumnHeaderRenderer { }
+
+    /// <summary>A column header with its own back colours for its states; the stand-in paints it as a plain header.</summary>
+    public class EnhancedColumnHeaderRenderer : ColumnHeaderRenderer
+    {
+        public Color ActiveBackgroundColor { get; set; }
+        public Color NormalBackgroundColor { get; set; }
+        public Color SelectedActiveBackgroundColor { get; set; }
+        public Color SelectedBackgroundColor { get; set; }
+    }
+
+    /// <summary>A row header as the enhanced column header; the stand-in paints it as a plain header.</summary>
+    public class EnhancedRowHeaderRenderer : RowHeaderRenderer { }
 }

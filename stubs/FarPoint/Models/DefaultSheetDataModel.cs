@@ -59,7 +59,14 @@ namespace FarPoint.Win.Spread.Model
     /// Holds the values of an unbound sheet, or reads and writes the rows of the DataView that
     /// DataSource and DataMember name. A view that allows new rows shows one blank row at its end.
     /// </summary>
-    public class DefaultSheetDataModel : ISheetDataModel, IExpressionSupport, INonEmptyCells
+    /// <summary>The root of the sheet data models: how far a model's data reaches.</summary>
+    public abstract class BaseSheetDataModel
+    {
+        /// <summary>The row after the last one holding a value or a formula.</summary>
+        public abstract int NonEmptyRowCount { get; }
+    }
+
+    public partial class DefaultSheetDataModel : BaseSheetDataModel, ISheetDataModel, IExpressionSupport, INonEmptyCells
     {
         private readonly Dictionary<(int, int), object> values = new Dictionary<(int, int), object>();
         private readonly Dictionary<(int, int), object> formulas = new Dictionary<(int, int), object>();
@@ -208,7 +215,7 @@ namespace FarPoint.Win.Spread.Model
         public object GetTag(int row, int column) => tags.TryGetValue((row, column), out var t) ? t : null;
         public void SetTag(int row, int column, object value) => Set(tags, row, column, value);
 
-        public int NonEmptyRowCount
+        public override int NonEmptyRowCount
         {
             get
             {

@@ -15,6 +15,8 @@ namespace FarPoint.Win.Spread
         public Font Font;
         public string Formula;
         public bool? AutoSort;
+        public bool AutoFilter;
+        public bool Resizable = true;
     }
 }
 
@@ -84,6 +86,16 @@ namespace FarPoint.Win.Spread.Model
             return info != null && !info.Visible ? 0 : info?.Size ?? Default.Size.Value;
         }
 
+        /// <summary>Whether the user may resize the row or column; the stand-in keeps the setting.</summary>
+        public void SetResizable(int index, bool resizable) => Get(index).Resizable = resizable;
+
+        /// <summary>Shows or hides a row or column (a header band's, for its own axis).</summary>
+        public void SetVisible(int index, bool visible)
+        {
+            Get(index).Visible = visible;
+            Sheet?.Invalidate();
+        }
+
         public void SetSize(int index, float size)
         {
             Get(index).Size = (int)size;
@@ -143,6 +155,9 @@ namespace FarPoint.Win.Spread.Model
         void ClearSelection();
         bool IsSelected(int row, int column);
         void SetSelection(int row, int column, int rowCount, int columnCount);
+
+        /// <summary>The selected block at an index.</summary>
+        CellRange this[int index] { get; }
     }
 
     public class DefaultSheetSelectionModel : ISheetSelectionModel
@@ -189,6 +204,8 @@ namespace FarPoint.Win.Spread.Model
         }
 
         internal CellRange Get(int index) => index < ranges.Count ? ranges[index] : null;
+
+        public CellRange this[int index] => ranges[index];
 
         /// <summary>A mouse drag: one block from the anchor cell to the lead cell, whichever way it runs.</summary>
         internal void Extend(int anchorRow, int anchorColumn, int leadRow, int leadColumn)
