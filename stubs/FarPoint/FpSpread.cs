@@ -1036,7 +1036,15 @@ namespace FarPoint.Win.Spread
             var mode = ActiveSheet.OperationMode;
             if (mode == OperationMode.RowMode || mode == OperationMode.SingleSelect || mode == OperationMode.MultiSelect || mode == OperationMode.ExtendedSelect)
             {
-                ActiveSheet.Models.Selection.SetSelection(cell.Item2, 0, 1, ActiveSheet.ColumnCount);
+                // A click selects its row; in multi-select mode (extended: with Ctrl) it adds or takes off its row, with Shift (extended) it selects the rows from the anchor.
+                var rows = ActiveSheet.Models.Selection as DefaultSheetSelectionModel;
+                int row = cell.Item2, count = ActiveSheet.ColumnCount;
+                bool toggle = mode == OperationMode.MultiSelect || (mode == OperationMode.ExtendedSelect && (ModifierKeys & Keys.Control) != 0);
+                if (rows == null) ActiveSheet.Models.Selection.SetSelection(row, 0, 1, count);
+                else if (toggle && rows.IsSelected(row, 0)) rows.RemoveSelection(row, 0, 1, count);
+                else if (toggle) rows.AddSelection(row, 0, 1, count);
+                else if (mode == OperationMode.ExtendedSelect && (ModifierKeys & Keys.Shift) != 0 && rows.AnchorRow >= 0) rows.Extend(rows.AnchorRow, 0, row, count - 1);
+                else rows.SetSelection(row, 0, 1, count);
                 if (mode == OperationMode.RowMode) StartEditor(ActiveSheet, cell.Item2, cell.Item3, e.Location);
                 return;
             }

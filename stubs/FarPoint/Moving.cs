@@ -246,11 +246,19 @@ namespace FarPoint.Win.Spread.Model
 {
     public partial class DefaultSheetDataModel
     {
-        /// <summary>Moves a row or column's values as the map says; a bound column takes its field along.</summary>
+        /// <summary>Moves a row or column's values as the map says; a bound column takes its field along, a bound row its values.</summary>
         internal void Shift(bool rows, int from, int to, bool moveContent, Func<int, int?> map)
         {
             if (moveContent)
                 foreach (var items in new[] { values, formulas, notes, tags }) Structure.Rekey(items, rows, map);
+            if (rows && moveContent && View != null && from < View.Count && to < View.Count)
+            {
+                var moving = new object[columns.Count];
+                for (int c = 0; c < columns.Count; c++) moving[c] = GetValue(from, c);
+                for (int r = from, step = from < to ? 1 : -1; r != to; r += step)
+                    for (int c = 0; c < columns.Count; c++) if (IsBound(r, c)) SetValue(r, c, GetValue(r + step, c));
+                for (int c = 0; c < columns.Count; c++) if (IsBound(to, c)) SetValue(to, c, moving[c]);
+            }
             if (!rows && View != null && from < columns.Count && to < columns.Count)
             {
                 int field = columns[from];

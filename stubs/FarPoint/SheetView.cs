@@ -18,7 +18,7 @@ namespace FarPoint.Win.Spread
         internal SheetViewModels(SheetView sheet)
         {
             this.sheet = sheet;
-            Style = new DefaultSheetStyleModel { Sheet = sheet };
+            Style = new DefaultSheetStyleModel { Sheet = sheet, Defaults = sheet.DefaultStyle };
             Span = new DefaultSheetSpanModel { Sheet = sheet };
             Selection = new DefaultSheetSelectionModel { Sheet = sheet };
             ColumnAxis = new DefaultSheetAxisModel(60) { Sheet = sheet };
@@ -292,7 +292,6 @@ namespace FarPoint.Win.Spread
             ColumnHeader = new ColumnHeader(this);
             RowHeader = new RowHeader(this);
             SheetCorner = new SheetCorner();
-            DefaultStyle = ((DefaultSheetStyleModel)Models.Style).Default;
             DefaultStyle.BackColor = SystemColors.Window;
             DefaultStyle.ForeColor = SystemColors.WindowText;
             AlternatingRows = new AlternatingRows();
@@ -318,7 +317,7 @@ namespace FarPoint.Win.Spread
         public RowHeader RowHeader { get; private set; }
         public SheetCorner SheetCorner { get; private set; }
         public StyleInfo SheetCornerStyle => SheetCorner.DefaultStyle;
-        public StyleInfo DefaultStyle { get; private set; }
+        public StyleInfo DefaultStyle { get; } = new StyleInfo();
         public AlternatingRows AlternatingRows { get; private set; }
         public NamedStyleCollection NamedStyles { get; private set; }
 

@@ -209,8 +209,8 @@ namespace FarPoint.Win.Spread
         private readonly List<RangeGroupInfo> outlines = new List<RangeGroupInfo>();
 
         /// <summary>
-        /// Groups count rows (or columns) from index into an outline group, which an outline button
-        /// beside the headers folds away and shows again; groups within groups take deeper levels.
+        /// Groups count rows (or columns) from index into an outline group, which ExpandRangeGroup
+        /// folds away and shows again (no outline buttons are drawn); groups within groups take deeper levels.
         /// </summary>
         public void AddRangeGroup(int index, int count, bool isRowGroup)
         {
@@ -245,7 +245,5 @@ namespace FarPoint.Win.Spread
 
         /// <summary>Whether a collapsed outline group folds a row (or column) away.</summary>
         internal bool Outlined(bool rows, int index) => outlines.Exists(g => g.IsRow == rows && !g.Expanded && index >= g.Start && index <= g.End);
-
-        internal IEnumerable<RangeGroupInfo> Outlines(bool rows) => outlines.Where(g => g.IsRow == rows);
     }
 }

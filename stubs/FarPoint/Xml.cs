@@ -1,5 +1,5 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): the stand-in's own plain XML
-// file format for a grid's sheets: size, header visibility, column widths, values with their types, formulas, spans,
+// file format for a grid's sheets: size, header visibility, column widths and labels, values with their types, formulas, spans,
 // cell types (Number, Currency, Date) and the charts a sheet holds. Open reads it, Save writes it.
 using System;
 using System.Globalization;
@@ -31,7 +31,11 @@ namespace FarPoint.Win.Spread
                 sheet.ColumnCount = (int)s.Attribute("Columns");
                 sheet.ColumnHeaderVisible = (bool?)s.Attribute("ColumnHeader") ?? true;
                 sheet.RowHeaderVisible = (bool?)s.Attribute("RowHeader") ?? true;
-                foreach (var c in s.Elements("Column")) sheet.Columns[(int)c.Attribute("Index")].Width = (int)c.Attribute("Width");
+                foreach (var c in s.Elements("Column"))
+                {
+                    if (c.Attribute("Width") != null) sheet.Columns[(int)c.Attribute("Index")].Width = (int)c.Attribute("Width");
+                    if (c.Attribute("Label") != null) sheet.ColumnHeader.Cells[sheet.ColumnHeader.RowCount - 1, (int)c.Attribute("Index")].Text = (string)c.Attribute("Label");
+                }
                 foreach (var c in s.Elements("Cell"))
                 {
                     var cell = sheet.Cells[(int)c.Attribute("Row"), (int)c.Attribute("Column")];
@@ -69,7 +73,12 @@ namespace FarPoint.Win.Spread
                     new XAttribute("Rows", sheet.RowCount), new XAttribute("Columns", sheet.ColumnCount),
                     new XAttribute("ColumnHeader", sheet.ColumnHeaderVisible), new XAttribute("RowHeader", sheet.RowHeaderVisible));
                 for (int c = 0; c < sheet.ColumnCount; c++)
-                    if (sheet.FindColumn(c)?.Size != null) s.Add(new XElement("Column", new XAttribute("Index", c), new XAttribute("Width", sheet.GetColumnWidth(c))));
+                {
+                    var label = sheet.ColumnHeader.Store.Find(sheet.ColumnHeader.RowCount - 1, c)?.Value;
+                    if (sheet.FindColumn(c)?.Size != null || label != null)
+                        s.Add(new XElement("Column", new XAttribute("Index", c), sheet.FindColumn(c)?.Size != null ? new XAttribute("Width", sheet.GetColumnWidth(c)) : null,
+                            label != null ? new XAttribute("Label", label) : null));
+                }
                 for (int r = 0; r < sheet.RowCount; r++)
                     for (int c = 0; c < sheet.ColumnCount; c++)
                     {

@@ -30,7 +30,6 @@ namespace FarPoint.Win.Spread.CellType
         public ButtonTextAlign TextAlign { get; set; }
         public PictureSet<CheckBoxPictureIndex> Picture { get; } = new PictureSet<CheckBoxPictureIndex>();
 
-        internal override string Format(object value) => null;
         internal override bool Editable => false;
         public override bool CanOverflow() => false;
 
@@ -45,7 +44,7 @@ namespace FarPoint.Win.Spread.CellType
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
-            base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
+            using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
             bool on = IsChecked(value), grayed = ThreeState && IsGrayed(value);
             var caption = (on ? TextTrue : TextFalse) ?? Caption;
             var picture = grayed ? Picture[CheckBoxPictureIndex.AllGrayed] ?? Picture[CheckBoxPictureIndex.IndeterminateNormal]

@@ -35,7 +35,8 @@ namespace FarPoint.Win.Spread.Model
         public void Group(SortInfo[] sortInfo)
         {
             sorts = sortInfo;
-            var order = Enumerable.Range(0, TargetModel.RowCount).ToList();
+            // A bound model's rows, without the empty row for a new record.
+            var order = Enumerable.Range(0, (TargetModel as DefaultSheetDataModel)?.View?.Count ?? TargetModel.RowCount).ToList();
             order.Sort((a, b) =>
             {
                 foreach (var sort in sortInfo)

@@ -234,10 +234,10 @@ namespace FarPoint.Win.Spread.Model
         private readonly Dictionary<(int, int), StyleInfo> direct = new Dictionary<(int, int), StyleInfo>();
         internal SheetView Sheet;
 
-        internal void Move(bool rows, System.Func<int, int?> map) => Structure.Rekey(direct, rows, map);
+        /// <summary>The band's default style (the sheet's DefaultStyle for its cells), under all the others.</summary>
+        internal StyleInfo Defaults;
 
-        /// <summary>The sheet's own default style, the (-1, -1) entry.</summary>
-        internal StyleInfo Default => Direct(-1, -1);
+        internal void Move(bool rows, System.Func<int, int?> map) => Structure.Rekey(direct, rows, map);
 
         internal StyleInfo Direct(int row, int column)
         {
@@ -263,13 +263,14 @@ namespace FarPoint.Win.Spread.Model
         }
 
         /// <summary>
-        /// The style a cell is drawn with: the sheet's, then its column's, its row's and its own on
-        /// top, each over the named style it is based on (index is not used).
+        /// The style a cell is drawn with: the band's default, the sheet's, then its column's, its
+        /// row's and its own on top, each over the named style it is based on (index is not used).
         /// </summary>
         public StyleInfo GetCompositeInfo(int row, int column, int index, StyleInfo info)
         {
             info = info ?? new StyleInfo();
             info.Reset();
+            if (Defaults != null) info.Merge(Defaults);
             foreach (var key in new[] { (-1, -1), (-1, column), (row, -1), (row, column) })
                 if (direct.TryGetValue(key, out var set))
                 {
