@@ -198,6 +198,7 @@ namespace FarPoint.Win.Spread
             EditingControl = control;
             Watch(control, true);
             control.LostFocus += OnEditorLostFocus;
+            control.MouseDoubleClick += OnEditorDoubleClick;
             cellEditor.EditingStopped += OnEditorStopped;
             cellEditor.EditingCanceled += OnEditorCanceled;
             Controls.Add(control);
@@ -242,6 +243,9 @@ namespace FarPoint.Win.Spread
             if (sender == EditingControl && !ContainsFocus) EndEdit(true);
         }
 
+        /// <summary>A double click in the editor opens the cell's sub-editor, once the click is over.</summary>
+        private void OnEditorDoubleClick(object sender, MouseEventArgs e) => BeginInvoke((Action)(() => OpenActiveSubEditor()));
+
         private void OnEditorStopped(object sender, EventArgs e) => EndEdit(true);
         private void OnEditorCanceled(object sender, EventArgs e) => EndEdit(false);
 
@@ -268,6 +272,7 @@ namespace FarPoint.Win.Spread
             EditingControl = null;
             Watch(control, false);
             control.LostFocus -= OnEditorLostFocus;
+            control.MouseDoubleClick -= OnEditorDoubleClick;
             cellEditor.EditingStopped -= OnEditorStopped;
             cellEditor.EditingCanceled -= OnEditorCanceled;
             if (commit && (control.Text != editStartText || editChanged)) Commit(cellEditor, control.Text);
@@ -278,10 +283,18 @@ namespace FarPoint.Win.Spread
             EditModeOff?.Invoke(this, EventArgs.Empty);
         }
 
-        /// <summary>Stores an edit; text the editor can't read raises EditError and leaves the cell as it was.</summary>
+        /// <summary>Stores an edit (which Undo takes back); text the editor can't read raises EditError and leaves the cell as it was.</summary>
         private void Commit(IEditor cellEditor, string text)
         {
             var cell = editSheet.Cells[editRow, editColumn];
+            string formula = cell.Formula;
+            object before = editSheet.Models.Data.GetValue(editRow, editColumn);
+            if (AllowUndo)
+                UndoManager.Add(() =>
+                {
+                    if (string.IsNullOrEmpty(formula)) cell.Value = before;
+                    else cell.Formula = formula;
+                });
             if (AllowUserFormulas && text.StartsWith("=") && text.Length > 1)
             {
                 cell.Formula = text.Substring(1);
@@ -295,7 +308,7 @@ namespace FarPoint.Win.Spread
             else cell.Value = value;
         }
 
-        /// <summary>While editing, Enter and Tab end the edit (Tab moving one cell right) and Escape cancels it.</summary>
+        /// <summary>While editing, Enter and Tab end the edit (Tab moving one cell right), Escape cancels it and F4 opens the sub-editor.</summary>
         private bool EditKey(Keys key)
         {
             if (editor == null) return false;
@@ -312,9 +325,22 @@ namespace FarPoint.Win.Spread
                 case Keys.Escape:
                     EndEdit(false);
                     return true;
+                case Keys.F4:
+                    return OpenActiveSubEditor();
                 default:
                     return false;
             }
+        }
+
+        /// <summary>Opens the active cell's sub-editor, ending its edit first; false where its type has none.</summary>
+        private bool OpenActiveSubEditor()
+        {
+            var sheet = ActiveSheet;
+            if (sheet == null || sheet.OperationMode == OperationMode.ReadOnly) return false;
+            if (!(sheet.GetCellType(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is EditBaseCellType edit) || edit.SubEditor == null) return false;
+            if (editor != null) EndEdit(true);
+            OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, GetCellRectangle(0, 0, sheet.ActiveRowIndex, sheet.ActiveColumnIndex), edit.SubEditor);
+            return true;
         }
 
         /// <summary>A typed character starts editing the active cell with that character.</summary>
@@ -434,7 +460,9 @@ namespace FarPoint.Win.Spread
         {
             closePopUp?.Invoke();
             var control = sub.GetSubEditorControl();
-            sub.SetValue(sheet.GetValue(row, column));
+            // A date-time cell's time of day reaches the sub-editor as today at that time.
+            var value = sheet.GetValue(row, column);
+            sub.SetValue(value is TimeSpan time && sheet.GetCellType(row, column) is DateTimeCellType ? DateTime.Today + time : value);
             var at = sub.GetLocation(rect);
             EventHandler changed = (s, e) => sheet.Cells[row, column].Value = sub.GetValue();
             EventHandler closed = (s, e) => closePopUp?.Invoke();
@@ -571,9 +599,7 @@ namespace FarPoint.Win.Spread
             base.OnKeyDown(e);
             var sheet = ActiveSheet;
             if (e.KeyCode == Keys.F2 && editor == null) StartEdit(null);
-            if (e.KeyCode != Keys.F4 || sheet == null || sheet.OperationMode == OperationMode.ReadOnly) return;
-            if (sheet.GetCellType(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is EditBaseCellType edit && edit.SubEditor != null)
-                OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, GetCellRectangle(0, 0, sheet.ActiveRowIndex, sheet.ActiveColumnIndex), edit.SubEditor);
+            if (e.KeyCode == Keys.F4) OpenActiveSubEditor();
         }
     }
 }

@@ -1030,9 +1030,11 @@ namespace FarPoint.Win.Spread
             }
             if (cell == null && e.Clicks == 1) HeaderClick(lines, e);
             if (cell == null || cell.Item1 != ActiveSheet || e.Clicks > 1) return;
+            // A left click makes its cell the active one before CellClick, whose handlers read it; the selection follows after.
+            bool moved = e.Button == MouseButtons.Left && MoveActiveCell(cell.Item2, cell.Item3);
             var args = new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false);
             CellClick?.Invoke(this, args);
-            if (args.Cancel || e.Button != MouseButtons.Left || !MoveActiveCell(cell.Item2, cell.Item3)) return;
+            if (args.Cancel || !moved) return;
             var mode = ActiveSheet.OperationMode;
             if (mode == OperationMode.RowMode || mode == OperationMode.SingleSelect || mode == OperationMode.MultiSelect || mode == OperationMode.ExtendedSelect)
             {
@@ -1129,12 +1131,49 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseDoubleClick(MouseEventArgs e)
         {
             base.OnMouseDoubleClick(e);
-            if (EditStickyNote(e.Location)) return;
+            if (EditStickyNote(e.Location) || RenameTab(e.Location)) return;
             var cell = CellAt(e.Location);
             if (cell == null || cell.Item1 != ActiveSheet) return;
             var args = new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false);
             CellDoubleClick?.Invoke(this, args);
-            if (!args.Cancel && e.Button == MouseButtons.Left && cell.Item2 == ActiveSheet.ActiveRowIndex && cell.Item3 == ActiveSheet.ActiveColumnIndex) StartEdit(null);
+            // A double click on the active cell opens its sub-editor, or else edits it.
+            if (!args.Cancel && e.Button == MouseButtons.Left && cell.Item2 == ActiveSheet.ActiveRowIndex && cell.Item3 == ActiveSheet.ActiveColumnIndex && !OpenActiveSubEditor()) StartEdit(null);
+        }
+
+        /// <summary>
+        /// With TabStrip.Editable, a double click on a tab puts a text box over it: Enter or leaving
+        /// it renames the sheet (which Undo takes back), Escape keeps the name.
+        /// </summary>
+        private bool RenameTab(Point p)
+        {
+            int i = leftTab;
+            while (i < Sheets.Count && !(TabRectangle(i).Contains(p) && p.X < TabStripWidth)) i++;
+            if (!TabsEditable || !HasTabs || i >= Sheets.Count) return false;
+            var sheet = Sheets[i];
+            var box = new TextBox { Text = sheet.SheetName, Bounds = TabRectangle(i) };
+            void End(bool keep)
+            {
+                if (box.Parent == null) return;
+                string old = sheet.SheetName;
+                Controls.Remove(box);
+                if (keep && box.Text.Length > 0 && box.Text != old)
+                {
+                    sheet.SheetName = box.Text;
+                    if (AllowUndo) UndoManager.Add(() => { sheet.SheetName = old; Invalidate(); });
+                }
+                Invalidate();
+            }
+            box.KeyDown += (s, e) =>
+            {
+                if (e.KeyCode != Keys.Enter && e.KeyCode != Keys.Escape) return;
+                e.SuppressKeyPress = true;
+                End(e.KeyCode == Keys.Enter);
+            };
+            box.LostFocus += (s, e) => End(true);
+            Controls.Add(box);
+            box.Focus();
+            box.SelectAll();
+            return true;
         }
 
         private readonly ToolTip tip = new ToolTip();
@@ -1257,9 +1296,15 @@ namespace FarPoint.Win.Spread
             scrollTip.BringToFront();
         }
 
+        /// <summary>The wheel scrolls the rows; with Ctrl held it zooms the sheets in or out.</summary>
         protected override void OnMouseWheel(MouseEventArgs e)
         {
             base.OnMouseWheel(e);
+            if ((ModifierKeys & Keys.Control) != 0)
+            {
+                ZoomFactor = Math.Max(0.1f, Math.Min(4f, ZoomFactor + Math.Sign(e.Delta) * 0.1f));
+                return;
+            }
             int max = Math.Max(0, vScroll.Maximum - vScroll.LargeChange + 1);
             vScroll.Value = Math.Max(0, Math.Min(max, vScroll.Value - Math.Sign(e.Delta) * 60));
         }

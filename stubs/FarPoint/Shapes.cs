@@ -1,7 +1,7 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): the drawing space, shapes
 // laid over a sheet. A shape is a control placed over the sheet's cells at its Left and Top (counted
 // from the first cell) while its sheet is shown; it paints its back colour, its background picture,
-// its border and then its own foreground, and hands a mouse press to DoMouseDown.
+// its border and then its own foreground, and hands a mouse press to DoMouseDown; a drag moves it.
 using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
@@ -31,10 +31,31 @@ namespace FarPoint.Win.Spread.DrawingSpace
 
         protected virtual void PaintSpecialForeground(Graphics g, Rectangle r) { }
 
+        /// <summary>Where the left button took hold of the shape, while it drags the shape.</summary>
+        private Point? grip;
+
         protected override void OnMouseDown(MouseEventArgs e)
         {
             base.OnMouseDown(e);
             DoMouseDown(this, e);
+            if (e.Button == MouseButtons.Left) grip = e.Location;
+        }
+
+        /// <summary>A drag with the left button moves the shape over the sheet.</summary>
+        protected override void OnMouseMove(MouseEventArgs e)
+        {
+            base.OnMouseMove(e);
+            if (grip == null) return;
+            var by = new Size(e.X - grip.Value.X, e.Y - grip.Value.Y);
+            SheetLocation += by;
+            Location += by;
+            Parent?.Invalidate();
+        }
+
+        protected override void OnMouseUp(MouseEventArgs e)
+        {
+            base.OnMouseUp(e);
+            grip = null;
         }
 
         protected override void OnPaint(PaintEventArgs e)

@@ -591,10 +591,13 @@ namespace FarPoint.Win.Spread
 
         /// <summary>
         /// Sorts the rows (byRows) or columns of a block by the keys the sort infos name, moving
-        /// each row's values and formulas with it. Empty entries of the array are passed over.
+        /// each row's values and formulas with it. Empty entries of the array are passed over, and
+        /// so is a bound sheet's empty row for a new record.
         /// </summary>
         public void SortRange(int row, int column, int rowCount, int columnCount, bool byRows, SortInfo[] sorts)
         {
+            var view = (Models.Data as DefaultSheetDataModel)?.View;
+            if (view != null && view.AllowNew && row + rowCount > view.Count) rowCount = System.Math.Max(0, view.Count - row);
             int lines = byRows ? rowCount : columnCount, width = byRows ? columnCount : rowCount;
             (int, int) At(int line, int i) => byRows ? (row + line, column + i) : (row + i, column + line);
             var keys = new List<SortInfo>();

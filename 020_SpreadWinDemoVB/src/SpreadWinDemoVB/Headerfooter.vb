@@ -148,7 +148,7 @@ Public Class headerfooter
 
         ' The grid is cleared before the empty-text check, so empty or Nothing input leaves a
         ' blank grid.
-        Me.fpSpread1.Sheets(0).ClearRange(1, 1, Me.fpSpread1.Sheets(0).ColumnCount, Me.fpSpread1.Sheets(0).RowCount, True)
+        Me.fpSpread1.Sheets(0).ClearRange(0, 0, Me.fpSpread1.Sheets(0).RowCount, Me.fpSpread1.Sheets(0).ColumnCount, True)
 
         If detailtext Is Nothing Then
             Return
@@ -161,9 +161,9 @@ Public Class headerfooter
         Dim row As Long = 0
         Dim col As Long = 0
         Dim Start As Integer
-        Dim I As Integer = 1
+        Dim I As Integer = 0
         Start = 1
-        Do While I >= detailtext.Length
+        Do While I < detailtext.Length
 
             If detailtext.Substring(I, 1) = "/" Then
                 I += 1
@@ -192,7 +192,7 @@ Public Class headerfooter
                                 ' Skips the marker letter and the opening quote.
                                 I += 2
                                 Start = I
-                                Do While detailtext.Substring(I, 1) <> "\" + ControlChars.Quote
+                                Do While detailtext.Substring(I, 1) <> ControlChars.Quote
                                     I += 1
                                     ' Each scan stops after 100 characters with a message, leaving
                                     ' the rest of the grid unfilled.
@@ -205,7 +205,7 @@ Public Class headerfooter
                             Case "z"
                                 I += 2
                                 Start = I
-                                Do While detailtext.Substring(I, 1) <> "\" + ControlChars.Quote
+                                Do While detailtext.Substring(I, 1) <> ControlChars.Quote
                                     I += 1
                                     If I - Start = 100 Then
                                         MessageBox.Show("Error parsing FONT SIZE", "GetHeaderDetail")

@@ -147,6 +147,8 @@ namespace FarPoint.Win.Spread.CellType
         internal override string Format(object value)
         {
             if (value is string s && DateTime.TryParse(s, CultureInfo.CurrentCulture, DateTimeStyles.None, out var parsed)) value = parsed;
+            // A time of day is today at that time.
+            if (value is TimeSpan time) value = DateTime.Today + time;
             if (!(value is DateTime d)) return base.Format(value);
             switch (DateTimeFormat)
             {
