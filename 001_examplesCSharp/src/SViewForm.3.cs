@@ -4,6 +4,7 @@ using System.Collections;
 using System.Data;
 using System.IO;
 using System.Windows.Forms;
+using FarPoint.Win;
 using FarPoint.Win.Spread;
 using FarPoint.Win.Spread.Model;
 

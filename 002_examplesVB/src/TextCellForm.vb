@@ -157,6 +157,11 @@ Public Class TextCellForm
     End Sub
 
 
+    Private Sub FpSpread1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        ' Like the KeyPress handler below, each key pressed on the grid is shown, by its key code.
+        MessageBox.Show(e.KeyCode.ToString(), "Key", MessageBoxButtons.OK)
+    End Sub
+
     Private Sub FpSpread1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles FpSpread1.KeyPress
         ' Every key press opens its own modal box before typing continues.
         MessageBox.Show(e.KeyChar, "Character", MessageBoxButtons.OK)

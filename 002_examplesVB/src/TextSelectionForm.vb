@@ -30,4 +30,14 @@ Public Class TextSelectionForm
         AddHandler cellControl.KeyDown, AddressOf cellControl_KeyDown
     End Sub
 
+    Private Sub cellControl_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+        ' Ctrl selects the card number, the text after "CreditCard# - ", in the cell's editor.
+        If e.KeyCode = Keys.ControlKey Then
+            Dim box As TextBox = CType(sender, TextBox)
+            Dim start As Integer = box.Text.IndexOf("- ") + 2
+            If start < 2 Then start = 0
+            box.Select(start, box.TextLength - start)
+        End If
+    End Sub
+
 End Class

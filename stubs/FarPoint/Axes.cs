@@ -55,7 +55,88 @@ namespace FarPoint.Win.Spread
             set => SetAll(i => i.Font = value);
         }
 
-        public bool Resizable { get; set; } = true;
+        /// <summary>Whether the user may drag the column's edge.</summary>
+        public bool Resizable
+        {
+            get => Info.Resizable;
+            set => SetAll(i => i.Resizable = value);
+        }
+
+        /// <summary>The last column of the run.</summary>
+        public int Index2 => last;
+
+        /// <summary>The sheet the column belongs to.</summary>
+        public SheetView Parent => sheet;
+
+        /// <summary>Inserts as many empty columns before this one as the run holds.</summary>
+        public void Add() => sheet.AddColumns(Index, last - Index + 1);
+
+        /// <summary>Takes the run's columns out.</summary>
+        public void Remove() => sheet.RemoveColumns(Index, last - Index + 1);
+
+        /// <summary>Whether a page ends after the column when the sheet is printed.</summary>
+        public bool PageBreak
+        {
+            get => Info.PageBreak;
+            set => SetAll(i => i.PageBreak = value);
+        }
+
+        /// <summary>The arrow the column's header shows, where ShowSortIndicator lets it.</summary>
+        public SortIndicator SortIndicator
+        {
+            get => Info.SortIndicator;
+            set => SetAll(i => i.SortIndicator = value);
+        }
+
+        public bool ShowSortIndicator
+        {
+            get => Info.ShowSortIndicator;
+            set => SetAll(i => i.ShowSortIndicator = value);
+        }
+
+        public object Tag
+        {
+            get => Info.Tag;
+            set => SetAll(i => i.Tag = value);
+        }
+
+        /// <summary>The field of the bound data source the column shows.</summary>
+        public string DataField
+        {
+            get => (sheet.Models.Data as DefaultSheetDataModel)?.GetDataColumnName(Index);
+            set { (sheet.Models.Data as DefaultSheetDataModel)?.SetModelDataColumn(Index, value); sheet.Invalidate(); }
+        }
+
+        private void SetStyles(System.Action<StyleInfo> set)
+        {
+            for (int i = Index; i <= last; i++) set(sheet.StyleModel.Direct(-1, i));
+            sheet.Invalidate();
+        }
+
+        private StyleInfo Style => sheet.StyleModel.Direct(-1, Index);
+        public Color ForeColor { get => Style.ForeColor; set => SetStyles(s => s.ForeColor = value); }
+        public IBorder Border { get => Style.Border; set => SetStyles(s => s.Border = value); }
+        public object Editor { get => Style.Editor; set => SetStyles(s => s.Editor = value); }
+        public object Formatter { get => Style.Formatter; set => SetStyles(s => s.Formatter = value); }
+        public IRenderer Renderer { get => Style.Renderer; set => SetStyles(s => s.Renderer = value); }
+        public string ParentStyleName { get => StyleName; set => StyleName = value; }
+
+        /// <summary>The column as a reference: C:C in A1, C3 in R1C1.</summary>
+        public override string ToString() => ToString(sheet.ReferenceStyle);
+
+        public string ToString(ReferenceStyle style) => ToString(null, style);
+        public string ToString(Column relativeTo) => ToString(relativeTo, sheet.ReferenceStyle);
+
+        /// <summary>The reference in a style; in R1C1, relative to another column when one is given.</summary>
+        public string ToString(Column relativeTo, ReferenceStyle style)
+        {
+            if (style == ReferenceStyle.R1C1)
+                return relativeTo == null ? "C" + (Index + 1) + (last > Index ? ":C" + (last + 1) : "") : "C[" + (Index - relativeTo.Index) + "]";
+            return Cell.Letters(Index) + ":" + Cell.Letters(last);
+        }
+
+        public override bool Equals(object obj) => obj is Column other && other.sheet == sheet && other.axis == axis && other.Index == Index && other.last == last;
+        public override int GetHashCode() => Index * 397 ^ last;
 
         /// <summary>The width that shows the column's heading and cells whole.</summary>
         public float GetPreferredWidth() => sheet.GetPreferredColumnWidth(Index);
@@ -191,6 +272,60 @@ namespace FarPoint.Win.Spread
             get => sheet.StyleModel.Direct(Index, -1).Parent;
             set => SetStyles(s => s.Parent = value);
         }
+
+        public string ParentStyleName { get => StyleName; set => StyleName = value; }
+        private StyleInfo Style => sheet.StyleModel.Direct(Index, -1);
+        public BaseCellType CellType { get => Style.CellType; set => SetStyles(s => s.CellType = value); }
+        public object Editor { get => Style.Editor; set => SetStyles(s => s.Editor = value); }
+        public object Formatter { get => Style.Formatter; set => SetStyles(s => s.Formatter = value); }
+        public IRenderer Renderer { get => Style.Renderer; set => SetStyles(s => s.Renderer = value); }
+        public Font Font { get => Style.Font; set => SetStyles(s => s.Font = value); }
+        public Color ForeColor { get => Style.ForeColor; set => SetStyles(s => s.ForeColor = value); }
+        public bool Locked { get => Style.Locked; set => SetStyles(s => s.Locked = value); }
+        public CellVerticalAlignment VerticalAlignment { get => Style.VerticalAlignment; set => SetStyles(s => s.VerticalAlignment = value); }
+
+        /// <summary>Whether the user may drag the row's edge.</summary>
+        public bool Resizable { get => Info.Resizable; set => SetAll(i => i.Resizable = value); }
+        public bool PageBreak { get => Info.PageBreak; set => SetAll(i => i.PageBreak = value); }
+        public object Tag { get => Info.Tag; set => SetAll(i => i.Tag = value); }
+
+        /// <summary>The last row of the run.</summary>
+        public int Index2 => last;
+
+        /// <summary>The rows of the sheet the row belongs to.</summary>
+        public Rows Parent => sheet.Rows;
+
+        /// <summary>The row as a reference: 3:3 in A1, R3 in R1C1 (R[n] relative to another row).</summary>
+        public override string ToString() => ToString(null, sheet.ReferenceStyle);
+        public string ToString(Row relativeTo) => ToString(relativeTo, sheet.ReferenceStyle);
+        public string ToString(ReferenceStyle style) => ToString(null, style);
+
+        public string ToString(Row relativeTo, ReferenceStyle style) =>
+            style == ReferenceStyle.R1C1 ? (relativeTo == null ? "R" + (Index + 1) + (last > Index ? ":R" + (last + 1) : "") : "R[" + (Index - relativeTo.Index) + "]") : (Index + 1) + ":" + (last + 1);
+
+        public override bool Equals(object obj) => obj is Row other && other.sheet == sheet && other.axis == axis && other.Index == Index && other.last == last;
+        public override int GetHashCode() => Index * 397 ^ last;
+
+        public void Add() => sheet.AddRows(Index, last - Index + 1);
+        public void Remove() => sheet.RemoveRows(Index, last - Index + 1);
+
+        /// <summary>The row's heading in the row header.</summary>
+        public string Label
+        {
+            get => sheet.RowHeader.Cells[Index, sheet.RowHeader.ColumnCount - 1].Text;
+            set => sheet.RowHeader.Cells[Index, sheet.RowHeader.ColumnCount - 1, last, sheet.RowHeader.ColumnCount - 1].Value = value;
+        }
+
+        /// <summary>A formula for every cell of the row (each cell given the same text).</summary>
+        public string Formula
+        {
+            get => sheet.GetFormula(Index, 0);
+            set
+            {
+                for (int r = Index; r <= last; r++)
+                    for (int c = 0; c < sheet.ColumnCount; c++) sheet.SetFormula(r, c, string.IsNullOrEmpty(value) ? null : value);
+            }
+        }
     }
 
     /// <summary>The columns of an area.</summary>
@@ -221,6 +356,7 @@ namespace FarPoint.Win.Spread
         public void Remove(int index, int count) => sheet.RemoveColumns(index, count);
         public Column this[int index, int index2] => new Column(sheet, axis, index, index2);
         public Column Default => new Column(sheet, axis, -1, -1);
+        public SheetView Parent => sheet;
     }
 
     /// <summary>The rows of a sheet; enumerating gives each row the sheet has.</summary>
@@ -243,6 +379,13 @@ namespace FarPoint.Win.Spread
             set => sheet.RowCount = value;
         }
         public Row Default => new Row(sheet, axis, -1, -1);
+        public SheetView Parent => sheet;
+
+        /// <summary>Inserts empty rows at an index.</summary>
+        public void Add(int index, int count) => sheet.AddRows(index, count);
+
+        /// <summary>Takes rows out; the ones below move up.</summary>
+        public void Remove(int index, int count) => sheet.RemoveRows(index, count);
 
         /// <summary>Groups the count rows after a row under it: a box on the row's header folds them away and back.</summary>
         public void AddRangeGroup(int index, int count) => sheet.AddRangeGroup(index, count);

@@ -184,7 +184,7 @@ namespace FarPoint.Win.Spread
             }
             var control = cellEditor.GetEditorControl(CellAppearance(sheet, row, column), 1f);
             if (control == null) return false;
-            var formula = sheet.GetFormula(row, column);
+            var formula = sheet.FindFormula(row, column);
             cellEditor.SetEditorValue(typed ?? (formula != null && AllowUserFormulas ? "=" + formula : sheet.GetValue(row, column)));
             var rect = GetCellRectangle(0, 0, row, column);
             var size = cellEditor.GetPreferredSize(control);
@@ -333,7 +333,7 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>Opens the active cell's sub-editor, ending its edit first; false where its type has none.</summary>
-        private bool OpenActiveSubEditor()
+        internal bool OpenActiveSubEditor()
         {
             var sheet = ActiveSheet;
             if (sheet == null || sheet.OperationMode == OperationMode.ReadOnly) return false;
@@ -415,7 +415,8 @@ namespace FarPoint.Win.Spread
             }
             if (type is ComboBoxCellType combo)
             {
-                var box = new FpCombo { DropDownStyle = ComboBoxStyle.DropDownList, Bounds = rect, Font = Font };
+                var box = new FpCombo { DropDownStyle = ComboBoxStyle.DropDownList, Bounds = rect, Font = Font, IntegralHeight = false, MaxDropDownItems = Math.Max(1, combo.MaxDrop) };
+                if (combo.ListWidth > 0) box.DropDownWidth = combo.ListWidth;
                 var items = combo.ListItems;
                 box.Items.AddRange(items);
                 box.Show(combo.ImageList, combo.ListControl as ListBox);
@@ -434,6 +435,11 @@ namespace FarPoint.Win.Spread
                 Controls.Add(box);
                 box.Focus();
                 box.DroppedDown = true;
+                return true;
+            }
+            if (type is NumberCellType number && number.SpinAt(rect, at) != 0)
+            {
+                sheet.Cells[row, column].Value = number.Spin(sheet.GetValue(row, column), number.SpinAt(rect, at));
                 return true;
             }
             if (type is EditBaseCellType edit && edit.SubEditor != null)
@@ -560,7 +566,7 @@ namespace FarPoint.Win.Spread
             list.CellDoubleClick += pick;
             list.KeyDown += enter;
             int rows = Math.Min(combo.MaxDrop, list.ActiveSheet.RowCount);
-            var size = new Size(combo.ListWidth > 0 ? combo.ListWidth : rect.Width, list.ActiveSheet.ColumnHeaderHeight + rows * list.ActiveSheet.GetRowHeight(0) + SystemInformation.HorizontalScrollBarHeight + 4);
+            var size = new Size(combo.ListWidth > 0 ? combo.ListWidth : rect.Width, list.ActiveSheet.ColumnHeaderHeight + rows * list.ActiveSheet.ShownRowHeight(0) + SystemInformation.HorizontalScrollBarHeight + 4);
             OpenPopUp(list, PointToScreen(new Point(rect.Left, rect.Bottom)), size, Tuple.Create(sheet, row, column), () =>
             {
                 list.CellClick -= click;

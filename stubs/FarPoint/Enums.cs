@@ -8,10 +8,10 @@ namespace FarPoint.Win
     public enum TextOrientation { TextHorizontal, TextHorizontalFlipped, TextVertical, TextVerticalFlipped, TextTopDown, TextTopDownRTL, TextRotateCustom }
 
     /// <summary>Where a button's or check box's text stands beside its picture.</summary>
-    public enum ButtonTextAlign { TextRightPictLeft, TextLeftPictRight, TextTopPictBottom, TextBottomPictTop }
+    public enum ButtonTextAlign { TextRightPictLeft, TextLeftPictRight, TextTopPictBottom, TextBottomPictTop, TextRightPictureLeft = TextRightPictLeft }
 
     /// <summary>The states of a check box that each may have their own picture.</summary>
-    public enum CheckBoxPictureIndex { AllUnchecked, UncheckedIndeterminate, AllChecked, CheckedIndeterminate, AllGrayed, AllIndeterminate, FalseNormal, FalsePressed, TrueNormal, TruePressed, IndeterminateNormal, IndeterminatePressed }
+    public enum CheckBoxPictureIndex { AllUnchecked, UncheckedIndeterminate, AllChecked, CheckedIndeterminate, AllGrayed, AllIndeterminate, FalseNormal, FalsePressed, TrueNormal, TruePressed, IndeterminateNormal, IndeterminatePressed, Checked = AllChecked, Unchecked = AllUnchecked }
 
     /// <summary>The states of an option button that each may have their own picture.</summary>
     public enum RadioPictureType { Up, UpFocused, Down, DownFocused, Normal, Disabled, Checked, DisabledChecked }
@@ -36,11 +36,15 @@ namespace FarPoint.Win
 
     /// <summary>How a slider lies; a timeline has no track, only its ticks.</summary>
     public enum SliderOrientation { Horizontal, Vertical, HorizontalTimeline, VerticalTimeline, HorizontalInverted, VerticalInverted }
+
+    /// <summary>Which edge of its cell a drop-down list lines up with.</summary>
+    public enum ListAlignment { Left, Right }
 }
 
 namespace FarPoint.Win.SuperEdit
 {
-    public enum AcceptsArrowKeys { None, Both, LeftRight, UpDown }
+    /// <summary>Which arrow keys an editor keeps for itself rather than leaving the cell.</summary>
+    public enum AcceptsArrowKeys { None, Both, LeftRight, UpDown, All, AllArrows }
 }
 
 namespace FarPoint.Win.Spread
@@ -64,6 +68,15 @@ namespace FarPoint.Win.Spread
 
     /// <summary>What of a selected block is drawn; the stand-in draws selections as its renderer says.</summary>
     public enum SelectionBlockOptions { None, Cells, Rows, Columns, Sheet }
+
+    /// <summary>Where a cell brought into view stands across the viewport.</summary>
+    public enum HorizontalPosition { Left, Center, Right, Nearest }
+
+    /// <summary>Where a cell brought into view stands down the viewport.</summary>
+    public enum VerticalPosition { Top, Center, Bottom, Nearest }
+
+    /// <summary>How selected cells look: in the selection colours, through the selection renderer, both, or unmarked.</summary>
+    public enum SelectionStyles { None, SelectionColors, SelectionRenderer, Both }
 
     /// <summary>Where a vertical scroll tip shows the row number: before the row's contents, after them, or not at all.</summary>
     public enum ScrollingContentRowNumberPolicy { None, WhenFirstRowInWindow, WhenLastRowInWindow, Never = None, First = WhenFirstRowInWindow, Last = WhenLastRowInWindow }

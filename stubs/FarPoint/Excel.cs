@@ -39,13 +39,13 @@ namespace FarPoint.Win.Spread
             foreach (SheetView sheet in Sheets)
             {
                 var target = book.CreateSheet(string.IsNullOrEmpty(sheet.SheetName) ? "Sheet" + (book.NumberOfSheets + 1) : sheet.SheetName);
-                for (int c = 0; c < sheet.ColumnCount; c++) target.SetColumnWidth(c, Math.Min(255 * 256, sheet.GetColumnWidth(c) * 256 / 7));
+                for (int c = 0; c < sheet.ColumnCount; c++) target.SetColumnWidth(c, Math.Min(255 * 256, sheet.ShownColumnWidth(c) * 256 / 7));
                 for (int r = 0; r < sheet.RowCount; r++)
                 {
                     IRow row = null;
                     for (int c = 0; c < sheet.ColumnCount; c++)
                     {
-                        var formula = sheet.GetFormula(r, c);
+                        var formula = sheet.FindFormula(r, c);
                         var value = sheet.Models.Data.GetValue(r, c);
                         if (formula == null && (value == null || value is DBNull)) continue;
                         var cell = (row = row ?? target.CreateRow(r)).CreateCell(c);
@@ -71,7 +71,7 @@ namespace FarPoint.Win.Spread
             return true;
         }
 
-        private static void Load(SheetView sheet, ISheet source)
+        internal static void Load(SheetView sheet, ISheet source)
         {
             int columns = 1;
             for (int r = 0; r <= source.LastRowNum; r++) columns = Math.Max(columns, source.GetRow(r)?.LastCellNum ?? 0);
@@ -107,6 +107,35 @@ namespace FarPoint.Win.Spread
                 var region = source.GetMergedRegion(i);
                 sheet.Models.Span.Add(region.FirstRow, region.FirstColumn, region.LastRow - region.FirstRow + 1, region.LastColumn - region.FirstColumn + 1);
             }
+        }
+    }
+}
+
+namespace FarPoint.Win.Spread
+{
+    public partial class SheetView
+    {
+        /// <summary>Fills the sheet from a worksheet of an Excel file, by index or by name; false where there is none.</summary>
+        public bool OpenExcel(string fileName, int sheetIndex) => OpenExcel(fileName, book => sheetIndex >= 0 && sheetIndex < book.NumberOfSheets ? book.GetSheetAt(sheetIndex) : null);
+        public bool OpenExcel(string fileName, string sheetName) => OpenExcel(fileName, book => book.GetSheet(sheetName));
+
+        private bool OpenExcel(string fileName, Func<IWorkbook, ISheet> pick)
+        {
+            ISheet source;
+            try
+            {
+                using (var stream = File.OpenRead(fileName)) source = pick(WorkbookFactory.Create(stream));
+            }
+            catch (Exception e) when (e is IOException || e is UnauthorizedAccessException || e is ArgumentException || e is InvalidOperationException || e.GetType().Namespace.StartsWith("NPOI"))
+            {
+                return false;
+            }
+            if (source == null) return false;
+            ClearRange(0, 0, RowCount, ColumnCount, false);
+            SheetName = source.SheetName;
+            FpSpread.Load(this, source);
+            Invalidate();
+            return true;
         }
     }
 }

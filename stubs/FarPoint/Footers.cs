@@ -32,6 +32,9 @@ namespace FarPoint.Win.Spread.Model
 
         public int RowCount { get; set; } = 1;
         public int ColumnCount { get; set; }
+        public bool IsEditable(int row, int column) => true;
+        public bool IsEmpty() => !BaseSheetDataModel.Used(this, 0, RowCount);
+        public bool IsRowUsed(int row) => BaseSheetDataModel.Used(this, row, row + 1);
         public event SheetDataModelEventHandler Changed;
 
         public void SetCellAggregationType(int row, int column, AggregationType type)
@@ -210,12 +213,12 @@ namespace FarPoint.Win.Spread
             {
                 int x = sheet.RowHeaderWidth - hScroll.Value;
                 if (sheet.RowHeaderWidth > 0) PaintHeader(g, new Rectangle(0, y, sheet.RowHeaderWidth, footer.Axis.GetSize(r)), sheet.RowHeader.DefaultStyle, null, null, Font);
-                for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
+                for (int c = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++)
                 {
                     var span = footer.Spans.Find(r, c);
                     if (span != null && (span.Row != r || span.Column != c)) continue;
-                    var rect = new Rectangle(x, y, sheet.GetColumnWidth(c), footer.Axis.GetSize(r));
-                    for (int i = c + 1; span != null && i < Math.Min(sheet.ColumnCount, c + span.ColumnCount); i++) rect.Width += sheet.GetColumnWidth(i);
+                    var rect = new Rectangle(x, y, sheet.ShownColumnWidth(c), footer.Axis.GetSize(r));
+                    for (int i = c + 1; span != null && i < Math.Min(sheet.ColumnCount, c + span.ColumnCount); i++) rect.Width += sheet.ShownColumnWidth(i);
                     for (int i = r + 1; span != null && i < Math.Min(footer.RowCount, r + span.RowCount); i++) rect.Height += footer.Axis.GetSize(i);
                     if (rect.Width > 0 && rect.Right > sheet.RowHeaderWidth)
                         PaintHeader(g, rect, sheet.ColumnHeader.DefaultStyle, footer.Store.Find(r, c), footer.Text(r, c), Font);

@@ -28,7 +28,7 @@ namespace FarPoint.Win.Spread
         {
             var sheet = spread?.ActiveSheet;
             if (sheet == null) return;
-            var formula = sheet.GetFormula(sheet.ActiveRowIndex, sheet.ActiveColumnIndex);
+            var formula = sheet.FindFormula(sheet.ActiveRowIndex, sheet.ActiveColumnIndex);
             Text = formula != null ? "=" + formula : sheet.GetText(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) ?? "";
         }
 

@@ -23,16 +23,16 @@ namespace FarPoint.Win.Spread
     /// <summary>Asks for the tip of the cell the mouse rests on; FetchCellNote tells that the cell has a note.</summary>
     public class TextTipFetchEventArgs : EventArgs
     {
-        public TextTipFetchEventArgs(SheetView sheetView, int row, int column, bool fetchCellNote)
+        public TextTipFetchEventArgs(SpreadView view, SheetView sheetView, int row, int column, bool fetchCellNote)
         {
-            View = sheetView;
+            View = view;
             Row = row;
             Column = column;
             FetchCellNote = fetchCellNote;
             TipText = fetchCellNote ? sheetView.Cells[row, column].Note : "";
         }
 
-        public SheetView View { get; }
+        public SpreadView View { get; }
         public int Row { get; }
         public int Column { get; }
         public bool FetchCellNote { get; }
@@ -143,7 +143,7 @@ namespace FarPoint.Win.Spread
         public Color ForeColor { get; set; }
         public Font Font { get; set; }
     }
-    public enum CursorType { Normal, OtherCursor }
+
 
     /// <summary>One of the grid's scroll bars; the stand-in keeps the renderer it is given and draws plain bars.</summary>
     public class FpScrollBar
@@ -184,7 +184,7 @@ namespace FarPoint.Win.Spread
     }
 
     /// <summary>The visible part of the grid (its one viewport).</summary>
-    public class SpreadView
+    public partial class SpreadView
     {
         private readonly FpSpread spread;
 
@@ -296,7 +296,7 @@ namespace FarPoint.Win.Spread
         private bool HasTabs => tabStripPolicy == TabStripPolicy.Always || (tabStripPolicy == TabStripPolicy.AsNeeded && Sheets.Count > 1);
 
         /// <summary>The line at the bottom: the sheet tabs at its left (TabStripRatio of it when the horizontal scroll bar shares it), the scroll bar at its right.</summary>
-        private int BottomBar => hScroll.Visible || HasTabs ? SystemInformation.HorizontalScrollBarHeight : 0;
+        private int BottomBar => hScroll.Visible || HasTabs ? HorizontalScrollBarHeight : 0;
 
         private int TabStripWidth
         {
@@ -341,7 +341,12 @@ namespace FarPoint.Win.Spread
             g.ResetClip();
         }
 
-        public SheetView ActiveSheet => activeSheetIndex < Sheets.Count ? Sheets[activeSheetIndex] : null;
+        /// <summary>The sheet shown; setting a sheet of the grid shows it.</summary>
+        public SheetView ActiveSheet
+        {
+            get => activeSheetIndex < Sheets.Count ? Sheets[activeSheetIndex] : null;
+            set { if (Sheets.IndexOf(value) >= 0) ActiveSheetIndex = Sheets.IndexOf(value); }
+        }
 
         public string About { get; set; }
 
@@ -380,7 +385,7 @@ namespace FarPoint.Win.Spread
         public SplitBoxPolicy ColumnSplitBoxPolicy { get; set; }
         public SplitBoxPolicy RowSplitBoxPolicy { get; set; }
         public IFocusIndicatorRenderer FocusRenderer { get; set; }
-        public TipAppearance TextTipAppearance { get; set; }
+        public TipAppearance TextTipAppearance { get; set; } = new TipAppearance();
         public bool AllowUserFormulas { get; set; }
         public BorderCollapse BorderCollapse { get; set; }
 
@@ -453,7 +458,6 @@ namespace FarPoint.Win.Spread
 
         public SpreadView GetRootWorkbook() => new SpreadView(this);
 
-        public void SetCursor(CursorType type, Cursor cursor) => Cursor = cursor;
 
         internal int CellAreaWidth => ClientSize.Width - (ActiveSheet?.RowHeaderWidth ?? 0) - (vScroll.Visible ? vScroll.Width : 0);
 
@@ -480,9 +484,9 @@ namespace FarPoint.Win.Spread
             int preview = sheet.PreviewRowInfo.Visible ? (sheet.DefaultStyle.Font ?? sheet.Owner?.Font ?? Control.DefaultFont).Height + 4 : 0;
             for (int r = 0, n = sheet.RowCount; r < n; r++)
             {
-                int band = sheet.GetRowHeight(r) > 0 ? preview : 0;
-                lines.Add(new Line { Sheet = sheet, Row = r, X = x, Y = y, Height = sheet.GetRowHeight(r) + band, Preview = band });
-                y += sheet.GetRowHeight(r) + band;
+                int band = sheet.ShownRowHeight(r) > 0 ? preview : 0;
+                lines.Add(new Line { Sheet = sheet, Row = r, X = x, Y = y, Height = sheet.ShownRowHeight(r) + band, Preview = band });
+                y += sheet.ShownRowHeight(r) + band;
                 foreach (var child in sheet.GetExpandedChildren(r))
                     LayLines(child, x + sheet.RowHeaderWidth, ref y, lines);
             }
@@ -504,7 +508,7 @@ namespace FarPoint.Win.Spread
             if (vScroll.Visible != v) vScroll.Visible = v;
             if (hScroll.Visible != h) hScroll.Visible = h;
             int bar = BottomBar, view = Math.Max(1, ClientSize.Height - bar - top - FooterHeight);
-            var vBounds = new Rectangle(ClientSize.Width - SystemInformation.VerticalScrollBarWidth, 0, SystemInformation.VerticalScrollBarWidth, ClientSize.Height - bar);
+            var vBounds = new Rectangle(ClientSize.Width - VerticalScrollBarWidth, 0, VerticalScrollBarWidth, ClientSize.Height - bar);
             var hBounds = new Rectangle(TabStripWidth, ClientSize.Height - bar, ClientSize.Width - (v ? vBounds.Width : 0) - TabStripWidth, bar);
             if (vScroll.Bounds != vBounds) vScroll.Bounds = vBounds;
             if (hScroll.Bounds != hBounds) hScroll.Bounds = hBounds;
@@ -533,14 +537,14 @@ namespace FarPoint.Win.Spread
                 rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y + split + 2, area.Width, Math.Max(0, view - split - 2)), from, lines.Count - 1, area.Y + split + 2 - lines[from].Y));
             // Column bands (left, width, offset): the first follows the scroll bar (after the frozen columns, which a band of their own keeps still), a viewport's shows the sheet from its own left column.
             int frozenWidth = 0;
-            for (int c = 0; ActiveSheet != null && c < Math.Min(ActiveSheet.FrozenColumnCount, ActiveSheet.ColumnCount); c++) frozenWidth += ActiveSheet.GetColumnWidth(c);
+            for (int c = 0; ActiveSheet != null && c < Math.Min(ActiveSheet.FrozenColumnCount, ActiveSheet.ColumnCount); c++) frozenWidth += ActiveSheet.ShownColumnWidth(c);
             if (frozenWidth > 0) frozenWidth += ActiveSheet.RowHeaderWidth;
             var columnBands = new List<Tuple<int, int, int>> { Tuple.Create(frozenWidth, area.Width - frozenWidth, -hScroll.Value) };
             if (frozenWidth > 0) columnBands.Add(Tuple.Create(0, Math.Min(frozenWidth, area.Width), 0));
             if (columnViewportLeft.Count > 1 && ActiveSheet != null)
             {
                 int half = columnViewportWidth[0] > 0 ? Math.Min(area.Width, columnViewportWidth[0] + ActiveSheet.RowHeaderWidth) : area.Width / 2, left = ActiveSheet.RowHeaderWidth;
-                for (int c = 0; c < columnViewportLeft[1] && c < ActiveSheet.ColumnCount; c++) left += ActiveSheet.GetColumnWidth(c);
+                for (int c = 0; c < columnViewportLeft[1] && c < ActiveSheet.ColumnCount; c++) left += ActiveSheet.ShownColumnWidth(c);
                 columnBands[0] = Tuple.Create(0, half, -hScroll.Value);
                 columnBands.Add(Tuple.Create(half + 2, area.Width - half - 2, half + 2 - left));
             }
@@ -649,7 +653,7 @@ namespace FarPoint.Win.Spread
         private static int SheetWidth(SheetView sheet)
         {
             int w = sheet.RowHeaderWidth;
-            for (int c = 0; c < sheet.ColumnCount; c++) w += sheet.GetColumnWidth(c);
+            for (int c = 0; c < sheet.ColumnCount; c++) w += sheet.ShownColumnWidth(c);
             return w;
         }
 
@@ -658,13 +662,13 @@ namespace FarPoint.Win.Spread
         {
             var sheet = line.Sheet;
             int x = line.X + sheet.RowHeaderWidth;
-            for (int c = 0; c < column; c++) x += sheet.GetColumnWidth(c);
-            var rect = new Rectangle(x, line.Y, sheet.GetColumnWidth(column), line.Height - line.Preview);
+            for (int c = 0; c < column; c++) x += sheet.ShownColumnWidth(c);
+            var rect = new Rectangle(x, line.Y, sheet.ShownColumnWidth(column), line.Height - line.Preview);
             var span = sheet.FindSpan(line.Row, column);
             if (span != null && span.Row == line.Row && span.Column == column)
             {
-                for (int c = column + 1; c < column + span.ColumnCount; c++) rect.Width += sheet.GetColumnWidth(c);
-                for (int r = line.Row + 1; r < line.Row + span.RowCount; r++) rect.Height += sheet.GetRowHeight(r);
+                for (int c = column + 1; c < column + span.ColumnCount; c++) rect.Width += sheet.ShownColumnWidth(c);
+                for (int r = line.Row + 1; r < line.Row + span.RowCount; r++) rect.Height += sheet.ShownRowHeight(r);
             }
             return rect;
         }
@@ -696,8 +700,8 @@ namespace FarPoint.Win.Spread
                 {
                     var sheet = line.Sheet;
                     int x = line.X + sheet.RowHeaderWidth;
-                    for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
-                        if (p.X >= x && p.X < x + sheet.GetColumnWidth(c))
+                    for (int c = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++)
+                        if (p.X >= x && p.X < x + sheet.ShownColumnWidth(c))
                         {
                             var span = sheet.FindSpan(line.Row, c);
                             return span == null ? Tuple.Create(sheet, line.Row, c) : Tuple.Create(sheet, span.Row, span.Column);
@@ -723,8 +727,8 @@ namespace FarPoint.Win.Spread
         public int GetViewportLeftColumn(int columnViewportIndex)
         {
             int x = 0;
-            for (int c = 0; ActiveSheet != null && c < ActiveSheet.ColumnCount; x += ActiveSheet.GetColumnWidth(c), c++)
-                if (x + ActiveSheet.GetColumnWidth(c) > hScroll.Value) return c;
+            for (int c = 0; ActiveSheet != null && c < ActiveSheet.ColumnCount; x += ActiveSheet.ShownColumnWidth(c), c++)
+                if (x + ActiveSheet.ShownColumnWidth(c) > hScroll.Value) return c;
             return 0;
         }
 
@@ -773,21 +777,34 @@ namespace FarPoint.Win.Spread
         private void PaintColumnHeader(Graphics g, SheetView sheet, Line line, Rectangle corner)
         {
             var header = sheet.ColumnHeader;
-            if (corner.Width > 0) PaintHeader(g, corner, sheet.SheetCorner.DefaultStyle, null, null, null);
+            if (corner.Width > 0)
+            {
+                PaintHeader(g, corner, sheet.SheetCorner.DefaultStyle, null, null, null);
+                sheet.SheetCorner.HorizontalGridLine?.Paint(g, corner, true);
+                sheet.SheetCorner.VerticalGridLine?.Paint(g, corner, false);
+            }
             int y = line.Y;
             for (int hr = 0; hr < header.RowCount; y += sheet.Zoom(header.Axis.GetSize(hr)), hr++)
             {
                 int x = corner.Right;
-                for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
+                for (int c = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++)
                 {
                     var span = header.Spans.Find(hr, c);
                     if (span != null && (span.Row != hr || span.Column != c)) continue;
-                    var rect = new Rectangle(x, y, sheet.GetColumnWidth(c), sheet.Zoom(header.Axis.GetSize(hr)));
-                    for (int i = c + 1; span != null && i < Math.Min(sheet.ColumnCount, c + span.ColumnCount); i++) rect.Width += sheet.GetColumnWidth(i);
+                    var rect = new Rectangle(x, y, sheet.ShownColumnWidth(c), sheet.Zoom(header.Axis.GetSize(hr)));
+                    for (int i = c + 1; span != null && i < Math.Min(sheet.ColumnCount, c + span.ColumnCount); i++) rect.Width += sheet.ShownColumnWidth(i);
                     for (int i = hr + 1; span != null && i < Math.Min(header.RowCount, hr + span.RowCount); i++) rect.Height += sheet.Zoom(header.Axis.GetSize(i));
                     if (rect.Width == 0 || rect.Height == 0) continue;
                     var info = header.Store.Find(hr, c);
-                    PaintHeader(g, rect, header.GetStyle(hr, c), info, hr == header.RowCount - 1 ? sheet.GetColumnLabel(c) : info?.Value?.ToString(), sheet.Zoom(Font));
+                    PaintHeader(g, rect, header.GetStyle(hr, c), info, hr == header.AutoTextRow ? sheet.GetColumnLabel(c) : info?.Value?.ToString(), sheet.Zoom(Font));
+                    header.HorizontalGridLine?.Paint(g, rect, true);
+                    header.VerticalGridLine?.Paint(g, rect, false);
+                    var sorted = hr == header.AutoSortRow ? sheet.Models.ColumnAxis.Find(c) : null;
+                    if (sorted != null && sorted.ShowSortIndicator && sorted.SortIndicator != SortIndicator.None && rect.Width > 16)
+                    {
+                        int ax = rect.Right - 10, ay = rect.Top + rect.Height / 2, d = sorted.SortIndicator == SortIndicator.Ascending ? -1 : 1;
+                        g.FillPolygon(Brushes.DimGray, new[] { new Point(ax - 4, ay - 2 * d), new Point(ax + 4, ay - 2 * d), new Point(ax, ay + 2 * d) });
+                    }
                     if (hr == header.RowCount - 1 && sheet.AutoFilters(c)) PaintFilterButton(g, rect, sheet.RowFilter.GetColumnFilterBy(c) != null);
                 }
             }
@@ -804,17 +821,19 @@ namespace FarPoint.Win.Spread
                 if (span != null && (span.Row != row || span.Column != hc)) continue;
                 var rect = new Rectangle(x, head.Y, sheet.Zoom(header.Axis.GetSize(hc)), head.Height);
                 for (int i = hc + 1; span != null && i < Math.Min(header.ColumnCount, hc + span.ColumnCount); i++) rect.Width += sheet.Zoom(header.Axis.GetSize(i));
-                for (int i = row + 1; span != null && i < Math.Min(sheet.RowCount, row + span.RowCount); i++) rect.Height += sheet.GetRowHeight(i);
+                for (int i = row + 1; span != null && i < Math.Min(sheet.RowCount, row + span.RowCount); i++) rect.Height += sheet.ShownRowHeight(i);
                 if (rect.Width == 0 || rect.Height == 0) continue;
                 PaintHeader(g, rect, header.GetStyle(row, hc), header.Store.Find(row, hc), sheet.GetRowLabel(row, hc), sheet.Zoom(header.Axis.Find(hc)?.Font ?? Font));
+                header.HorizontalGridLine?.Paint(g, rect, true);
+                header.VerticalGridLine?.Paint(g, rect, false);
             }
         }
 
         /// <summary>Each selected block of the active sheet, painted as a whole by the selection renderer.</summary>
         private void PaintSelection(List<Line> lines, Graphics g)
         {
-            var selection = ActiveSheet?.Models.Selection as DefaultSheetSelectionModel;
-            if (selection == null || SelectionRenderer == null) return;
+            var selection = ActiveSheet?.Models.Selection as BaseSheetSelectionModel;
+            if (selection == null || SelectionRenderer == null || ActiveSheet.SelectionStyle == SelectionStyles.None || ActiveSheet.SelectionStyle == SelectionStyles.SelectionColors) return;
             for (int i = 0; selection.Get(i) is CellRange block; i++)
             {
                 var first = CellRectangle(lines, block.Row, block.Column);
@@ -854,7 +873,7 @@ namespace FarPoint.Win.Spread
                 var rect = CellBounds(line, c);
                 if (rect.Width == 0 || rect.Height == 0 || rect.Left > area.Right) continue;
                 int covered = span == null ? Overflow(sheet, r, c) : 0;
-                for (int i = 1; i <= covered; i++) rect.Width += sheet.GetColumnWidth(c + i);
+                for (int i = 1; i <= covered; i++) rect.Width += sheet.ShownColumnWidth(c + i);
                 g.SetClip(Rectangle.Intersect(rect, area));
                 PaintCell(g, sheet, r, c, rect);
                 g.SetClip(area);
@@ -899,11 +918,11 @@ namespace FarPoint.Win.Spread
             var text = sheet.GetText(row, column);
             if (string.IsNullOrEmpty(text) || !renderer.CanOverflow()) return 0;
             var font = sheet.DataCells.Find(row, column)?.Font ?? sheet.FindColumn(column)?.Font ?? Font;
-            int need = TextRenderer.MeasureText(text, font).Width, width = sheet.GetColumnWidth(column), covered = 0;
+            int need = TextRenderer.MeasureText(text, font).Width, width = sheet.ShownColumnWidth(column), covered = 0;
             for (int c = column + 1; width < need && c < sheet.ColumnCount; c++, covered++)
             {
                 if (!string.IsNullOrEmpty(sheet.GetText(row, c)) || sheet.FindSpan(row, c) != null || !Renderer(sheet, row, c).CanBeOverflown()) break;
-                width += sheet.GetColumnWidth(c);
+                width += sheet.ShownColumnWidth(c);
             }
             return covered;
         }
@@ -916,10 +935,9 @@ namespace FarPoint.Win.Spread
         {
             var info = sheet.DataCells.Find(r, c);
             var style = sheet.GetStyle(r, c);
-            var stripe = sheet.AlternatingRows.Count > 0 ? sheet.AlternatingRows[r % sheet.AlternatingRows.Count] : null;
             var appearance = style.GetAppearance(null);
-            appearance.BackColor = First(info?.BackColor, sheet.FindRow(r)?.BackColor, sheet.FindColumn(c)?.BackColor, stripe?.BackColor, style.BackColor);
-            appearance.ForeColor = First(info?.ForeColor, stripe?.ForeColor, style.ForeColor, SystemColors.WindowText);
+            appearance.BackColor = First(info?.BackColor, sheet.FindRow(r)?.BackColor, sheet.FindColumn(c)?.BackColor, style.BackColor);
+            appearance.ForeColor = First(info?.ForeColor, style.ForeColor, SystemColors.WindowText);
             appearance.Font = sheet.Zoom(info?.Font ?? sheet.FindColumn(c)?.Font ?? style.Font ?? Font);
             var filtered = (sheet.RowFilter as StyleRowFilter)?.StyleOf(r);
             if (filtered != null)
@@ -927,8 +945,18 @@ namespace FarPoint.Win.Spread
                 appearance.BackColor = First(filtered.BackColor, appearance.BackColor);
                 appearance.ForeColor = First(filtered.ForeColor, appearance.ForeColor);
             }
+            if (sheet.Protect && style.Locked)
+            {
+                appearance.BackColor = First(sheet.LockBackColor, appearance.BackColor);
+                appearance.ForeColor = First(sheet.LockForeColor, appearance.ForeColor);
+            }
             var renderer = Renderer(sheet, r, c);
             bool selected = sheet.Models.Selection.IsSelected(r, c);
+            if (selected && (sheet.SelectionStyle == SelectionStyles.SelectionColors || sheet.SelectionStyle == SelectionStyles.Both))
+            {
+                appearance.BackColor = First(sheet.SelectionBackColor, appearance.BackColor);
+                appearance.ForeColor = First(sheet.SelectionForeColor, appearance.ForeColor);
+            }
             // The content stands inside the border's inset and the cell's padding.
             var border = info?.Border ?? style.Border;
             var inset = border?.Inset;
@@ -940,12 +968,10 @@ namespace FarPoint.Win.Spread
             if (content.Width > 0 && content.Height > 0)
                 renderer.PaintCell(g, content, appearance, sheet.GetValue(r, c), selected, sheet.OperationMode == OperationMode.ReadOnly, 1f);
             if (sheet == ActiveSheet && r == sheet.ActiveRowIndex && c == sheet.ActiveColumnIndex) (renderer as BaseCellType)?.PaintButtons(g, rect);
-            using (var pen = new Pen(First(sheet.HorizontalGridLine.Color, Color.LightGray)))
-                if (sheet.HorizontalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Left, rect.Bottom - 1, rect.Right - 1, rect.Bottom - 1);
-            using (var pen = new Pen(First(sheet.VerticalGridLine.Color, Color.LightGray)))
-                if (sheet.VerticalGridLine.Type != GridLineType.None) g.DrawLine(pen, rect.Right - 1, rect.Top, rect.Right - 1, rect.Bottom - 1);
+            sheet.HorizontalGridLine.Paint(g, rect, true);
+            sheet.VerticalGridLine.Paint(g, rect, false);
             border?.Paint(g, rect.X, rect.Y, rect.Width, rect.Height);
-            if (!string.IsNullOrEmpty(sheet.Models.Data.GetNote(r, c)))
+            if (CellNoteIndicatorVisible && !string.IsNullOrEmpty(sheet.Models.Data.GetNote(r, c)))
                 g.FillPolygon(Brushes.Red, new[] { new Point(rect.Right - 6, rect.Top), new Point(rect.Right, rect.Top), new Point(rect.Right, rect.Top + 6) });
         }
 
@@ -1039,7 +1065,7 @@ namespace FarPoint.Win.Spread
             if (mode == OperationMode.RowMode || mode == OperationMode.SingleSelect || mode == OperationMode.MultiSelect || mode == OperationMode.ExtendedSelect)
             {
                 // A click selects its row; in multi-select mode (extended: with Ctrl) it adds or takes off its row, with Shift (extended) it selects the rows from the anchor.
-                var rows = ActiveSheet.Models.Selection as DefaultSheetSelectionModel;
+                var rows = ActiveSheet.Models.Selection as BaseSheetSelectionModel;
                 int row = cell.Item2, count = ActiveSheet.ColumnCount;
                 bool toggle = mode == OperationMode.MultiSelect || (mode == OperationMode.ExtendedSelect && (ModifierKeys & Keys.Control) != 0);
                 if (rows == null) ActiveSheet.Models.Selection.SetSelection(row, 0, 1, count);
@@ -1081,14 +1107,14 @@ namespace FarPoint.Win.Spread
                 int row = 0;
                 for (int y = line.Y + sheet.Zoom(sheet.ColumnHeader.Axis.GetSize(0)); row < sheet.ColumnHeader.RowCount - 1 && e.Y >= y; y += sheet.Zoom(sheet.ColumnHeader.Axis.GetSize(++row))) { }
                 int x = line.X + sheet.RowHeaderWidth;
-                for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
-                    if (e.X >= x && e.X < x + sheet.GetColumnWidth(c))
+                for (int c = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++)
+                    if (e.X >= x && e.X < x + sheet.ShownColumnWidth(c))
                     {
                         var args = new CellClickEventArgs(GetRootWorkbook(), row, c, e.X, e.Y, e.Button, true, false);
                         CellClick?.Invoke(this, args);
                         if (args.Cancel || e.Button != MouseButtons.Left) return;
-                        if (sheet.AutoFilters(c) && e.X >= x + sheet.GetColumnWidth(c) - 16) OpenFilterList(sheet, c, new Rectangle(x, line.Y, sheet.GetColumnWidth(c), FixedTop));
-                        else if (sheet.Columns[c].AllowAutoSort) AutoSort(sheet, c);
+                        if (sheet.AutoFilters(c) && e.X >= x + sheet.ShownColumnWidth(c) - 16) OpenFilterList(sheet, c, new Rectangle(x, line.Y, sheet.ShownColumnWidth(c), FixedTop));
+                        else if (sheet.Columns[c].AllowAutoSort && (sheet.ColumnHeader.AutoSortIndex < 0 || row == sheet.ColumnHeader.AutoSortRow)) AutoSort(sheet, c);
                         else if (sheet == ActiveSheet && row == sheet.ColumnHeader.RowCount - 1)
                         {
                             // A click on a column heading selects the column (Shift extends the selection from the active column).
@@ -1187,9 +1213,10 @@ namespace FarPoint.Win.Spread
             if (AnnotationMove(e)) return;
             var cell = CellAt(e.Location);
             if (dragFrom != null && e.Button == MouseButtons.Left && cell != null && cell.Item1 == dragFrom.Item1)
-                ((DefaultSheetSelectionModel)ActiveSheet.Models.Selection).Extend(dragFrom.Item2, dragFrom.Item3, cell.Item2, cell.Item3);
-            else if (AllowDragDrop && e.Button == MouseButtons.None)
-                Cursor = OnSelectionBorder(e.Location) ? Cursors.SizeAll : Cursors.Default;
+                ((BaseSheetSelectionModel)ActiveSheet.Models.Selection).Extend(dragFrom.Item2, dragFrom.Item3, cell.Item2, cell.Item3);
+            else if (AllowDragDrop && e.Button == MouseButtons.None && OnSelectionBorder(e.Location))
+                Cursor = Cursors.SizeAll;
+            else if (e.Button == MouseButtons.None) Cursor = CursorAt(e.Location, cell);
             if (!Equals(cell, tipCell))
             {
                 tipCell = cell;
@@ -1214,7 +1241,7 @@ namespace FarPoint.Win.Spread
             hover.Stop();
             var cell = tipCell;
             if (cell == null) return;
-            var args = new TextTipFetchEventArgs(cell.Item1, cell.Item2, cell.Item3, !string.IsNullOrEmpty(cell.Item1.Cells[cell.Item2, cell.Item3].Note)
+            var args = new TextTipFetchEventArgs(GetRootWorkbook(), cell.Item1, cell.Item2, cell.Item3, !string.IsNullOrEmpty(cell.Item1.Cells[cell.Item2, cell.Item3].Note)
                 && cell.Item1.GetStyle(cell.Item2, cell.Item3).NoteStyle != NoteStyle.StickyNote);
             args.ShowTip = args.FetchCellNote;
             TextTipFetch?.Invoke(this, args);
@@ -1282,7 +1309,7 @@ namespace FarPoint.Win.Spread
             else
             {
                 int x = 0, column = 0;
-                for (; column < sheet.ColumnCount - 1 && x + sheet.GetColumnWidth(column) <= e.NewValue; column++) x += sheet.GetColumnWidth(column);
+                for (; column < sheet.ColumnCount - 1 && x + sheet.ShownColumnWidth(column) <= e.NewValue; column++) x += sheet.ShownColumnWidth(column);
                 text.Add("Column: " + sheet.GetColumnLabel(column));
             }
             scrollTip.MaximumSize = new Size(0, maxHeight);
@@ -1300,7 +1327,7 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseWheel(MouseEventArgs e)
         {
             base.OnMouseWheel(e);
-            if ((ModifierKeys & Keys.Control) != 0)
+            if ((ModifierKeys & Keys.Control) != 0 && AllowUserZoom)
             {
                 ZoomFactor = Math.Max(0.1f, Math.Min(4f, ZoomFactor + Math.Sign(e.Delta) * 0.1f));
                 return;

@@ -1,23 +1,59 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): input maps, which tie keys to
-// the grid's actions. A key mapped to SpreadActions.None does nothing in the grid and goes no further.
+// the grid's actions. While a cell is edited, the keys of the WhenAncestorOfFocused map act first;
+// otherwise those of the WhenFocused map, whose defaults move the active cell with the arrows, Enter
+// and Tab. A key mapped to SpreadActions.None does nothing in the grid and goes no further.
+using System;
 using System.Collections.Generic;
+using System.Linq;
 using System.Windows.Forms;
 
 namespace FarPoint.Win.Spread
 {
     public enum InputMapMode { WhenFocused, WhenAncestorOfFocused }
 
+    /// <summary>One of the grid's actions, done on the active cell of the grid it is given.</summary>
+    public sealed class SpreadAction
+    {
+        internal SpreadAction(string name, Action<FpSpread> perform)
+        {
+            Name = name;
+            Perform = perform;
+        }
+
+        internal string Name { get; }
+        internal Action<FpSpread> Perform { get; }
+        public override string ToString() => Name;
+    }
+
     /// <summary>The grid's actions that keys can be tied to.</summary>
     public static class SpreadActions
     {
-        public static readonly object None = new object();
+        public static readonly object None = new SpreadAction("None", s => { });
+        public static readonly object MoveToNextRow = new SpreadAction("MoveToNextRow", s => s.MoveBy(1, 0, false));
+        public static readonly object MoveToPreviousRow = new SpreadAction("MoveToPreviousRow", s => s.MoveBy(-1, 0, false));
+        public static readonly object MoveToNextColumn = new SpreadAction("MoveToNextColumn", s => s.MoveBy(0, 1, false));
+        public static readonly object MoveToPreviousColumn = new SpreadAction("MoveToPreviousColumn", s => s.MoveBy(0, -1, false));
+        public static readonly object MoveToNextColumnWrap = new SpreadAction("MoveToNextColumnWrap", s => s.MoveBy(0, 1, true));
+        public static readonly object MoveToPreviousColumnWrap = new SpreadAction("MoveToPreviousColumnWrap", s => s.MoveBy(0, -1, true));
+        public static readonly object MoveToNextRowFirstColumn = new SpreadAction("MoveToNextRowFirstColumn", s => s.MoveTo(s.ActiveSheet.ActiveRowIndex + 1, 0));
+        public static readonly object ClearCell = new SpreadAction("ClearCell", s => s.ActiveSheet.Cells[s.ActiveSheet.ActiveRowIndex, s.ActiveSheet.ActiveColumnIndex].Value = null);
+        public static readonly object DateTimeNow = new SpreadAction("DateTimeNow", s => s.ActiveSheet.Cells[s.ActiveSheet.ActiveRowIndex, s.ActiveSheet.ActiveColumnIndex].Value = DateTime.Now);
+        public static readonly object ShowSubEditor = new SpreadAction("ShowSubEditor", s => s.OpenActiveSubEditor());
+        public static readonly object StartEditing = new SpreadAction("StartEditing", s => s.StartCellEditing(EventArgs.Empty, false));
+        public static readonly object StopEditing = new SpreadAction("StopEditing", s => s.StopCellEditing());
     }
 
     /// <summary>A key with its modifiers.</summary>
     public class Keystroke
     {
         public Keystroke(Keys keyCode, Keys modifiers) => Key = keyCode | modifiers;
+        internal Keystroke(Keys key) => Key = key;
         internal Keys Key { get; }
+        public Keys KeyCode => Key & Keys.KeyCode;
+        public Keys Modifiers => Key & Keys.Modifiers;
+        public override string ToString() => Key.ToString();
+        public override bool Equals(object obj) => obj is Keystroke other && other.Key == Key;
+        public override int GetHashCode() => Key.GetHashCode();
     }
 
     public class InputMap
@@ -25,6 +61,15 @@ namespace FarPoint.Win.Spread
         private readonly Dictionary<Keys, object> actions = new Dictionary<Keys, object>();
 
         public void Put(Keystroke keystroke, object action) => actions[keystroke.Key] = action;
+
+        /// <summary>The action a key does, or null.</summary>
+        public object Get(Keystroke keystroke) => actions.TryGetValue(keystroke.Key, out var action) ? action : null;
+
+        public void Remove(Keystroke keystroke) => actions.Remove(keystroke.Key);
+        public void Clear() => actions.Clear();
+
+        /// <summary>The keys the map ties to actions.</summary>
+        public Keystroke[] AllKeys => actions.Keys.Select(k => new Keystroke(k)).ToArray();
 
         internal bool TryGet(Keys key, out object action) => actions.TryGetValue(key, out action);
     }
@@ -35,17 +80,64 @@ namespace FarPoint.Win.Spread
 
         public InputMap GetInputMap(InputMapMode mode)
         {
-            if (!inputMaps.TryGetValue(mode, out var map)) inputMaps[mode] = map = new InputMap();
+            if (!inputMaps.TryGetValue(mode, out var map))
+            {
+                inputMaps[mode] = map = new InputMap();
+                if (mode == InputMapMode.WhenFocused)
+                {
+                    map.Put(new Keystroke(Keys.Up, Keys.None), SpreadActions.MoveToPreviousRow);
+                    map.Put(new Keystroke(Keys.Down, Keys.None), SpreadActions.MoveToNextRow);
+                    map.Put(new Keystroke(Keys.Left, Keys.None), SpreadActions.MoveToPreviousColumn);
+                    map.Put(new Keystroke(Keys.Right, Keys.None), SpreadActions.MoveToNextColumn);
+                    map.Put(new Keystroke(Keys.Enter, Keys.None), SpreadActions.MoveToNextRow);
+                    map.Put(new Keystroke(Keys.Tab, Keys.None), SpreadActions.MoveToNextColumnWrap);
+                    map.Put(new Keystroke(Keys.Tab, Keys.Shift), SpreadActions.MoveToPreviousColumnWrap);
+                }
+            }
             return map;
         }
 
-        /// <summary>Keys that end an edit go to it; a key mapped to SpreadActions.None is taken here, so nothing else acts on it.</summary>
+        /// <summary>The input map of a mode for an operation mode; the stand-in keeps one map per mode.</summary>
+        public InputMap GetInputMap(InputMapMode mode, OperationMode operationMode) => GetInputMap(mode);
+
+        public void SetInputMap(InputMapMode mode, InputMap map) => inputMaps[mode] = map;
+        public void SetInputMap(InputMapMode mode, OperationMode operationMode, InputMap map) => inputMaps[mode] = map;
+
+        /// <summary>
+        /// A key the input maps tie to an action does it (ending an edit first); else keys that end an
+        /// edit go to it. While editing, the WhenAncestorOfFocused map is asked first.
+        /// </summary>
         protected override bool ProcessCmdKey(ref Message msg, Keys keyData)
         {
+            var order = EditMode ? new[] { InputMapMode.WhenAncestorOfFocused } : new[] { InputMapMode.WhenFocused, InputMapMode.WhenAncestorOfFocused };
+            foreach (var mode in order)
+                if (GetInputMap(mode).TryGet(keyData, out var found) && found is SpreadAction action && ActiveSheet != null)
+                {
+                    if (action != SpreadActions.None && action != SpreadActions.ShowSubEditor && EditMode) EndEdit(true);
+                    action.Perform(this);
+                    return true;
+                }
             if (EditKey(keyData)) return true;
-            foreach (var map in inputMaps.Values)
-                if (map.TryGet(keyData, out var action) && action == SpreadActions.None) return true;
             return base.ProcessCmdKey(ref msg, keyData);
+        }
+
+        /// <summary>Moves the active cell by rows and columns within the sheet (wrapping to the next or previous row where asked).</summary>
+        internal void MoveBy(int rows, int columns, bool wrap)
+        {
+            var sheet = ActiveSheet;
+            int row = sheet.ActiveRowIndex + rows, column = sheet.ActiveColumnIndex + columns;
+            if (wrap && column >= sheet.ColumnCount) { column = 0; row++; }
+            if (wrap && column < 0) { column = sheet.ColumnCount - 1; row--; }
+            MoveTo(row, column);
+        }
+
+        /// <summary>Makes a cell of the active sheet the active one and selects it, as a click does.</summary>
+        internal void MoveTo(int row, int column)
+        {
+            var sheet = ActiveSheet;
+            if (row < 0 || column < 0 || row >= sheet.RowCount || column >= sheet.ColumnCount || !MoveActiveCell(row, column)) return;
+            sheet.Models.Selection.SetSelection(row, column, 1, 1);
+            Invalidate();
         }
     }
 }

@@ -126,8 +126,8 @@ namespace FarPoint.Win.Spread
             if (p.Y < FixedTop)
             {
                 int x = sheet.RowHeaderWidth - hScroll.Value;
-                for (int c = 0; c < sheet.ColumnCount; x += sheet.GetColumnWidth(c), c++)
-                    if (p.X >= x && p.X < x + sheet.GetColumnWidth(c)) return new Point(c, -1);
+                for (int c = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++)
+                    if (p.X >= x && p.X < x + sheet.ShownColumnWidth(c)) return new Point(c, -1);
                 return null;
             }
             foreach (var line in lines)

@@ -26,7 +26,7 @@ namespace FarPoint.Win.Spread
                 double x = margin;
                 for (int c = c0; c <= c1; c++)
                 {
-                    double width = sheet.GetColumnWidth(c) * points;
+                    double width = sheet.ShownColumnWidth(c) * points;
                     if (width == 0) continue;
                     var cell = new XRect(x, y, width, height);
                     if (info.ShowGrid) g.DrawRectangle(grid, cell);
@@ -40,7 +40,7 @@ namespace FarPoint.Win.Spread
             }
             for (int r = r0; r <= r1; r++)
             {
-                double height = sheet.GetRowHeight(r) * points;
+                double height = sheet.ShownRowHeight(r) * points;
                 if (height == 0) continue;
                 if (g == null || y + height > g.PageSize.Height - margin)
                 {

@@ -1,64 +1,132 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): a sheet, its headers and its child sheets.
+using System;
 using System.Collections;
 using System.Collections.Generic;
 using System.ComponentModel;
 using System.Data;
+using System.Linq;
 using System.Drawing;
 using FarPoint.Win.Spread.CellType;
 using FarPoint.Win.Spread.Model;
 
 namespace FarPoint.Win.Spread
 {
-    /// <summary>The models that hold a sheet's state.</summary>
-    public class SheetViewModels
+    public partial class SheetView
     {
-        private readonly SheetView sheet;
-        private ISheetDataModel data;
-
-        internal SheetViewModels(SheetView sheet)
+        /// <summary>The models that hold a sheet's state; another model set in place of one takes over at once.</summary>
+        public class DocumentModels
         {
-            this.sheet = sheet;
-            Style = new DefaultSheetStyleModel { Sheet = sheet, Defaults = sheet.DefaultStyle };
-            Span = new DefaultSheetSpanModel { Sheet = sheet };
-            Selection = new DefaultSheetSelectionModel { Sheet = sheet };
-            ColumnAxis = new DefaultSheetAxisModel(60) { Sheet = sheet };
-            RowAxis = new DefaultSheetAxisModel(20) { Sheet = sheet };
-        }
+            private readonly SheetView sheet;
+            private ISheetDataModel data;
+            private ISheetStyleModel style;
+            private ISheetSpanModel span;
+            private ISheetSelectionModel selection;
+            private DefaultSheetAxisModel columnAxis, rowAxis;
 
-        /// <summary>The source of the values; a model's Changed event repaints the sheet.</summary>
-        public ISheetDataModel Data
-        {
-            get => data;
-            set
+            /// <summary>Models of their own, for no sheet.</summary>
+            public DocumentModels() : this(null) { }
+
+            internal DocumentModels(SheetView sheet)
             {
-                if (data != null) data.Changed -= OnDataChanged;
-                data = value;
-                if (data is DefaultSheetDataModel model) model.Sheet = sheet;
-                if (data != null) data.Changed += OnDataChanged;
-                sheet.Invalidate();
+                this.sheet = sheet;
+                style = new DefaultSheetStyleModel { Sheet = sheet, Defaults = sheet?.DefaultStyle };
+                span = new DefaultSheetSpanModel { Sheet = sheet };
+                selection = new DefaultSheetSelectionModel { Sheet = sheet };
+                columnAxis = new DefaultSheetAxisModel(60) { Sheet = sheet };
+                rowAxis = new DefaultSheetAxisModel(20) { Sheet = sheet };
+            }
+
+            /// <summary>The source of the values; a model's Changed event repaints the sheet.</summary>
+            public ISheetDataModel Data
+            {
+                get => data;
+                set
+                {
+                    if (data != null) data.Changed -= OnDataChanged;
+                    data = value;
+                    if (data is DefaultSheetDataModel model) model.Sheet = sheet;
+                    if (data != null) data.Changed += OnDataChanged;
+                    sheet?.Invalidate();
+                }
+            }
+
+            private void OnDataChanged(object sender, SheetDataModelEventArgs e)
+            {
+                sheet?.Invalidate();
+                sheet?.OnCellsChanged(e);
+            }
+
+            public ISheetStyleModel Style
+            {
+                get => style;
+                set
+                {
+                    style = value;
+                    if (value is BaseSheetStyleModel model)
+                    {
+                        model.Sheet = sheet;
+                        model.Defaults = sheet?.DefaultStyle;
+                    }
+                    sheet?.Invalidate();
+                }
+            }
+
+            public ISheetSpanModel Span
+            {
+                get => span;
+                set
+                {
+                    span = value;
+                    if (value is BaseSheetSpanModel model) model.Sheet = sheet;
+                    sheet?.Invalidate();
+                }
+            }
+
+            public ISheetSelectionModel Selection
+            {
+                get => selection;
+                set
+                {
+                    selection = value;
+                    if (value is BaseSheetSelectionModel model) model.Sheet = sheet;
+                    sheet?.Invalidate();
+                }
+            }
+
+            public ISheetSpanModel ColumnHeaderSpan => sheet?.ColumnHeader.Spans;
+            public ISheetSpanModel RowHeaderSpan => sheet?.RowHeader.Spans;
+            public ISheetStyleModel ColumnHeaderStyle => sheet?.ColumnHeader.StyleModel;
+            public ISheetStyleModel RowHeaderStyle => sheet?.RowHeader.StyleModel;
+            public ISheetDataModel ColumnHeaderData => sheet == null ? null : new HeaderDataModel(sheet, true);
+            public ISheetDataModel RowHeaderData => sheet == null ? null : new HeaderDataModel(sheet, false);
+            public DefaultSheetAxisModel ColumnHeaderRowAxis => sheet?.ColumnHeader.Axis;
+            public DefaultSheetAxisModel RowHeaderColumnAxis => sheet?.RowHeader.Axis;
+            public DefaultSheetAxisModel ColumnFooterRowAxis => sheet?.ColumnFooter.Axis;
+
+            /// <summary>The widths and settings of the sheet's columns.</summary>
+            public DefaultSheetAxisModel ColumnAxis
+            {
+                get => columnAxis;
+                set
+                {
+                    columnAxis = value;
+                    value.Sheet = sheet;
+                    sheet?.AxesReplaced();
+                }
+            }
+
+            /// <summary>The heights and settings of the sheet's rows.</summary>
+            public DefaultSheetAxisModel RowAxis
+            {
+                get => rowAxis;
+                set
+                {
+                    rowAxis = value;
+                    value.Sheet = sheet;
+                    sheet?.AxesReplaced();
+                }
             }
         }
-
-        private void OnDataChanged(object sender, SheetDataModelEventArgs e)
-        {
-            sheet.Invalidate();
-            sheet.OnCellsChanged(e);
-        }
-
-        public ISheetStyleModel Style { get; }
-        public ISheetSpanModel ColumnHeaderSpan => sheet.ColumnHeader.Spans;
-        public ISheetSpanModel RowHeaderSpan => sheet.RowHeader.Spans;
-        public ISheetStyleModel ColumnHeaderStyle => sheet.ColumnHeader.StyleModel;
-        public ISheetStyleModel RowHeaderStyle => sheet.RowHeader.StyleModel;
-        public ISheetDataModel ColumnHeaderData => new HeaderDataModel(sheet, true);
-        public ISheetDataModel RowHeaderData => new HeaderDataModel(sheet, false);
-        public DefaultSheetAxisModel ColumnHeaderRowAxis => sheet.ColumnHeader.Axis;
-        public DefaultSheetAxisModel RowHeaderColumnAxis => sheet.RowHeader.Axis;
-        public DefaultSheetAxisModel ColumnFooterRowAxis => sheet.ColumnFooter.Axis;
-        public ISheetSpanModel Span { get; }
-        public ISheetSelectionModel Selection { get; }
-        public DefaultSheetAxisModel ColumnAxis { get; }
-        public DefaultSheetAxisModel RowAxis { get; }
     }
 
     public delegate void SheetViewEventHandler(object sender, SheetViewEventArgs e);
@@ -74,6 +142,15 @@ namespace FarPoint.Win.Spread
 
         public int Row { get; }
         public int Column { get; }
+    }
+
+    public delegate void SheetViewPropertyChangeEventHandler(object sender, SheetViewPropertyChangeEventArgs e);
+
+    /// <summary>Tells which property of a sheet changed.</summary>
+    public class SheetViewPropertyChangeEventArgs : System.EventArgs
+    {
+        public SheetViewPropertyChangeEventArgs(string propertyName) => PropertyName = propertyName;
+        public string PropertyName { get; }
     }
 
     /// <summary>The column header band of a sheet.</summary>
@@ -113,7 +190,33 @@ namespace FarPoint.Win.Spread
 
         /// <summary>What a column's label shows where none is set: its letters, or (Blank) nothing.</summary>
         public HeaderAutoText AutoText { get; set; } = HeaderAutoText.Letters;
-        public StyleInfo DefaultStyle { get; } = new StyleInfo();
+
+        /// <summary>The header row that shows the columns' letters or names (-1: the last), and the one whose click sorts (-1: the last).</summary>
+        public int AutoTextIndex { get; set; } = -1;
+        public int AutoSortIndex { get; set; } = -1;
+        internal int AutoTextRow => AutoTextIndex >= 0 && AutoTextIndex < RowCount ? AutoTextIndex : RowCount - 1;
+        internal int AutoSortRow => AutoSortIndex >= 0 && AutoSortIndex < RowCount ? AutoSortIndex : RowCount - 1;
+
+        /// <summary>The stripes of the band's rows.</summary>
+        public AlternatingRows AlternatingRows => alternatingRows ?? (alternatingRows = new AlternatingRows(StyleModel));
+        private AlternatingRows alternatingRows;
+
+        /// <summary>The band's cells as text: tabs between cells, line ends between rows; GetClip gives their text, GetClipValue their values.</summary>
+        public string GetClip(int row, int column, int rowCount, int columnCount) => Clip.Get(Cells, row, column, rowCount, columnCount, true);
+        public string GetClipValue(int row, int column, int rowCount, int columnCount) => Clip.Get(Cells, row, column, rowCount, columnCount, false);
+        public void SetClip(int row, int column, int rowCount, int columnCount, string value) => Clip.Set(Cells, row, column, rowCount, columnCount, value, true);
+        public void SetClipValue(int row, int column, int rowCount, int columnCount, string value) => Clip.Set(Cells, row, column, rowCount, columnCount, value, false);
+        private StyleInfo defaultStyle = new StyleInfo();
+
+        /// <summary>The style under every header cell's own.</summary>
+        public StyleInfo DefaultStyle { get => defaultStyle; set { defaultStyle = value ?? new StyleInfo(); sheet.Invalidate(); } }
+
+        /// <summary>The named style (of the sheet's NamedStyles) that is the default style.</summary>
+        public string DefaultStyleName { get => (DefaultStyle as NamedStyle)?.Name; set => DefaultStyle = sheet.NamedStyles[value]; }
+
+        /// <summary>The lines between the band's cells; none set leaves its cells' own edges.</summary>
+        public GridLine HorizontalGridLine { get; set; }
+        public GridLine VerticalGridLine { get; set; }
         public Cells Cells { get; }
 
         public bool Visible
@@ -153,15 +256,65 @@ namespace FarPoint.Win.Spread
             style.Merge(StyleModel.GetCompositeInfo(row, column, -1, null));
             return style;
         }
-        public StyleInfo DefaultStyle { get; } = new StyleInfo();
+        private StyleInfo defaultStyle = new StyleInfo();
+        public StyleInfo DefaultStyle { get => defaultStyle; set { defaultStyle = value ?? new StyleInfo(); sheet.Invalidate(); } }
+        public string DefaultStyleName { get => (DefaultStyle as NamedStyle)?.Name; set => DefaultStyle = sheet.NamedStyles[value]; }
+
+        /// <summary>The lines between the band's cells; none set leaves its cells' own edges.</summary>
+        public GridLine HorizontalGridLine { get; set; }
+        public GridLine VerticalGridLine { get; set; }
         public Cells Cells { get; }
         public Columns Columns { get; }
         public HeaderAutoText AutoText { get; set; } = HeaderAutoText.Numbers;
+
+        /// <summary>The band's column that shows the row numbers (-1: the last).</summary>
+        public int AutoTextIndex { get; set; } = -1;
+        internal int AutoTextColumn => AutoTextIndex >= 0 && AutoTextIndex < ColumnCount ? AutoTextIndex : ColumnCount - 1;
+
+        /// <summary>The rows of the band: the sheet's rows.</summary>
+        public Rows Rows => sheet.Rows;
+
+        /// <summary>The stripes of the band's rows.</summary>
+        public AlternatingRows AlternatingRows => alternatingRows ?? (alternatingRows = new AlternatingRows(StyleModel));
+        private AlternatingRows alternatingRows;
+
+        public string GetClip(int row, int column, int rowCount, int columnCount) => Clip.Get(Cells, row, column, rowCount, columnCount, true);
+        public string GetClipValue(int row, int column, int rowCount, int columnCount) => Clip.Get(Cells, row, column, rowCount, columnCount, false);
+        public void SetClip(int row, int column, int rowCount, int columnCount, string value) => Clip.Set(Cells, row, column, rowCount, columnCount, value, true);
+        public void SetClipValue(int row, int column, int rowCount, int columnCount, string value) => Clip.Set(Cells, row, column, rowCount, columnCount, value, false);
 
         public bool Visible
         {
             get => sheet.RowHeaderVisible;
             set => sheet.RowHeaderVisible = value;
+        }
+    }
+
+    /// <summary>A block of cells as tab and line separated text.</summary>
+    internal static class Clip
+    {
+        public static string Get(Cells cells, int row, int column, int rowCount, int columnCount, bool text)
+        {
+            var lines = new List<string>();
+            for (int r = row; r < row + rowCount; r++)
+            {
+                var line = new List<string>();
+                for (int c = column; c < column + columnCount; c++) line.Add(text ? cells[r, c].Text : cells[r, c].Value?.ToString() ?? "");
+                lines.Add(string.Join("\t", line));
+            }
+            return string.Join("\r\n", lines);
+        }
+
+        public static void Set(Cells cells, int row, int column, int rowCount, int columnCount, string value, bool text)
+        {
+            var lines = value.Replace("\r\n", "\n").Split('\n');
+            for (int r = 0; r < rowCount && r < lines.Length; r++)
+            {
+                var items = lines[r].Split('\t');
+                for (int c = 0; c < columnCount && c < items.Length; c++)
+                    if (text) cells[row + r, column + c].Text = items[c];
+                    else cells[row + r, column + c].Value = items[c];
+            }
         }
     }
 
@@ -213,6 +366,9 @@ namespace FarPoint.Win.Spread
         public void SetNote(int row, int column, string value) => Store.Get(row, column).Note = value;
         public object GetTag(int row, int column) => Store.Find(row, column)?.Tag;
         public void SetTag(int row, int column, object value) => Store.Get(row, column).Tag = value;
+        public bool IsEditable(int row, int column) => true;
+        public bool IsEmpty() => !BaseSheetDataModel.Used(this, 0, RowCount);
+        public bool IsRowUsed(int row) => BaseSheetDataModel.Used(this, row, row + 1);
         public event SheetDataModelEventHandler Changed { add { } remove { } }
     }
 
@@ -257,7 +413,11 @@ namespace FarPoint.Win.Spread
     /// <summary>The cell where the two header bands meet.</summary>
     public class SheetCorner
     {
-        public StyleInfo DefaultStyle { get; } = new StyleInfo();
+        public StyleInfo DefaultStyle { get; set; } = new StyleInfo();
+
+        /// <summary>The lines drawn along the corner cell's bottom and right edges, where set.</summary>
+        public GridLine HorizontalGridLine { get; set; }
+        public GridLine VerticalGridLine { get; set; }
     }
 
     /// <summary>
@@ -266,7 +426,16 @@ namespace FarPoint.Win.Spread
     /// </summary>
     public partial class SheetView : ISupportInitialize
     {
-        private DefaultSheetAxisModel columnAxis, rowAxis;
+        private DefaultSheetAxisModel columnAxis => Models.ColumnAxis;
+        private DefaultSheetAxisModel rowAxis => Models.RowAxis;
+
+        /// <summary>The sheet's Columns and Rows follow axis models put in place of the first.</summary>
+        internal void AxesReplaced()
+        {
+            Columns = new Columns(this, columnAxis);
+            Rows = new Rows(this, rowAxis);
+            Invalidate();
+        }
         private readonly HashSet<int> expandedRows = new HashSet<int>();
         private readonly Dictionary<(int, int), SheetView> childViews = new Dictionary<(int, int), SheetView>();
         private FpSpread owner;
@@ -284,9 +453,11 @@ namespace FarPoint.Win.Spread
         {
             DataCells = new CellStore();
             Cells = new Cells(this, DataCells);
-            Models = new SheetViewModels(this) { Data = new DefaultSheetDataModel(500, 26) };
-            columnAxis = Models.ColumnAxis;
-            rowAxis = Models.RowAxis;
+            defaultStyle = new StyleInfo();
+            selectionBackColor = selectionForeColor = Color.Empty;
+            selectionStyle = SelectionStyles.Both;
+            ActiveSkin = null;
+            Models = new DocumentModels(this) { Data = new DefaultSheetDataModel(500, 26) };
             Columns = new Columns(this, columnAxis);
             Rows = new Rows(this, rowAxis);
             ColumnHeader = new ColumnHeader(this);
@@ -294,8 +465,7 @@ namespace FarPoint.Win.Spread
             SheetCorner = new SheetCorner();
             DefaultStyle.BackColor = SystemColors.Window;
             DefaultStyle.ForeColor = SystemColors.WindowText;
-            AlternatingRows = new AlternatingRows();
-            NamedStyles = new NamedStyleCollection { Sheet = this };
+            AlternatingRows = new AlternatingRows(this);
             GrayAreaBackColor = SystemColors.ControlDark;
             ColumnHeaderVisible = RowHeaderVisible = Protect = true;
             PrintInfo = new PrintInfo();
@@ -312,17 +482,58 @@ namespace FarPoint.Win.Spread
 
         internal CellStore DataCells { get; private set; }
         public Cells Cells { get; private set; }
-        public SheetViewModels Models { get; private set; }
+        public DocumentModels Models { get; private set; }
         public ColumnHeader ColumnHeader { get; private set; }
         public RowHeader RowHeader { get; private set; }
         public SheetCorner SheetCorner { get; private set; }
-        public StyleInfo SheetCornerStyle => SheetCorner.DefaultStyle;
-        public StyleInfo DefaultStyle { get; } = new StyleInfo();
+        public StyleInfo SheetCornerStyle
+        {
+            get => SheetCorner.DefaultStyle;
+            set { SheetCorner.DefaultStyle = value ?? new StyleInfo(); Invalidate(); }
+        }
+        private StyleInfo defaultStyle = new StyleInfo();
+
+        /// <summary>The style under every cell's own; a style model follows the one put in its place.</summary>
+        public StyleInfo DefaultStyle
+        {
+            get => defaultStyle;
+            set
+            {
+                defaultStyle = value ?? new StyleInfo();
+                if (Models?.Style is BaseSheetStyleModel model) model.Defaults = defaultStyle;
+                Invalidate();
+            }
+        }
+
+        /// <summary>The named style that is the default style.</summary>
+        public string DefaultStyleName { get => (DefaultStyle as NamedStyle)?.Name; set => DefaultStyle = NamedStyles[value]; }
         public AlternatingRows AlternatingRows { get; private set; }
-        public NamedStyleCollection NamedStyles { get; private set; }
+        private NamedStyleCollection namedStyles;
+
+        /// <summary>The named styles the sheet's styles name: its grid's, shared by its sheets, unless the sheet is given its own.</summary>
+        public NamedStyleCollection NamedStyles
+        {
+            get => namedStyles ?? Owner?.NamedStyles ?? (namedStyles = new NamedStyleCollection { Sheet = this });
+            set
+            {
+                namedStyles = value;
+                if (value != null) value.Sheet = this;
+                Invalidate();
+            }
+        }
 
         /// <summary>A cell's value changed: one set, or a formula's result that followed it.</summary>
         public event SheetViewEventHandler CellChanged;
+
+        /// <summary>A property of the sheet changed, as RaisePropertyChanged tells.</summary>
+        public event SheetViewPropertyChangeEventHandler PropertyChanged;
+
+        /// <summary>Raises CellChanged for a cell, or once for a block.</summary>
+        public void RaiseCellChanged(int row, int column) => CellChanged?.Invoke(this, new SheetViewEventArgs(row, column));
+        public void RaiseCellChanged(int row, int column, int rowCount, int columnCount) => RaiseCellChanged(row, column);
+
+        /// <summary>Raises PropertyChanged for a property, by name.</summary>
+        public void RaisePropertyChanged(string propertyName) => PropertyChanged?.Invoke(this, new SheetViewPropertyChangeEventArgs(propertyName));
 
         private readonly Dictionary<(int, int), object> formulaResults = new Dictionary<(int, int), object>();
 
@@ -378,16 +589,44 @@ namespace FarPoint.Win.Spread
             set { ColumnHeader.RowCount = value; Invalidate(); }
         }
 
-        /// <summary>The header row whose labels are the column names: the last.</summary>
+        public int RowHeaderColumnCount
+        {
+            get => RowHeader.ColumnCount;
+            set { RowHeader.ColumnCount = value; Invalidate(); }
+        }
+
+        /// <summary>Sets a data cell's text as its cell type reads it.</summary>
+        public void SetText(int row, int column, string text) => Cells[row, column].Text = text;
+
+        private DefaultSheetDataModel Calculating => Models.Data as DefaultSheetDataModel ?? new DefaultSheetDataModel();
+
+        /// <summary>Whether formulas follow their cells at once; when off, they keep their results until a recalculation. Kept by the data model.</summary>
+        public bool AutoCalculation { get => Calculating.AutoCalculation; set { Calculating.AutoCalculation = value; Invalidate(); } }
+
+        /// <summary>Whether formulas that come back to their own cell are worked round, up to MaximumIterations times or until they change less than MaximumChange.</summary>
+        public bool Iteration { get => Calculating.Iteration; set { Calculating.Iteration = value; Calculating.RecalculateAll(); } }
+        public int MaximumIterations { get => Calculating.MaximumIterations; set { Calculating.MaximumIterations = value; Calculating.RecalculateAll(); } }
+        public double MaximumChange { get => Calculating.MaximumChange; set { Calculating.MaximumChange = value; Calculating.RecalculateAll(); } }
+
+        /// <summary>Works every formula out again.</summary>
+        public void Recalculate() => RecalculateAll();
+
+        public void RecalculateAll()
+        {
+            Calculating.RecalculateAll();
+            Invalidate();
+        }
+
+        /// <summary>The header row whose labels are the column names (the column header's AutoTextIndex).</summary>
         public int ColumnHeaderAutoTextIndex
         {
-            get => ColumnHeader.RowCount - 1;
-            set { }
+            get => ColumnHeader.AutoTextRow;
+            set { ColumnHeader.AutoTextIndex = value; Invalidate(); }
         }
 
         /// <summary>The label of a column in a row of the column header: the one set there, else (in the last row) its name or letters.</summary>
         public string GetColumnLabel(int headerRow, int column) =>
-            headerRow == ColumnHeader.RowCount - 1 ? GetColumnLabel(column) : ColumnHeader.Store.Find(headerRow, column)?.Value?.ToString();
+            headerRow == ColumnHeader.AutoTextRow ? GetColumnLabel(column) : ColumnHeader.Store.Find(headerRow, column)?.Value?.ToString();
 
         /// <summary>How many columns, counted from the first, reach the last one holding a value.</summary>
         public int NonEmptyColumnCount
@@ -410,7 +649,7 @@ namespace FarPoint.Win.Spread
             for (int r = row; r < row + rowCount; r++)
                 for (int c = column; c < column + columnCount; c++)
                 {
-                    if (GetFormula(r, c) != null) SetFormula(r, c, null);
+                    if (FindFormula(r, c) != null) SetFormula(r, c, null);
                     Models.Data.SetValue(r, c, null);
                     if (!dataOnly) DataCells.Remove(r, c);
                 }
@@ -444,6 +683,22 @@ namespace FarPoint.Win.Spread
         /// <summary>How many selected blocks the sheet has.</summary>
         public int SelectionCount => Models.Selection.Count;
 
+        /// <summary>How selected cells show: in the selection colours, through the grid's selection renderer, both or neither.</summary>
+        public SelectionStyles SelectionStyle { get => selectionStyle; set { selectionStyle = value; Invalidate(); } }
+        private SelectionStyles selectionStyle = SelectionStyles.Both;
+
+        /// <summary>The colours of selected cells; empty keeps the cell's own.</summary>
+        public Color SelectionBackColor { get => selectionBackColor; set { selectionBackColor = value; Invalidate(); } }
+        public Color SelectionForeColor { get => selectionForeColor; set { selectionForeColor = value; Invalidate(); } }
+        private Color selectionBackColor, selectionForeColor;
+
+        /// <summary>What the user may select: one cell, one range or many; kept by the selection model.</summary>
+        public SelectionPolicy SelectionPolicy { get => Models.Selection.SelectionPolicy; set => Models.Selection.SelectionPolicy = value; }
+        public SelectionUnit SelectionUnit { get => Models.Selection.SelectionUnit; set => Models.Selection.SelectionUnit = value; }
+
+        /// <summary>The skin last applied to the sheet.</summary>
+        public SheetSkin ActiveSkin { get; set; }
+
         public Cell ActiveCell => Cells[ActiveRowIndex, ActiveColumnIndex];
 
         /// <summary>Columns kept in view at the left; the stand-in keeps the count.</summary>
@@ -475,6 +730,7 @@ namespace FarPoint.Win.Spread
         public void SetValue(int row, int column, object value) => Cells[row, column].Value = value;
         public Color GrayAreaBackColor { get; set; }
         public string SheetName { get; set; }
+        public override string ToString() => SheetName;
         public ReferenceStyle ReferenceStyle { get; set; }
         public Columns Columns { get; private set; }
         public Rows Rows { get; private set; }
@@ -500,40 +756,24 @@ namespace FarPoint.Win.Spread
             get => rowHeaderVisible;
             set { rowHeaderVisible = value; Invalidate(); }
         }
-        private DefaultSheetSelectionModel Selection => (DefaultSheetSelectionModel)Models.Selection;
+        private BaseSheetSelectionModel Selection => (BaseSheetSelectionModel)Models.Selection;
 
         /// <summary>The selected block at that index, or null.</summary>
         public CellRange GetSelection(int index) => Selection.Get(index);
         public void AddSelection(int row, int column, int rowCount, int columnCount) => Selection.AddSelection(row, column, rowCount, columnCount);
         public void RemoveSelection(int row, int column, int rowCount, int columnCount) => Selection.RemoveSelection(row, column, rowCount, columnCount);
 
-        /// <summary>The text of a block: cells joined by tabs, rows by line breaks.</summary>
-        public string GetClip(int row, int column, int rowCount, int columnCount)
-        {
-            if (rowCount < 0) rowCount = RowCount - row;
-            if (columnCount < 0) columnCount = ColumnCount - column;
-            var lines = new List<string>();
-            for (int r = row; r < row + rowCount; r++)
-            {
-                var cells = new List<string>();
-                for (int c = column; c < column + columnCount; c++) cells.Add(GetText(r, c) ?? "");
-                lines.Add(string.Join("\t", cells));
-            }
-            return string.Join("\r\n", lines);
-        }
+        /// <summary>The text of a block: cells joined by tabs, rows by line breaks; GetClipValue gives the values as written.</summary>
+        public string GetClip(int row, int column, int rowCount, int columnCount) =>
+            Clip.Get(Cells, row, column, rowCount < 0 ? RowCount - row : rowCount, columnCount < 0 ? ColumnCount - column : columnCount, true);
+        public string GetClipValue(int row, int column, int rowCount, int columnCount) =>
+            Clip.Get(Cells, row, column, rowCount < 0 ? RowCount - row : rowCount, columnCount < 0 ? ColumnCount - column : columnCount, false);
 
-        /// <summary>Puts tab and line separated text into a block, cell by cell, as far as both reach.</summary>
-        public void SetClip(int row, int column, int rowCount, int columnCount, string value)
-        {
-            var lines = value.Replace("\r\n", "\n").Split('\n');
-            for (int r = 0; r < rowCount && r < lines.Length; r++)
-            {
-                var cells = lines[r].Split('\t');
-                for (int c = 0; c < columnCount && c < cells.Length; c++) Cells[row + r, column + c].Value = cells[c];
-            }
-        }
+        /// <summary>Puts tab and line separated text into a block, cell by cell, as far as both reach: SetClip as text the cell types read, SetClipValue as values.</summary>
+        public void SetClip(int row, int column, int rowCount, int columnCount, string value) => Clip.Set(Cells, row, column, rowCount, columnCount, value, false);
+        public void SetClipValue(int row, int column, int rowCount, int columnCount, string value) => Clip.Set(Cells, row, column, rowCount, columnCount, value, false);
 
-        internal DefaultSheetStyleModel StyleModel => (DefaultSheetStyleModel)Models.Style;
+        internal BaseSheetStyleModel StyleModel => (BaseSheetStyleModel)Models.Style;
         public PrintInfo PrintInfo { get; set; }
         internal readonly List<SheetChart> Charts = new List<SheetChart>();
 
@@ -628,14 +868,14 @@ namespace FarPoint.Win.Spread
                 for (int i = 0; i < width; i++)
                 {
                     var (r, c) = At(order[line], i);
-                    moved[line, i] = (GetFormula(r, c) == null ? Models.Data.GetValue(r, c) : null, GetFormula(r, c));
+                    moved[line, i] = (FindFormula(r, c) == null ? Models.Data.GetValue(r, c) : null, FindFormula(r, c));
                 }
             for (int line = 0; line < lines; line++)
                 for (int i = 0; i < width; i++)
                 {
                     var (r, c) = At(line, i);
                     Models.Data.SetValue(r, c, moved[line, i].Item1);
-                    if (moved[line, i].Item2 != null || GetFormula(r, c) != null) SetFormula(r, c, moved[line, i].Item2);
+                    if (moved[line, i].Item2 != null || FindFormula(r, c) != null) SetFormula(r, c, moved[line, i].Item2);
                 }
             Invalidate();
         }
@@ -644,12 +884,31 @@ namespace FarPoint.Win.Spread
         private bool autoSortAscending;
 
         /// <summary>Sorts every row by a column, ascending first and then each time the other way.</summary>
-        internal void AutoSort(int column)
+        internal void AutoSort(int column) => AutoSortColumn(column, column != autoSortColumn || !autoSortAscending, true);
+
+        /// <summary>Sorts every row by a column as a click on its header does; its header then shows the order's arrow, where showIndicator lets it.</summary>
+        public void AutoSortColumn(int column) => AutoSortColumn(column, true, true);
+        public void AutoSortColumn(int column, bool ascending) => AutoSortColumn(column, ascending, true);
+
+        public void AutoSortColumn(int column, bool ascending, bool showIndicator)
         {
-            autoSortAscending = column != autoSortColumn || !autoSortAscending;
+            autoSortAscending = ascending;
             autoSortColumn = column;
-            SortRange(0, 0, RowCount, ColumnCount, true, new[] { new SortInfo(column, autoSortAscending, null) });
+            SortRange(0, 0, RowCount, ColumnCount, true, new[] { new SortInfo(column, ascending, null) });
+            for (int c = 0; c < ColumnCount; c++)
+                if (columnAxis.Find(c)?.SortIndicator != SortIndicator.None && columnAxis.Find(c) != null) columnAxis.Get(c).SortIndicator = SortIndicator.None;
+            if (showIndicator) columnAxis.Get(column).SortIndicator = ascending ? SortIndicator.Ascending : SortIndicator.Descending;
+            Invalidate();
         }
+
+        public void SetColumnAllowAutoSort(int column, bool value) => Columns[column].AllowAutoSort = value;
+        public void SetColumnAllowAutoSort(int column, int count, bool value) => Columns[column, column + count - 1].AllowAutoSort = value;
+        public bool GetColumnAllowAutoSort(int column) => Columns[column].AllowAutoSort;
+        public SortIndicator GetColumnSortIndicator(int column) => Columns[column].SortIndicator;
+        public void SetColumnSortIndicator(int column, SortIndicator value) => Columns[column].SortIndicator = value;
+        public bool GetColumnShowSortIndicator(int column) => Columns[column].ShowSortIndicator;
+        public void SetColumnShowSortIndicator(int column, bool value) => Columns[column].ShowSortIndicator = value;
+        public void SetColumnShowSortIndicator(int column, int count, bool value) => Columns[column, column + count - 1].ShowSortIndicator = value;
 
         /// <summary>The scale the sheet is shown at: its sizes and fonts grow or shrink by it.</summary>
         public float ZoomFactor
@@ -709,7 +968,7 @@ namespace FarPoint.Win.Spread
         /// A column's width; a bound column with no width of its own is sized to its heading and
         /// first values while DataAutoSizeColumns is on.
         /// </summary>
-        internal int GetColumnWidth(int column)
+        internal int ShownColumnWidth(int column)
         {
             var d = Models.Data as DefaultSheetDataModel;
             if (DataAutoSizeColumns && d?.View != null && !columnAxis.IsSet(column) && d.GetColumnName(column) != null)
@@ -723,7 +982,7 @@ namespace FarPoint.Win.Spread
             return Outlined(false, column) ? 0 : Zoom(columnAxis.GetSize(column));
         }
 
-        internal int GetRowHeight(int row) => Folded(row) || FilteredAway(row) || Outlined(true, row) ? 0 : Zoom(rowAxis.GetSize(row));
+        internal int ShownRowHeight(int row) => Folded(row) || FilteredAway(row) || Outlined(true, row) ? 0 : Zoom(rowAxis.GetSize(row));
 
         /// <summary>A size as the sheet's zoom shows it.</summary>
         internal int Zoom(int size) => ZoomFactor == 1f ? size : (int)(size * ZoomFactor);
@@ -751,7 +1010,7 @@ namespace FarPoint.Win.Spread
 
         /// <summary>The style a data cell is drawn with.</summary>
         internal StyleInfo GetStyle(int row, int column) => Models.Style.GetCompositeInfo(row, column, -1, null);
-        internal CellRange FindSpan(int row, int column) => ((DefaultSheetSpanModel)Models.Span).Find(row, column) ?? FindMerge(row, column) ?? FindRowMerge(row, column);
+        internal CellRange FindSpan(int row, int column) => ((BaseSheetSpanModel)Models.Span).Find(row, column) ?? FindMerge(row, column) ?? FindRowMerge(row, column);
         internal AxisInfo FindRow(int row) => rowAxis.Find(row);
         internal AxisInfo FindColumn(int column) => columnAxis.Find(column);
 
@@ -770,28 +1029,34 @@ namespace FarPoint.Win.Spread
         /// </summary>
         public object GetValue(int row, int column)
         {
-            var formula = GetFormula(row, column);
-            if (formula != null) return Evaluator.Evaluate(this, row, column, formula);
+            var formula = FindFormula(row, column);
+            if (formula != null)
+                return Models.Data is DefaultSheetDataModel model && model.Sheet == this ? model.GetValue(row, column) : Evaluator.Evaluate(this, row, column, formula);
             var columnFormula = columnAxis.Find(column)?.Formula;
             if (columnFormula != null && row < RowCount) return Evaluator.Evaluate(this, row, column, columnFormula, row);
             return Models.Data.GetValue(row, column);
         }
 
         /// <summary>A data cell's own formula, held by the model where it can hold formulas; null where there is none.</summary>
-        internal string GetFormula(int row, int column)
+        internal string FindFormula(int row, int column)
         {
             var formula = Models.Data is IExpressionSupport expressions ? expressions.GetFormula(row, column) : DataCells.Find(row, column)?.Formula;
             return string.IsNullOrEmpty(formula) ? null : formula;
         }
 
-        internal void SetFormula(int row, int column, string formula)
+        /// <summary>A data cell's formula, or "" where it has none.</summary>
+        public string GetFormula(int row, int column) => FindFormula(row, column) ?? "";
+
+        /// <summary>Gives a data cell a formula (null or "" takes it away).</summary>
+        public void SetFormula(int row, int column, string formula)
         {
+            if (string.IsNullOrEmpty(formula)) formula = null;
             if (Models.Data is IExpressionSupport expressions) expressions.SetFormula(row, column, formula);
             else if (formula != null || DataCells.Find(row, column) != null) DataCells.Get(row, column).Formula = formula;
             Invalidate();
         }
 
-        internal BaseCellType GetCellType(int row, int column) =>
+        public BaseCellType GetCellType(int row, int column) =>
             DataCells.Find(row, column)?.CellType ?? columnAxis.Find(column)?.CellType ?? GetStyle(row, column).CellType;
 
         /// <summary>The text of a cell: its value as its cell type (or its column's) shows it.</summary>
@@ -808,24 +1073,25 @@ namespace FarPoint.Win.Spread
         /// </summary>
         internal string GetColumnLabel(int column)
         {
-            var span = ColumnHeader.Spans.Find(ColumnHeader.RowCount - 1, column);
-            var set = (span != null ? ColumnHeader.Store.Find(span.Row, span.Column) : ColumnHeader.Store.Find(ColumnHeader.RowCount - 1, column))?.Value;
+            var span = ColumnHeader.Spans.Find(ColumnHeader.AutoTextRow, column);
+            var set = (span != null ? ColumnHeader.Store.Find(span.Row, span.Column) : ColumnHeader.Store.Find(ColumnHeader.AutoTextRow, column))?.Value;
             if (set != null) return set.ToString();
             var bound = Models.Data as DefaultSheetDataModel ?? (Models.Data as GroupDataModel)?.TargetModel as DefaultSheetDataModel;
             var name = DataAutoHeadings ? bound?.GetColumnName(column) : null;
             if (name != null) return name;
-            if (ColumnHeader.AutoText == HeaderAutoText.Blank) return null;
-            string letters = "";
-            for (int c = column + 1; c > 0; c = (c - 1) / 26) letters = (char)('A' + (c - 1) % 26) + letters;
-            return letters;
+            return ColumnHeader.AutoText == HeaderAutoText.Blank ? null : ColumnHeader.AutoText == HeaderAutoText.Numbers ? (column + StartingColumnNumber).ToString() : ColumnLetters(column);
         }
 
-        /// <summary>What a row header cell shows: a set value, else in the band's last column the row number.</summary>
-        internal string GetRowLabel(int row, int column)
+        /// <summary>A column's letters, counted from StartingColumnNumber.</summary>
+        private string ColumnLetters(int column) => Cell.Letters(column + StartingColumnNumber - 1);
+
+        /// <summary>What a row header cell shows: a set value, else in the band's AutoTextIndex column the row number (or letters).</summary>
+        public string GetRowLabel(int row, int column)
         {
             var set = RowHeader.Store.Find(row, column)?.Value;
             if (set != null) return set.ToString();
-            return RowHeader.AutoText == HeaderAutoText.Blank || column != RowHeader.ColumnCount - 1 ? null : (row + 1).ToString();
+            return RowHeader.AutoText == HeaderAutoText.Blank || column != RowHeader.AutoTextColumn ? null
+                : RowHeader.AutoText == HeaderAutoText.Letters ? Cell.Letters(row + StartingRowNumber - 1) : (row + StartingRowNumber).ToString();
         }
 
         /// <summary>Whether any relation of the bound table has rows under this row.</summary>
@@ -836,6 +1102,10 @@ namespace FarPoint.Win.Spread
         }
 
         public bool IsRowExpanded(int row) => expandedRows.Contains(row);
+
+        /// <summary>The child sheets of the expanded rows, in row order.</summary>
+        internal IEnumerable<SheetView> ShownChildViews() =>
+            childViews.Where(v => expandedRows.Contains(v.Key.Item1)).OrderBy(v => v.Key).Select(v => v.Value);
 
         /// <summary>
         /// Shows or hides the child sheets of a row. A child sheet is made the first time its row
@@ -899,21 +1169,55 @@ namespace FarPoint.Win.Spread
 
         public SheetView this[int index] => sheets[index];
 
-        public void Add(SheetView sheet)
+        /// <summary>Raised before and after a sheet is added or removed.</summary>
+        public event CollectionChangeEventHandler Changing, Changed;
+
+        private void Change(CollectionChangeAction action, SheetView sheet, Action change)
+        {
+            Changing?.Invoke(this, new CollectionChangeEventArgs(action, sheet));
+            change();
+            owner.Invalidate();
+            Changed?.Invoke(this, new CollectionChangeEventArgs(action, sheet));
+        }
+
+        public void Add(SheetView sheet) => Insert(sheets.Count, sheet);
+
+        /// <summary>Puts a sheet in at an index; one without a name is named SheetN after its place.</summary>
+        public void Insert(int index, SheetView sheet) => Change(CollectionChangeAction.Add, sheet, () =>
         {
             sheet.Owner = owner;
-            sheets.Add(sheet);
-            owner.Invalidate();
-        }
+            if (sheet.SheetName == null) sheet.SheetName = "Sheet" + (sheets.Count + 1);
+            sheets.Insert(Math.Min(index, sheets.Count), sheet);
+        });
 
         public void AddRange(SheetView[] sheets)
         {
             foreach (var sheet in sheets) Add(sheet);
         }
 
-        public IEnumerator GetEnumerator() => sheets.GetEnumerator();
+        public void AddRange(ICollection sheets)
+        {
+            foreach (SheetView sheet in sheets) Add(sheet);
+        }
 
-        internal void Clear() => sheets.Clear();
+        public void Remove(SheetView sheet)
+        {
+            if (sheets.Contains(sheet)) Change(CollectionChangeAction.Remove, sheet, () => sheets.Remove(sheet));
+        }
+
+        public void RemoveAt(int index) => Remove(sheets[index]);
+
+        /// <summary>Takes every sheet out.</summary>
+        public void Clear() => Change(CollectionChangeAction.Refresh, null, sheets.Clear);
+
+        public bool Contains(SheetView sheet) => sheets.Contains(sheet);
+        public int IndexOf(SheetView sheet) => sheets.IndexOf(sheet);
+        public void CopyTo(SheetView[] array, int index) => sheets.CopyTo(array, index);
+
+        /// <summary>The sheet of that name, or null.</summary>
+        public SheetView Find(string name) => sheets.Find(s => s.SheetName == name);
+
+        public IEnumerator GetEnumerator() => sheets.GetEnumerator();
 
         /// <summary>Shows another grid's sheet here too, leaving it owned by its grid.</summary>
         internal void Show(SheetView sheet) => sheets.Add(sheet);

@@ -1,51 +1,112 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): skins. The library's skins
 // are not rebuilt: each built-in skin here is a plain set of colours (sheet, cells, grid lines,
-// headers and a stripe of alternating rows) that Apply sets on a sheet.
+// headers and a stripe of alternating rows) that Apply sets on a sheet. A skin file (.skn) here is
+// the skin's settings as XML.
 using System.Collections;
 using System.Collections.Generic;
 using System.Drawing;
 using System.Windows.Forms;
 using System;
+using System.IO;
+using System.Linq;
 
 namespace FarPoint.Win.Spread
 {
-    /// <summary>A named set of colours for a sheet.</summary>
+    /// <summary>
+    /// A named look for a sheet: its gray area, cells, grid lines, headers, the stripes of odd and
+    /// even rows and the selection. Two skins with the same settings are equal.
+    /// </summary>
     public class SheetSkin
     {
         internal SheetSkin(string name, Color back, Color cellBack, Color cellFore, Color gridLine, Color headerBack, Color headerFore, Color stripe)
+            : this(name, back, cellBack, cellFore, gridLine, GridLines.Both, headerBack, headerFore, stripe.IsEmpty ? Color.Empty : cellBack, stripe, Color.Empty, Color.Empty, false, false, false, true, true) { }
+
+        public SheetSkin(string name, Color backColor, Color cellBackColor, Color cellForeColor, Color gridLineColor, GridLines gridLines, Color headerBackColor, Color headerForeColor,
+            Color oddRowBackColor, Color evenRowBackColor, Color selectionBackColor, Color selectionForeColor, bool flatColumnHeader, bool flatRowHeader, bool headerFontBold, bool showColumnHeader, bool showRowHeader)
         {
             Name = name;
-            BackColor = back;
-            CellBackColor = cellBack;
-            CellForeColor = cellFore;
-            GridLineColor = gridLine;
-            HeaderBackColor = headerBack;
-            HeaderForeColor = headerFore;
-            StripeColor = stripe;
+            BackColor = backColor;
+            CellBackColor = cellBackColor;
+            CellForeColor = cellForeColor;
+            GridLineColor = gridLineColor;
+            GridLines = gridLines;
+            HeaderBackColor = headerBackColor;
+            HeaderForeColor = headerForeColor;
+            OddRowBackColor = oddRowBackColor;
+            EvenRowBackColor = evenRowBackColor;
+            SelectionBackColor = selectionBackColor;
+            SelectionForeColor = selectionForeColor;
+            FlatColumnHeader = flatColumnHeader;
+            FlatRowHeader = flatRowHeader;
+            HeaderFontBold = headerFontBold;
+            ShowColumnHeader = showColumnHeader;
+            ShowRowHeader = showRowHeader;
         }
 
-        public string Name { get; }
-        internal Color BackColor, CellBackColor, CellForeColor, GridLineColor, HeaderBackColor, HeaderForeColor, StripeColor;
+        /// <summary>A skin with the settings of another.</summary>
+        public SheetSkin(SheetSkin skin) => Copy(skin, this);
 
-        /// <summary>Sets the skin's colours on a sheet; a stripe colour makes every second row that colour.</summary>
+        /// <summary>A skin of the look a sheet has now.</summary>
+        public SheetSkin(SheetView sheet) : this("Custom", sheet.GrayAreaBackColor, sheet.DefaultStyle.BackColor, sheet.DefaultStyle.ForeColor, sheet.HorizontalGridLine.Color,
+            sheet.HorizontalGridLine.Type == GridLineType.None ? (sheet.VerticalGridLine.Type == GridLineType.None ? GridLines.None : GridLines.Vertical) : sheet.VerticalGridLine.Type == GridLineType.None ? GridLines.Horizontal : GridLines.Both,
+            sheet.ColumnHeader.DefaultStyle.BackColor, sheet.ColumnHeader.DefaultStyle.ForeColor, sheet.AlternatingRows.Count > 1 ? sheet.AlternatingRows[0].BackColor : Color.Empty,
+            sheet.AlternatingRows.Count > 1 ? sheet.AlternatingRows[1].BackColor : Color.Empty, sheet.SelectionBackColor, sheet.SelectionForeColor, false, false,
+            sheet.ColumnHeader.DefaultStyle.Font?.Bold ?? false, sheet.ColumnHeaderVisible, sheet.RowHeaderVisible) { }
+
+        /// <summary>A skin of the look of a grid's active sheet.</summary>
+        public SheetSkin(FpSpread spread) : this(spread.ActiveSheet) { }
+
+        private SheetSkin() { }
+
+        public string Name { get; set; }
+        public Color BackColor { get; set; }
+        public Color CellBackColor { get; set; }
+        public Color CellForeColor { get; set; }
+        public Color GridLineColor { get; set; }
+        public GridLines GridLines { get; set; }
+        public Color HeaderBackColor { get; set; }
+        public Color HeaderForeColor { get; set; }
+        public Color OddRowBackColor { get; set; }
+        public Color EvenRowBackColor { get; set; }
+        public Color SelectionBackColor { get; set; }
+        public Color SelectionForeColor { get; set; }
+        public bool FlatColumnHeader { get; set; }
+        public bool FlatRowHeader { get; set; }
+        public bool HeaderFontBold { get; set; }
+        public bool ShowColumnHeader { get; set; }
+        public bool ShowRowHeader { get; set; }
+
+        private static void Copy(SheetSkin from, SheetSkin to)
+        {
+            foreach (var property in typeof(SheetSkin).GetProperties()) property.SetValue(to, property.GetValue(from));
+        }
+
+        /// <summary>Sets the skin's look on a sheet; odd and even row colours make a stripe of two.</summary>
         public void Apply(SheetView sheet)
         {
             sheet.GrayAreaBackColor = BackColor;
             sheet.DefaultStyle.BackColor = CellBackColor;
             sheet.DefaultStyle.ForeColor = CellForeColor;
-            sheet.HorizontalGridLine = new GridLine(GridLineType.Flat, GridLineColor);
-            sheet.VerticalGridLine = new GridLine(GridLineType.Flat, GridLineColor);
+            sheet.HorizontalGridLine = new GridLine(GridLines == GridLines.Both || GridLines == GridLines.Horizontal ? GridLineType.Flat : GridLineType.None, GridLineColor);
+            sheet.VerticalGridLine = new GridLine(GridLines == GridLines.Both || GridLines == GridLines.Vertical ? GridLineType.Flat : GridLineType.None, GridLineColor);
             foreach (var header in new[] { sheet.ColumnHeader.DefaultStyle, sheet.RowHeader.DefaultStyle, sheet.SheetCorner.DefaultStyle })
             {
                 header.BackColor = HeaderBackColor;
                 header.ForeColor = HeaderForeColor;
+                if (HeaderFontBold) header.Font = new Font(sheet.Owner?.Font ?? Control.DefaultFont, FontStyle.Bold);
             }
-            sheet.AlternatingRows.Count = StripeColor.IsEmpty ? 0 : 2;
-            if (!StripeColor.IsEmpty)
+            sheet.ColumnHeaderVisible = ShowColumnHeader;
+            sheet.RowHeaderVisible = ShowRowHeader;
+            sheet.SelectionBackColor = SelectionBackColor;
+            sheet.SelectionForeColor = SelectionForeColor;
+            bool stripes = !OddRowBackColor.IsEmpty || !EvenRowBackColor.IsEmpty;
+            sheet.AlternatingRows.Count = stripes ? 2 : 0;
+            if (stripes)
             {
-                sheet.AlternatingRows[0].BackColor = CellBackColor;
-                sheet.AlternatingRows[1].BackColor = StripeColor;
+                sheet.AlternatingRows[0].BackColor = OddRowBackColor.IsEmpty ? CellBackColor : OddRowBackColor;
+                sheet.AlternatingRows[1].BackColor = EvenRowBackColor.IsEmpty ? CellBackColor : EvenRowBackColor;
             }
+            sheet.ActiveSkin = this;
             sheet.Invalidate();
         }
 
@@ -54,10 +115,62 @@ namespace FarPoint.Win.Spread
         {
             foreach (SheetView sheet in spread.Sheets) Apply(sheet);
         }
+
+        /// <summary>Sets the skin on each sheet of a collection.</summary>
+        public void Apply(ICollection sheets)
+        {
+            foreach (SheetView sheet in sheets) Apply(sheet);
+        }
+
+        public override bool Equals(object obj) =>
+            obj is SheetSkin other && typeof(SheetSkin).GetProperties().All(p => Equals(p.GetValue(this), p.GetValue(other)));
+
+        public override int GetHashCode() => typeof(SheetSkin).GetProperties().Aggregate(17, (hash, p) => hash * 31 + (p.GetValue(this)?.GetHashCode() ?? 0));
+
+        public override string ToString() => Name;
+
+        /// <summary>Writes the skin's settings as XML elements.</summary>
+        public void Serialize(System.Xml.XmlWriter writer) => XmlState.Write(writer, this);
+
+        /// <summary>Reads what Serialize wrote from the element the reader stands on.</summary>
+        public bool Deserialize(System.Xml.XmlReader reader) => XmlState.Read(reader, this);
+
+        /// <summary>Reads a skin file (.skn): a Skin element of the skin's settings.</summary>
+        public static SheetSkin Load(Stream stream)
+        {
+            var skin = new SheetSkin();
+            using (var reader = System.Xml.XmlReader.Create(stream, new System.Xml.XmlReaderSettings { DtdProcessing = System.Xml.DtdProcessing.Prohibit, XmlResolver = null }))
+            {
+                reader.MoveToContent();
+                skin.Deserialize(reader);
+            }
+            return skin;
+        }
+
+        public static SheetSkin Load(string fileName)
+        {
+            using (var stream = File.OpenRead(fileName)) return Load(stream);
+        }
+
+        /// <summary>Writes a skin file (.skn).</summary>
+        public static void Save(SheetSkin skin, Stream stream)
+        {
+            using (var writer = System.Xml.XmlWriter.Create(stream, new System.Xml.XmlWriterSettings { Indent = true, CloseOutput = false }))
+            {
+                writer.WriteStartElement("Skin");
+                skin.Serialize(writer);
+                writer.WriteEndElement();
+            }
+        }
+
+        public static void Save(SheetSkin skin, string fileName)
+        {
+            using (var stream = File.Create(fileName)) Save(skin, stream);
+        }
     }
 
-    /// <summary>The built-in skins, in a fixed order.</summary>
-    public static class DefaultSkins
+    /// <summary>The built-in skins, in a fixed order: Default and thirteen named ones.</summary>
+    public class DefaultSkins
     {
         private static readonly List<SheetSkin> skins = new List<SheetSkin>
         {
@@ -78,6 +191,32 @@ namespace FarPoint.Win.Spread
         };
 
         public static SheetSkin GetAt(int index) => skins[index];
+        public static int Count => skins.Count;
+        public static IEnumerable Skins => skins;
+        public static SheetSkin Find(string name) => skins.Find(s => s.Name == name);
+        public static bool Contains(SheetSkin skin) => skin != null && skins.Contains(skin);
+        public static int IndexOf(SheetSkin skin) => skins.IndexOf(skin);
+        public static void CopyTo(Array array, int index) => ((ICollection)skins).CopyTo(array, index);
+
+        /// <summary>Gives a grid, a sheet or each sheet of a collection the Default skin back.</summary>
+        public static void Reset(FpSpread spread) => Default.Apply(spread);
+        public static void Reset(SheetView sheet) => Default.Apply(sheet);
+        public static void Reset(ICollection sheets) => Default.Apply(sheets);
+
+        public static SheetSkin Default => skins[0];
+        public static SheetSkin Classic1 => skins[1];
+        public static SheetSkin Classic2 => skins[2];
+        public static SheetSkin Colorful1 => skins[3];
+        public static SheetSkin Colorful2 => skins[4];
+        public static SheetSkin Colorful3 => skins[5];
+        public static SheetSkin Colorful4 => skins[6];
+        public static SheetSkin Colorful5 => skins[7];
+        public static SheetSkin Professional1 => skins[8];
+        public static SheetSkin Professional2 => skins[9];
+        public static SheetSkin Professional3 => skins[10];
+        public static SheetSkin Simple1 => skins[11];
+        public static SheetSkin Simple2 => skins[12];
+        public static SheetSkin Simple3 => skins[13];
     }
 }
 

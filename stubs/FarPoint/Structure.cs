@@ -55,7 +55,7 @@ namespace FarPoint.Win.Spread
             DataCells.Move(rows, map);
             (rows ? rowAxis : columnAxis).Move(map);
             StyleModel.Move(rows, map);
-            ((DefaultSheetSpanModel)Models.Span).Move(rows, map);
+            ((BaseSheetSpanModel)Models.Span).Move(rows, map);
             if (rows)
             {
                 RowHeader.Store.Move(true, map);
@@ -145,7 +145,7 @@ namespace FarPoint.Win.Spread
             Invalidate();
         }
 
-        private MergePolicy RowMerge(int row) =>
+        internal MergePolicy RowMerge(int row) =>
             rowMerges.TryGetValue(row, out var policy) ? policy : rowMerges.TryGetValue(-1, out policy) ? policy : MergePolicy.None;
 
         /// <summary>The columns a merged row joins around a cell: the run of equal text it stands in, or null.</summary>
@@ -160,7 +160,7 @@ namespace FarPoint.Win.Spread
             return last > first ? new CellRange(row, first, 1, last - first + 1) : null;
         }
 
-        private MergePolicy ColumnMerge(int column) =>
+        internal MergePolicy ColumnMerge(int column) =>
             columnMerges.TryGetValue(column, out var policy) ? policy : columnMerges.TryGetValue(-1, out policy) ? policy : MergePolicy.None;
 
         /// <summary>

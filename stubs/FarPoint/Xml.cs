@@ -76,14 +76,14 @@ namespace FarPoint.Win.Spread
                 {
                     var label = sheet.ColumnHeader.Store.Find(sheet.ColumnHeader.RowCount - 1, c)?.Value;
                     if (sheet.FindColumn(c)?.Size != null || label != null)
-                        s.Add(new XElement("Column", new XAttribute("Index", c), sheet.FindColumn(c)?.Size != null ? new XAttribute("Width", sheet.GetColumnWidth(c)) : null,
+                        s.Add(new XElement("Column", new XAttribute("Index", c), sheet.FindColumn(c)?.Size != null ? new XAttribute("Width", sheet.ShownColumnWidth(c)) : null,
                             label != null ? new XAttribute("Label", label) : null));
                 }
                 for (int r = 0; r < sheet.RowCount; r++)
                     for (int c = 0; c < sheet.ColumnCount; c++)
                     {
                         var info = sheet.DataCells.Find(r, c);
-                        var formula = sheet.GetFormula(r, c);
+                        var formula = sheet.FindFormula(r, c);
                         var value = sheet.Models.Data.GetValue(r, c);
                         if (formula == null && value == null) continue;
                         var cell = new XElement("Cell", new XAttribute("Row", r), new XAttribute("Column", c));

@@ -1,8 +1,8 @@
 // Part of the stand-in for the grid control library (shared/STANDIN.md): a small formula evaluator.
 // It reads A1 or R1C1 references (as the sheet's ReferenceStyle says), each alone or after the
 // name of another sheet of the grid and "!", and ranges, numbers,
-// strings, + - * / ^ &, comparisons, parentheses, the built-in functions below and the custom
-// functions a sheet was given. Results are computed each time a formula cell is read, so they
+// strings, + - * / ^ &, comparisons, parentheses, the built-in functions below, the custom
+// functions a sheet or its model was given and the model's custom names. Results are computed each time a formula cell is read, so they
 // follow the cells they refer to.
 using System;
 using System.Collections.Generic;
@@ -195,6 +195,8 @@ namespace FarPoint.Win.Spread
                 }
                 return Call(sheet, name.ToUpperInvariant(), args);
             }
+            var named = (sheet.Models.Data as Model.DefaultSheetDataModel)?.FindName(name);
+            if (named != null) return Evaluate(sheet, row, column, named);
             if (name.Equals("TRUE", StringComparison.OrdinalIgnoreCase)) return true;
             if (name.Equals("FALSE", StringComparison.OrdinalIgnoreCase)) return false;
             var target = sheet;
@@ -206,12 +208,13 @@ namespace FarPoint.Win.Spread
                 if (target == null) throw new ArgumentException(name);
                 name = Name();
             }
-            var range = Reference(name, target);
+            Skip();
+            var range = Reference(name, target, pos < text.Length && text[pos] == ':');
             if (Take(":"))
             {
-                var end = Reference(Name(), target);
-                range.Row2 = end.Row;
-                range.Column2 = end.Column;
+                var end = Reference(Name(), target, true);
+                range.Row2 = end.Row2;
+                range.Column2 = end.Column2;
                 if (range.Row2 < range.Row) { int t = range.Row; range.Row = range.Row2; range.Row2 = t; }
                 if (range.Column2 < range.Column) { int t = range.Column; range.Column = range.Column2; range.Column2 = t; }
             }
@@ -230,8 +233,8 @@ namespace FarPoint.Win.Spread
             return text.Substring(start, pos - start);
         }
 
-        /// <summary>An A1 reference such as B3 or $B$3, or on an R1C1 sheet one such as R4C2, RC[-4] or R4C.</summary>
-        private Range Reference(string name, SheetView target)
+        /// <summary>An A1 reference such as B3 or $B$3 (in a range also a whole column such as C), or on an R1C1 sheet one such as R4C2, RC[-4] or R4C.</summary>
+        private Range Reference(string name, SheetView target, bool wholeColumn)
         {
             bool absoluteRow = System.Text.RegularExpressions.Regex.IsMatch(name, @"\$\d");
             name = name.Replace("$", "").ToUpperInvariant();
@@ -244,7 +247,8 @@ namespace FarPoint.Win.Spread
             }
             int i = 0, col = 0, number = 0;
             while (i < name.Length && name[i] >= 'A' && name[i] <= 'Z') col = col * 26 + (name[i++] - 'A' + 1);
-            if (i == 0 || i == name.Length || !int.TryParse(name.Substring(i), out number)) throw new ArgumentException(name);
+            if (wholeColumn && i > 0 && i == name.Length) return new Range { Sheet = target, Row = 0, Column = col - 1, Row2 = target.RowCount - 1, Column2 = col - 1 };
+            if (i == 0 || !int.TryParse(name.Substring(i), out number)) throw new ArgumentException(name);
             int r0 = number - 1 + (absoluteRow ? 0 : rowOffset);
             return new Range { Sheet = target, Row = r0, Column = col - 1, Row2 = r0, Column2 = col - 1 };
         }
@@ -273,7 +277,7 @@ namespace FarPoint.Win.Spread
 
         private static object Call(SheetView sheet, string name, List<object> args)
         {
-            var custom = sheet.FindCustomFunction(name);
+            var custom = sheet.FindCustomFunction(name) ?? (sheet.Models.Data as Model.DefaultSheetDataModel)?.FindFunction(name);
             if (custom != null)
             {
                 if (args.Count < custom.MinArgs || args.Count > custom.MaxArgs) return "#VALUE!";

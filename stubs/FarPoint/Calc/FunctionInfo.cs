@@ -16,6 +16,9 @@ namespace FarPoint.CalcEngine
     /// <summary>Turns formula values into numbers.</summary>
     public static class CalcConvert
     {
+        /// <summary>A value as a whole number, its fraction dropped.</summary>
+        public static int ToInt(object value) => (int)Math.Truncate(ToDouble(value));
+
         public static double ToDouble(object value)
         {
             switch (value)

@@ -24,7 +24,7 @@ namespace FarPoint.Win.Spread.CellType
         internal virtual bool Wraps => false;
 
         /// <summary>Whether cells of the type are typed into (a check box, say, is clicked instead).</summary>
-        internal virtual bool Editable => true;
+        internal virtual bool Typed => true;
 
         /// <summary>The active cell's own parts (a drop-down or spin button), painted over it.</summary>
         internal virtual void PaintButtons(Graphics g, Rectangle r) { }
@@ -41,7 +41,7 @@ namespace FarPoint.Win.Spread.CellType
         /// <summary>A text box in the cell's font and colours, or null where the type is not typed into.</summary>
         public virtual Control GetEditorControl(Appearance appearance, float zoomFactor)
         {
-            if (!Editable) return null;
+            if (!Typed) return null;
             Editor = Editor ?? NewEditor();
             Editor.Font = appearance?.Font ?? Control.DefaultFont;
             if (appearance != null && appearance.BackColor.A == 255) Editor.BackColor = appearance.BackColor;
@@ -140,6 +140,12 @@ namespace FarPoint.Win.Spread.CellType
 
         public virtual bool CanBeOverflown() => true;
         public virtual bool CanOverflow() => true;
+
+        /// <summary>Writes the type's simple settings as XML elements.</summary>
+        public virtual void Serialize(System.Xml.XmlWriter writer) => XmlState.Write(writer, this);
+
+        /// <summary>Reads what Serialize wrote from the element the reader stands on; false where there is none.</summary>
+        public virtual bool Deserialize(System.Xml.XmlReader reader) => XmlState.Read(reader, this);
     }
 
     /// <summary>
@@ -149,7 +155,6 @@ namespace FarPoint.Win.Spread.CellType
     /// </summary>
     public class GeneralCellType : EditBaseCellType
     {
-        public bool WordWrap { get; set; }
         public AutoCompleteStringCollection AutoCompleteCustomSource { get; set; } = new AutoCompleteStringCollection();
         public AutoCompleteMode AutoCompleteMode { get; set; }
         public AutoCompleteSource AutoCompleteSource { get; set; } = AutoCompleteSource.None;
@@ -170,29 +175,52 @@ namespace FarPoint.Win.Spread.CellType
             box.AutoCompleteCustomSource = source;
             return box;
         }
-        internal override bool Wraps => WordWrap;
-
-        /// <summary>How text too long for the cell is cut; the stand-in always ends it with an ellipsis.</summary>
-        public StringTrimming StringTrim { get; set; } = StringTrimming.EllipsisCharacter;
-
         /// <summary>Whether typed text that reads as a date becomes one; the stand-in keeps the setting.</summary>
         public bool IsDateFormat { get; set; }
 
         /// <summary>Where set, numbers show as its "N" format writes them, with its signs and separators.</summary>
         public NumberFormatInfo NumberFormat { get; set; }
 
-        /// <summary>Typed text that reads as a number becomes one; other text stays text.</summary>
-        internal override object Parse(string text) =>
-            double.TryParse(text, NumberStyles.Float | NumberStyles.AllowThousands, CultureInfo.CurrentCulture, out var d) ? d : base.Parse(text);
+        /// <summary>Where set, dates are written and read with its texts.</summary>
+        public DateTimeFormatInfo DateTimeFormat { get; set; }
 
-        internal override string Format(object value) =>
-            NumberFormat != null && value is IConvertible c && c.GetTypeCode() >= TypeCode.SByte && c.GetTypeCode() <= TypeCode.Decimal
-                ? Convert.ToDouble(value, CultureInfo.InvariantCulture).ToString("N", NumberFormat) : base.Format(value);
+        /// <summary>The .NET format numbers and dates are shown in, where set.</summary>
+        public string FormatString { get; set; }
+
+        /// <summary>Whether negative numbers show in red.</summary>
+        public bool NegativeRed { get; set; }
+
+        /// <summary>Whether the text last typed into a cell of the type was a formula (it began with =).</summary>
+        public bool IsFormulaValue { get; private set; }
+
+        /// <summary>Typed text that reads as a number becomes one, and with IsDateFormat a date; other text stays text.</summary>
+        internal override object Parse(string text)
+        {
+            IsFormulaValue = text.StartsWith("=");
+            if (double.TryParse(text, NumberStyles.Float | NumberStyles.AllowThousands, CultureInfo.CurrentCulture, out var d)) return d;
+            if (IsDateFormat && DateTime.TryParse(text, (IFormatProvider)DateTimeFormat ?? CultureInfo.CurrentCulture, DateTimeStyles.None, out var date)) return date;
+            return base.Parse(text);
+        }
+
+        internal override string Format(object value)
+        {
+            bool number = value is IConvertible c && c.GetTypeCode() >= TypeCode.SByte && c.GetTypeCode() <= TypeCode.Decimal;
+            if (FormatString != null && (number || value is DateTime))
+                return ((IFormattable)value).ToString(FormatString, value is DateTime ? (IFormatProvider)DateTimeFormat ?? CultureInfo.CurrentCulture : (IFormatProvider)NumberFormat ?? CultureInfo.CurrentCulture);
+            if (value is DateTime when && DateTimeFormat != null) return when.ToString("d", DateTimeFormat);
+            return NumberFormat != null && number ? Convert.ToDouble(value, CultureInfo.InvariantCulture).ToString("N", NumberFormat) : base.Format(value);
+        }
+
+        public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
+        {
+            bool negative = NegativeRed && value is IConvertible c && !(value is string) && !(value is bool) && !(value is DateTime) && !(value is DBNull) && Convert.ToDouble(value, CultureInfo.InvariantCulture) < 0;
+            base.PaintCell(g, r, negative ? new Appearance { BackColor = appearance.BackColor, ForeColor = Color.Red, Font = appearance.Font, HorizontalAlignment = appearance.HorizontalAlignment, VerticalAlignment = appearance.VerticalAlignment } : appearance, value, isSelected, isLocked, zoomFactor);
+        }
 
     }
 
     /// <summary>How a negative number shows its sign: the culture's way, a minus sign, or parentheses (with the sign inside them too).</summary>
-    public enum NegativeFormat { UseRegional, NegativeSign, Parentheses, ParenthesesWithSign, ModifiedParens, Minus }
+    public enum NegativeFormat { UseRegional, NegativeSign, Parentheses, ParenthesesWithSign, ModifiedParens, Minus, SignBefore, SignAfter, SignBeforeWithSpace, SignAfterWithSpace }
 
     /// <summary>How a fraction's denominator is chosen: the nearest fraction up to 64ths in lowest terms, or always 64ths (or 32nds).</summary>
     public enum FractionDenominatorPrecision { UpToSixtyFourths, Even_64, ThirtyTwoths }
@@ -230,6 +258,28 @@ namespace FarPoint.Win.Spread.CellType
         /// <summary>The range a typed value must lie in.</summary>
         public double MinimumValue { get; set; } = double.MinValue;
         public double MaximumValue { get; set; } = double.MaxValue;
+
+        /// <summary>What a click on the spin button adds or takes away (the decimal step where no whole step is set); with SpinWrap, going past one end of the range comes round to the other.</summary>
+        public double SpinDecimalIncrement { get; set; } = 0.1;
+        public double SpinIntegerIncrement { get; set; } = 1;
+        public bool SpinWrap { get; set; }
+
+        /// <summary>Where the spin button of a cell is, the step a click there takes: +1 up, -1 down, 0 elsewhere.</summary>
+        internal int SpinAt(Rectangle r, Point at) =>
+            !SpinButton || r.Width < 24 || at.X < r.Right - 12 ? 0 : at.Y < r.Y + r.Height / 2 ? 1 : -1;
+
+        /// <summary>What one step of the spin increments is worth in the value (a percent cell's value is a fraction).</summary>
+        internal virtual double SpinUnit => 1;
+
+        /// <summary>The value one spin step away.</summary>
+        internal double Spin(object value, int direction)
+        {
+            double d = value == null || value is DBNull ? 0 : Convert.ToDouble(value, CultureInfo.CurrentCulture);
+            d += direction * (SpinIntegerIncrement != 0 ? SpinIntegerIncrement : SpinDecimalIncrement) * SpinUnit;
+            if (d > MaximumValue) d = SpinWrap && MinimumValue > double.MinValue ? MinimumValue : MaximumValue;
+            if (d < MinimumValue) d = SpinWrap && MaximumValue < double.MaxValue ? MaximumValue : MinimumValue;
+            return d;
+        }
 
         /// <summary>The number typed, checked against the range.</summary>
         internal object Check(object value)
@@ -290,9 +340,19 @@ namespace FarPoint.Win.Spread.CellType
             return (whole > 0 ? whole + " " : "") + numerator + "/" + denominator;
         }
 
-        internal virtual string Negative(string digits) =>
-            NegativeFormat == NegativeFormat.Parentheses || NegativeFormat == NegativeFormat.ModifiedParens ? "(" + digits + ")"
-            : NegativeFormat == NegativeFormat.ParenthesesWithSign ? "(-" + digits + ")" : "-" + digits;
+        internal virtual string Negative(string digits)
+        {
+            switch (NegativeFormat)
+            {
+                case NegativeFormat.Parentheses:
+                case NegativeFormat.ModifiedParens: return "(" + digits + ")";
+                case NegativeFormat.ParenthesesWithSign: return "(-" + digits + ")";
+                case NegativeFormat.SignAfter: return digits + "-";
+                case NegativeFormat.SignAfterWithSpace: return digits + " -";
+                case NegativeFormat.SignBeforeWithSpace: return "- " + digits;
+                default: return "-" + digits;
+            }
+        }
 
         internal override string Format(object value)
         {
@@ -329,7 +389,7 @@ namespace FarPoint.Win.Spread.CellType
     }
 
     /// <summary>Where a positive amount's currency symbol goes: before the number, or after it (the "Back" formats).</summary>
-    public enum CurrencyPositiveFormat { UseRegional, DollarBack, PortugalBack, SymBeforeNumAfter, NumBeforeSym }
+    public enum CurrencyPositiveFormat { UseRegional, CurrencySymbolBefore, CurrencySymbolAfter, CurrencySymbolBeforeWithSpace, CurrencySymbolAfterWithSpace, DollarBack = CurrencySymbolAfter, PortugalBack = CurrencySymbolAfterWithSpace, SymBeforeNumAfter = CurrencySymbolBefore, NumBeforeSym = CurrencySymbolAfter }
 
     /// <summary>
     /// A number shown as money: with the currency symbol (CurrencySymbol, or the culture's) when
@@ -351,7 +411,13 @@ namespace FarPoint.Win.Spread.CellType
         internal override string Digits(double d)
         {
             var digits = base.Digits(d);
-            return PositiveFormat == CurrencyPositiveFormat.UseRegional ? Symbol + digits : digits + (PositiveFormat == CurrencyPositiveFormat.PortugalBack ? " " : "") + Symbol;
+            switch (PositiveFormat)
+            {
+                case CurrencyPositiveFormat.CurrencySymbolAfter: return digits + Symbol;
+                case CurrencyPositiveFormat.CurrencySymbolAfterWithSpace: return digits + " " + Symbol;
+                case CurrencyPositiveFormat.CurrencySymbolBeforeWithSpace: return Symbol + " " + digits;
+                default: return Symbol + digits;
+            }
         }
 
         internal override string Negative(string digits) =>
@@ -374,8 +440,8 @@ namespace FarPoint.Win.Spread.CellType
     /// <summary>What a list cell keeps as its value: the item's text, its index, or its ItemData.</summary>
     public enum EditorValue { String, Index, ItemData, Text = String }
 
-    /// <summary>Which characters may be typed into a text cell; the stand-in keeps the setting.</summary>
-    public enum CharacterSet { AlphaNumericExtended, Windows }
+    /// <summary>Which characters may be typed into a text cell: Ascii, Alpha, AlphaNumeric and Numeric refuse the others.</summary>
+    public enum CharacterSet { AlphaNumericExtended, Windows, Ascii, Alpha, AlphaNumeric, Numeric }
 
     /// <summary>
     /// A drop-down editor of a cell type: the grid shows its control below the cell, gives it the
@@ -418,8 +484,31 @@ namespace FarPoint.Win.Spread.CellType
     /// <summary>A cell type edited as text, or through its sub-editor where one is set, drawn over its background picture.</summary>
     public class EditBaseCellType : BaseCellType
     {
+        public EditBaseCellType() { }
+
+        /// <summary>A cell type with the settings of another.</summary>
+        public EditBaseCellType(EditBaseCellType source)
+        {
+            SubEditor = source.SubEditor;
+            BackgroundImage = source.BackgroundImage;
+            AcceptsArrowKeys = source.AcceptsArrowKeys;
+            StringTrim = source.StringTrim;
+            TextOrientation = source.TextOrientation;
+            WordWrap = source.WordWrap;
+        }
+
         public ISubEditor SubEditor { get; set; }
         public FarPoint.Win.Picture BackgroundImage { get; set; }
+
+        /// <summary>Which arrow keys the editor keeps for itself; the stand-in keeps the setting.</summary>
+        public FarPoint.Win.SuperEdit.AcceptsArrowKeys AcceptsArrowKeys { get; set; }
+
+        /// <summary>How text too long for the cell is cut; the stand-in always ends it with an ellipsis.</summary>
+        public StringTrimming StringTrim { get; set; } = StringTrimming.EllipsisCharacter;
+        public FarPoint.Win.TextOrientation TextOrientation { get; set; }
+        public bool WordWrap { get; set; }
+        internal override FarPoint.Win.TextOrientation TextRunning => TextOrientation;
+        internal override bool Wraps => WordWrap;
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
@@ -450,9 +539,7 @@ namespace FarPoint.Win.Spread.CellType
     /// </summary>
     public class TextCellType : EditBaseCellType
     {
-        public FarPoint.Win.TextOrientation TextOrientation { get; set; }
         public int TextRotationAngle { get; set; }
-        public bool WordWrap { get; set; }
         public bool Multiline { get; set; }
         public ScrollBars ScrollBars { get; set; }
         public int MaxLength { get; set; } = 255;
@@ -460,15 +547,20 @@ namespace FarPoint.Win.Spread.CellType
         public CharacterCasing CharacterCasing { get; set; }
         public CharacterSet CharacterSet { get; set; }
 
-        /// <summary>How text too long for the cell is cut; the stand-in always ends it with an ellipsis.</summary>
-        public StringTrimming StringTrim { get; set; } = StringTrimming.EllipsisCharacter;
+        /// <summary>Whether the editor refuses typing (its text can still be selected and copied).</summary>
+        public bool ReadOnly { get; set; }
+
+        /// <summary>Whether the cell is never edited: it only shows its text.</summary>
+        public bool Static { get; set; }
+
+        /// <summary>How an ampersand in the text shows; the stand-in draws it as written.</summary>
+        public System.Drawing.Text.HotkeyPrefix HotkeyPrefix { get; set; }
         public AutoCompleteStringCollection AutoCompleteCustomSource { get; } = new AutoCompleteStringCollection();
         public AutoCompleteMode AutoCompleteMode { get; set; }
         public AutoCompleteSource AutoCompleteSource { get; set; } = AutoCompleteSource.None;
 
-        internal override FarPoint.Win.TextOrientation TextRunning => TextOrientation;
         internal override float RotationAngle => TextRotationAngle;
-        internal override bool Wraps => WordWrap;
+        internal override bool Typed => !Static;
 
         internal override string Format(object value)
         {
@@ -493,7 +585,24 @@ namespace FarPoint.Win.Spread.CellType
             box.AutoCompleteMode = AutoCompleteMode;
             box.AutoCompleteSource = AutoCompleteSource;
             box.AutoCompleteCustomSource = AutoCompleteCustomSource;
+            box.ReadOnly = ReadOnly;
+            box.KeyPress -= FilterCharacters;
+            box.KeyPress += FilterCharacters;
             return box;
+        }
+
+        /// <summary>Refuses a typed character that the CharacterSet does not hold.</summary>
+        private void FilterCharacters(object sender, KeyPressEventArgs e)
+        {
+            char c = e.KeyChar;
+            if (char.IsControl(c)) return;
+            switch (CharacterSet)
+            {
+                case CharacterSet.Ascii: e.Handled = c > 127; break;
+                case CharacterSet.Alpha: e.Handled = !char.IsLetter(c); break;
+                case CharacterSet.AlphaNumeric: e.Handled = !char.IsLetterOrDigit(c); break;
+                case CharacterSet.Numeric: e.Handled = !char.IsDigit(c); break;
+            }
         }
     }
 
@@ -513,6 +622,26 @@ namespace FarPoint.Win.Spread.CellType
         public AutoSearch AutoSearch { get; set; }
         public Control ListControl { get; set; }
         public ImageList ImageList { get; set; }
+
+        /// <summary>Whether text may be typed into the cell besides picking from the list; the stand-in always picks from the list.</summary>
+        public bool Editable { get; set; }
+
+        /// <summary>How wide the list that drops is and how many items it shows at once; the edge it lines up with and how far it stands in are kept.</summary>
+        public FarPoint.Win.ListAlignment ListAlignment { get; set; }
+        public int ListOffset { get; set; }
+        public int ListWidth { get; set; }
+        public int MaxDrop { get; set; } = 8;
+
+        /// <summary>Empties the list.</summary>
+        public void Clear() => Items = new string[0];
+
+        /// <summary>Takes the item at an index out of the list.</summary>
+        public void RemoveItem(int index)
+        {
+            var items = new System.Collections.Generic.List<string>(Items);
+            if (index >= 0 && index < items.Count) items.RemoveAt(index);
+            Items = items.ToArray();
+        }
 
         /// <summary>The list open on a cell of this type, whose choice GetEditorValue gives.</summary>
         internal FpCombo Open;
@@ -552,7 +681,7 @@ namespace FarPoint.Win.Spread.CellType
         }
 
         internal override bool AlignsRight(object value) => false;
-        internal override bool Editable => false;
+        internal override bool Typed => false;
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {

@@ -4,6 +4,7 @@ using System;
 using System.ComponentModel;
 using System.Drawing;
 using System.Globalization;
+using System.Linq;
 using System.Windows.Forms;
 
 namespace FarPoint.Win
@@ -13,7 +14,7 @@ namespace FarPoint.Win
 
 namespace FarPoint.Win.Spread.CellType
 {
-    public enum DateTimeFormat { ShortDate, LongDate, ShortTime, LongTime, ShortDateWithTime, UserDefined, ShortDateTime, LongDateTime, TimeOnly, UserDefinedLongDateTime, LongDateWithTime }
+    public enum DateTimeFormat { ShortDate, LongDate, ShortTime, LongTime, ShortDateWithTime, UserDefined, ShortDateTime, LongDateTime, TimeOnly, UserDefinedLongDateTime, LongDateWithTime, ShortDateLongTimeWithAMPM }
 
     /// <summary>
     /// A check box, ticked when the value is true (or 1), with its caption beside it where
@@ -30,7 +31,13 @@ namespace FarPoint.Win.Spread.CellType
         public ButtonTextAlign TextAlign { get; set; }
         public PictureSet<CheckBoxPictureIndex> Picture { get; } = new PictureSet<CheckBoxPictureIndex>();
 
-        internal override bool Editable => false;
+        /// <summary>The caption of a grayed three-state box, where set.</summary>
+        public string TextIndeterminate { get; set; }
+
+        /// <summary>A picture drawn over the cell's back colour, under the box.</summary>
+        public Picture BackgroundImage { get; set; }
+
+        internal override bool Typed => false;
         public override bool CanOverflow() => false;
 
         /// <summary>The value after a click: unchecked, checked, then (three-state) grayed.</summary>
@@ -45,8 +52,9 @@ namespace FarPoint.Win.Spread.CellType
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
             using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, r);
+            BackgroundImage?.Paint(g, r);
             bool on = IsChecked(value), grayed = ThreeState && IsGrayed(value);
-            var caption = (on ? TextTrue : TextFalse) ?? Caption;
+            var caption = (grayed ? TextIndeterminate : null) ?? (on ? TextTrue : TextFalse) ?? Caption;
             var picture = grayed ? Picture[CheckBoxPictureIndex.AllGrayed] ?? Picture[CheckBoxPictureIndex.IndeterminateNormal]
                 : on ? Picture[CheckBoxPictureIndex.AllChecked] ?? Picture[CheckBoxPictureIndex.TrueNormal] : Picture[CheckBoxPictureIndex.AllUnchecked] ?? Picture[CheckBoxPictureIndex.FalseNormal];
             var size = picture?.Size ?? new Size(13, 13);
@@ -77,6 +85,10 @@ namespace FarPoint.Win.Spread.CellType
             get => images.TryGetValue(state, out var image) ? image : null;
             set => images[state] = value;
         }
+
+        /// <summary>The pictures of the chosen and not chosen states.</summary>
+        public Image True { get; set; }
+        public Image False { get; set; }
     }
 
     /// <summary>Where a button's picture (or box) and its text go in a cell, as ButtonTextAlign says.</summary>
@@ -128,8 +140,62 @@ namespace FarPoint.Win.Spread.CellType
         public bool DropDownButton { get; set; }
         public bool SpinButton { get; set; }
 
-        /// <summary>Which arrow keys the editor keeps for itself; the stand-in keeps the setting.</summary>
-        public FarPoint.Win.SuperEdit.AcceptsArrowKeys AcceptsArrowKeys { get; set; }
+
+        /// <summary>The texts the cell writes dates and times with; those not set are the culture's.</summary>
+        public string AMString { get; set; }
+        public string PMString { get; set; }
+        public string DateSeparator { get; set; }
+        public string TimeSeparator { get; set; }
+        public string[] DayNames { get; set; }
+        public string[] ShortDayNames { get; set; }
+        public string[] MonthNames { get; set; }
+        public string[] ShortMonthNames { get; set; }
+
+        /// <summary>The range a typed date, and its time of day, must lie in.</summary>
+        public DateTime MinimumDate { get; set; } = DateTime.MinValue;
+        public DateTime MaximumDate { get; set; } = DateTime.MaxValue;
+        public TimeSpan MinimumTime { get; set; } = TimeSpan.Zero;
+        public TimeSpan MaximumTime { get; set; } = new TimeSpan(23, 59, 59);
+
+        /// <summary>The texts of the drop-down calendar, which the cell's dates use too, and of its OK and Cancel buttons (kept).</summary>
+        public void SetCalendarText(string[] dayNames, string[] monthNames, string[] shortDayNames, string[] shortMonthNames, string okText, string cancelText)
+        {
+            DayNames = dayNames;
+            MonthNames = monthNames;
+            ShortDayNames = shortDayNames;
+            ShortMonthNames = shortMonthNames;
+            SetCalendarText(okText, cancelText);
+        }
+
+        public void SetCalendarText(string okText, string cancelText)
+        {
+            calendarOk = okText;
+            calendarCancel = cancelText;
+        }
+
+        private string calendarOk, calendarCancel;
+
+        /// <summary>The culture's date texts with the cell type's own put in.</summary>
+        private DateTimeFormatInfo Texts
+        {
+            get
+            {
+                var texts = (DateTimeFormatInfo)CultureInfo.CurrentCulture.DateTimeFormat.Clone();
+                if (AMString != null) texts.AMDesignator = AMString;
+                if (PMString != null) texts.PMDesignator = PMString;
+                if (DateSeparator != null) texts.DateSeparator = DateSeparator;
+                if (TimeSeparator != null) texts.TimeSeparator = TimeSeparator;
+                if (DayNames?.Length == 7) texts.DayNames = DayNames;
+                if (ShortDayNames?.Length == 7) texts.AbbreviatedDayNames = ShortDayNames;
+                if (MonthNames?.Length >= 12) texts.MonthNames = texts.MonthGenitiveNames = MonthNames.Length == 13 ? MonthNames : MonthNames.Concat(new[] { "" }).ToArray();
+                if (ShortMonthNames?.Length >= 12) texts.AbbreviatedMonthNames = texts.AbbreviatedMonthGenitiveNames = ShortMonthNames.Length == 13 ? ShortMonthNames : ShortMonthNames.Concat(new[] { "" }).ToArray();
+                return texts;
+            }
+        }
+
+        /// <summary>Whether a value lies in the date and time range.</summary>
+        public override bool IsValid(object value) =>
+            !(value is DateTime d) || (d.Date >= MinimumDate.Date && d.Date <= MaximumDate.Date && d.TimeOfDay >= MinimumTime && d.TimeOfDay <= MaximumTime);
 
         private static Rectangle Button(Rectangle r) => new Rectangle(r.Right - SystemInformation.VerticalScrollBarWidth, r.Y, SystemInformation.VerticalScrollBarWidth, r.Height);
 
@@ -142,7 +208,14 @@ namespace FarPoint.Win.Spread.CellType
         }
 
         internal override bool AlignsRight(object value) => false;
-        internal override object Parse(string text) => text.Trim().Length == 0 ? null : (object)DateTime.Parse(text, CultureInfo.CurrentCulture);
+        /// <summary>A date as the cell's texts write it; one outside the range is refused.</summary>
+        internal override object Parse(string text)
+        {
+            if (text.Trim().Length == 0) return null;
+            var d = DateTime.Parse(text, Texts);
+            if (!IsValid(d)) throw new FormatException();
+            return d;
+        }
 
         internal override string Format(object value)
         {
@@ -150,43 +223,57 @@ namespace FarPoint.Win.Spread.CellType
             // A time of day is today at that time.
             if (value is TimeSpan time) value = DateTime.Today + time;
             if (!(value is DateTime d)) return base.Format(value);
+            var texts = Texts;
             switch (DateTimeFormat)
             {
-                case DateTimeFormat.LongDate: return d.ToString("D", CultureInfo.CurrentCulture);
-                case DateTimeFormat.ShortTime: return d.ToString("t", CultureInfo.CurrentCulture);
-                case DateTimeFormat.LongTime: return d.ToString("T", CultureInfo.CurrentCulture);
+                case DateTimeFormat.LongDate: return d.ToString("D", texts);
+                case DateTimeFormat.ShortTime: return d.ToString("t", texts);
+                case DateTimeFormat.LongTime: return d.ToString("T", texts);
                 case DateTimeFormat.ShortDateWithTime:
-                case DateTimeFormat.ShortDateTime: return d.ToString("g", CultureInfo.CurrentCulture);
+                case DateTimeFormat.ShortDateTime: return d.ToString("g", texts);
+                case DateTimeFormat.ShortDateLongTimeWithAMPM: return d.ToString(texts.ShortDatePattern + " hh" + texts.TimeSeparator + "mm" + texts.TimeSeparator + "ss tt", texts);
+                case DateTimeFormat.LongDateWithTime: return d.ToString("D", texts) + " " + d.ToString("T", texts);
                 case DateTimeFormat.LongDateTime:
-                case DateTimeFormat.UserDefinedLongDateTime: return d.ToString("F", CultureInfo.CurrentCulture);
-                case DateTimeFormat.TimeOnly: return d.ToString("T", CultureInfo.CurrentCulture);
-                case DateTimeFormat.UserDefined: return d.ToString(UserDefinedFormat ?? "d", CultureInfo.CurrentCulture);
-                default: return d.ToString("d", CultureInfo.CurrentCulture);
+                case DateTimeFormat.UserDefinedLongDateTime: return d.ToString("F", texts);
+                case DateTimeFormat.TimeOnly: return d.ToString("T", texts);
+                case DateTimeFormat.UserDefined: return d.ToString(UserDefinedFormat ?? "d", texts);
+                default: return d.ToString("d", texts);
             }
         }
     }
 
-    /// <summary>How a negative percentage shows; the stand-in writes a minus sign for each.</summary>
-    public enum PercentNegativeFormat { UseRegional, PositiveSign, ModifiedParens }
+    /// <summary>How a negative percentage shows: with a minus sign before it, or (NumberAndSignAfter) after it.</summary>
+    public enum PercentNegativeFormat { UseRegional, PositiveSign, ModifiedParens, NumberAndSignAfter }
+
+    /// <summary>Where a percentage's sign stands: after the number, after it past a space, or before it.</summary>
+    public enum PercentPositiveFormat { UseRegional, PercentSignAfter, PercentSignAfterWithSpace, PercentSignBefore, SignAndNumberAfter = PercentSignAfter }
 
     /// <summary>A fraction shown as a percentage: 0.25 shows as 25%, and typed 25 (or 25%) is 0.25.</summary>
     public class PercentCellType : NumberCellType
     {
         public new PercentNegativeFormat NegativeFormat { get; set; }
+        public PercentPositiveFormat PositiveFormat { get; set; }
 
-        /// <summary>How much a click on the spin button adds to the fraction, or to its whole percent; the stand-in keeps the steps.</summary>
-        public float SpinDecimalIncrement { get; set; }
-        public float SpinIntegerIncrement { get; set; }
+        /// <summary>The sign shown; null shows the culture's.</summary>
+        public string PercentSign { get; set; }
+
+        internal override double SpinUnit => 0.01;
 
         internal override string Format(object value)
         {
             if (value is string s && !double.TryParse(s, NumberStyles.Any, CultureInfo.CurrentCulture, out _)) return s;
-            var text = value == null || value is DBNull ? null : base.Format(Convert.ToDouble(value, CultureInfo.CurrentCulture) * 100);
-            return text == null ? null : text + CultureInfo.CurrentCulture.NumberFormat.PercentSymbol;
+            if (value == null || value is DBNull) return null;
+            double d = Convert.ToDouble(value, CultureInfo.CurrentCulture) * 100;
+            var digits = Digits(d);
+            var sign = PercentSign ?? CultureInfo.CurrentCulture.NumberFormat.PercentSymbol;
+            var text = PositiveFormat == PercentPositiveFormat.PercentSignBefore ? sign + digits
+                : PositiveFormat == PercentPositiveFormat.PercentSignAfterWithSpace ? digits + " " + sign : digits + sign;
+            return d >= 0 || digits.Trim('0', '.', ',', ' ').Length == 0 ? text : NegativeFormat == PercentNegativeFormat.NumberAndSignAfter ? text + "-" : "-" + text;
         }
 
         internal override object Parse(string text)
         {
+            if (PercentSign != null) text = text.Replace(PercentSign, "");
             var number = text.Trim().Length == 0 ? null : (object)(double.Parse(text.Replace(CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, ""), NumberStyles.Any, CultureInfo.CurrentCulture) / 100);
             return Check(number);
         }
@@ -262,7 +349,7 @@ namespace FarPoint.Win.Spread.CellType
         public Picture BackgroundImage { get; set; }
 
         internal override string Format(object value) => Text ?? base.Format(value);
-        internal override bool Editable => false;
+        internal override bool Typed => false;
 
         /// <summary>The linked stretches of a text: LinkAreas, else LinkArea (the whole text where it is empty).</summary>
         private LinkArea[] Areas(string text)
@@ -350,6 +437,9 @@ namespace FarPoint.Win.Spread.CellType
         public ButtonTextAlign TextAlign { get; set; }
         public bool UseMnemonic { get; set; }
 
+        /// <summary>A picture drawn over the cell's back colour, under the buttons.</summary>
+        public Picture BackgroundImage { get; set; }
+
         /// <summary>The pictures of the states; setting null clears them.</summary>
         public PictureSet<RadioPictureType> Picture
         {
@@ -358,7 +448,7 @@ namespace FarPoint.Win.Spread.CellType
         }
 
         internal override string Format(object value) => null;
-        internal override bool Editable => false;
+        internal override bool Typed => false;
         public override bool CanOverflow() => false;
 
         /// <summary>The item at a point of the cell.</summary>
@@ -368,6 +458,7 @@ namespace FarPoint.Win.Spread.CellType
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
             base.PaintCell(g, r, appearance, value, isSelected, isLocked, zoomFactor);
+            BackgroundImage?.Paint(g, r);
             int chosen = value == null || value is DBNull ? -1 : Convert.ToInt32(value, CultureInfo.InvariantCulture);
             var look = new Appearance { Font = appearance.Font, HorizontalAlignment = CellHorizontalAlignment.Center, VerticalAlignment = CellVerticalAlignment.Center };
             for (int i = 0; i < Items.Length; i++)
@@ -375,7 +466,7 @@ namespace FarPoint.Win.Spread.CellType
                 var part = Orientation == RadioOrientation.Horizontal
                     ? new Rectangle(r.X + i * r.Width / Items.Length, r.Y, r.Width / Items.Length, r.Height)
                     : new Rectangle(r.X, r.Y + i * r.Height / Items.Length, r.Width, r.Height / Items.Length);
-                var image = i == chosen ? Picture[RadioPictureType.Down] ?? Picture[RadioPictureType.Checked] : Picture[RadioPictureType.Up] ?? Picture[RadioPictureType.Normal];
+                var image = i == chosen ? Picture[RadioPictureType.Down] ?? Picture[RadioPictureType.Checked] ?? Picture.True : Picture[RadioPictureType.Up] ?? Picture[RadioPictureType.Normal] ?? Picture.False;
                 var text = Items[i];
                 look.HorizontalAlignment = TextAlign == ButtonTextAlign.TextTopPictBottom || TextAlign == ButtonTextAlign.TextBottomPictTop ? CellHorizontalAlignment.Center : CellHorizontalAlignment.Left;
                 var parts = ButtonLayout.Place(part, image?.Size ?? new Size(12, 12), text, look, TextAlign);
@@ -400,7 +491,7 @@ namespace FarPoint.Win.Spread.CellType
         public ImageCellType(RenderStyle style) => this.style = style;
 
         internal override string Format(object value) => null;
-        internal override bool Editable => false;
+        internal override bool Typed => false;
         public override bool CanOverflow() => false;
 
         public override Size GetPreferredSize(Graphics g, Size size, Appearance appearance, object value, float zoomFactor) =>
@@ -437,8 +528,15 @@ namespace FarPoint.Win.Spread.CellType
         public int TextRotationAngle { get; set; }
         public ButtonTextAlign TextAlign { get; set; }
 
+        /// <summary>The colours of the button's shaded and lit edges, and how many pixels deep they are.</summary>
+        public Color DarkColor { get; set; } = SystemColors.ControlDark;
+        public Color LightColor { get; set; } = SystemColors.ControlLightLight;
+        public int ShadowSize { get; set; } = 2;
+        public bool WordWrap { get; set; }
+        internal override bool Wraps => WordWrap;
+
         internal override string Format(object value) => Text;
-        internal override bool Editable => false;
+        internal override bool Typed => false;
         internal override bool AlignsRight(object value) => false;
         internal override FarPoint.Win.TextOrientation TextRunning => TextOrientation;
         internal override float RotationAngle => TextRotationAngle;
@@ -454,7 +552,14 @@ namespace FarPoint.Win.Spread.CellType
                 using (var brush = new System.Drawing.Drawing2D.LinearGradientBrush(r, face, ButtonColor2.IsEmpty ? face : ButtonColor2, GradientMode)) g.FillRectangle(brush, r);
             else
                 using (var brush = new SolidBrush(face)) g.FillRectangle(brush, r);
-            ControlPaint.DrawBorder3D(g, r, down ? Border3DStyle.Sunken : Border3DStyle.Raised);
+            for (int i = 0; i < ShadowSize; i++)
+                using (Pen light = new Pen(down ? DarkColor : LightColor), dark = new Pen(down ? LightColor : DarkColor))
+                {
+                    g.DrawLine(light, r.Left + i, r.Top + i, r.Right - 1 - i, r.Top + i);
+                    g.DrawLine(light, r.Left + i, r.Top + i, r.Left + i, r.Bottom - 1 - i);
+                    g.DrawLine(dark, r.Left + i, r.Bottom - 1 - i, r.Right - 1 - i, r.Bottom - 1 - i);
+                    g.DrawLine(dark, r.Right - 1 - i, r.Top + i, r.Right - 1 - i, r.Bottom - 1 - i);
+                }
             var picture = down && PictureDown != null ? PictureDown : Picture;
             var text = down && TextDown != null ? TextDown : Text;
             var inner = Rectangle.Inflate(r, -2, -2);
@@ -517,7 +622,7 @@ namespace FarPoint.Win.Spread.CellType
             return dropDown = new GeneralEditor { SubEditor = list };
         }
 
-        internal override bool Editable => false;
+        internal override bool Typed => false;
         internal override bool AlignsRight(object value) => false;
 
         /// <summary>The value of the row last picked in the list.</summary>

@@ -117,7 +117,7 @@ namespace FarPoint.Win.Spread.CellType
         public object Type { get; set; }
         public int FixedLength { get; set; }
 
-        internal override bool Editable => false;
+        internal override bool Typed => false;
         internal override bool AlignsRight(object value) => false;
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
@@ -153,13 +153,13 @@ namespace FarPoint.Win.Spread.CellType
 
         private FpColorPicker picker;
 
-        internal override bool Editable => Style != ColorPickerStyle.DisplayOnly;
+        internal override bool Typed => Style != ColorPickerStyle.DisplayOnly;
         internal override bool AlignsRight(object value) => false;
         internal override string Format(object value) => value is Color color ? color.Name : UnknownText;
 
         public override Control GetEditorControl(Appearance appearance, float zoomFactor)
         {
-            if (!Editable) return null;
+            if (!Typed) return null;
             picker = picker ?? new FpColorPicker();
             picker.Font = appearance?.Font ?? Control.DefaultFont;
             return picker;
@@ -200,7 +200,7 @@ namespace FarPoint.Win.Spread.CellType
         public string[] ItemData { get; set; }
         public EditorValue EditorValue { get; set; } = EditorValue.Index;
 
-        internal override bool Editable => false;
+        internal override bool Typed => false;
         internal override string Format(object value) => IndexOf(value) >= 0 ? Items[IndexOf(value)] : null;
         public override bool CanOverflow() => false;
 
@@ -253,7 +253,7 @@ namespace FarPoint.Win.Spread.CellType
         public Picture Picture { get; set; }
         public Picture BackgroundImage { get; set; }
 
-        internal override bool Editable => false;
+        internal override bool Typed => false;
         public override bool CanOverflow() => false;
 
         private static double Percent(object value) =>
@@ -329,6 +329,11 @@ namespace FarPoint.Win.Spread.CellType
         public bool ChangeOnFocus { get; set; }
         public Picture BackgroundImage { get; set; }
 
+        /// <summary>Pictures drawn for the knob and along the track in place of their plain look, and the track's thickness.</summary>
+        public Picture KnobPicture { get; set; }
+        public Picture TrackPicture { get; set; }
+        public int TrackWidth { get; set; } = 3;
+
         private FpSlider slider;
 
         private bool Vertical => Orientation == SliderOrientation.Vertical || Orientation == SliderOrientation.VerticalTimeline || Orientation == SliderOrientation.VerticalInverted;
@@ -369,12 +374,14 @@ namespace FarPoint.Win.Spread.CellType
             double part = Maximum > Minimum ? (Value(value) - Minimum) / (double)(Maximum - Minimum) : 0;
             if (Inverted) part = 1 - part;
             bool timeline = Orientation == SliderOrientation.HorizontalTimeline || Orientation == SliderOrientation.VerticalTimeline;
-            using (var track = new Pen(TrackColor, 3))
+            using (var track = new Pen(TrackColor, Math.Max(1, TrackWidth)))
             using (var tick = new Pen(TickColor))
             using (var knob = new SolidBrush(KnobColor))
             {
                 int mid = Vertical ? inner.X + inner.Width / 2 : inner.Y + inner.Height / 2;
-                if (!timeline)
+                if (!timeline && TrackPicture != null)
+                    TrackPicture.Paint(g, Vertical ? new Rectangle(mid - TrackWidth, inner.Top, 2 * TrackWidth, inner.Height) : new Rectangle(inner.Left, mid - TrackWidth, inner.Width, 2 * TrackWidth));
+                else if (!timeline)
                 {
                     if (Vertical) g.DrawLine(track, mid, inner.Top, mid, inner.Bottom);
                     else g.DrawLine(track, inner.Left, mid, inner.Right, mid);
@@ -388,8 +395,12 @@ namespace FarPoint.Win.Spread.CellType
                 var box = Vertical
                     ? new Rectangle(mid - 8, inner.Bottom - (int)(part * inner.Height) - KnobWidth / 2, 16, KnobWidth)
                     : new Rectangle(inner.Left + (int)(part * inner.Width) - KnobWidth / 2, mid - 8, KnobWidth, 16);
-                g.FillRectangle(knob, box);
-                g.DrawRectangle(SystemPens.ControlDarkDark, box);
+                if (KnobPicture != null) KnobPicture.Paint(g, box);
+                else
+                {
+                    g.FillRectangle(knob, box);
+                    g.DrawRectangle(SystemPens.ControlDarkDark, box);
+                }
             }
         }
     }
@@ -414,11 +425,9 @@ namespace FarPoint.Win.Spread.CellType
     {
         private static readonly RichTextBox reader = new RichTextBox();
 
-        public bool WordWrap { get; set; }
         public bool Multiline { get; set; }
         public int MaxLength { get; set; }
 
-        internal override bool Wraps => WordWrap;
         internal override bool AlignsRight(object value) => false;
 
         internal override string Format(object value)

@@ -4,7 +4,7 @@ using System.Data;
 
 namespace FarPoint.Win.Spread.Model
 {
-    public enum SheetDataModelEventType { CellsUpdated, ModelChanged }
+    public enum SheetDataModelEventType { CellsUpdated, RowsAdded, RowsRemoved, ColumnsAdded, ColumnsRemoved, ModelUpdated, ModelChanged = ModelUpdated }
 
     public delegate void SheetDataModelEventHandler(object sender, SheetDataModelEventArgs e);
 
@@ -38,6 +38,9 @@ namespace FarPoint.Win.Spread.Model
         void SetNote(int row, int column, string value);
         object GetTag(int row, int column);
         void SetTag(int row, int column, object value);
+        bool IsEditable(int row, int column);
+        bool IsEmpty();
+        bool IsRowUsed(int row);
         event SheetDataModelEventHandler Changed;
     }
 
@@ -46,6 +49,22 @@ namespace FarPoint.Win.Spread.Model
     {
         string GetFormula(int row, int column);
         void SetFormula(int row, int column, string value);
+        FarPoint.CalcEngine.Expression GetExpression(int row, int column);
+        void SetExpression(int row, int column, FarPoint.CalcEngine.Expression expression);
+        ReferenceStyle ReferenceStyle { get; set; }
+    }
+
+    /// <summary>A model whose blocks of cells can be added, removed, cleared, copied, moved and swapped.</summary>
+    public interface IRangeSupport
+    {
+        void AddColumns(int column, int count);
+        void AddRows(int row, int count);
+        void RemoveColumns(int column, int count);
+        void RemoveRows(int row, int count);
+        void Clear(int row, int column, int rowCount, int columnCount);
+        void Copy(int fromRow, int fromColumn, int toRow, int toColumn, int rowCount, int columnCount);
+        void Move(int fromRow, int fromColumn, int toRow, int toColumn, int rowCount, int columnCount);
+        void Swap(int row1, int column1, int row2, int column2, int rowCount, int columnCount);
     }
 
     /// <summary>A model that knows how far its data reaches.</summary>
@@ -53,20 +72,66 @@ namespace FarPoint.Win.Spread.Model
     {
         /// <summary>The row after the last one holding a value or a formula.</summary>
         int NonEmptyRowCount { get; }
+
+        /// <summary>The column after the last one holding a value or a formula.</summary>
+        int NonEmptyColumnCount { get; }
     }
 
     /// <summary>
     /// Holds the values of an unbound sheet, or reads and writes the rows of the DataView that
     /// DataSource and DataMember name. A view that allows new rows shows one blank row at its end.
     /// </summary>
-    /// <summary>The root of the sheet data models: how far a model's data reaches.</summary>
-    public abstract class BaseSheetDataModel
+    /// <summary>The root of the sheet data models: cells with values, notes and tags, how far the data reaches, and Changed.</summary>
+    public abstract class BaseSheetDataModel : ISheetDataModel
     {
+        public abstract int RowCount { get; set; }
+        public abstract int ColumnCount { get; set; }
+        public abstract object GetValue(int row, int column);
+        public abstract void SetValue(int row, int column, object value);
+        public abstract string GetNote(int row, int column);
+        public abstract void SetNote(int row, int column, string value);
+        public abstract object GetTag(int row, int column);
+        public abstract void SetTag(int row, int column, object value);
+
         /// <summary>The row after the last one holding a value or a formula.</summary>
         public abstract int NonEmptyRowCount { get; }
+
+        /// <summary>The column after the last one holding a value or a formula.</summary>
+        public virtual int NonEmptyColumnCount
+        {
+            get
+            {
+                for (int c = ColumnCount - 1; c >= 0; c--)
+                    for (int r = 0; r < NonEmptyRowCount; r++)
+                        if (GetValue(r, c) != null && !(GetValue(r, c) is System.DBNull)) return c + 1;
+                return 0;
+            }
+        }
+
+        /// <summary>Whether a cell's value may be set (a computed one may not).</summary>
+        public virtual bool IsEditable(int row, int column) => true;
+
+        /// <summary>Whether no cell holds anything.</summary>
+        public virtual bool IsEmpty() => NonEmptyRowCount == 0;
+
+        /// <summary>Whether a cell of the row holds a value.</summary>
+        public virtual bool IsRowUsed(int row) => Used(this, row, row + 1);
+
+        /// <summary>Whether a cell of the rows start..end-1 of a model holds a value.</summary>
+        internal static bool Used(ISheetDataModel model, int start, int end)
+        {
+            for (int r = start; r < end; r++)
+                for (int c = 0; c < model.ColumnCount; c++)
+                    if (model.GetValue(r, c) != null && !(model.GetValue(r, c) is System.DBNull)) return true;
+            return false;
+        }
+
+        public event SheetDataModelEventHandler Changed;
+
+        protected virtual void OnChanged(SheetDataModelEventArgs e) => Changed?.Invoke(this, e);
     }
 
-    public partial class DefaultSheetDataModel : BaseSheetDataModel, ISheetDataModel, IExpressionSupport, INonEmptyCells
+    public partial class DefaultSheetDataModel : BaseSheetDataModel, IExpressionSupport, INonEmptyCells, IRangeSupport
     {
         private readonly Dictionary<(int, int), object> values = new Dictionary<(int, int), object>();
         private readonly Dictionary<(int, int), object> formulas = new Dictionary<(int, int), object>();
@@ -88,9 +153,27 @@ namespace FarPoint.Win.Spread.Model
             this.columnCount = columnCount;
         }
 
-        public event SheetDataModelEventHandler Changed;
+        public DefaultSheetDataModel() : this(0, 0) { }
 
-        private void OnChanged(SheetDataModelEventArgs e) => Changed?.Invoke(this, e);
+        /// <summary>A model bound to a data set's first table (or the member it names).</summary>
+        public DefaultSheetDataModel(DataSet dataSet) : this(dataSet, null) { }
+
+        public DefaultSheetDataModel(DataSet dataSet, string dataMember)
+        {
+            this.dataMember = dataMember;
+            DataSource = dataSet;
+        }
+
+        public DefaultSheetDataModel(DataTable table) => DataSource = table;
+
+        /// <summary>A model bound to a list of items of a type: a row for each item, a column for a simple item or for each property.</summary>
+        public DefaultSheetDataModel(System.Collections.IList list, System.Type itemType)
+        {
+            ItemType = itemType;
+            DataSource = ListTable(list, itemType);
+        }
+
+        public DefaultSheetDataModel(System.ComponentModel.IListSource source, System.Type itemType) : this(source.GetList(), itemType) { }
 
         public object DataSource
         {
@@ -151,49 +234,70 @@ namespace FarPoint.Win.Spread.Model
 
         private int TableColumn(int column) => View != null && column >= 0 && column < columns.Count ? columns[column] : -1;
 
-        private int BoundRows => View.Count + (View.AllowNew ? 1 : 0);
+        private int BoundRows => View.Count + unboundRows.Count + (View.AllowNew ? 1 : 0);
 
-        /// <summary>Rows beyond the bound ones are kept here, as in an unbound sheet.</summary>
-        public int RowCount
+        /// <summary>The model rows of a bound model that belong to no row of the source, in order.</summary>
+        private readonly List<int> unboundRows = new List<int>();
+
+        /// <summary>The source row a model row shows, or -1 for an unbound row.</summary>
+        internal int DataRow(int row)
         {
-            get => View == null ? rowCount : BoundRows + extraRows;
-            set { if (View == null) rowCount = value; else extraRows = System.Math.Max(0, value - BoundRows); }
+            if (View == null || row < 0 || unboundRows.Contains(row)) return -1;
+            int data = row - unboundRows.FindAll(u => u < row).Count;
+            return data < View.Count ? data : -1;
         }
 
-        public int ColumnCount
+        /// <summary>Rows beyond the bound ones are kept here, as in an unbound sheet.</summary>
+        /// <summary>How many rows the model has; a change raises Changed as rows added or removed at the end.</summary>
+        public override int RowCount
+        {
+            get => View == null ? rowCount : BoundRows + extraRows;
+            set
+            {
+                int before = RowCount;
+                if (View == null) rowCount = value; else extraRows = System.Math.Max(0, value - BoundRows);
+                if (RowCount != before)
+                    OnChanged(new SheetDataModelEventArgs(System.Math.Min(before, RowCount), -1, System.Math.Abs(RowCount - before), -1, RowCount > before ? SheetDataModelEventType.RowsAdded : SheetDataModelEventType.RowsRemoved));
+            }
+        }
+
+        public override int ColumnCount
         {
             get => View == null ? columnCount : columns.Count;
             set
             {
+                int before = ColumnCount;
                 if (View == null) columnCount = value;
                 else
                 {
                     while (columns.Count < value) columns.Add(-1);
                     if (columns.Count > value) columns.RemoveRange(value, columns.Count - value);
                 }
+                if (ColumnCount != before)
+                    OnChanged(new SheetDataModelEventArgs(-1, System.Math.Min(before, ColumnCount), -1, System.Math.Abs(ColumnCount - before), ColumnCount > before ? SheetDataModelEventType.ColumnsAdded : SheetDataModelEventType.ColumnsRemoved));
             }
         }
 
-        private bool IsBound(int row, int column) => View != null && row < View.Count && TableColumn(column) >= 0;
+        private bool IsBound(int row, int column) => DataRow(row) >= 0 && TableColumn(column) >= 0;
 
         /// <summary>A cell's value; a formula cell's is computed.</summary>
-        public object GetValue(int row, int column)
+        public override object GetValue(int row, int column)
         {
-            if (Sheet != null && formulas.TryGetValue((row, column), out var formula)) return Evaluator.Evaluate(Sheet, row, column, (string)formula);
-            if (IsBound(row, column)) return View[row][TableColumn(column)];
+            if (Sheet != null && formulas.TryGetValue((row, column), out var formula)) return Computed(row, column, (string)formula);
+            if (IsBound(row, column)) return View[DataRow(row)][TableColumn(column)];
             return values.TryGetValue((row, column), out var value) ? value : null;
         }
 
-        public void SetValue(int row, int column, object value)
+        public override void SetValue(int row, int column, object value)
         {
-            if (View != null && View.AllowNew && row == View.Count && TableColumn(column) >= 0)
+            if (View != null && View.AllowNew && row == View.Count + unboundRows.Count && TableColumn(column) >= 0)
             {
                 // A value put into the new row at the end adds a row to the source.
                 var added = View.AddNew();
                 added[TableColumn(column)] = value ?? System.DBNull.Value;
                 added.EndEdit();
             }
-            else if (IsBound(row, column)) View[row][TableColumn(column)] = value ?? System.DBNull.Value;
+            else if (IsBound(row, column)) View[DataRow(row)][TableColumn(column)] = value ?? System.DBNull.Value;
             else if (value == null || value is System.DBNull) values.Remove((row, column));
             else values[(row, column)] = value;
             OnChanged(new SheetDataModelEventArgs(row, column, 1, 1, SheetDataModelEventType.CellsUpdated));
@@ -210,10 +314,10 @@ namespace FarPoint.Win.Spread.Model
 
         public string GetFormula(int row, int column) => formulas.TryGetValue((row, column), out var f) ? (string)f : "";
         public void SetFormula(int row, int column, string value) => Set(formulas, row, column, value);
-        public string GetNote(int row, int column) => notes.TryGetValue((row, column), out var n) ? (string)n : null;
-        public void SetNote(int row, int column, string value) => Set(notes, row, column, value);
-        public object GetTag(int row, int column) => tags.TryGetValue((row, column), out var t) ? t : null;
-        public void SetTag(int row, int column, object value) => Set(tags, row, column, value);
+        public override string GetNote(int row, int column) => notes.TryGetValue((row, column), out var n) ? (string)n : null;
+        public override void SetNote(int row, int column, string value) => Set(notes, row, column, value);
+        public override object GetTag(int row, int column) => tags.TryGetValue((row, column), out var t) ? t : null;
+        public override void SetTag(int row, int column, object value) => Set(tags, row, column, value);
 
         public override int NonEmptyRowCount
         {
@@ -234,8 +338,8 @@ namespace FarPoint.Win.Spread.Model
         /// <summary>The rows of the given relation under the given row; a child sheet offers no new row.</summary>
         internal DataView GetChildRows(int row, int relationIndex)
         {
-            if (row >= View.Count) return null;
-            var rows = View[row].CreateChildView(View.Table.ChildRelations[relationIndex]);
+            if (DataRow(row) < 0) return null;
+            var rows = View[DataRow(row)].CreateChildView(View.Table.ChildRelations[relationIndex]);
             rows.AllowNew = false;
             return rows;
         }
@@ -243,9 +347,9 @@ namespace FarPoint.Win.Spread.Model
         /// <summary>Whether any relation has rows under this row.</summary>
         internal bool HasChildRows(int row)
         {
-            if (row >= View.Count) return false;
+            if (DataRow(row) < 0) return false;
             foreach (DataRelation relation in View.Table.ChildRelations)
-                if (View[row].Row.GetChildRows(relation).Length > 0) return true;
+                if (View[DataRow(row)].Row.GetChildRows(relation).Length > 0) return true;
             return false;
         }
 

@@ -29,6 +29,9 @@ namespace FarPoint.Win.Spread.Model
         }
 
         public ISheetDataModel TargetModel { get; }
+        public bool IsEditable(int row, int column) => true;
+        public bool IsEmpty() => !BaseSheetDataModel.Used(this, 0, RowCount);
+        public bool IsRowUsed(int row) => BaseSheetDataModel.Used(this, row, row + 1);
         public event SheetDataModelEventHandler Changed;
 
         /// <summary>Sorts the target's rows by the keys and gathers them into groups by the first.</summary>
