@@ -25,7 +25,7 @@ Public Class DSCForm
         'this declares a new instance of DefaultStyleCollection class.
         Dim accstyles As New FarPoint.Win.Spread.DefaultStyleCollection()
         'creates a new instance of Array class in System namespace.
-        Dim Array(accstyles.Count) As System.Array
+        Dim Array(accstyles.Count) As Object
         'this declares a new instance of StyleInfo class.
         Dim styleInfo1 As New FarPoint.Win.Spread.StyleInfo()
 
@@ -97,7 +97,7 @@ Public Class DSCForm
         'this declares a new instance of DefaultStyleCollection class.
         Dim accstyles As New FarPoint.Win.Spread.DefaultStyleCollection()
         'creates a new instance of Array class in System namespace.
-        Dim Array(accstyles.Count) As System.Array
+        Dim Array(accstyles.Count) As Object
         'this declares a new instance of StyleInfo class.
         Dim styleInfo1 As New FarPoint.Win.Spread.StyleInfo()
 

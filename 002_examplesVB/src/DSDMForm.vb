@@ -1128,14 +1128,12 @@ Public Class DSDMForm
         myPatientsAdapter.Fill(dsPatients, "Patients")
 
         Dim myApptsAdapter As OleDbDataAdapter
-        ' Same query as above, filled under a second table name.
-        myApptsAdapter = New OleDbDataAdapter(dbSQL1, connection)
+        myApptsAdapter = New OleDbDataAdapter("SELECT * FROM Appointment", connection)
         myApptsAdapter.Fill(dsPatients, "Appointment")
 
         Dim rel1 As DataRelation
         ' Adding this relation makes LName in Patients a unique key, so Relations.Add throws if
-        ' two patients share a last name. Both adapters run the same query, so Appointment is a
-        ' second copy of Patients.
+        ' two patients share a last name.
         rel1 = New DataRelation("PatientRel", _
             dsPatients.Tables("Patients").Columns("LName"), _
             dsPatients.Tables("Appointment").Columns("LName"))
@@ -1191,7 +1189,7 @@ Public Class DSDMForm
         myPatientsAdapter.Fill(dsPatients, "Patients")
 
         Dim myApptsAdapter As OleDbDataAdapter
-        myApptsAdapter = New OleDbDataAdapter(dbSQL1, connection)
+        myApptsAdapter = New OleDbDataAdapter("SELECT * FROM Appointment", connection)
         myApptsAdapter.Fill(dsPatients, "Appointment")
 
         Dim rel1 As DataRelation

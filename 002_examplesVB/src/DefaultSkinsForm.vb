@@ -14,7 +14,7 @@ Partial Public Class DefaultSkinsForm
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         Dim objDefaultSkins As DefaultSkins = New DefaultSkins
         Dim mySkin As SheetSkin
-        Dim sa As Array(), strVal As String
+        Dim sa As Object(), strVal As String
 
         ' ReDim takes an upper bound, so the array gets Count + 1 slots. For example, a Count
         ' of 14 gives indices 0 to 14, one more slot than CopyTo fills.
@@ -66,7 +66,7 @@ Partial Public Class DefaultSkinsForm
 
         Dim objDefaultSkins As DefaultSkins = New DefaultSkins
         Dim mySkin As SheetSkin
-        Dim sa As Array(), strVal As String
+        Dim sa As Object(), strVal As String
         ReDim sa(DefaultSkins.Count)
         For Each mySkin In DefaultSkins.Skins
             ListBox1.Items.Add(mySkin.Name)
@@ -83,7 +83,7 @@ Partial Public Class DefaultSkinsForm
 
         Dim objDefaultSkins As DefaultSkins = New DefaultSkins
         Dim mySkin As SheetSkin
-        Dim sa As Array(), strVal As String
+        Dim sa As Object(), strVal As String
         ReDim sa(DefaultSkins.Count)
         For Each mySkin In DefaultSkins.Skins
             ListBox1.Items.Add(mySkin.Name)
@@ -102,7 +102,7 @@ Partial Public Class DefaultSkinsForm
 
         Dim objDefaultSkins As DefaultSkins = New DefaultSkins
         Dim mySkin As SheetSkin
-        Dim sa As Array(), strVal As String
+        Dim sa As Object(), strVal As String
         ReDim sa(DefaultSkins.Count)
         For Each mySkin In DefaultSkins.Skins
             ListBox1.Items.Add(mySkin.Name)
@@ -119,7 +119,7 @@ Partial Public Class DefaultSkinsForm
 
         Dim objDefaultSkins As DefaultSkins = New DefaultSkins
         Dim mySkin As SheetSkin
-        Dim sa As Array(), strVal As String
+        Dim sa As Object(), strVal As String
         ReDim sa(DefaultSkins.Count)
         For Each mySkin In DefaultSkins.Skins
             ListBox1.Items.Add(mySkin.Name)

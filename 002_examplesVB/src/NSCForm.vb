@@ -157,7 +157,7 @@ Private Sub MenuItem12_Click(ByVal sender As System.Object, _
 
 	' A VB array bound is the upper index, so for two styles a has three slots. CopyTo from 0
 	' fills slots 0 and 1, and slot 2 stays Nothing.
-	Dim a(nColl.Count) As System.Array
+	Dim a(nColl.Count) As Object
 
 	nColl.CopyTo(a, 0)
 

@@ -16,9 +16,13 @@ namespace FarPoint.Win.Spread
         private static bool Simple(Type type) =>
             type == typeof(string) || type.IsPrimitive || type.IsEnum || type == typeof(decimal) || type == typeof(DateTime) || type == typeof(Color) || type == typeof(Font);
 
+        /// <summary>The simple settable properties, each name once (a property that hides another wins).</summary>
         private static PropertyInfo[] Settable(object target) =>
             target.GetType().GetProperties(BindingFlags.Public | BindingFlags.Instance)
-                .Where(p => p.CanRead && p.CanWrite && p.GetIndexParameters().Length == 0 && Simple(Nullable.GetUnderlyingType(p.PropertyType) ?? p.PropertyType)).ToArray();
+                .Where(p => p.CanRead && p.CanWrite && p.GetIndexParameters().Length == 0 && Simple(Nullable.GetUnderlyingType(p.PropertyType) ?? p.PropertyType))
+                .GroupBy(p => p.Name).Select(g => g.OrderByDescending(p => Depth(p.DeclaringType)).First()).ToArray();
+
+        private static int Depth(Type type) => type == null ? 0 : 1 + Depth(type.BaseType);
 
         /// <summary>Writes an element for each simple property of an object that holds a value.</summary>
         internal static void Write(XmlWriter writer, object source)
@@ -26,10 +30,12 @@ namespace FarPoint.Win.Spread
             foreach (var property in Settable(source))
             {
                 var value = property.GetValue(source);
-                if (value == null || (value is Color color && color.IsEmpty)) continue;
+                if (value == null || (value is Color color && color.IsEmpty) || (value is char ch && ch == '\0')) continue;
                 writer.WriteStartElement(property.Name);
                 writer.WriteString(value is Color c ? c.ToArgb().ToString(CultureInfo.InvariantCulture)
-                    : value is Font f ? new FontConverter().ConvertToInvariantString(f) : Convert.ToString(value, CultureInfo.InvariantCulture));
+                    : value is Font f ? new FontConverter().ConvertToInvariantString(f)
+                    : value is double d ? d.ToString("R", CultureInfo.InvariantCulture) : value is float x ? x.ToString("R", CultureInfo.InvariantCulture)
+                    : Convert.ToString(value, CultureInfo.InvariantCulture));
                 writer.WriteEndElement();
             }
         }

@@ -320,7 +320,10 @@ namespace FarPoint.Win.Spread.CellType
         }
 
         /// <summary>The number without its sign, as the cell shows it.</summary>
-        internal virtual string Digits(double d)
+        internal virtual string Digits(double d) => PlainDigits(d);
+
+        /// <summary>The number alone, without sign or symbols.</summary>
+        internal string PlainDigits(double d)
         {
             if (FractionMode) return Fraction(Math.Abs(d));
             var text = Math.Abs(d).ToString((ShowSeparator ? "N" : "F") + DecimalPlaces, Numbers);
@@ -422,6 +425,30 @@ namespace FarPoint.Win.Spread.CellType
 
         internal override string Negative(string digits) =>
             NegativeFormat.ToString().Contains("Paren") ? "(" + digits + ")" : "-" + digits;
+
+        /// <summary>Where each named negative format puts the amount ({0}) and the symbol ({1}).</summary>
+        private static readonly System.Collections.Generic.Dictionary<CurrencyNegativeFormat, string> negatives = new System.Collections.Generic.Dictionary<CurrencyNegativeFormat, string>
+        {
+            { CurrencyNegativeFormat.ParenthesesSymbolBefore, "({1}{0})" }, { CurrencyNegativeFormat.SignSymbolBefore, "-{1}{0}" },
+            { CurrencyNegativeFormat.SymbolSignBefore, "{1}-{0}" }, { CurrencyNegativeFormat.SymbolBeforeSignAfter, "{1}{0}-" },
+            { CurrencyNegativeFormat.ParenthesesSymbolAfter, "({0}{1})" }, { CurrencyNegativeFormat.SignSymbolAfter, "{0}-{1}" },
+            { CurrencyNegativeFormat.SymbolSignAfter, "{0}{1}-" }, { CurrencyNegativeFormat.SignBeforeSymbolAfter, "-{0}{1}" },
+            { CurrencyNegativeFormat.SignBeforeSpaceSymbolAfter, "-{0} {1}" }, { CurrencyNegativeFormat.SignSymbolSpaceBefore, "-{1} {0}" },
+            { CurrencyNegativeFormat.SymbolSpaceSignBefore, "{1} -{0}" }, { CurrencyNegativeFormat.SymbolSpaceBeforeSignAfter, "{1} {0}-" },
+            { CurrencyNegativeFormat.SpaceSymbolSignAfter, "{0} {1}-" }, { CurrencyNegativeFormat.SignSpaceSymbolAfter, "{0}- {1}" },
+            { CurrencyNegativeFormat.ParenthesesSymbolSpaceBefore, "({1} {0})" }, { CurrencyNegativeFormat.ParenthesesSpaceSymbolAfter, "({0} {1})" },
+        };
+
+        /// <summary>A negative amount as its named format lays out the sign, the amount and the symbol.</summary>
+        internal override string Format(object value)
+        {
+            if (negatives.TryGetValue(NegativeFormat, out var pattern) && !(value is string) && value is IConvertible && !(value is DBNull))
+            {
+                double d = Convert.ToDouble(value, CultureInfo.CurrentCulture);
+                if (d < 0) return string.Format(pattern, PlainDigits(d), Symbol);
+            }
+            return base.Format(value);
+        }
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {

@@ -26,7 +26,7 @@ namespace FarPoint.Win.Spread.Model
         private ReferenceStyle referenceStyle;
 
         /// <summary>The type of the items of a bound list.</summary>
-        public Type ItemType { get; }
+        public Type ItemType { get; private set; }
 
         /// <summary>The model a child model's rows belong under (null for a top model).</summary>
         /// <summary>For a child model: the model, relation and row it hangs under.</summary>
@@ -218,6 +218,14 @@ namespace FarPoint.Win.Spread.Model
         }
 
         public void SetModelDataColumn(int column, int dataColumn) => SetModelDataColumn(column, View?.Table.Columns[dataColumn].ColumnName);
+
+        /// <summary>The child model of a row for a relation named by its name.</summary>
+        public DefaultSheetDataModel GetChildDataModel(int row, string relationName)
+        {
+            for (int i = 0; i < ChildRelationCount; i++)
+                if (GetChildRelation(i) == relationName) return GetChildDataModel(row, i);
+            return null;
+        }
 
         /// <summary>A model of the rows that a relation of the source has under a row.</summary>
         public DefaultSheetDataModel GetChildDataModel(int row, int relationIndex)

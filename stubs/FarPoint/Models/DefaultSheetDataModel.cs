@@ -204,6 +204,12 @@ namespace FarPoint.Win.Spread.Model
                 case DataView view:
                     View = view;
                     break;
+                case System.Collections.IList list:
+                    // A list binds as a table of its items: a row each, a column for a simple item or for each property.
+                    ItemType = ItemType ?? (list.GetType().IsArray ? list.GetType().GetElementType()
+                        : list.GetType().IsGenericType ? list.GetType().GetGenericArguments()[0] : list.Count > 0 ? list[0]?.GetType() : null);
+                    View = ListTable(list, ItemType).DefaultView;
+                    break;
                 default:
                     View = null;
                     break;
