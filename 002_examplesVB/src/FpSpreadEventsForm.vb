@@ -349,7 +349,7 @@ Public Class FpSpreadEventsForm
         ListBox1.Items.Add("ColumnViewportWidthChanged 事件!!")
     End Sub
 
-    Private Sub MenuItem26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
         FpSpread1.AddViewport(0, 0)
         FpSpread1.AddViewport(1, 1)
         Label1.Text = "改变一个列视口的宽度以引发事件。"

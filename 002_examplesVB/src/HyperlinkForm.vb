@@ -22,21 +22,21 @@ Public Class HyperlinkForm
     End Function
 
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
-        LinkCell().Link = "www.fpoint.com"
+        LinkCell().Link = "http://www.example.com"
         FpSpread1.ActiveSheet.Cells(0, 0).Invalidate()
         Label1.Text = "Link = " & LinkCell().Link
     End Sub
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
-        LinkCell().Text = "FarPoint 网站"
+        LinkCell().Text = "Example 网站"
         FpSpread1.ActiveSheet.Cells(0, 0).Invalidate()
         Label1.Text = "Text = " & LinkCell().Text
     End Sub
 
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
-        'Only the first eight characters of the text are the link.
-        LinkCell().Text = "FarPoint 网站"
-        LinkCell().LinkArea = New System.Windows.Forms.LinkArea(0, 8)
+        'Only the first seven characters of the text, "Example", are the link.
+        LinkCell().Text = "Example 网站"
+        LinkCell().LinkArea = New System.Windows.Forms.LinkArea(0, 7)
         FpSpread1.ActiveSheet.Cells(0, 0).Invalidate()
         Label1.Text = "LinkArea = " & LinkCell().LinkArea.ToString()
     End Sub

@@ -50,6 +50,10 @@ Public Class Driver
         Application.DoEvents()
     End Sub
 
+    Public Shared Function Leaves(ByVal sample As Form) As IEnumerable(Of MenuItem)
+        Return Leaves(sample.Menu)
+    End Function
+
     Private Shared Function Leaves(ByVal menu As Menu) As IEnumerable(Of MenuItem)
         Return menu.MenuItems.Cast(Of MenuItem)().SelectMany(Function(item) If(item.MenuItems.Count = 0, {item}, Leaves(item)))
     End Function

@@ -175,6 +175,9 @@ namespace FarPoint.Win.Spread
                 EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), row, column, Spread.EditError.LockedCell));
                 return false;
             }
+            var starting = new EditModeStartingEventArgs();
+            EditModeStarting?.Invoke(this, starting);
+            if (starting.Cancel) return false;
             var cellEditor = sheet.GetStyle(row, column).Editor as IEditor ?? sheet.GetCellType(row, column) ?? plainCell;
             if (cellEditor is BaseCellType cellType)
             {
@@ -298,6 +301,8 @@ namespace FarPoint.Win.Spread
             if (AllowUserFormulas && text.StartsWith("=") && text.Length > 1)
             {
                 cell.Formula = text.Substring(1);
+                UserFormulaEntered?.Invoke(this, new UserFormulaEnteredEventArgs(GetRootWorkbook(), editRow, editColumn));
+                Change?.Invoke(this, new ChangeEventArgs(GetRootWorkbook(), editRow, editColumn));
                 return;
             }
             object value;
@@ -305,7 +310,11 @@ namespace FarPoint.Win.Spread
             catch (Exception e) when (e is FormatException || e is InvalidCastException || e is OverflowException || e is ArgumentException) { value = e; }
             if (value is Exception || !cellEditor.IsValid(value))
                 EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), editRow, editColumn, Spread.EditError.InvalidValue));
-            else cell.Value = value;
+            else
+            {
+                cell.Value = value;
+                Change?.Invoke(this, new ChangeEventArgs(GetRootWorkbook(), editRow, editColumn));
+            }
         }
 
         /// <summary>While editing, Enter and Tab end the edit (Tab moving one cell right), Escape cancels it and F4 opens the sub-editor.</summary>

@@ -255,8 +255,8 @@ namespace FarPoint.Win.Spread
             VerticalScrollBar = new FpScrollBar(vScroll);
             SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.ResizeRedraw | ControlStyles.UserPaint | ControlStyles.SupportsTransparentBackColor, true);
             BackColor = SystemColors.ControlDark;
-            vScroll.ValueChanged += (s, e) => Invalidate();
-            hScroll.ValueChanged += (s, e) => Invalidate();
+            vScroll.ValueChanged += (s, e) => { Invalidate(); Scrolled(); };
+            hScroll.ValueChanged += (s, e) => { Invalidate(); Scrolled(); };
             hover.Tick += (s, e) => ShowTextTip();
             vScroll.Scroll += (s, e) => ShowScrollTip(e, true);
             hScroll.Scroll += (s, e) => ShowScrollTip(e, false);
@@ -521,6 +521,7 @@ namespace FarPoint.Win.Spread
             hScroll.Value = h ? Math.Max(0, Math.Min(hScroll.Value, hScroll.Maximum - hScroll.LargeChange + 1)) : 0;
             var area = new Rectangle(0, top, ClientSize.Width - (v ? vScroll.Width : 0), view);
             var split = rowViewports.Count > 1 ? Math.Min(view, rowViewports[0].Height > 0 ? rowViewports[0].Height : view / 2) : view;
+            rowSplitY = rowViewports.Count > 1 ? area.Y + split : -1;
             // Frozen rows stay under the header; the rest scroll under them.
             int frozenRows = ActiveSheet == null ? 0 : Math.Min(ActiveSheet.FrozenRowCount, ActiveSheet.RowCount), frozenHeight = 0, frozenLast = -1;
             for (int i = 0; i < lines.Count && frozenRows > 0; i++)
@@ -540,12 +541,14 @@ namespace FarPoint.Win.Spread
             for (int c = 0; ActiveSheet != null && c < Math.Min(ActiveSheet.FrozenColumnCount, ActiveSheet.ColumnCount); c++) frozenWidth += ActiveSheet.ShownColumnWidth(c);
             if (frozenWidth > 0) frozenWidth += ActiveSheet.RowHeaderWidth;
             var columnBands = new List<Tuple<int, int, int>> { Tuple.Create(frozenWidth, area.Width - frozenWidth, -hScroll.Value) };
+            columnSplitX = -1;
             if (frozenWidth > 0) columnBands.Add(Tuple.Create(0, Math.Min(frozenWidth, area.Width), 0));
             if (columnViewportLeft.Count > 1 && ActiveSheet != null)
             {
                 int half = columnViewportWidth[0] > 0 ? Math.Min(area.Width, columnViewportWidth[0] + ActiveSheet.RowHeaderWidth) : area.Width / 2, left = ActiveSheet.RowHeaderWidth;
                 for (int c = 0; c < columnViewportLeft[1] && c < ActiveSheet.ColumnCount; c++) left += ActiveSheet.ShownColumnWidth(c);
                 columnBands[0] = Tuple.Create(0, half, -hScroll.Value);
+                columnSplitX = half;
                 columnBands.Add(Tuple.Create(half + 2, area.Width - half - 2, half + 2 - left));
             }
             var placed = new List<Line>();
@@ -1016,7 +1019,9 @@ namespace FarPoint.Win.Spread
             for (int i = leftTab; i < Sheets.Count && HasTabs; i++)
                 if (TabRectangle(i).Contains(e.Location) && e.X < TabStripWidth)
                 {
-                    ActiveSheetIndex = i;
+                    var tab = new SheetTabClickEventArgs(i);
+                    SheetTabClick?.Invoke(this, tab);
+                    if (!tab.Cancel) ActiveSheetIndex = i;
                     return;
                 }
             var lines = PlaceLines();
@@ -1035,6 +1040,7 @@ namespace FarPoint.Win.Spread
                         if (line.Sheet.HasChildRows(line.Row))
                         {
                             line.Sheet.ExpandRow(line.Row, !line.Sheet.IsRowExpanded(line.Row));
+                            Expand?.Invoke(this, new ExpandEventArgs(line.Sheet, line.Row, line.Sheet.IsRowExpanded(line.Row)));
                             return;
                         }
                         if (line.Sheet == ActiveSheet && MoveActiveCell(line.Row, 0))
@@ -1094,6 +1100,7 @@ namespace FarPoint.Win.Spread
             LeaveCell?.Invoke(this, leave);
             if (leave.Cancel) return false;
             sheet.SetActiveCell(row, column);
+            EnterCell?.Invoke(this, new EnterCellEventArgs(GetRootWorkbook(), row, column));
             return true;
         }
 
@@ -1134,6 +1141,8 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseUp(MouseEventArgs e)
         {
             EndDrag(e);
+            if (dragFrom != null && ActiveSheet?.GetSelection(0) != null)
+                SelectionChanged?.Invoke(this, new SelectionChangedEventArgs(GetRootWorkbook(), ActiveSheet.GetSelection(0)));
             dragFrom = null;
             AnnotationUp();
             base.OnMouseUp(e);
@@ -1157,6 +1166,13 @@ namespace FarPoint.Win.Spread
         protected override void OnMouseDoubleClick(MouseEventArgs e)
         {
             base.OnMouseDoubleClick(e);
+            for (int i = leftTab; i < Sheets.Count && HasTabs; i++)
+                if (TabRectangle(i).Contains(e.Location) && e.X < TabStripWidth)
+                {
+                    var tab = new SheetTabDoubleClickEventArgs(i);
+                    SheetTabDoubleClick?.Invoke(this, tab);
+                    if (tab.Cancel) return;
+                }
             if (EditStickyNote(e.Location) || RenameTab(e.Location)) return;
             var cell = CellAt(e.Location);
             if (cell == null || cell.Item1 != ActiveSheet) return;
@@ -1212,8 +1228,12 @@ namespace FarPoint.Win.Spread
             base.OnMouseMove(e);
             if (AnnotationMove(e)) return;
             var cell = CellAt(e.Location);
+            if (Dragging(e)) return;
             if (dragFrom != null && e.Button == MouseButtons.Left && cell != null && cell.Item1 == dragFrom.Item1)
+            {
                 ((BaseSheetSelectionModel)ActiveSheet.Models.Selection).Extend(dragFrom.Item2, dragFrom.Item3, cell.Item2, cell.Item3);
+                SelectionChanging?.Invoke(this, new SelectionChangingEventArgs(GetRootWorkbook(), ActiveSheet.GetSelection(0)));
+            }
             else if (AllowDragDrop && e.Button == MouseButtons.None && OnSelectionBorder(e.Location))
                 Cursor = Cursors.SizeAll;
             else if (e.Button == MouseButtons.None) Cursor = CursorAt(e.Location, cell);

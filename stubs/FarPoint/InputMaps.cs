@@ -135,7 +135,13 @@ namespace FarPoint.Win.Spread
         internal void MoveTo(int row, int column)
         {
             var sheet = ActiveSheet;
-            if (row < 0 || column < 0 || row >= sheet.RowCount || column >= sheet.ColumnCount || !MoveActiveCell(row, column)) return;
+            if (row < 0 || column < 0 || row >= sheet.RowCount || column >= sheet.ColumnCount)
+            {
+                // A move past the sheet's edge raises Advance: onward past the end, back past the start.
+                Advance?.Invoke(this, new AdvanceEventArgs(row >= sheet.RowCount || column >= sheet.ColumnCount));
+                return;
+            }
+            if (!MoveActiveCell(row, column)) return;
             sheet.Models.Selection.SetSelection(row, column, 1, 1);
             Invalidate();
         }

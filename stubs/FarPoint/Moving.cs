@@ -98,11 +98,64 @@ namespace FarPoint.Win.Spread
         /// <summary>The selected block whose corner is being dragged to fill.</summary>
         private CellRange fillFrom;
 
-        /// <summary>Starts dragging a header that may move, or the selection's fill corner; returns whether one started.</summary>
+        /// <summary>The column (Y -1) or row (X -1) whose header edge is being dragged, where the drag began and the size it had.</summary>
+        private Point? resizing;
+        private Point resizeStart;
+        private float resizeSize;
+
+        /// <summary>The bar between the viewports being dragged: the rows' (X -1) or the columns' (Y -1).</summary>
+        private Point? splitDrag;
+        private int rowSplitY = -1, columnSplitX = -1;
+
+        /// <summary>The selected block being dragged by its edge, and the cell the drag began in.</summary>
+        private CellRange dropFrom;
+        private Tuple<SheetView, int, int> dropStart;
+
+        /// <summary>The column whose header's right edge (Y -1), or the row whose header's bottom edge (X -1), lies at a point, where it may be resized.</summary>
+        private Point? ResizeEdge(List<Line> lines, Point p)
+        {
+            var sheet = ActiveSheet;
+            if (sheet == null) return null;
+            if (p.Y >= TitleHeight + GroupBarHeight && p.Y < FixedTop)
+            {
+                int x = sheet.RowHeaderWidth - hScroll.Value;
+                for (int c = 0; c < sheet.ColumnCount; c++)
+                {
+                    x += sheet.ShownColumnWidth(c);
+                    if (Math.Abs(p.X - x) <= 2 && sheet.Columns[c].Resizable && x > sheet.RowHeaderWidth) return new Point(c, -1);
+                }
+                return null;
+            }
+            if (p.X >= sheet.RowHeaderWidth || p.Y < FixedTop) return null;
+            foreach (var line in lines)
+                if (line.Sheet == sheet && line.Row >= 0 && Math.Abs(p.Y - (line.Y + line.Height)) <= 2 && line.Clip.Contains(new Point(p.X, Math.Min(p.Y, line.Y + line.Height - 1))) && sheet.Rows[line.Row].Resizable)
+                    return new Point(-1, line.Row);
+            return null;
+        }
+
+        /// <summary>Starts dragging a header edge, a viewport bar, the selection's edge or fill corner, or a header that may move; returns whether one started.</summary>
         private bool StartDrag(List<Line> lines, MouseEventArgs e)
         {
             var sheet = ActiveSheet;
             if (sheet == null || e.Button != MouseButtons.Left) return false;
+            if (rowSplitY >= 0 && e.Y >= rowSplitY - 1 && e.Y <= rowSplitY + 3)
+            {
+                splitDrag = new Point(-1, e.Y);
+                return true;
+            }
+            if (columnSplitX >= 0 && e.Y >= FixedTop && e.X >= columnSplitX - 1 && e.X <= columnSplitX + 3)
+            {
+                splitDrag = new Point(e.X, -1);
+                return true;
+            }
+            var edge = ResizeEdge(lines, e.Location);
+            if (edge != null)
+            {
+                resizing = edge;
+                resizeStart = e.Location;
+                resizeSize = edge.Value.Y < 0 ? sheet.Columns[edge.Value.X].Width : sheet.Rows[edge.Value.Y].Height;
+                return true;
+            }
             var block = sheet.GetSelection(0);
             if (AllowDragFill && block != null)
             {
@@ -112,6 +165,12 @@ namespace FarPoint.Win.Spread
                     fillFrom = block;
                     return true;
                 }
+            }
+            if (AllowDragDrop && block != null && OnSelectionBorder(e.Location))
+            {
+                dropFrom = block;
+                dropStart = CellAt(e.Location) ?? Tuple.Create(sheet, block.Row, block.Column);
+                return true;
             }
             var header = HeaderAt(lines, e.Location);
             if (header == null || (header.Value.Y < 0 ? !AllowColumnMove && !(sheet.AllowGroup && sheet.GroupBarVisible) : !AllowRowMove)) return false;
@@ -140,12 +199,45 @@ namespace FarPoint.Win.Spread
         private bool EndDrag(MouseEventArgs e)
         {
             var sheet = ActiveSheet;
+            if (resizing != null)
+            {
+                var edge = resizing.Value;
+                resizing = null;
+                if (edge.Y < 0 && sheet.Columns[edge.X].Width != resizeSize) ColumnWidthChanged?.Invoke(this, new ColumnWidthChangedEventArgs(edge.X));
+                if (edge.X < 0 && sheet.Rows[edge.Y].Height != resizeSize) RowHeightChanged?.Invoke(this, new RowHeightChangedEventArgs(edge.Y));
+                return true;
+            }
+            if (splitDrag != null)
+            {
+                bool rows = splitDrag.Value.X < 0;
+                splitDrag = null;
+                if (rows) RowViewportHeightChanged?.Invoke(this, new RowViewportHeightChangedEventArgs(0));
+                else ColumnViewportWidthChanged?.Invoke(this, new ColumnViewportWidthChangedEventArgs(0));
+                return true;
+            }
+            if (dropFrom != null)
+            {
+                var dropped = dropFrom;
+                dropFrom = null;
+                var to = CellAt(e.Location);
+                if (to == null || to.Item1 != sheet || (to.Item2 == dropStart.Item2 && to.Item3 == dropStart.Item3)) return true;
+                int row = Math.Max(0, dropped.Row + to.Item2 - dropStart.Item2), column = Math.Max(0, dropped.Column + to.Item3 - dropStart.Item3);
+                var drop = new DragDropBlockEventArgs(dropped, row, column);
+                DragDropBlock?.Invoke(this, drop);
+                if (drop.Cancel) return true;
+                sheet.MoveRange(dropped.Row, dropped.Column, row, column, dropped.RowCount, dropped.ColumnCount, false);
+                sheet.Models.Selection.SetSelection(row, column, dropped.RowCount, dropped.ColumnCount);
+                return true;
+            }
             if (fillFrom != null)
             {
                 var source = fillFrom;
                 fillFrom = null;
                 var to = CellAt(e.Location);
-                if (to != null && to.Item1 == sheet) Fill(sheet, source, to.Item2, to.Item3);
+                if (to == null || to.Item1 != sheet) return true;
+                var fill = new DragFillBlockEventArgs(source);
+                DragFillBlock?.Invoke(this, fill);
+                if (!fill.Cancel) Fill(sheet, source, to.Item2, to.Item3);
                 return true;
             }
             if (headerDrag == null) return false;
@@ -183,6 +275,49 @@ namespace FarPoint.Win.Spread
             if (AllowUndo)
                 UndoManager.Add(() => Move(sheet, columns, end > start ? end - count + 1 : end, start, count, args.MoveContent));
             return true;
+        }
+
+        /// <summary>While a header edge or a viewport bar is dragged, the column, row or viewport follows the mouse.</summary>
+        private bool Dragging(MouseEventArgs e)
+        {
+            var sheet = ActiveSheet;
+            if (e.Button != MouseButtons.Left || sheet == null) return false;
+            if (resizing != null)
+            {
+                var edge = resizing.Value;
+                float size = Math.Max(1, resizeSize + ((edge.Y < 0 ? e.X - resizeStart.X : e.Y - resizeStart.Y) / sheet.ZoomFactor));
+                if (edge.Y < 0) sheet.Columns[edge.X].Width = size;
+                else sheet.Rows[edge.Y].Height = size;
+                return true;
+            }
+            if (splitDrag != null)
+            {
+                if (splitDrag.Value.X < 0) SetViewportPreferredHeight(0, Math.Max(1, e.Y - FixedTop));
+                else SetViewportPreferredWidth(0, Math.Max(1, e.X - sheet.RowHeaderWidth));
+                return true;
+            }
+            return false;
+        }
+
+        private int lastTop, lastLeft;
+
+        /// <summary>A scroll that brings another row to the top, or another column to the left, raises TopChange or LeftChange.</summary>
+        private void Scrolled()
+        {
+            var sheet = ActiveSheet;
+            if (sheet == null) return;
+            int top = 0;
+            foreach (var line in LayLines())
+                if (line.Sheet == sheet && line.Row >= 0 && line.Y + line.Height - vScroll.Value > FixedTop)
+                {
+                    top = line.Row;
+                    break;
+                }
+            int left = GetViewportLeftColumn(0), oldTop = lastTop, oldLeft = lastLeft;
+            lastTop = top;
+            lastLeft = left;
+            if (top != oldTop) TopChange?.Invoke(this, new TopChangeEventArgs(oldTop, top));
+            if (left != oldLeft) LeftChange?.Invoke(this, new LeftChangeEventArgs(oldLeft, left));
         }
 
         /// <summary>The header of the same kind as the dragged one level with a point that left the header band.</summary>

@@ -1130,7 +1130,11 @@ namespace FarPoint.Win.Spread
             var d = Models.Data as DefaultSheetDataModel;
             if (d?.View == null || relationIndex >= d.ChildRelationCount) return null;
             child = new SheetView { parentView = this, SheetName = d.GetChildRelation(relationIndex), ParentRelationName = d.GetChildRelation(relationIndex), ParentRowIndex = row };
-            ((DefaultSheetDataModel)child.Models.Data).DataSource = d.GetChildRows(row, relationIndex);
+            var childModel = (DefaultSheetDataModel)child.Models.Data;
+            childModel.DataSource = d.GetChildRows(row, relationIndex);
+            childModel.Parent = d;
+            childModel.ParentRelationName = d.GetChildRelation(relationIndex);
+            childModel.ParentRowIndex = row;
             childViews[(row, relationIndex)] = child;
             Owner?.OnChildViewCreated(new ChildViewCreatedEventArgs(child));
             return child;

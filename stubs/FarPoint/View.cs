@@ -93,12 +93,15 @@ namespace FarPoint.Win.Spread
             var sheet = ActiveSheet;
             CursorType area;
             if (sheet == null) return Cursor;
-            if (HasTabs && p.Y >= ClientSize.Height - BottomBar && p.X < TabStripWidth) area = CursorType.TabStrip;
+            var edge = ResizeEdge(PlaceLines(), p);
+            if (edge != null) area = edge.Value.Y < 0 ? CursorType.ColumnResize : CursorType.RowResize;
+            else if (HasTabs && p.Y >= ClientSize.Height - BottomBar && p.X < TabStripWidth) area = CursorType.TabStrip;
             else if (p.Y >= TitleHeight + GroupBarHeight && p.Y < FixedTop) area = p.X < sheet.RowHeaderWidth ? CursorType.Corner : CursorType.ColumnHeader;
             else if (cell == null) area = p.X < sheet.RowHeaderWidth ? CursorType.RowHeader : CursorType.GrayArea;
             else if (cell.Item1.Protect && cell.Item1.GetStyle(cell.Item2, cell.Item3).Locked) area = CursorType.LockedCell;
             else area = CursorType.Normal;
-            return cursors.TryGetValue(area, out var cursor) ? cursor : cursors.TryGetValue(CursorType.OtherCursor, out cursor) ? cursor : Cursors.Default;
+            return cursors.TryGetValue(area, out var cursor) ? cursor : area == CursorType.ColumnResize ? Cursors.VSplit : area == CursorType.RowResize ? Cursors.HSplit
+                : cursors.TryGetValue(CursorType.OtherCursor, out cursor) ? cursor : Cursors.Default;
         }
 
         /// <summary>Scrolls so that a row stands at the top, middle or bottom of the cell area (Nearest: just in view).</summary>

@@ -55,6 +55,7 @@ namespace FarPoint.Win.Spread.CellType
 
         public virtual void StartEditing(EventArgs e, bool selectAll, bool autoClipboard)
         {
+            if (Editor == null) return;
             if (selectAll) Editor.SelectAll();
             else Editor.Select(Editor.TextLength, 0);
         }
@@ -190,13 +191,12 @@ namespace FarPoint.Win.Spread.CellType
         /// <summary>Whether negative numbers show in red.</summary>
         public bool NegativeRed { get; set; }
 
-        /// <summary>Whether the text last typed into a cell of the type was a formula (it began with =).</summary>
-        public bool IsFormulaValue { get; private set; }
+        /// <summary>Whether the text last typed into a cell of the type is a formula (it begins with =).</summary>
+        public bool IsFormulaValue => Editor?.Text.StartsWith("=") ?? false;
 
         /// <summary>Typed text that reads as a number becomes one, and with IsDateFormat a date; other text stays text.</summary>
         internal override object Parse(string text)
         {
-            IsFormulaValue = text.StartsWith("=");
             if (double.TryParse(text, NumberStyles.Float | NumberStyles.AllowThousands, CultureInfo.CurrentCulture, out var d)) return d;
             if (IsDateFormat && DateTime.TryParse(text, (IFormatProvider)DateTimeFormat ?? CultureInfo.CurrentCulture, DateTimeStyles.None, out var date)) return date;
             return base.Parse(text);

@@ -68,9 +68,6 @@ namespace FarPoint.Win.Spread.Model
             if (rows) for (int i = 0; i < unboundRows.Count; i++) unboundRows[i] = map(unboundRows[i]) ?? -1;
             unboundRows.RemoveAll(u => u < 0);
             Move(rows, at, count, map);
-            OnChanged(new SheetDataModelEventArgs(rows ? at : -1, rows ? -1 : at, rows ? Math.Abs(count) : -1, rows ? -1 : Math.Abs(count),
-                rows ? (count > 0 ? SheetDataModelEventType.RowsAdded : SheetDataModelEventType.RowsRemoved)
-                     : (count > 0 ? SheetDataModelEventType.ColumnsAdded : SheetDataModelEventType.ColumnsRemoved)));
         }
 
         /// <summary>Adds count rows that belong to no row of the bound source at a row (in an unbound model, plain rows).</summary>
@@ -470,6 +467,7 @@ namespace FarPoint.Win.Spread.Model
         int ChildRelationCount { get; }
         string GetChildRelation(int index);
         DefaultSheetDataModel GetChildDataModel(int row, int relationIndex);
+        DefaultSheetDataModel GetChildDataModel(int row, string relationName);
         IChildModelSupport Parent { get; set; }
         string ParentRelationName { get; set; }
         int ParentRowIndex { get; set; }

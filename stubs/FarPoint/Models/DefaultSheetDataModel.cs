@@ -384,7 +384,9 @@ namespace FarPoint.Win.Spread.Model
             else if (delta < 0)
                 for (int i = System.Math.Min(at - delta, View.Count) - 1; i >= at; i--) View[i].Delete();
             else extraRows += delta;
-            OnChanged(new SheetDataModelEventArgs(-1, -1, -1, -1, SheetDataModelEventType.ModelChanged));
+            OnChanged(new SheetDataModelEventArgs(rows ? at : -1, rows ? -1 : at, rows ? System.Math.Abs(delta) : -1, rows ? -1 : System.Math.Abs(delta),
+                rows ? (delta > 0 ? SheetDataModelEventType.RowsAdded : SheetDataModelEventType.RowsRemoved)
+                     : (delta > 0 ? SheetDataModelEventType.ColumnsAdded : SheetDataModelEventType.ColumnsRemoved)));
         }
     }
 }
