@@ -18,7 +18,7 @@ Public Class InputMapForm
 
     Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Dim action As Object = FpSpread1.GetInputMap(InputMapMode.WhenAncestorOfFocused).Get(New Keystroke(Keys.Enter, Keys.None))
-        Label1.Text = "Enter = " & CStr(action)
+        Label1.Text = "Enter = " & action.ToString()
     End Sub
 
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click

@@ -313,43 +313,80 @@ namespace FarPoint.Win.Spread.Model
         }
 
         /// <summary>Whether formulas that refer to themselves are worked round MaximumIterations times.</summary>
-        public bool Iteration { get; set; }
-        public int MaximumIterations { get; set; } = 1;
-        public double MaximumChange { get; set; } = 0.001;
+        public bool Iteration { get => iteration; set { iteration = value; rounds = null; } }
+        public int MaximumIterations { get => maximumIterations; set { maximumIterations = value; rounds = null; } }
+        public double MaximumChange { get => maximumChange; set { maximumChange = value; rounds = null; } }
+        private bool iteration;
+        private int maximumIterations = 1;
+        private double maximumChange = 0.001;
 
         public void Recalculate() => RecalculateAll();
 
         public void RecalculateAll()
         {
             calculated.Clear();
-            iterated.Clear();
             OnChanged(new SheetDataModelEventArgs(-1, -1, -1, -1, SheetDataModelEventType.ModelUpdated));
         }
 
         /// <summary>
         /// A formula cell's value: worked out now (or, with AutoCalculation off, as last worked out).
-        /// With Iteration, a cell its own formula comes back to stands for its last round's value,
-        /// and the formula is worked round up to MaximumIterations times.
+        /// With Iteration, every formula is worked out in rounds, in row order, each round reading
+        /// the others' latest values (0 before their first), up to MaximumIterations rounds or until
+        /// no value moves by MaximumChange or more; the rounds' results stand until a cell changes.
         /// </summary>
         private object Computed(int row, int column, string formula)
         {
             var cell = (row, column);
             if (!autoCalculation && calculated.TryGetValue(cell, out var kept)) return kept;
-            if (computing.Contains(cell)) return Iteration ? (iterated.TryGetValue(cell, out var last) ? last : 0.0) : "#REF!";
-            object value = null;
-            int rounds = Iteration ? Math.Max(1, MaximumIterations) : 1;
-            for (int i = 0; i < rounds; i++)
+            object value;
+            if (Iteration)
             {
+                if (iterating) return iterated.TryGetValue(cell, out var latest) ? latest : 0.0;
+                if (rounds == null) Iterate();
+                value = rounds.TryGetValue(cell, out var result) ? result : null;
+            }
+            else
+            {
+                if (computing.Contains(cell)) return "#REF!";
                 computing.Add(cell);
                 try { value = Evaluator.Evaluate(Sheet, row, column, formula); }
                 finally { computing.Remove(cell); }
-                bool settled = iterated.TryGetValue(cell, out var before) && before is double b && value is double v && Math.Abs(v - b) < MaximumChange;
-                iterated[cell] = value;
-                if (settled) break;
             }
-            if (!Iteration) iterated.Remove(cell);
             if (!autoCalculation) calculated[cell] = value;
             return value;
+        }
+
+        /// <summary>The results of the last iteration, until a cell changes; whether one is running.</summary>
+        private Dictionary<(int, int), object> rounds;
+        private bool iterating;
+
+        private void Iterate()
+        {
+            iterated.Clear();
+            iterating = true;
+            try
+            {
+                var cells = formulas.Keys.OrderBy(k => k.Item1).ThenBy(k => k.Item2).ToList();
+                for (int round = 0; round < Math.Max(1, MaximumIterations); round++)
+                {
+                    bool settled = round > 0;
+                    foreach (var cell in cells)
+                    {
+                        var value = Evaluator.Evaluate(Sheet, cell.Item1, cell.Item2, (string)formulas[cell]);
+                        if (!(iterated.TryGetValue(cell, out var before) && before is double b && value is double v && Math.Abs(v - b) < MaximumChange)) settled = false;
+                        iterated[cell] = value;
+                    }
+                    if (settled) break;
+                }
+            }
+            finally { iterating = false; }
+            rounds = new Dictionary<(int, int), object>(iterated);
+        }
+
+        protected override void OnChanged(SheetDataModelEventArgs e)
+        {
+            rounds = null;
+            base.OnChanged(e);
         }
 
         // ---- Serialization ----
