@@ -90,6 +90,10 @@ namespace FarPoint.Win.Spread
                     map.Put(new Keystroke(Keys.Left, Keys.None), SpreadActions.MoveToPreviousColumn);
                     map.Put(new Keystroke(Keys.Right, Keys.None), SpreadActions.MoveToNextColumn);
                     map.Put(new Keystroke(Keys.Enter, Keys.None), SpreadActions.MoveToNextRow);
+                }
+                else
+                {
+                    // Tab and Shift+Tab move within the sheet wherever the focus is in the grid.
                     map.Put(new Keystroke(Keys.Tab, Keys.None), SpreadActions.MoveToNextColumnWrap);
                     map.Put(new Keystroke(Keys.Tab, Keys.Shift), SpreadActions.MoveToPreviousColumnWrap);
                 }
@@ -113,7 +117,9 @@ namespace FarPoint.Win.Spread
             foreach (var mode in order)
                 if (GetInputMap(mode).TryGet(keyData, out var found) && found is SpreadAction action && ActiveSheet != null)
                 {
-                    if (action != SpreadActions.None && action != SpreadActions.ShowSubEditor && EditMode) EndEdit(true);
+                    // None leaves the key to the form (Tab then moves the focus on).
+                    if (action == SpreadActions.None) return base.ProcessCmdKey(ref msg, keyData);
+                    if (action != SpreadActions.ShowSubEditor && EditMode) EndEdit(true);
                     action.Perform(this);
                     return true;
                 }

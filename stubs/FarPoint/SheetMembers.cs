@@ -71,8 +71,8 @@ namespace FarPoint.Win.Spread
         /// <summary>The named style (of the sheet's NamedStyles) that is the corner's style.</summary>
         public string SheetCornerStyleName
         {
-            get => (SheetCornerStyle as NamedStyle)?.Name;
-            set => SheetCornerStyle = NamedStyles[value];
+            get => (SheetCornerStyle as NamedStyle)?.Name ?? "CornerDefault";
+            set => SheetCornerStyle = NamedStyles[value] ?? NamedStyleCollection.DefaultStyles[value];
         }
 
         /// <summary>What a column's or row's header shows where nothing is set there: its letters or number.</summary>

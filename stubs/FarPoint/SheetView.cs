@@ -211,8 +211,8 @@ namespace FarPoint.Win.Spread
         /// <summary>The style under every header cell's own.</summary>
         public StyleInfo DefaultStyle { get => defaultStyle; set { defaultStyle = value ?? new StyleInfo(); sheet.Invalidate(); } }
 
-        /// <summary>The named style (of the sheet's NamedStyles) that is the default style.</summary>
-        public string DefaultStyleName { get => (DefaultStyle as NamedStyle)?.Name; set => DefaultStyle = sheet.NamedStyles[value]; }
+        /// <summary>The named style (of the sheet's NamedStyles) that is the default style; the band's own default style is ColumnHeaderDefault.</summary>
+        public string DefaultStyleName { get => (DefaultStyle as NamedStyle)?.Name ?? "ColumnHeaderDefault"; set => DefaultStyle = sheet.NamedStyles[value] ?? NamedStyleCollection.DefaultStyles[value]; }
 
         /// <summary>The lines between the band's cells; none set leaves its cells' own edges.</summary>
         public GridLine HorizontalGridLine { get; set; }
@@ -258,7 +258,7 @@ namespace FarPoint.Win.Spread
         }
         private StyleInfo defaultStyle = new StyleInfo();
         public StyleInfo DefaultStyle { get => defaultStyle; set { defaultStyle = value ?? new StyleInfo(); sheet.Invalidate(); } }
-        public string DefaultStyleName { get => (DefaultStyle as NamedStyle)?.Name; set => DefaultStyle = sheet.NamedStyles[value]; }
+        public string DefaultStyleName { get => (DefaultStyle as NamedStyle)?.Name ?? "RowHeaderDefault"; set => DefaultStyle = sheet.NamedStyles[value] ?? NamedStyleCollection.DefaultStyles[value]; }
 
         /// <summary>The lines between the band's cells; none set leaves its cells' own edges.</summary>
         public GridLine HorizontalGridLine { get; set; }
@@ -505,8 +505,8 @@ namespace FarPoint.Win.Spread
             }
         }
 
-        /// <summary>The named style that is the default style.</summary>
-        public string DefaultStyleName { get => (DefaultStyle as NamedStyle)?.Name; set => DefaultStyle = NamedStyles[value]; }
+        /// <summary>The named style that is the default style; the sheet's own default style is DataAreaDefault.</summary>
+        public string DefaultStyleName { get => (DefaultStyle as NamedStyle)?.Name ?? "DataAreaDefault"; set => DefaultStyle = NamedStyles[value] ?? NamedStyleCollection.DefaultStyles[value]; }
         public AlternatingRows AlternatingRows { get; private set; }
         private NamedStyleCollection namedStyles;
 

@@ -155,6 +155,17 @@ namespace FarPoint.Win.Spread
         /// <summary>Reads what Serialize wrote from the element the reader stands on.</summary>
         public bool Deserialize(System.Xml.XmlReader reader) => XmlState.Read(reader, this);
 
+        /// <summary>Two styles of the same kind are equal when each setting is the same.</summary>
+        public override bool Equals(object obj) =>
+            obj is StyleInfo o && o.GetType() == GetType() && o.backColor == backColor && o.foreColor == foreColor && Equals(o.font, font) && o.renderer == renderer
+            && o.cellType == cellType && o.border == border && o.editor == editor && o.formatter == formatter && o.horizontalAlignment == horizontalAlignment
+            && o.verticalAlignment == verticalAlignment && o.noteStyle == noteStyle && o.parent == parent && o.locked == locked;
+
+        public override int GetHashCode() => (backColor.GetHashCode() * 397 ^ foreColor.GetHashCode()) * 397 ^ (parent?.GetHashCode() ?? 0);
+
+        public static bool operator ==(StyleInfo a, StyleInfo b) => ReferenceEquals(a, b) || (!ReferenceEquals(a, null) && a.Equals(b));
+        public static bool operator !=(StyleInfo a, StyleInfo b) => !(a == b);
+
         /// <summary>Whether nothing is set.</summary>
         internal bool IsEmpty => BackColor.IsEmpty && ForeColor.IsEmpty && Font == null && Renderer == null && CellType == null && Border == null && Editor == null
             && Formatter == null && locked == null && Parent == null && HorizontalAlignment == CellHorizontalAlignment.General && VerticalAlignment == CellVerticalAlignment.General && NoteStyle == NoteStyle.Default;
@@ -295,6 +306,8 @@ namespace FarPoint.Win.Spread
 
         public string Name { get; set; }
         public override string ToString() => Name;
+        public override bool Equals(object obj) => base.Equals(obj) && ((NamedStyle)obj).Name == Name;
+        public override int GetHashCode() => base.GetHashCode() ^ (Name?.GetHashCode() ?? 0);
     }
 
     public delegate void NamedStyleCollectionEventHandler(object sender, NamedStyleCollectionEventArgs e);
