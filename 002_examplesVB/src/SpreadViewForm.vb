@@ -31,7 +31,7 @@ Public Class SpreadViewForm
         MenuItem8.Checked = Not MenuItem8.Checked
     End Sub
 
-    Private Sub FpSpread1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub FpSpread1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FpSpread1.MouseMove
         Dim spreadView As FarPoint.Win.Spread.SpreadView = FpSpread1.GetRootWorkbook
         If MenuItem8.Checked = True Then
             ' Viewport indices 0, 0 with the mouse position give the cell under the pointer. One

@@ -75,6 +75,12 @@ Public Class Driver
         Return New MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width \ 2, cell.Y + cell.Height \ 2, 0)
     End Function
 
+    ''' <summary>Presses a key on the grid, as the form hands it on before the focused control.</summary>
+    Public Shared Sub PressKey(ByVal grid As FpSpread, ByVal key As Keys)
+        GetType(FpSpread).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, New Object() {New Message(), key})
+        Application.DoEvents()
+    End Sub
+
     Public Shared Sub ClickCell(ByVal spread As FpSpread, ByVal row As Integer, ByVal column As Integer)
         Raise(spread, "OnMouseDown", At(spread, row, column))
         Raise(spread, "OnMouseUp", At(spread, row, column))

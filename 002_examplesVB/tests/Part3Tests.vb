@@ -8,11 +8,6 @@ Imports examplesVB
 Public Class Part3Tests
     Inherits Driver
 
-    Private Shared Sub PressKey(ByVal grid As FpSpread, ByVal key As Keys)
-        GetType(FpSpread).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, New Object() {New Message(), key})
-        Application.DoEvents()
-    End Sub
-
     Private Shared Sub Drag(ByVal grid As FpSpread, ByVal from As Point, ByVal [to] As Point)
         Raise(grid, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, from.X, from.Y, 0))
         Raise(grid, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, [to].X, [to].Y, 0))

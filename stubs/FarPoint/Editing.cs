@@ -335,20 +335,22 @@ namespace FarPoint.Win.Spread
                     EndEdit(false);
                     return true;
                 case Keys.F4:
-                    return OpenActiveSubEditor();
+                    return OpenActiveSubEditor(true);
                 default:
                     return false;
             }
         }
 
-        /// <summary>Opens the active cell's sub-editor, ending its edit first; false where its type has none.</summary>
-        internal bool OpenActiveSubEditor()
+        /// <summary>Opens the active cell's sub-editor (from a key, a date cell's calendar where it has none), ending its edit first; false where its type has none.</summary>
+        internal bool OpenActiveSubEditor(bool calendar = false)
         {
             var sheet = ActiveSheet;
             if (sheet == null || sheet.OperationMode == OperationMode.ReadOnly) return false;
-            if (!(sheet.GetCellType(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is EditBaseCellType edit) || edit.SubEditor == null) return false;
+            if (!(sheet.GetCellType(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is EditBaseCellType edit)) return false;
+            var sub = edit.SubEditor ?? (calendar && edit is DateTimeCellType ? new DateTimeCellType.Calendar() : null);
+            if (sub == null) return false;
             if (editor != null) EndEdit(true);
-            OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, GetCellRectangle(0, 0, sheet.ActiveRowIndex, sheet.ActiveColumnIndex), edit.SubEditor);
+            OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, GetCellRectangle(0, 0, sheet.ActiveRowIndex, sheet.ActiveColumnIndex), sub);
             return true;
         }
 
@@ -614,7 +616,7 @@ namespace FarPoint.Win.Spread
             base.OnKeyDown(e);
             var sheet = ActiveSheet;
             if (e.KeyCode == Keys.F2 && editor == null) StartEdit(null);
-            if (e.KeyCode == Keys.F4) OpenActiveSubEditor();
+            if (e.KeyCode == Keys.F4) OpenActiveSubEditor(true);
         }
     }
 }

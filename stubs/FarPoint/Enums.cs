@@ -66,8 +66,8 @@ namespace FarPoint.Win.Spread
     /// <summary>Whether the sheet follows a scroll bar's thumb while it is dragged; the stand-in always does.</summary>
     public enum ScrollBarTrackPolicy { Off, Horizontal, Vertical, Both }
 
-    /// <summary>What of a selected block is drawn; the stand-in draws selections as its renderer says.</summary>
-    public enum SelectionBlockOptions { None, Cells, Rows, Columns, Sheet }
+    /// <summary>Which blocks a user may select with the mouse: cells by dragging, rows, columns or the whole sheet by their headers.</summary>
+    [System.Flags] public enum SelectionBlockOptions { None = 0, Cells = 1, Rows = 2, Columns = 4, Sheet = 8 }
 
     /// <summary>Where a cell brought into view stands across the viewport.</summary>
     public enum HorizontalPosition { Left, Center, Right, Nearest }

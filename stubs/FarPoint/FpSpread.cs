@@ -255,11 +255,11 @@ namespace FarPoint.Win.Spread
             VerticalScrollBar = new FpScrollBar(vScroll);
             SetStyle(ControlStyles.AllPaintingInWmPaint | ControlStyles.OptimizedDoubleBuffer | ControlStyles.ResizeRedraw | ControlStyles.UserPaint | ControlStyles.SupportsTransparentBackColor, true);
             BackColor = SystemColors.ControlDark;
-            vScroll.ValueChanged += (s, e) => { Invalidate(); Scrolled(); };
-            hScroll.ValueChanged += (s, e) => { Invalidate(); Scrolled(); };
+            vScroll.ValueChanged += (s, e) => ScrollMoved(vScroll);
+            hScroll.ValueChanged += (s, e) => ScrollMoved(hScroll);
             hover.Tick += (s, e) => ShowTextTip();
-            vScroll.Scroll += (s, e) => ShowScrollTip(e, true);
-            hScroll.Scroll += (s, e) => ShowScrollTip(e, false);
+            vScroll.Scroll += (s, e) => { ShowScrollTip(e, true); Track(e, ScrollBarTrackPolicy.Vertical); };
+            hScroll.Scroll += (s, e) => { ShowScrollTip(e, false); Track(e, ScrollBarTrackPolicy.Horizontal); };
             Controls.Add(scrollTip);
             Controls.Add(vScroll);
             Controls.Add(hScroll);
@@ -359,8 +359,9 @@ namespace FarPoint.Win.Spread
 
         /// <summary>Which scroll bars show a tip while dragged: the vertical one the top row (as the active sheet's ScrollingContentInfo says), the horizontal one the left column.</summary>
         public ScrollTipPolicy ScrollTipPolicy { get; set; }
-        public ScrollBarTrackPolicy ScrollBarTrackPolicy { get; set; }
-        public SelectionBlockOptions SelectionBlockOptions { get; set; }
+        /// <summary>Which scroll bars move the cells while their thumb is dragged; the others move them when it is let go.</summary>
+        public ScrollBarTrackPolicy ScrollBarTrackPolicy { get; set; } = ScrollBarTrackPolicy.Both;
+        public SelectionBlockOptions SelectionBlockOptions { get; set; } = SelectionBlockOptions.Cells | SelectionBlockOptions.Rows | SelectionBlockOptions.Columns | SelectionBlockOptions.Sheet;
 
         /// <summary>Whether the tab strip offers a tab that adds a sheet; the stand-in offers none.</summary>
         public bool TabStripInsertTab { get; set; }
@@ -380,8 +381,10 @@ namespace FarPoint.Win.Spread
         public FpScrollBar HorizontalScrollBar { get; }
         public FpScrollBar VerticalScrollBar { get; }
         public TextTipPolicy TextTipPolicy { get; set; }
-        public ScrollBarPolicy HorizontalScrollBarPolicy { get; set; }
-        public ScrollBarPolicy VerticalScrollBarPolicy { get; set; }
+        private ScrollBarPolicy horizontalPolicy, verticalPolicy;
+        /// <summary>When each scroll bar shows; the bars are laid out again at once.</summary>
+        public ScrollBarPolicy HorizontalScrollBarPolicy { get => horizontalPolicy; set { horizontalPolicy = value; Invalidate(); } }
+        public ScrollBarPolicy VerticalScrollBarPolicy { get => verticalPolicy; set { verticalPolicy = value; Invalidate(); } }
         public SplitBoxPolicy ColumnSplitBoxPolicy { get; set; }
         public SplitBoxPolicy RowSplitBoxPolicy { get; set; }
         public IFocusIndicatorRenderer FocusRenderer { get; set; }
@@ -1043,7 +1046,7 @@ namespace FarPoint.Win.Spread
                             Expand?.Invoke(this, new ExpandEventArgs(line.Sheet, line.Row, line.Sheet.IsRowExpanded(line.Row)));
                             return;
                         }
-                        if (line.Sheet == ActiveSheet && MoveActiveCell(line.Row, 0))
+                        if (line.Sheet == ActiveSheet && Allows(SelectionBlockOptions.Rows) && MoveActiveCell(line.Row, 0))
                         {
                             // A click on a row header selects the row (Shift extends the selection from the active row).
                             var rows = (ModifierKeys & Keys.Shift) != 0 ? ActiveSheet.GetSelection(0) : null;
@@ -1086,8 +1089,10 @@ namespace FarPoint.Win.Spread
             if (StartEditor(ActiveSheet, cell.Item2, cell.Item3, e.Location)) return;
             // In permanent edit mode the cell clicked is edited at once.
             if (EditModePermanent) StartEdit(null);
-            else dragFrom = cell;
+            else if (Allows(SelectionBlockOptions.Cells)) dragFrom = cell;
         }
+
+        private bool Allows(SelectionBlockOptions block) => (SelectionBlockOptions & block) != 0;
 
         public event LeaveCellEventHandler LeaveCell;
 
@@ -1114,6 +1119,8 @@ namespace FarPoint.Win.Spread
                 int row = 0;
                 for (int y = line.Y + sheet.Zoom(sheet.ColumnHeader.Axis.GetSize(0)); row < sheet.ColumnHeader.RowCount - 1 && e.Y >= y; y += sheet.Zoom(sheet.ColumnHeader.Axis.GetSize(++row))) { }
                 int x = line.X + sheet.RowHeaderWidth;
+                // A click on the corner selects the whole sheet.
+                if (e.X < x && sheet == ActiveSheet && e.Button == MouseButtons.Left && Allows(SelectionBlockOptions.Sheet)) sheet.Models.Selection.SetSelection(0, 0, sheet.RowCount, sheet.ColumnCount);
                 for (int c = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++)
                     if (e.X >= x && e.X < x + sheet.ShownColumnWidth(c))
                     {
@@ -1122,7 +1129,7 @@ namespace FarPoint.Win.Spread
                         if (args.Cancel || e.Button != MouseButtons.Left) return;
                         if (sheet.AutoFilters(c) && e.X >= x + sheet.ShownColumnWidth(c) - 16) OpenFilterList(sheet, c, new Rectangle(x, line.Y, sheet.ShownColumnWidth(c), FixedTop));
                         else if (sheet.Columns[c].AllowAutoSort && (sheet.ColumnHeader.AutoSortIndex < 0 || row == sheet.ColumnHeader.AutoSortRow)) AutoSort(sheet, c);
-                        else if (sheet == ActiveSheet && row == sheet.ColumnHeader.RowCount - 1)
+                        else if (sheet == ActiveSheet && row == sheet.ColumnHeader.RowCount - 1 && Allows(SelectionBlockOptions.Columns))
                         {
                             // A click on a column heading selects the column (Shift extends the selection from the active column).
                             var columns = (ModifierKeys & Keys.Shift) != 0 ? sheet.GetSelection(0) : null;
@@ -1286,6 +1293,30 @@ namespace FarPoint.Win.Spread
             }
             lines.Add(current);
             return string.Join("\n", lines);
+        }
+
+        /// <summary>Whether a thumb is being dragged on a bar that ScrollBarTrackPolicy leaves out.</summary>
+        private bool thumbHeld;
+
+        /// <summary>
+        /// The cells follow a scroll bar's value, but while the user holds the bar that is decided
+        /// after its Scroll event (which Mono raises after the value has changed): not while a thumb
+        /// that the track policy leaves out is dragged.
+        /// </summary>
+        private void ScrollMoved(ScrollBar bar)
+        {
+            if (bar.Capture && IsHandleCreated) BeginInvoke((Action)(() => { if (!thumbHeld) { Invalidate(); Scrolled(); } }));
+            else { Invalidate(); Scrolled(); }
+        }
+
+        private void Track(ScrollEventArgs e, ScrollBarTrackPolicy bar)
+        {
+            thumbHeld = e.Type == ScrollEventType.ThumbTrack && ScrollBarTrackPolicy != bar && ScrollBarTrackPolicy != ScrollBarTrackPolicy.Both;
+            if (e.Type == ScrollEventType.ThumbPosition || e.Type == ScrollEventType.EndScroll)
+            {
+                Invalidate();
+                Scrolled();
+            }
         }
 
         /// <summary>The tip beside a scroll bar's thumb while it is dragged.</summary>

@@ -38,7 +38,7 @@ namespace FarPoint.Win.Spread
         public static readonly object MoveToNextRowFirstColumn = new SpreadAction("MoveToNextRowFirstColumn", s => s.MoveTo(s.ActiveSheet.ActiveRowIndex + 1, 0));
         public static readonly object ClearCell = new SpreadAction("ClearCell", s => s.ActiveSheet.Cells[s.ActiveSheet.ActiveRowIndex, s.ActiveSheet.ActiveColumnIndex].Value = null);
         public static readonly object DateTimeNow = new SpreadAction("DateTimeNow", s => s.ActiveSheet.Cells[s.ActiveSheet.ActiveRowIndex, s.ActiveSheet.ActiveColumnIndex].Value = DateTime.Now);
-        public static readonly object ShowSubEditor = new SpreadAction("ShowSubEditor", s => s.OpenActiveSubEditor());
+        public static readonly object ShowSubEditor = new SpreadAction("ShowSubEditor", s => s.OpenActiveSubEditor(true));
         public static readonly object StartEditing = new SpreadAction("StartEditing", s => s.StartCellEditing(EventArgs.Empty, false));
         public static readonly object StopEditing = new SpreadAction("StopEditing", s => s.StopCellEditing());
     }

@@ -1152,7 +1152,7 @@ namespace FarPoint.Win.Spread
     }
 
     /// <summary>The sheets of a grid.</summary>
-    public class SheetViewCollection : IEnumerable
+    public class SheetViewCollection : ICollection
     {
         private readonly FpSpread owner;
         private readonly List<SheetView> sheets = new List<SheetView>();
@@ -1217,6 +1217,9 @@ namespace FarPoint.Win.Spread
         public bool Contains(SheetView sheet) => sheets.Contains(sheet);
         public int IndexOf(SheetView sheet) => sheets.IndexOf(sheet);
         public void CopyTo(SheetView[] array, int index) => sheets.CopyTo(array, index);
+        void ICollection.CopyTo(Array array, int index) => ((ICollection)sheets).CopyTo(array, index);
+        bool ICollection.IsSynchronized => false;
+        object ICollection.SyncRoot => this;
 
         /// <summary>The sheet of that name, or null.</summary>
         public SheetView Find(string name) => sheets.Find(s => s.SheetName == name);

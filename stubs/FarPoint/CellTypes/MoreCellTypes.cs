@@ -175,6 +175,32 @@ namespace FarPoint.Win.Spread.CellType
 
         private string calendarOk, calendarCancel;
 
+        /// <summary>The drop-down calendar the cell opens when it has no sub-editor of its own: the day picked goes into the cell.</summary>
+        internal sealed class Calendar : ISubEditor
+        {
+            private readonly MonthCalendar calendar = new MonthCalendar { MaxSelectionCount = 1 };
+            private DateTime picked;
+
+            public Calendar() => calendar.DateSelected += (s, e) =>
+            {
+                picked = e.Start.Date + picked.TimeOfDay;
+                ValueChanged?.Invoke(this, e);
+                CloseUp?.Invoke(this, e);
+            };
+
+            public event EventHandler CloseUp, ValueChanged;
+            public Point GetLocation(Rectangle rect) => Point.Empty;
+            public Size GetPreferredSize() => calendar.SingleMonthSize;
+            public Control GetSubEditorControl() => calendar;
+            public object GetValue() => picked;
+
+            public void SetValue(object value)
+            {
+                picked = value is DateTime d ? d : DateTime.Today;
+                calendar.SetDate(picked);
+            }
+        }
+
         /// <summary>The culture's date texts with the cell type's own put in.</summary>
         private DateTimeFormatInfo Texts
         {
