@@ -1,16 +1,17 @@
 -- Sample data for the parts that read Patients2000.mdb (see shared/PLAN.md, "Data").
 -- The Jet stand-in (stubs/Jet) builds an SQLite file from this script on first use.
 -- Tables and columns are those that the parts' SQL and code read (Patients and Appointment are
--- joined on LName and share HospNo); the rows are plain made-up data.
-CREATE TABLE Patients (HospNo INT PRIMARY KEY, LName TEXT, FName TEXT, Address TEXT, City TEXT, State TEXT, Zip TEXT, Phone TEXT, DOB DATETIME);
-INSERT INTO Patients VALUES (1001, 'Abbott', 'Alice', '12 Birch Ln', 'Springfield', 'IL', '62701', '217-555-0101', '1961-03-14');
-INSERT INTO Patients VALUES (1002, 'Brooks', 'Ben', '34 Cedar Ave', 'Columbus', 'OH', '43004', '614-555-0102', '1975-07-02');
-INSERT INTO Patients VALUES (1003, 'Carver', 'Cora', '56 Dogwood Dr', 'Madison', 'WI', '53703', '608-555-0103', '1983-11-23');
-INSERT INTO Patients VALUES (1004, 'Dalton', 'Dan', '78 Elm St', 'Albany', 'NY', '12207', '518-555-0104', '1990-01-30');
-INSERT INTO Patients VALUES (1005, 'Ellison', 'Eve', '90 Fir Ct', 'Salem', 'OR', '97301', '503-555-0105', '1958-09-09');
-INSERT INTO Patients VALUES (1006, 'Foster', 'Finn', '11 Gum Rd', 'Austin', 'TX', '73301', '512-555-0106', '2001-05-17');
-INSERT INTO Patients VALUES (1007, 'Garrett', 'Gina', '13 Hazel Way', 'Denver', 'CO', '80202', '303-555-0107', '1969-12-04');
-INSERT INTO Patients VALUES (1008, 'Hughes', 'Hal', '15 Ivy Pl', 'Boise', 'ID', '83702', '208-555-0108', '1979-04-21');
+-- joined on LName and share HospNo); the rows are plain made-up data. Patients' first columns
+-- stand in the order 001's SViewForm writes a patient by position: LName, FName, HospNo, Address.
+CREATE TABLE Patients (LName TEXT, FName TEXT, HospNo INT PRIMARY KEY, Address TEXT, City TEXT, State TEXT, Zip TEXT, Phone TEXT, DOB DATETIME);
+INSERT INTO Patients VALUES ('Abbott', 'Alice', 1001, '12 Birch Ln', 'Springfield', 'IL', '62701', '217-555-0101', '1961-03-14');
+INSERT INTO Patients VALUES ('Brooks', 'Ben', 1002, '34 Cedar Ave', 'Columbus', 'OH', '43004', '614-555-0102', '1975-07-02');
+INSERT INTO Patients VALUES ('Carver', 'Cora', 1003, '56 Dogwood Dr', 'Madison', 'WI', '53703', '608-555-0103', '1983-11-23');
+INSERT INTO Patients VALUES ('Dalton', 'Dan', 1004, '78 Elm St', 'Albany', 'NY', '12207', '518-555-0104', '1990-01-30');
+INSERT INTO Patients VALUES ('Ellison', 'Eve', 1005, '90 Fir Ct', 'Salem', 'OR', '97301', '503-555-0105', '1958-09-09');
+INSERT INTO Patients VALUES ('Foster', 'Finn', 1006, '11 Gum Rd', 'Austin', 'TX', '73301', '512-555-0106', '2001-05-17');
+INSERT INTO Patients VALUES ('Garrett', 'Gina', 1007, '13 Hazel Way', 'Denver', 'CO', '80202', '303-555-0107', '1969-12-04');
+INSERT INTO Patients VALUES ('Hughes', 'Hal', 1008, '15 Ivy Pl', 'Boise', 'ID', '83702', '208-555-0108', '1979-04-21');
 CREATE TABLE Doctors (DoctorID INT PRIMARY KEY, LName TEXT, FName TEXT, Specialty TEXT, Phone TEXT);
 INSERT INTO Doctors VALUES (1, 'Irving', 'Ian', 'Cardiology', '555-0201');
 INSERT INTO Doctors VALUES (2, 'Jensen', 'Joy', 'Pediatrics', '555-0202');

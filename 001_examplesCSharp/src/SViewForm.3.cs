@@ -568,7 +568,7 @@ namespace examplesCSharp
             // to match the one in the query.
             this.fpSpread1.ActiveSheet.DataMember = "Patients";
             // Fill opens and closes the connection itself when the connection is not already open.
-            myAccessDataAdapter.Fill(myDataSet);
+            myAccessDataAdapter.Fill(myDataSet, "Patients");
             this.fpSpread1.ActiveSheet.DataSource = myDataSet;
         }
 
@@ -591,7 +591,7 @@ namespace examplesCSharp
             // table.
             this.fpSpread1.ActiveSheet.DataAutoHeadings = false;
             this.fpSpread1.ActiveSheet.DataMember = "Patients";
-            myAccessDataAdapter.Fill(myDataSet);
+            myAccessDataAdapter.Fill(myDataSet, "Patients");
             this.fpSpread1.ActiveSheet.DataSource = myDataSet;
         }
 
@@ -613,7 +613,7 @@ namespace examplesCSharp
             // With this on, the bound columns are sized to fit their data when the sheet binds.
             this.fpSpread1.ActiveSheet.DataAutoSizeColumns = true;
             this.fpSpread1.ActiveSheet.DataMember = "Patients";
-            myAccessDataAdapter.Fill(myDataSet);
+            myAccessDataAdapter.Fill(myDataSet, "Patients");
             this.fpSpread1.ActiveSheet.DataSource = myDataSet;
         }
 
@@ -634,7 +634,7 @@ namespace examplesCSharp
 
             this.fpSpread1.ActiveSheet.DataAutoSizeColumns = false;
             this.fpSpread1.ActiveSheet.DataMember = "Patients";
-            myAccessDataAdapter.Fill(myDataSet);
+            myAccessDataAdapter.Fill(myDataSet, "Patients");
             this.fpSpread1.ActiveSheet.DataSource = myDataSet;
         }
 
@@ -655,7 +655,7 @@ namespace examplesCSharp
 
             this.fpSpread1.ActiveSheet.DataAutoSizeColumns = false;
             this.fpSpread1.ActiveSheet.DataMember = "Patients";
-            myAccessDataAdapter.Fill(myDataSet);
+            myAccessDataAdapter.Fill(myDataSet, "Patients");
             this.fpSpread1.ActiveSheet.DataSource = myDataSet;
         }
         #endregion       

@@ -208,7 +208,7 @@ namespace examplesCSharp
 			OleDbDataAdapter myCommand = new OleDbDataAdapter( sqlStr, myConnection);
 			fpSpread1.ActiveSheet.DataAutoSizeColumns = false;
 			fpSpread1.ActiveSheet.DataMember = "Patients";
-			myCommand.Fill(ds);
+			myCommand.Fill(ds, "Patients");
 			this.fpSpread1.ActiveSheet.DataSource = ds;
 
 			DialogResult result = MessageBox.Show("是否在数据源中添加一行?", "AddRowToDataSource", MessageBoxButtons.YesNo);
@@ -251,7 +251,7 @@ namespace examplesCSharp
 			OleDbDataAdapter myCommand = new OleDbDataAdapter( sqlStr, myConnection);
 			fpSpread1.ActiveSheet.DataAutoSizeColumns = false;
 			fpSpread1.ActiveSheet.DataMember = "Patients";
-			myCommand.Fill(ds);
+			myCommand.Fill(ds, "Patients");
 			this.fpSpread1.ActiveSheet.DataSource = ds;
 
 			DialogResult result = MessageBox.Show("是否在数据源中添加一行?", "AddRowToDataSource", MessageBoxButtons.YesNo);
@@ -310,7 +310,7 @@ namespace examplesCSharp
 			fpSpread1.ActiveSheet.DataAutoSizeColumns = false;
 			fpSpread1.ActiveSheet.DataMember = "Patients";
 
-			myCommand.Fill(ds);
+			myCommand.Fill(ds, "Patients");
 			this.fpSpread1.ActiveSheet.DataSource = ds;
 
 			fpSpread1.ActiveSheet.BindDataColumn(0, "FName");

@@ -339,7 +339,7 @@ namespace examplesCSharp
 
             // DataMember names the table the sheet binds to once DataSource is assigned below.
             fpSpread1.ActiveSheet.DataMember = "Patients";
-            oApaterpayment.Fill(scoresDataSet);
+            oApaterpayment.Fill(scoresDataSet, "Patients");
             fpSpread1.ActiveSheet.DataSource = scoresDataSet;
 
             DialogResult answer = MessageBox.Show("是否获得非绑定单元格的值?", "GetUnboundValue", MessageBoxButtons.YesNo);
@@ -394,7 +394,7 @@ namespace examplesCSharp
             fpSpread1.ActiveSheet.DataAutoSizeColumns = false;
 
             fpSpread1.ActiveSheet.DataMember = "Patients";
-            oApaterpayment.Fill(scoresDataSet);
+            oApaterpayment.Fill(scoresDataSet, "Patients");
             fpSpread1.ActiveSheet.DataSource = scoresDataSet;
 
             DialogResult answer = MessageBox.Show("检查行和列是否绑定?", "IsColumn/RowBound", MessageBoxButtons.YesNo);

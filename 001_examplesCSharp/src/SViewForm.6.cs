@@ -121,7 +121,7 @@ namespace examplesCSharp
             // Fill opens and closes the connection itself, so the connection is never opened by
             // hand here. The adapter names the first table it fills "Table" unless table mappings
             // say otherwise, so the "Patients" DataMember above depends on that name.
-            myAdapter1.Fill(myDataSet);     
+            myAdapter1.Fill(myDataSet, "Patients");     
              // The sheet rebuilds its rows and columns from the bound table here. Any values or
              // sizes set earlier by other menu actions are replaced.
              fpSpread1.ActiveSheet.DataSource = myDataSet;

@@ -78,7 +78,7 @@ Public Class Part2Tests
         Pick(sample, "ChildRelationCount")
         Assert.Equal("1", List(sample).Single())
         Dim sheet As SheetView = Spread(sample).ActiveSheet
-        Assert.Equal("Abbott", sheet.GetValue(0, 1))
+        Assert.Equal("Abbott", sheet.GetValue(0, 0))
         sheet.ExpandRow(0, True)
         Dim appointments As SheetView = sheet.GetChildView(0, 0)
         Assert.Equal(2, appointments.RowCount)

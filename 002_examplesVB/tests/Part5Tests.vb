@@ -90,7 +90,7 @@ Public Class Part5Tests
     <Fact>
     Public Sub OwnerPrintPreviewDrawsBothGrids()
         Dim sample As OPForm = Open(Of OPForm)("MenuItem74")
-        Assert.Equal("Abbott", Spread(sample).ActiveSheet.Cells(0, 1).Text)
+        Assert.Equal("Abbott", Spread(sample).ActiveSheet.Cells(0, 0).Text)
         Assert.Equal("Irving", Member(Of FpSpread)(sample, "FpSpread2").ActiveSheet.Cells(0, 1).Text)
         Dim preview As PrintPreviewDialog = Member(Of PrintPreviewDialog)(sample, "PrintPreviewDialog1")
         Answering(Sub() Pick(sample, "PrintPreview..."))

@@ -83,7 +83,7 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub DroppingTheBlockOnTheSecondGridPastesItThereAndClearsTheSource()
-        SelectBlock(4, 1, 2, 2)
+        SelectBlock(4, 0, 2, 1)
         ' The text the form's right-button MouseDown hands to DoDragDrop.
         Dim dragged As String = CStr(GetType(Form1).GetField("s", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form))
         Dim data As New DataObject(DataFormats.Text, dragged)

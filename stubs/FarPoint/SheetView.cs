@@ -650,7 +650,8 @@ namespace FarPoint.Win.Spread
                 for (int c = column; c < column + columnCount; c++)
                 {
                     if (FindFormula(r, c) != null) SetFormula(r, c, null);
-                    Models.Data.SetValue(r, c, null);
+                    // An empty cell stays as it is: it is not reported changed.
+                    if (Models.Data.GetValue(r, c) != null) Models.Data.SetValue(r, c, null);
                     if (!dataOnly) DataCells.Remove(r, c);
                 }
             Invalidate();
@@ -874,6 +875,8 @@ namespace FarPoint.Win.Spread
                 for (int i = 0; i < width; i++)
                 {
                     var (r, c) = At(line, i);
+                    // A cell that keeps its value (an empty one stays empty) is not written, nor reported changed.
+                    if (moved[line, i].Item2 == null && FindFormula(r, c) == null && Equals(Models.Data.GetValue(r, c), moved[line, i].Item1)) continue;
                     Models.Data.SetValue(r, c, moved[line, i].Item1);
                     if (moved[line, i].Item2 != null || FindFormula(r, c) != null) SetFormula(r, c, moved[line, i].Item2);
                 }
