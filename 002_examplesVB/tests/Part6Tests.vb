@@ -1,6 +1,5 @@
 Imports System.IO
 Imports FarPoint.Win.Spread
-Imports FarPoint.Win.Spread.CellType
 Imports examplesVB
 
 ''' <summary>The samples of the S–Z menu from ScrollBarPolicy to TextSelection.</summary>

@@ -1311,8 +1311,10 @@ namespace FarPoint.Win.Spread
 
         private void Track(ScrollEventArgs e, ScrollBarTrackPolicy bar)
         {
+            bool wasHeld = thumbHeld;
             thumbHeld = e.Type == ScrollEventType.ThumbTrack && ScrollBarTrackPolicy != bar && ScrollBarTrackPolicy != ScrollBarTrackPolicy.Both;
-            if (e.Type == ScrollEventType.ThumbPosition || e.Type == ScrollEventType.EndScroll)
+            // Letting go of a held thumb brings the cells to where it stopped; otherwise they already follow the bar.
+            if (wasHeld && !thumbHeld)
             {
                 Invalidate();
                 Scrolled();
