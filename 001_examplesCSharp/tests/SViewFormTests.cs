@@ -165,11 +165,13 @@ namespace examplesCSharp.Tests
         }
 
         [Fact]
-        public void OpenSpreadFileRefusesTheBinaryFormat()
+        public void OpenSpreadFileRefusesTheBinaryFormatAndKeepsTheSheet()
         {
             var file = Path.Combine(Path.GetTempPath(), "sview.ss6");
             File.WriteAllBytes(file, new byte[] { 1, 2, 3 });
-            Assert.Throws<NotSupportedException>(() => Pick("OpenSpreadFile", file));
+            Sheet.SetValue(0, 0, "kept");
+            Pick("OpenSpreadFile", file);
+            Assert.Equal("kept", Sheet.Cells[0, 0].Text);
         }
 
         [Fact]
@@ -239,7 +241,7 @@ namespace examplesCSharp.Tests
         public void ResetGivesTheSheetBackItsDefaults()
         {
             Pick("Reset");
-            Assert.Equal(new[] { "3", "3", "26", "500" }, List);
+            Assert.Equal(new[] { "3", "3", "500", "500" }, List);
             Pick("恢复");
             Assert.Empty(List);
         }

@@ -22,6 +22,9 @@ Public Class Part4Tests
         ClickCell(grid, 0, 0)
         grid.EditMode = True
         Assert.IsType(Of CheckBox)(grid.EditingControl)
+        ' The box starts ticked; the state it ends the edit with is the cell's value.
+        grid.EditMode = False
+        Assert.Equal(CheckState.Checked, grid.ActiveSheet.GetValue(0, 0))
     End Sub
 
     <Fact>
@@ -74,6 +77,14 @@ Public Class Part4Tests
         Answering(Sub() Pick(sample, "Copy"), "Yes")
         Assert.Equal({sheet.GetValue(0, 0), sheet.GetValue(1, 1)}, {sheet.GetValue(4, 0), sheet.GetValue(5, 1)})
         Assert.Null(sheet.GetValue(4, 2))
+    End Sub
+
+    <Fact>
+    Public Sub RangeSupportRemoveLeavesTheColumnsAndRowsBeforeIndexThree()
+        Dim sample As RangeSupportForm = Open(Of RangeSupportForm)("MenuItem56")
+        Dim sheet As SheetView = Spread(sample).ActiveSheet
+        Answering(Sub() Pick(sample, "RemoveColumns/Rows"), "Yes")
+        Assert.Equal({4, 4}, {sheet.ColumnCount, sheet.RowCount})
     End Sub
 
     <Fact>

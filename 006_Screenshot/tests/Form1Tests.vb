@@ -61,7 +61,7 @@ Public Class Form1Tests
     End Sub
 
     ''' <summary>Clicks the product cell of a row and closes the order history it opens with its button; returns the history.</summary>
-    Private Function OpenHistory(ByVal row As Integer) As popupspread
+    Private Function OpenHistory(ByVal row As Integer, Optional ByVal viewport As Integer = 0) As popupspread
         Dim opened As popupspread = Nothing
         Using timer As New Timer() With {.Interval = 50}
             AddHandler timer.Tick,
@@ -73,7 +73,7 @@ Public Class Form1Tests
                     End If
                 End Sub
             timer.Start()
-            Dim cell As Rectangle = spread.GetCellRectangle(0, 0, row, 1)
+            Dim cell As Rectangle = spread.GetCellRectangle(viewport, 0, row, 1)
             Dim click As New MouseEventArgs(MouseButtons.Left, 1, cell.X + 10, cell.Y + 5, 0)
             GetType(Control).GetMethod("OnMouseDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(spread, New Object() {click})
         End Using
@@ -93,6 +93,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub TheTotalRowsProductCellOpensTheOrderHistory()
         Assert.Null(spread.ActiveSheet.GetValue(19, 5))
-        Assert.NotNull(OpenHistory(19))
+        ' Row 19 is shown in the second row viewport, which starts at it.
+        Assert.NotNull(OpenHistory(19, 1))
     End Sub
 End Class

@@ -280,6 +280,17 @@ namespace FarPoint.Win.ResourcePortal.Tests
         }
 
         [Fact]
+        public void MaskTabTakesTypingIntoTheMasksPlacesFromTheFirst()
+        {
+            var spread = Field<FpSpread>(Open<celltypes>("Mask"), "fpSpread1");
+            Click(spread, 1, 1);
+            Raise(spread, "OnKeyPress", new KeyPressEventArgs('5'));
+            var box = (MaskedTextBox)spread.EditingControl;
+            Assert.StartsWith("(5 ", box.Text);
+            Assert.Equal(2, box.SelectionStart);
+        }
+
+        [Fact]
         public void TextTabHidesPasswordsUpperCasesAndCompletesNames()
         {
             var spread = Field<FpSpread>(Open<celltypes>("Text"), "fpSpread1");

@@ -55,6 +55,15 @@ Public Class Part1Tests
         Dim demo As notes = Open(Of notes)("MenuItem33")
         Dim spread As FpSpread = Member(Of FpSpread)(demo, "FpSpread1")
         Dim cell As Rectangle = spread.GetCellRectangle(0, 0, 1, 1)
+        ' The popup note shows when the mouse rests on its cell.
+        Dim shown As String = Nothing
+        AddHandler spread.TextTipFetch, Sub(s, e) shown = If(e.ShowTip, e.TipText, Nothing)
+        Raise(spread, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, cell.X + 5, cell.Y + 5, 0))
+        Dim until As Date = Date.Now.AddSeconds(3)
+        While shown Is Nothing AndAlso Date.Now < until
+            Application.DoEvents()
+        End While
+        Assert.Equal(spread.ActiveSheet.Cells(1, 1).Note, shown)
         Assert.NotEqual(Color.LightYellow.ToArgb(), Pixel(spread, cell.Right + 20, cell.Top + 4).ToArgb())
         Member(Of RadioButton)(demo, "rbSticky").Checked = True
         Assert.True(Member(Of CheckBox)(demo, "ckAllowEditing").Enabled)

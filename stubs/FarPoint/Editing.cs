@@ -15,6 +15,29 @@ namespace FarPoint.Win
     {
         private ImageList images;
 
+        /// <summary>Whether typed characters gather into one text that picks the first item it begins (AutoSearch.MultipleCharacter).</summary>
+        internal bool SearchesWords;
+        private string typed = "";
+        private DateTime lastTyped;
+
+        protected override void OnKeyPress(KeyPressEventArgs e)
+        {
+            if (SearchesWords && !char.IsControl(e.KeyChar))
+            {
+                // A pause of a second starts a new search.
+                typed = (DateTime.Now - lastTyped).TotalSeconds < 1 ? typed + e.KeyChar : e.KeyChar.ToString();
+                lastTyped = DateTime.Now;
+                for (int i = 0; i < Items.Count; i++)
+                    if (Items[i].ToString().StartsWith(typed, StringComparison.CurrentCultureIgnoreCase))
+                    {
+                        SelectedIndex = i;
+                        break;
+                    }
+                e.Handled = true;
+            }
+            base.OnKeyPress(e);
+        }
+
         internal void Show(ImageList images, ListBox looks)
         {
             this.images = images;
@@ -188,8 +211,8 @@ namespace FarPoint.Win.Spread
             var control = cellEditor.GetEditorControl(CellAppearance(sheet, row, column), 1f);
             if (control == null) return false;
             var formula = sheet.FindFormula(row, column);
-            cellEditor.SetEditorValue(typed ?? (formula != null && AllowUserFormulas ? "=" + formula : sheet.GetValue(row, column)));
-            var rect = GetCellRectangle(0, 0, row, column);
+            cellEditor.SetEditorValue(typed != null && control is TextBoxBase ? "" : typed ?? (formula != null && AllowUserFormulas ? "=" + formula : sheet.GetValue(row, column)));
+            var rect = CellRectangle(PlaceLines(), row, column);
             var size = cellEditor.GetPreferredSize(control);
             control.Bounds = new Rectangle(rect.Location, size.IsEmpty ? rect.Size : size);
             editor = cellEditor;
@@ -209,7 +232,26 @@ namespace FarPoint.Win.Spread
             control.Focus();
             cellEditor.StartEditing(EventArgs.Empty, typed == null, false);
             EditModeOn?.Invoke(this, EventArgs.Empty);
+            if (typed != null && control is TextBoxBase box) TypeInto(box, typed);
             return true;
+        }
+
+        /// <summary>
+        /// Types the characters that started an edit into its text box as the keys after them go:
+        /// through its KeyPress (a character set's filter), into a mask's places from the first,
+        /// raising EditChange.
+        /// </summary>
+        private static void TypeInto(TextBoxBase box, string typed)
+        {
+            if (box is MaskedTextBox) box.Select(0, 0);
+            foreach (var ch in typed)
+            {
+                var press = new KeyPressEventArgs(ch);
+                typeof(Control).GetMethod("OnKeyPress", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance).Invoke(box, new object[] { press });
+                if (!press.Handled) box.SelectedText = ch.ToString();
+                // The next key goes to the place after the last one filled.
+                if (box is MaskedTextBox masked) masked.Select(masked.MaskedTextProvider.LastAssignedPosition + 1, 0);
+            }
         }
 
         /// <summary>Hooks (or unhooks) EditChange to the editor's change: a list's choice, a slider's move, or else its text.</summary>
@@ -225,9 +267,17 @@ namespace FarPoint.Win.Spread
                 if (on) slider.ValueChanged += OnEditChanged;
                 else slider.ValueChanged -= OnEditChanged;
             }
+            else if (control is CheckBox check)
+            {
+                if (on) check.CheckStateChanged += OnEditChanged;
+                else check.CheckStateChanged -= OnEditChanged;
+            }
             else if (on) control.TextChanged += OnEditChanged;
             else control.TextChanged -= OnEditChanged;
         }
+
+        /// <summary>The button cell the mouse holds down.</summary>
+        private Tuple<SheetView, int, int> heldButton;
 
         /// <summary>Whether the editor reported a change since the edit began.</summary>
         private bool editChanged;
@@ -266,7 +316,7 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>Ends the edit; with commit, the editor's value (or a typed formula) goes into the cell.</summary>
-        private void EndEdit(bool commit)
+        internal void EndEdit(bool commit)
         {
             if (editor == null) return;
             var cellEditor = editor;
@@ -278,7 +328,8 @@ namespace FarPoint.Win.Spread
             control.MouseDoubleClick -= OnEditorDoubleClick;
             cellEditor.EditingStopped -= OnEditorStopped;
             cellEditor.EditingCanceled -= OnEditorCanceled;
-            if (commit && (control.Text != editStartText || editChanged)) Commit(cellEditor, control.Text);
+            // A check box's state is its value, kept whatever it ends as.
+            if (commit && (control is CheckBox || control.Text != editStartText || editChanged)) Commit(cellEditor, control.Text);
             bool focused = control.ContainsFocus;
             Controls.Remove(control);
             if (focused) Focus();
@@ -350,7 +401,7 @@ namespace FarPoint.Win.Spread
             var sub = edit.SubEditor ?? (calendar && edit is DateTimeCellType ? new DateTimeCellType.Calendar() : null);
             if (sub == null) return false;
             if (editor != null) EndEdit(true);
-            OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, GetCellRectangle(0, 0, sheet.ActiveRowIndex, sheet.ActiveColumnIndex), sub);
+            OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, CellRectangle(PlaceLines(), sheet.ActiveRowIndex, sheet.ActiveColumnIndex), sub);
             return true;
         }
 
@@ -369,7 +420,7 @@ namespace FarPoint.Win.Spread
         private bool StartEditor(SheetView sheet, int row, int column, Point at)
         {
             if (sheet.OperationMode == OperationMode.ReadOnly) return false;
-            var rect = GetCellRectangle(0, 0, row, column);
+            var rect = CellRectangle(PlaceLines(), row, column);
             var type = sheet.GetCellType(row, column);
             if (type is CheckBoxCellType check)
             {
@@ -381,6 +432,9 @@ namespace FarPoint.Win.Spread
             }
             if (type is ButtonCellType button)
             {
+                // The button shows pressed until the mouse is let go.
+                heldButton = Tuple.Create(sheet, row, column);
+                Invalidate();
                 if (button.TwoState) sheet.Cells[row, column].Value = ButtonCellType.IsDown(sheet.GetValue(row, column)) ? 0 : 1;
                 ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), null, row, column));
                 return true;
@@ -434,6 +488,7 @@ namespace FarPoint.Win.Spread
                 int index = combo.IndexOf(sheet.GetValue(row, column));
                 box.SelectedIndex = index < items.Length ? index : -1;
                 combo.Open = box;
+                box.SearchesWords = combo.AutoSearch == AutoSearch.MultipleCharacter;
                 box.SelectedIndexChanged += (s, e) => ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
                 box.DropDownClosed += (s, e) =>
                 {
@@ -445,6 +500,7 @@ namespace FarPoint.Win.Spread
                 };
                 Controls.Add(box);
                 box.Focus();
+                ComboDropDown?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
                 box.DroppedDown = true;
                 return true;
             }

@@ -231,7 +231,7 @@ namespace FarPoint.Win.Spread
     public partial class FpSpread : Control, ISupportInitialize
     {
         private static readonly ColumnHeaderRenderer plainHeader = new ColumnHeaderRenderer();
-        private static readonly GeneralCellType plainCell = new GeneralCellType();
+        internal static readonly GeneralCellType plainCell = new GeneralCellType();
         private readonly VScrollBar vScroll = new VScrollBar();
         private readonly HScrollBar hScroll = new HScrollBar();
         private int activeSheetIndex;
@@ -241,6 +241,9 @@ namespace FarPoint.Win.Spread
         {
             public SheetView Sheet;
             public int Row, X, Y, Height;
+
+            /// <summary>The row and column viewport the line is placed in.</summary>
+            public int RowViewport, ColumnViewport;
 
             /// <summary>The height of the row's preview band, at the foot of the line.</summary>
             public int Preview;
@@ -258,6 +261,16 @@ namespace FarPoint.Win.Spread
             vScroll.ValueChanged += (s, e) => ScrollMoved(vScroll);
             hScroll.ValueChanged += (s, e) => ScrollMoved(hScroll);
             hover.Tick += (s, e) => ShowTextTip();
+            // Text tips are drawn in TextTipAppearance's colours and font.
+            tip.OwnerDraw = true;
+            tip.Popup += (s, e) => e.ToolTipSize = TextRenderer.MeasureText(tip.GetToolTip(this) ?? "", TextTipAppearance.Font ?? Font) + new Size(8, 6);
+            tip.Draw += (s, e) =>
+            {
+                using (var back = new SolidBrush(TextTipAppearance.BackColor.IsEmpty ? SystemColors.Info : TextTipAppearance.BackColor)) e.Graphics.FillRectangle(back, e.Bounds);
+                e.Graphics.DrawRectangle(SystemPens.InfoText, e.Bounds.X, e.Bounds.Y, e.Bounds.Width - 1, e.Bounds.Height - 1);
+                TextRenderer.DrawText(e.Graphics, e.ToolTipText, TextTipAppearance.Font ?? Font, new Point(e.Bounds.X + 4, e.Bounds.Y + 3),
+                    TextTipAppearance.ForeColor.IsEmpty ? SystemColors.InfoText : TextTipAppearance.ForeColor);
+            };
             vScroll.Scroll += (s, e) => { ShowScrollTip(e, true); Track(e, ScrollBarTrackPolicy.Vertical); };
             hScroll.Scroll += (s, e) => { ShowScrollTip(e, false); Track(e, ScrollBarTrackPolicy.Horizontal); };
             Controls.Add(scrollTip);
@@ -441,12 +454,24 @@ namespace FarPoint.Win.Spread
         /// <summary>Lets a selected block be picked up at its border: the cursor shows it there.</summary>
         public bool AllowDragDrop { get; set; }
 
-        /// <summary>Returns the grid to one new, empty sheet.</summary>
+        /// <summary>Returns the grid to one new, empty sheet, with its own settings (viewports, policies, scroll position) as new.</summary>
         public void Reset()
         {
             Sheets.Clear();
             Sheets.Add(new SheetView { SheetName = "Sheet1" });
             ActiveSheetIndex = 0;
+            rowViewports.RemoveRange(1, rowViewports.Count - 1);
+            rowViewports[0] = new RowViewport();
+            columnViewportLeft.RemoveRange(1, columnViewportLeft.Count - 1);
+            columnViewportWidth.RemoveRange(1, columnViewportWidth.Count - 1);
+            columnViewportLeft[0] = columnViewportWidth[0] = activeRowViewport = activeColumnViewport = 0;
+            horizontalPolicy = verticalPolicy = ScrollBarPolicy.AsNeeded;
+            tabStripPolicy = TabStripPolicy.AsNeeded;
+            TextTipPolicy = TextTipPolicy.Off;
+            ScrollTipPolicy = ScrollTipPolicy.Off;
+            ScrollBarTrackPolicy = ScrollBarTrackPolicy.Both;
+            vScroll.Value = hScroll.Value = 0;
+            Invalidate();
         }
 
         public event ChildViewCreatedEventHandler ChildViewCreated;
@@ -505,7 +530,12 @@ namespace FarPoint.Win.Spread
             int top = FixedTop;
             int content = lines.Count > 0 ? lines[lines.Count - 1].Y + lines[lines.Count - 1].Height : 0;
             int width = 0;
-            foreach (var line in lines) width = Math.Max(width, line.X + SheetWidth(line.Sheet));
+            var widths = new Dictionary<SheetView, int>();
+            foreach (var line in lines)
+            {
+                if (!widths.TryGetValue(line.Sheet, out var sheetWidth)) widths[line.Sheet] = sheetWidth = SheetWidth(line.Sheet);
+                width = Math.Max(width, line.X + sheetWidth);
+            }
             bool v = Shown(VerticalScrollBarPolicy, content > ClientSize.Height);
             bool h = Shown(HorizontalScrollBarPolicy, width > ClientSize.Width - (v ? vScroll.Width : 0));
             if (vScroll.Visible != v) vScroll.Visible = v;
@@ -534,25 +564,25 @@ namespace FarPoint.Win.Spread
                     frozenLast = i;
                 }
             // Row bands (clip, first and last line, offset): the first follows the scroll bar, the second shows the sheet from its own top row.
-            var rowBands = new List<Tuple<Rectangle, int, int, int>> { Tuple.Create(new Rectangle(area.X, area.Y + frozenHeight, area.Width, Math.Max(0, split - frozenHeight)), 0, lines.Count - 1, -vScroll.Value) };
-            if (frozenLast >= 0) rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y, area.Width, Math.Min(frozenHeight, split)), 0, frozenLast, 0));
+            var rowBands = new List<Tuple<Rectangle, int, int, int, int>> { Tuple.Create(new Rectangle(area.X, area.Y + frozenHeight, area.Width, Math.Max(0, split - frozenHeight)), 0, lines.Count - 1, -vScroll.Value, 0) };
+            if (frozenLast >= 0) rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y, area.Width, Math.Min(frozenHeight, split)), 0, frozenLast, 0, 0));
             int from = lines.FindIndex(l => l.Sheet == ActiveSheet && l.Row == (rowViewports.Count > 1 ? rowViewports[1].TopRow : -2));
             if (from >= 0)
-                rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y + split + 2, area.Width, Math.Max(0, view - split - 2)), from, lines.Count - 1, area.Y + split + 2 - lines[from].Y));
+                rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y + split + 2, area.Width, Math.Max(0, view - split - 2)), from, lines.Count - 1, area.Y + split + 2 - lines[from].Y, 1));
             // Column bands (left, width, offset): the first follows the scroll bar (after the frozen columns, which a band of their own keeps still), a viewport's shows the sheet from its own left column.
             int frozenWidth = 0;
             for (int c = 0; ActiveSheet != null && c < Math.Min(ActiveSheet.FrozenColumnCount, ActiveSheet.ColumnCount); c++) frozenWidth += ActiveSheet.ShownColumnWidth(c);
             if (frozenWidth > 0) frozenWidth += ActiveSheet.RowHeaderWidth;
-            var columnBands = new List<Tuple<int, int, int>> { Tuple.Create(frozenWidth, area.Width - frozenWidth, -hScroll.Value) };
+            var columnBands = new List<Tuple<int, int, int, int>> { Tuple.Create(frozenWidth, area.Width - frozenWidth, -hScroll.Value, 0) };
             columnSplitX = -1;
-            if (frozenWidth > 0) columnBands.Add(Tuple.Create(0, Math.Min(frozenWidth, area.Width), 0));
+            if (frozenWidth > 0) columnBands.Add(Tuple.Create(0, Math.Min(frozenWidth, area.Width), 0, 0));
             if (columnViewportLeft.Count > 1 && ActiveSheet != null)
             {
                 int half = columnViewportWidth[0] > 0 ? Math.Min(area.Width, columnViewportWidth[0] + ActiveSheet.RowHeaderWidth) : area.Width / 2, left = ActiveSheet.RowHeaderWidth;
                 for (int c = 0; c < columnViewportLeft[1] && c < ActiveSheet.ColumnCount; c++) left += ActiveSheet.ShownColumnWidth(c);
-                columnBands[0] = Tuple.Create(0, half, -hScroll.Value);
+                columnBands[0] = Tuple.Create(0, half, -hScroll.Value, 0);
                 columnSplitX = half;
-                columnBands.Add(Tuple.Create(half + 2, area.Width - half - 2, half + 2 - left));
+                columnBands.Add(Tuple.Create(half + 2, area.Width - half - 2, half + 2 - left, 1));
             }
             var placed = new List<Line>();
             bool header = lines.Count > 0 && lines[0].Row < 0;
@@ -573,6 +603,8 @@ namespace FarPoint.Win.Spread
                         line.Y += rows.Item4;
                         line.X += band.Item3;
                         line.Clip = Rectangle.Intersect(rows.Item1, new Rectangle(band.Item1, rows.Item1.Y, band.Item2, rows.Item1.Height));
+                        line.RowViewport = rows.Item5;
+                        line.ColumnViewport = band.Item4;
                         placed.Add(line);
                     }
             }
@@ -679,9 +711,18 @@ namespace FarPoint.Win.Spread
             return rect;
         }
 
-        /// <summary>The rectangle of a cell of the active sheet, in the control's coordinates.</summary>
-        public Rectangle GetCellRectangle(int rowViewportIndex, int columnViewportIndex, int row, int column) =>
-            CellRectangle(PlaceLines(), row, column);
+        /// <summary>The rectangle of a cell of the active sheet as a viewport shows it, in the control's coordinates; a cell the viewport does not show fails.</summary>
+        public Rectangle GetCellRectangle(int rowViewportIndex, int columnViewportIndex, int row, int column)
+        {
+            // A folded row or hidden column counts as shown where it lies inside the viewport, with no size.
+            foreach (var line in PlaceLines())
+            {
+                if (line.Sheet != ActiveSheet || line.Row != row || line.RowViewport != rowViewportIndex || line.ColumnViewport != columnViewportIndex) continue;
+                var rect = CellBounds(line, column);
+                if (rect.Left < line.Clip.Right && rect.Right >= line.Clip.Left && rect.Top < line.Clip.Bottom && rect.Bottom >= line.Clip.Top) return rect;
+            }
+            throw new ArgumentOutOfRangeException(nameof(row), "The viewport does not show the cell.");
+        }
 
         /// <summary>The rectangle of a cell of the active sheet among lines already placed.</summary>
         private Rectangle CellRectangle(List<Line> lines, int row, int column)
@@ -763,10 +804,12 @@ namespace FarPoint.Win.Spread
                     chart.Paint(g, Font, new Point(ActiveSheet.RowHeaderWidth - hScroll.Value, top - vScroll.Value));
             PaintSelection(lines, g);
             PaintStickyNotes(g, lines);
-            if (FocusRenderer != null && ActiveSheet != null)
+            if (ActiveSheet != null)
             {
+                // The active cell shows where it is (after a move by code too): through the focus renderer, else a plain focus frame.
                 var focus = CellRectangle(lines, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex);
-                if (!focus.IsEmpty) FocusRenderer.Paint(g, focus.X, focus.Y, focus.Width, focus.Height, true, true, true, true);
+                if (!focus.IsEmpty && FocusRenderer != null) FocusRenderer.Paint(g, focus.X, focus.Y, focus.Width, focus.Height, true, true, true, true);
+                else if (!focus.IsEmpty) ControlPaint.DrawFocusRectangle(g, Rectangle.Inflate(focus, -1, -1));
             }
             g.ResetClip();
             PaintTitles(g);
@@ -793,7 +836,7 @@ namespace FarPoint.Win.Spread
             for (int hr = 0; hr < header.RowCount; y += sheet.Zoom(header.Axis.GetSize(hr)), hr++)
             {
                 int x = corner.Right;
-                for (int c = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++)
+                for (int c = 0; c < sheet.ColumnCount && x <= line.Clip.Right; x += sheet.ShownColumnWidth(c), c++)
                 {
                     var span = header.Spans.Find(hr, c);
                     if (span != null && (span.Row != hr || span.Column != c)) continue;
@@ -863,7 +906,7 @@ namespace FarPoint.Win.Spread
             {
                 PaintRowHeader(g, sheet, r, head);
                 var group = sheet.FindRangeGroup(r);
-                if (sheet.HasChildRows(r) || group != null)
+                if (sheet.GetRowExpandable(r) || group != null)
                 {
                     var box = new Rectangle(head.X + 3, head.Y + (head.Height - 9) / 2, 8, 8);
                     g.FillRectangle(Brushes.White, box);
@@ -872,8 +915,11 @@ namespace FarPoint.Win.Spread
                     if (group != null ? !group.Expanded : !sheet.IsRowExpanded(r)) g.DrawLine(Pens.Black, box.X + 4, box.Y + 2, box.X + 4, box.Bottom - 2);
                 }
             }
-            for (int c = 0; c < sheet.ColumnCount; c++)
+            // Columns past the area's right edge are not painted (nor measured).
+            for (int c = 0, at = 0, left = line.X + sheet.RowHeaderWidth; c < sheet.ColumnCount; c++)
             {
+                while (at < c) left += sheet.ShownColumnWidth(at++);
+                if (left > area.Right) break;
                 var span = sheet.FindSpan(r, c);
                 if (span != null && (span.Row != r || span.Column != c)) continue;
                 var rect = CellBounds(line, c);
@@ -971,6 +1017,7 @@ namespace FarPoint.Win.Spread
                 rect.Right - (inset?.Right ?? 0) - (padding?.Right ?? 0), rect.Bottom - (inset?.Bottom ?? 0) - (padding?.Bottom ?? 0));
             if (content != rect)
                 using (var back = new SolidBrush(appearance.BackColor)) g.FillRectangle(back, rect);
+            if (renderer is ButtonCellType button) button.Held = Equals(heldButton, Tuple.Create(sheet, r, c));
             if (content.Width > 0 && content.Height > 0)
                 renderer.PaintCell(g, content, appearance, sheet.GetValue(r, c), selected, sheet.OperationMode == OperationMode.ReadOnly, 1f);
             if (sheet == ActiveSheet && r == sheet.ActiveRowIndex && c == sheet.ActiveColumnIndex) (renderer as BaseCellType)?.PaintButtons(g, rect);
@@ -1040,7 +1087,7 @@ namespace FarPoint.Win.Spread
                             Invalidate();
                             return;
                         }
-                        if (line.Sheet.HasChildRows(line.Row))
+                        if (line.Sheet.GetRowExpandable(line.Row))
                         {
                             line.Sheet.ExpandRow(line.Row, !line.Sheet.IsRowExpanded(line.Row));
                             Expand?.Invoke(this, new ExpandEventArgs(line.Sheet, line.Row, line.Sheet.IsRowExpanded(line.Row)));
@@ -1085,7 +1132,10 @@ namespace FarPoint.Win.Spread
                 if (mode == OperationMode.RowMode) StartEditor(ActiveSheet, cell.Item2, cell.Item3, e.Location);
                 return;
             }
-            ActiveSheet.Models.Selection.SetSelection(cell.Item2, cell.Item3, 1, 1);
+            // With MultiRange, a Ctrl-click (or Ctrl-drag) adds a block to those already selected.
+            dragAdds = (ModifierKeys & Keys.Control) != 0 && ActiveSheet.SelectionPolicy == SelectionPolicy.MultiRange;
+            if (dragAdds) ActiveSheet.Models.Selection.AddSelection(cell.Item2, cell.Item3, 1, 1);
+            else ActiveSheet.Models.Selection.SetSelection(cell.Item2, cell.Item3, 1, 1);
             if (StartEditor(ActiveSheet, cell.Item2, cell.Item3, e.Location)) return;
             // In permanent edit mode the cell clicked is edited at once.
             if (EditModePermanent) StartEdit(null);
@@ -1101,6 +1151,8 @@ namespace FarPoint.Win.Spread
         {
             var sheet = ActiveSheet;
             if (row == sheet.ActiveRowIndex && column == sheet.ActiveColumnIndex) return true;
+            // RestrictRows and RestrictColumns keep the active cell within the rows and columns in use.
+            if ((sheet.RestrictRows && row >= Math.Max(1, sheet.NonEmptyRowCount)) || (sheet.RestrictColumns && column >= Math.Max(1, sheet.NonEmptyColumnCount))) return false;
             var leave = new LeaveCellEventArgs(GetRootWorkbook(), sheet.ActiveRowIndex, sheet.ActiveColumnIndex, row, column);
             LeaveCell?.Invoke(this, leave);
             if (leave.Cancel) return false;
@@ -1152,6 +1204,11 @@ namespace FarPoint.Win.Spread
                 SelectionChanged?.Invoke(this, new SelectionChangedEventArgs(GetRootWorkbook(), ActiveSheet.GetSelection(0)));
             dragFrom = null;
             AnnotationUp();
+            if (heldButton != null)
+            {
+                heldButton = null;
+                Invalidate();
+            }
             base.OnMouseUp(e);
         }
 
@@ -1226,6 +1283,7 @@ namespace FarPoint.Win.Spread
         }
 
         private readonly ToolTip tip = new ToolTip();
+        private bool dragAdds;
         private readonly Timer hover = new Timer { Interval = 500 };
         private Tuple<SheetView, int, int> tipCell;
         private Point tipPoint;
@@ -1238,7 +1296,7 @@ namespace FarPoint.Win.Spread
             if (Dragging(e)) return;
             if (dragFrom != null && e.Button == MouseButtons.Left && cell != null && cell.Item1 == dragFrom.Item1)
             {
-                ((BaseSheetSelectionModel)ActiveSheet.Models.Selection).Extend(dragFrom.Item2, dragFrom.Item3, cell.Item2, cell.Item3);
+                ((BaseSheetSelectionModel)ActiveSheet.Models.Selection).Extend(dragFrom.Item2, dragFrom.Item3, cell.Item2, cell.Item3, dragAdds);
                 SelectionChanging?.Invoke(this, new SelectionChangingEventArgs(GetRootWorkbook(), ActiveSheet.GetSelection(0)));
             }
             else if (AllowDragDrop && e.Button == MouseButtons.None && OnSelectionBorder(e.Location))
@@ -1250,7 +1308,8 @@ namespace FarPoint.Win.Spread
                 tipPoint = e.Location;
                 tip.Hide(this);
                 hover.Stop();
-                if (cell != null && TextTipPolicy != TextTipPolicy.Off) hover.Start();
+                // A popup note shows while the mouse rests on its cell, whatever the text-tip policy.
+                if (cell != null && (TextTipPolicy != TextTipPolicy.Off || HasPopupNote(cell))) hover.Start();
             }
         }
 
@@ -1262,14 +1321,16 @@ namespace FarPoint.Win.Spread
             tip.Hide(this);
         }
 
+        private static bool HasPopupNote(Tuple<SheetView, int, int> cell) =>
+            !string.IsNullOrEmpty(cell.Item1.Cells[cell.Item2, cell.Item3].Note) && cell.Item1.GetStyle(cell.Item2, cell.Item3).NoteStyle != NoteStyle.StickyNote;
+
         /// <summary>When the mouse rests on a cell, the grid asks TextTipFetch for its tip and shows it.</summary>
         private void ShowTextTip()
         {
             hover.Stop();
             var cell = tipCell;
             if (cell == null) return;
-            var args = new TextTipFetchEventArgs(GetRootWorkbook(), cell.Item1, cell.Item2, cell.Item3, !string.IsNullOrEmpty(cell.Item1.Cells[cell.Item2, cell.Item3].Note)
-                && cell.Item1.GetStyle(cell.Item2, cell.Item3).NoteStyle != NoteStyle.StickyNote);
+            var args = new TextTipFetchEventArgs(GetRootWorkbook(), cell.Item1, cell.Item2, cell.Item3, HasPopupNote(cell));
             args.ShowTip = args.FetchCellNote;
             TextTipFetch?.Invoke(this, args);
             if (args.ShowTip && !string.IsNullOrEmpty(args.TipText))
@@ -1322,7 +1383,7 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>The tip beside a scroll bar's thumb while it is dragged.</summary>
-        private readonly Label scrollTip = new Label { Visible = false, AutoSize = true, BorderStyle = BorderStyle.FixedSingle, BackColor = SystemColors.Info, ForeColor = SystemColors.InfoText };
+        private readonly Label scrollTip = new Label { Visible = false, AutoSize = false, BorderStyle = BorderStyle.FixedSingle, BackColor = SystemColors.Info, ForeColor = SystemColors.InfoText };
 
         /// <summary>
         /// While a scroll bar that ScrollTipPolicy names is dragged, shows beside its thumb the row
@@ -1365,8 +1426,10 @@ namespace FarPoint.Win.Spread
                 for (; column < sheet.ColumnCount - 1 && x + sheet.ShownColumnWidth(column) <= e.NewValue; column++) x += sheet.ShownColumnWidth(column);
                 text.Add("Column: " + sheet.GetColumnLabel(column));
             }
-            scrollTip.MaximumSize = new Size(0, maxHeight);
+            // The label is sized to all its lines (no higher than MaxHeight).
             scrollTip.Text = string.Join("\n", text);
+            var size = TextRenderer.MeasureText(scrollTip.Text, scrollTip.Font) + new Size(6, 6);
+            scrollTip.Size = new Size(size.Width, maxHeight > 0 ? Math.Min(maxHeight, size.Height) : size.Height);
             var bar = vertical ? (ScrollBar)vScroll : hScroll;
             float at = bar.Maximum > 0 ? (float)e.NewValue / bar.Maximum : 0;
             scrollTip.Location = vertical
@@ -1374,6 +1437,37 @@ namespace FarPoint.Win.Spread
                 : new Point(Math.Min(hScroll.Right - scrollTip.Width, hScroll.Left + (int)(at * hScroll.Width)), Math.Max(0, hScroll.Top - scrollTip.Height - 2));
             scrollTip.Visible = true;
             scrollTip.BringToFront();
+        }
+
+        /// <summary>Hands the wheel to the grid under the mouse when the focus is elsewhere (X sends it to the focused control).</summary>
+        private sealed class WheelFilter : IMessageFilter
+        {
+            private readonly FpSpread grid;
+            public WheelFilter(FpSpread grid) => this.grid = grid;
+
+            public bool PreFilterMessage(ref Message m)
+            {
+                const int WM_MOUSEWHEEL = 0x20A;
+                if (m.Msg != WM_MOUSEWHEEL || !grid.Visible || grid.ContainsFocus || grid.FindForm()?.ContainsFocus != true) return false;
+                var at = grid.PointToClient(Cursor.Position);
+                if (!grid.ClientRectangle.Contains(at)) return false;
+                grid.OnMouseWheel(new MouseEventArgs(MouseButtons.None, 0, at.X, at.Y, (short)((long)m.WParam >> 16)));
+                return true;
+            }
+        }
+
+        private WheelFilter wheel;
+
+        protected override void OnHandleCreated(EventArgs e)
+        {
+            base.OnHandleCreated(e);
+            Application.AddMessageFilter(wheel = wheel ?? new WheelFilter(this));
+        }
+
+        protected override void OnHandleDestroyed(EventArgs e)
+        {
+            Application.RemoveMessageFilter(wheel);
+            base.OnHandleDestroyed(e);
         }
 
         /// <summary>The wheel scrolls the rows; with Ctrl held it zooms the sheets in or out.</summary>

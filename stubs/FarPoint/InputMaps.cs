@@ -41,6 +41,7 @@ namespace FarPoint.Win.Spread
         public static readonly object ShowSubEditor = new SpreadAction("ShowSubEditor", s => s.OpenActiveSubEditor(true));
         public static readonly object StartEditing = new SpreadAction("StartEditing", s => s.StartCellEditing(EventArgs.Empty, false));
         public static readonly object StopEditing = new SpreadAction("StopEditing", s => s.StopCellEditing());
+        internal static readonly object CancelEditing = new SpreadAction("CancelEditing", s => s.EndEdit(false));
     }
 
     /// <summary>A key with its modifiers.</summary>
@@ -90,12 +91,18 @@ namespace FarPoint.Win.Spread
                     map.Put(new Keystroke(Keys.Left, Keys.None), SpreadActions.MoveToPreviousColumn);
                     map.Put(new Keystroke(Keys.Right, Keys.None), SpreadActions.MoveToNextColumn);
                     map.Put(new Keystroke(Keys.Enter, Keys.None), SpreadActions.MoveToNextRow);
+                    map.Put(new Keystroke(Keys.F2, Keys.None), SpreadActions.StartEditing);
+                    map.Put(new Keystroke(Keys.F4, Keys.None), SpreadActions.ShowSubEditor);
                 }
                 else
                 {
                     // Tab and Shift+Tab move within the sheet wherever the focus is in the grid.
                     map.Put(new Keystroke(Keys.Tab, Keys.None), SpreadActions.MoveToNextColumnWrap);
                     map.Put(new Keystroke(Keys.Tab, Keys.Shift), SpreadActions.MoveToPreviousColumnWrap);
+                    // While a cell is edited, Enter keeps the edit, Escape drops it and F4 opens the sub-editor.
+                    map.Put(new Keystroke(Keys.Enter, Keys.None), SpreadActions.StopEditing);
+                    map.Put(new Keystroke(Keys.Escape, Keys.None), SpreadActions.CancelEditing);
+                    map.Put(new Keystroke(Keys.F4, Keys.None), SpreadActions.ShowSubEditor);
                 }
             }
             return map;
@@ -113,13 +120,15 @@ namespace FarPoint.Win.Spread
         /// </summary>
         protected override bool ProcessCmdKey(ref Message msg, Keys keyData)
         {
+            // An arrow the editor's AcceptsArrowKeys leaves to the grid ends the edit and moves.
+            if (editor is CellType.EditBaseCellType edit && !edit.Keeps(keyData)) EndEdit(true);
             var order = EditMode ? new[] { InputMapMode.WhenAncestorOfFocused } : new[] { InputMapMode.WhenFocused, InputMapMode.WhenAncestorOfFocused };
             foreach (var mode in order)
                 if (GetInputMap(mode).TryGet(keyData, out var found) && found is SpreadAction action && ActiveSheet != null)
                 {
-                    // None leaves the key to the form (Tab then moves the focus on).
-                    if (action == SpreadActions.None) return base.ProcessCmdKey(ref msg, keyData);
-                    if (action != SpreadActions.ShowSubEditor && EditMode) EndEdit(true);
+                    // None leaves the key to the form (Tab then moves the focus on); Escape outside an edit goes on too.
+                    if (action == SpreadActions.None || (action == SpreadActions.CancelEditing && !EditMode)) return base.ProcessCmdKey(ref msg, keyData);
+                    if (action != SpreadActions.ShowSubEditor && action != SpreadActions.CancelEditing && EditMode) EndEdit(true);
                     action.Perform(this);
                     return true;
                 }

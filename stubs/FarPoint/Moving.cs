@@ -122,13 +122,13 @@ namespace FarPoint.Win.Spread
                 for (int c = 0; c < sheet.ColumnCount; c++)
                 {
                     x += sheet.ShownColumnWidth(c);
-                    if (Math.Abs(p.X - x) <= 2 && sheet.Columns[c].Resizable && x > sheet.RowHeaderWidth) return new Point(c, -1);
+                    if (Math.Abs(p.X - x) <= 2 && sheet.Columns[c].Resizable && sheet.Models.ColumnAxis.GetResizable(-1) && x > sheet.RowHeaderWidth) return new Point(c, -1);
                 }
                 return null;
             }
             if (p.X >= sheet.RowHeaderWidth || p.Y < FixedTop) return null;
             foreach (var line in lines)
-                if (line.Sheet == sheet && line.Row >= 0 && Math.Abs(p.Y - (line.Y + line.Height)) <= 2 && line.Clip.Contains(new Point(p.X, Math.Min(p.Y, line.Y + line.Height - 1))) && sheet.Rows[line.Row].Resizable)
+                if (line.Sheet == sheet && line.Row >= 0 && Math.Abs(p.Y - (line.Y + line.Height)) <= 2 && line.Clip.Contains(new Point(p.X, Math.Min(p.Y, line.Y + line.Height - 1))) && sheet.Rows[line.Row].Resizable && sheet.Models.RowAxis.GetResizable(-1))
                     return new Point(-1, line.Row);
             return null;
         }
@@ -252,7 +252,13 @@ namespace FarPoint.Win.Spread
             {
                 // Released where it was pressed: a click on the header.
                 if (columns) HeaderClick(PlaceLines(), e);
-                else if (MoveActiveCell(start, 0)) sheet.Models.Selection.SetSelection(start, 0, 1, sheet.ColumnCount);
+                else
+                {
+                    // A click on a row header selects the row; with Shift, from the rows selected to it.
+                    var rows = (ModifierKeys & Keys.Shift) != 0 ? sheet.GetSelection(0) : null;
+                    int first = Math.Min(rows?.Row ?? start, start), last = Math.Max(rows != null ? rows.Row + rows.RowCount - 1 : start, start);
+                    if (MoveActiveCell(start, 0)) sheet.Models.Selection.SetSelection(first, 0, last - first + 1, sheet.ColumnCount);
+                }
                 return true;
             }
             if (end < 0 || (columns ? !AllowColumnMove : !AllowRowMove)) return true;
@@ -342,9 +348,11 @@ namespace FarPoint.Win.Spread
         /// <summary>Sorts the rows by a column as a click on its heading does, keeping the values before for Undo.</summary>
         private void AutoSort(SheetView sheet, int column)
         {
-            var before = new object[sheet.RowCount, sheet.ColumnCount];
-            for (int r = 0; r < sheet.RowCount; r++)
-                for (int c = 0; c < sheet.ColumnCount; c++) before[r, c] = sheet.Models.Data.GetValue(r, c);
+            // A bound sheet's empty row for a new record is no data row: undo leaves it alone.
+            var view = sheet.GetDataView(false);
+            var before = new object[view != null && view.AllowNew ? Math.Min(sheet.RowCount, view.Count) : sheet.RowCount, sheet.ColumnCount];
+            for (int r = 0; r < before.GetLength(0); r++)
+                for (int c = 0; c < before.GetLength(1); c++) before[r, c] = sheet.Models.Data.GetValue(r, c);
             sheet.AutoSort(column);
             if (AllowUndo)
                 UndoManager.Add(() =>

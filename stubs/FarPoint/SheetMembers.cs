@@ -37,7 +37,7 @@ namespace FarPoint.Win.Spread
         public Color LockBackColor { get; set; }
         public Color LockForeColor { get; set; }
 
-        /// <summary>Whether the active cell may not go past the last row or column holding data; the stand-in keeps the settings.</summary>
+        /// <summary>Whether the active cell may not go past the last row or column holding data.</summary>
         public bool RestrictColumns { get; set; }
         public bool RestrictRows { get; set; }
 
@@ -129,9 +129,9 @@ namespace FarPoint.Win.Spread
         public StyleInfo GetStyleInfo(int row, int column) => Models.Style.GetDirectInfo(row, column, null);
         public void SetStyleInfo(int row, int column, StyleInfo style) => Models.Style.SetDirectInfo(row, column, style);
 
-        /// <summary>What edits and what paints a cell: its style's, else its cell type.</summary>
-        public IEditor GetEditor(int row, int column) => GetStyle(row, column).Editor as IEditor ?? GetCellType(row, column);
-        public IRenderer GetRenderer(int row, int column) => GetStyle(row, column).Renderer ?? GetCellType(row, column);
+        /// <summary>What edits and what paints a cell: its style's, else its cell type, else the general type that a cell of no type has.</summary>
+        public IEditor GetEditor(int row, int column) => GetStyle(row, column).Editor as IEditor ?? GetCellType(row, column) ?? FpSpread.plainCell;
+        public IRenderer GetRenderer(int row, int column) => GetStyle(row, column).Renderer ?? GetCellType(row, column) ?? FpSpread.plainCell;
 
         public object[,] GetArray(int row, int column, int rowCount, int columnCount)
         {
@@ -390,8 +390,7 @@ namespace FarPoint.Win.Spread
                 for (int c = 0; c < Math.Min(columnCount, range.Values.GetLength(1)); c++) SetValue(row + r, column + c, range.Values[r, c]);
         }
 
-        /// <summary>Reads a file of the library's own binary format (.ss6), which the stand-in cannot read.</summary>
-        public bool OpenSpreadFile(string fileName) =>
-            throw new NotSupportedException("The stand-in cannot read spreadsheet files of this format: " + fileName);
+        /// <summary>Reads a file of the library's own binary format (.ss6), which the stand-in cannot read: it answers false, as Open does for a file it cannot read.</summary>
+        public bool OpenSpreadFile(string fileName) => false;
     }
 }

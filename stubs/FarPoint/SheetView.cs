@@ -185,8 +185,20 @@ namespace FarPoint.Win.Spread
         public Columns Columns { get; }
         public Rows Rows { get; }
 
-        /// <summary>How many rows the header band has; the column labels stand in its last row.</summary>
-        public int RowCount { get; set; } = 1;
+        private int rowCount = 1;
+
+        /// <summary>How many rows the header band has; the column labels stand in its last row. Its row axis hears of rows added or removed.</summary>
+        public int RowCount
+        {
+            get => rowCount;
+            set
+            {
+                int old = rowCount;
+                rowCount = value;
+                sheet.Invalidate();
+                if (value != old) Axis.Raise(value > old ? SheetAxisModelEventType.ItemsAdded : SheetAxisModelEventType.ItemsRemoved, System.Math.Min(old, value), System.Math.Abs(value - old));
+            }
+        }
 
         /// <summary>What a column's label shows where none is set: its letters, or (Blank) nothing.</summary>
         public HeaderAutoText AutoText { get; set; } = HeaderAutoText.Letters;
@@ -247,7 +259,8 @@ namespace FarPoint.Win.Spread
         internal readonly DefaultSheetStyleModel StyleModel;
 
         /// <summary>How many columns the row header band has; the row numbers stand in its last column.</summary>
-        public int ColumnCount { get; set; } = 1;
+        public int ColumnCount { get => columnCount; set { columnCount = value; sheet.Invalidate(); } }
+        private int columnCount = 1;
 
         internal StyleInfo GetStyle(int row, int column)
         {
@@ -454,15 +467,17 @@ namespace FarPoint.Win.Spread
             DataCells = new CellStore();
             Cells = new Cells(this, DataCells);
             defaultStyle = new StyleInfo();
+            defaultStyle.Changed += OnStyleChanged;
             selectionBackColor = selectionForeColor = Color.Empty;
             selectionStyle = SelectionStyles.Both;
             ActiveSkin = null;
-            Models = new DocumentModels(this) { Data = new DefaultSheetDataModel(500, 26) };
+            Models = new DocumentModels(this) { Data = new DefaultSheetDataModel(500, 500) };
             Columns = new Columns(this, columnAxis);
             Rows = new Rows(this, rowAxis);
             ColumnHeader = new ColumnHeader(this);
             RowHeader = new RowHeader(this);
             SheetCorner = new SheetCorner();
+            SheetCorner.DefaultStyle.Changed += OnStyleChanged;
             DefaultStyle.BackColor = SystemColors.Window;
             DefaultStyle.ForeColor = SystemColors.WindowText;
             AlternatingRows = new AlternatingRows(this);
@@ -489,7 +504,13 @@ namespace FarPoint.Win.Spread
         public StyleInfo SheetCornerStyle
         {
             get => SheetCorner.DefaultStyle;
-            set { SheetCorner.DefaultStyle = value ?? new StyleInfo(); Invalidate(); }
+            set
+            {
+                SheetCorner.DefaultStyle.Changed -= OnStyleChanged;
+                SheetCorner.DefaultStyle = value ?? new StyleInfo();
+                SheetCorner.DefaultStyle.Changed += OnStyleChanged;
+                Invalidate();
+            }
         }
         private StyleInfo defaultStyle = new StyleInfo();
 
@@ -499,11 +520,16 @@ namespace FarPoint.Win.Spread
             get => defaultStyle;
             set
             {
+                defaultStyle.Changed -= OnStyleChanged;
                 defaultStyle = value ?? new StyleInfo();
+                defaultStyle.Changed += OnStyleChanged;
                 if (Models?.Style is BaseSheetStyleModel model) model.Defaults = defaultStyle;
                 Invalidate();
             }
         }
+
+        /// <summary>A change made on the default or corner style through its getter repaints the sheet.</summary>
+        private void OnStyleChanged(object sender, EventArgs e) => Invalidate();
 
         /// <summary>The named style that is the default style; the sheet's own default style is DataAreaDefault.</summary>
         public string DefaultStyleName { get => (DefaultStyle as NamedStyle)?.Name ?? "DataAreaDefault"; set => DefaultStyle = NamedStyles[value] ?? NamedStyleCollection.DefaultStyles[value]; }
@@ -729,7 +755,8 @@ namespace FarPoint.Win.Spread
         public Column ActiveColumn => Columns[ActiveColumnIndex];
 
         public void SetValue(int row, int column, object value) => Cells[row, column].Value = value;
-        public Color GrayAreaBackColor { get; set; }
+        public Color GrayAreaBackColor { get => grayAreaBackColor; set { grayAreaBackColor = value; Invalidate(); } }
+        private Color grayAreaBackColor;
         public string SheetName { get; set; }
         public override string ToString() => SheetName;
         public ReferenceStyle ReferenceStyle { get; set; }
@@ -739,10 +766,18 @@ namespace FarPoint.Win.Spread
 
         /// <summary>While set, locked cells refuse editing.</summary>
         public bool Protect { get; set; }
-        public GridLine HorizontalGridLine { get; set; }
-        public GridLine VerticalGridLine { get; set; }
+        public GridLine HorizontalGridLine { get => horizontalGridLine; set { horizontalGridLine = value; Invalidate(); } }
+        public GridLine VerticalGridLine { get => verticalGridLine; set { verticalGridLine = value; Invalidate(); } }
+        private GridLine horizontalGridLine, verticalGridLine;
         public bool DataAutoHeadings { get; set; }
-        public bool DataAutoSizeColumns { get; set; }
+        /// <summary>Whether bound columns take the width of their heading and data, as soon as they are bound.</summary>
+        public bool DataAutoSizeColumns { get => dataAutoSizeColumns; set { dataAutoSizeColumns = value; SizeBoundColumns(); } }
+        private bool dataAutoSizeColumns;
+
+        private void SizeBoundColumns()
+        {
+            for (int c = 0; c < ColumnCount; c++) ShownColumnWidth(c);
+        }
         public bool DataAutoCellTypes { get; set; }
         private bool columnHeaderVisible, rowHeaderVisible;
 
@@ -859,7 +894,11 @@ namespace FarPoint.Win.Spread
             {
                 for (int k = 0; k < keys.Count; k++)
                 {
-                    int result = keys[k].Comparer.Compare(snapshot[a][k], snapshot[b][k]);
+                    object x = snapshot[a][k], y = snapshot[b][k];
+                    bool own = keys[k].Comparer != System.Collections.Comparer.Default;
+                    // With the plain order, blank cells go after the others in both directions.
+                    if (!own && Blank(x) != Blank(y)) return Blank(x) ? 1 : -1;
+                    int result = own ? keys[k].Comparer.Compare(x, y) : CompareValues(x, y);
                     if (result != 0) return keys[k].Ascending ? result : -result;
                 }
                 return a.CompareTo(b);
@@ -881,6 +920,18 @@ namespace FarPoint.Win.Spread
                     if (moved[line, i].Item2 != null || FindFormula(r, c) != null) SetFormula(r, c, moved[line, i].Item2);
                 }
             Invalidate();
+        }
+
+        private static bool Blank(object value) => value == null || value is DBNull || value as string == "";
+
+        /// <summary>The plain order of two cell values: numbers of any type as numbers, values of one type by their own order, else their text.</summary>
+        private static int CompareValues(object x, object y)
+        {
+            bool Numeric(object v) => v is byte || v is sbyte || v is short || v is ushort || v is int || v is uint || v is long || v is ulong || v is float || v is double || v is decimal;
+            if (Blank(x) || Blank(y)) return Blank(x) == Blank(y) ? 0 : Blank(x) ? -1 : 1;
+            if (Numeric(x) && Numeric(y)) return Convert.ToDouble(x).CompareTo(Convert.ToDouble(y));
+            if (x.GetType() == y.GetType() && x is IComparable comparable) return comparable.CompareTo(y);
+            return string.Compare(x.ToString(), y.ToString(), StringComparison.CurrentCulture);
         }
 
         private int autoSortColumn = -1;
@@ -940,13 +991,13 @@ namespace FarPoint.Win.Spread
         public object DataSource
         {
             get => (Models.Data as DefaultSheetDataModel)?.DataSource;
-            set { ((DefaultSheetDataModel)Models.Data).DataSource = value; Invalidate(); }
+            set { ((DefaultSheetDataModel)Models.Data).DataSource = value; SizeBoundColumns(); Invalidate(); }
         }
 
         public string DataMember
         {
             get => (Models.Data as DefaultSheetDataModel)?.DataMember;
-            set { ((DefaultSheetDataModel)Models.Data).DataMember = value; Invalidate(); }
+            set { ((DefaultSheetDataModel)Models.Data).DataMember = value; SizeBoundColumns(); Invalidate(); }
         }
 
         public int RowCount
@@ -955,10 +1006,17 @@ namespace FarPoint.Win.Spread
             set { Models.Data.RowCount = value; Invalidate(); }
         }
 
+        /// <summary>How many columns the sheet has; a new count raises ModelUpdated on the column axis.</summary>
         public int ColumnCount
         {
             get => Models.Data.ColumnCount;
-            set { Models.Data.ColumnCount = value; Invalidate(); }
+            set
+            {
+                bool changed = value != Models.Data.ColumnCount;
+                Models.Data.ColumnCount = value;
+                if (changed) columnAxis.Raise(SheetAxisModelEventType.ModelUpdated, -1, -1);
+                Invalidate();
+            }
         }
 
         /// <summary>The DataView the sheet is bound to.</summary>

@@ -51,6 +51,7 @@ namespace FarPoint.Win.Spread
         /// <summary>Inserts (count above 0) or removes (below 0) rows or columns at an index; what lies beyond moves with them.</summary>
         private void Move(bool rows, int at, int count)
         {
+            if (count < 0) count = -Math.Min(-count, Math.Max(0, (rows ? RowCount : ColumnCount) - at));
             Func<int, int?> map = i => i < at ? i : count < 0 && i < at - count ? (int?)null : i + count;
             DataCells.Move(rows, map);
             (rows ? rowAxis : columnAxis).Move(map);
@@ -70,6 +71,9 @@ namespace FarPoint.Win.Spread
                 Structure.Rekey(columnMerges, map);
             }
             ((DefaultSheetDataModel)Models.Data).Move(rows, at, count, map);
+            (rows ? rowAxis : columnAxis).Raise(count > 0 ? SheetAxisModelEventType.ItemsAdded : SheetAxisModelEventType.ItemsRemoved, at, Math.Abs(count));
+            StyleModel.Raise(rows ? (count > 0 ? SheetStyleModelEventType.RowsAdded : SheetStyleModelEventType.RowsRemoved)
+                : count > 0 ? SheetStyleModelEventType.ColumnsAdded : SheetStyleModelEventType.ColumnsRemoved, rows ? at : -1, rows ? -1 : at);
             Models.Selection.ClearSelection();
             Invalidate();
         }
@@ -107,17 +111,8 @@ namespace FarPoint.Win.Spread
             return -1;
         }
 
-        /// <summary>How many rows hold a value.</summary>
-        public int NonEmptyRowCount
-        {
-            get
-            {
-                int count = 0;
-                for (int r = 0; r < RowCount; r++)
-                    if (RowHasData(r)) count++;
-                return count;
-            }
-        }
+        /// <summary>How many rows, counted from the first, reach the last one holding a value.</summary>
+        public int NonEmptyRowCount => GetLastNonEmptyRow(NonEmptyItemFlag.Data) + 1;
 
         private bool RowHasData(int row)
         {
@@ -155,8 +150,9 @@ namespace FarPoint.Win.Spread
             var text = GetText(row, column);
             if (string.IsNullOrEmpty(text)) return null;
             int first = column, last = column;
-            while (first > 0 && GetText(row, first - 1) == text) first--;
-            while (last < ColumnCount - 1 && GetText(row, last + 1) == text) last++;
+            // A cell that a column merge already joins to the rows beside it stays out of the row's run.
+            while (first > 0 && GetText(row, first - 1) == text && FindMerge(row, first - 1) == null) first--;
+            while (last < ColumnCount - 1 && GetText(row, last + 1) == text && FindMerge(row, last + 1) == null) last++;
             return last > first ? new CellRange(row, first, 1, last - first + 1) : null;
         }
 

@@ -518,7 +518,7 @@ namespace FarPoint.Win.Spread.CellType
         {
             SubEditor = source.SubEditor;
             BackgroundImage = source.BackgroundImage;
-            AcceptsArrowKeys = source.AcceptsArrowKeys;
+            acceptsArrowKeys = source.acceptsArrowKeys;
             StringTrim = source.StringTrim;
             TextOrientation = source.TextOrientation;
             WordWrap = source.WordWrap;
@@ -527,8 +527,27 @@ namespace FarPoint.Win.Spread.CellType
         public ISubEditor SubEditor { get; set; }
         public FarPoint.Win.Picture BackgroundImage { get; set; }
 
-        /// <summary>Which arrow keys the editor keeps for itself; the stand-in keeps the setting.</summary>
-        public FarPoint.Win.SuperEdit.AcceptsArrowKeys AcceptsArrowKeys { get; set; }
+        /// <summary>Which arrow keys the editor keeps for itself; once set, the others end the edit and move the active cell.</summary>
+        public FarPoint.Win.SuperEdit.AcceptsArrowKeys AcceptsArrowKeys
+        {
+            get => acceptsArrowKeys ?? FarPoint.Win.SuperEdit.AcceptsArrowKeys.None;
+            set => acceptsArrowKeys = value;
+        }
+        private FarPoint.Win.SuperEdit.AcceptsArrowKeys? acceptsArrowKeys;
+
+        /// <summary>Whether the editor keeps a key (every key but an arrow that AcceptsArrowKeys leaves to the grid).</summary>
+        internal bool Keeps(Keys key)
+        {
+            bool across = key == Keys.Left || key == Keys.Right;
+            if (acceptsArrowKeys == null || !(across || key == Keys.Up || key == Keys.Down)) return true;
+            switch (acceptsArrowKeys.Value)
+            {
+                case FarPoint.Win.SuperEdit.AcceptsArrowKeys.None: return false;
+                case FarPoint.Win.SuperEdit.AcceptsArrowKeys.LeftRight: return across;
+                case FarPoint.Win.SuperEdit.AcceptsArrowKeys.UpDown: return !across;
+                default: return true;
+            }
+        }
 
         /// <summary>How text too long for the cell is cut; the stand-in always ends it with an ellipsis.</summary>
         public StringTrimming StringTrim { get; set; } = StringTrimming.EllipsisCharacter;
@@ -645,7 +664,7 @@ namespace FarPoint.Win.Spread.CellType
         public EditorValue EditorValue { get; set; }
         public ButtonAlign ButtonAlign { get; set; }
 
-        /// <summary>How typing finds an item; the stand-in keeps the setting.</summary>
+        /// <summary>How typing finds an item in the open list: MultipleCharacter gathers the typed characters.</summary>
         public AutoSearch AutoSearch { get; set; }
         public Control ListControl { get; set; }
         public ImageList ImageList { get; set; }

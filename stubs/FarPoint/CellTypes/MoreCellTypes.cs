@@ -73,6 +73,22 @@ namespace FarPoint.Win.Spread.CellType
         }
 
         internal static bool IsChecked(object value) => value is bool b ? b : value != null && !(value is DBNull) && Convert.ToString(value) == "1";
+
+        private CheckBox box;
+
+        /// <summary>A check box that edits the cell; its state is the value (three-state: 0, 1, 2).</summary>
+        public override Control GetEditorControl(Appearance appearance, float zoomFactor)
+        {
+            box = box ?? new CheckBox();
+            box.ThreeState = ThreeState;
+            if (appearance != null && appearance.BackColor.A == 255) box.BackColor = appearance.BackColor;
+            return box;
+        }
+
+        public override void SetEditorValue(object value) =>
+            box.CheckState = ThreeState && IsGrayed(value) ? CheckState.Indeterminate : IsChecked(value) ? CheckState.Checked : CheckState.Unchecked;
+
+        public override object GetEditorValue() => ThreeState ? (object)(int)box.CheckState : box.Checked;
     }
 
     /// <summary>Pictures of a check box or option button, one for each state; a state with none shows the plain look.</summary>
@@ -570,9 +586,12 @@ namespace FarPoint.Win.Spread.CellType
 
         internal static bool IsDown(object value) => CheckBoxCellType.IsChecked(value);
 
+        /// <summary>Whether the cell being painted is held down by the mouse.</summary>
+        internal bool Held;
+
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
         {
-            bool down = TwoState && IsDown(value);
+            bool down = (TwoState && IsDown(value)) || Held;
             var face = ButtonColor.IsEmpty ? SystemColors.Control : ButtonColor;
             if (BackgroundStyle == BackStyle.Gradient && r.Width > 0 && r.Height > 0)
                 using (var brush = new System.Drawing.Drawing2D.LinearGradientBrush(r, face, ButtonColor2.IsEmpty ? face : ButtonColor2, GradientMode)) g.FillRectangle(brush, r);

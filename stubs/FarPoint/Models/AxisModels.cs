@@ -77,8 +77,32 @@ namespace FarPoint.Win.Spread.Model
         private void Changing(int index, bool layout) =>
             OnChanged(new SheetAxisModelEventArgs(layout ? SheetAxisModelEventType.LayoutItemsUpdated : SheetAxisModelEventType.AppearanceItemsUpdated, index, 1));
 
-        /// <summary>How many rows or columns the area has; the stand-in keeps what it is told.</summary>
-        public virtual int Count { get; set; }
+        private int count;
+
+        /// <summary>
+        /// How many rows or columns the area has: a sheet's own axes count the sheet's, others keep
+        /// what they are told. Setting it raises ModelUpdated.
+        /// </summary>
+        public virtual int Count
+        {
+            get
+            {
+                var models = Sheet?.Models;
+                if (models == null) return count;
+                if (this == models.ColumnAxis) return Sheet.ColumnCount;
+                if (this == models.RowAxis) return Sheet.RowCount;
+                if (this == Sheet.ColumnHeader?.Axis) return Sheet.ColumnHeader.RowCount;
+                return this == Sheet.RowHeader?.Axis ? Sheet.RowHeader.ColumnCount : count;
+            }
+            set
+            {
+                count = value;
+                Raise(SheetAxisModelEventType.ModelUpdated, -1, -1);
+            }
+        }
+
+        /// <summary>Tells the listeners of a change the sheet made to the items the model counts.</summary>
+        internal void Raise(SheetAxisModelEventType type, int index, int count) => OnChanged(new SheetAxisModelEventArgs(type, index, count));
 
         internal AxisInfo Find(int index) => index < 0 ? Default : items.TryGetValue(index, out var info) ? info : null;
 

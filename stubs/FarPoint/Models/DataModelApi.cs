@@ -63,6 +63,7 @@ namespace FarPoint.Win.Spread.Model
         /// <summary>Inserts (count above 0) or removes rows or columns at an index; what lies beyond moves with them.</summary>
         private void Shift(bool rows, int at, int count)
         {
+            if (count < 0) count = -Math.Min(-count, Math.Max(0, (rows ? RowCount : ColumnCount) - at));
             Func<int, int?> map = i => i < at ? i : count < 0 && i < at - count ? (int?)null : i + count;
             foreach (var cell in new[] { expressions }) Structure.Rekey(cell, rows, map);
             if (rows) for (int i = 0; i < unboundRows.Count; i++) unboundRows[i] = map(unboundRows[i]) ?? -1;
@@ -306,8 +307,11 @@ namespace FarPoint.Win.Spread.Model
             get => autoCalculation;
             set
             {
-                autoCalculation = value;
                 calculated.Clear();
+                // Turned off, each formula keeps the result it has now until the code recalculates.
+                if (autoCalculation && !value && Sheet != null)
+                    foreach (var cell in formulas.Keys.ToList()) calculated[cell] = GetValue(cell.Item1, cell.Item2);
+                autoCalculation = value;
                 OnChanged(new SheetDataModelEventArgs(-1, -1, -1, -1, SheetDataModelEventType.ModelUpdated));
             }
         }

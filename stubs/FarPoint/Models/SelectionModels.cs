@@ -156,13 +156,11 @@ namespace FarPoint.Win.Spread.Model
         public CellRange[] GetSelections(int rowCount, int columnCount) =>
             ranges.Select(r => new CellRange(r.Row, r.Column, r.RowCount < 0 ? rowCount : r.RowCount, r.ColumnCount < 0 ? columnCount : r.ColumnCount)).ToArray();
 
-        /// <summary>A mouse drag: one block from the anchor cell to the lead cell, whichever way it runs.</summary>
-        internal void Extend(int anchorRow, int anchorColumn, int leadRow, int leadColumn)
+        /// <summary>A mouse drag: one block from the anchor cell to the lead cell, whichever way it runs (after the others, where it adds to them).</summary>
+        internal void Extend(int anchorRow, int anchorColumn, int leadRow, int leadColumn, bool keepOthers = false)
         {
-            ranges = new List<CellRange>
-            {
-                Shape(Math.Min(anchorRow, leadRow), Math.Min(anchorColumn, leadColumn), Math.Abs(leadRow - anchorRow) + 1, Math.Abs(leadColumn - anchorColumn) + 1)
-            };
+            ranges = keepOthers && ranges.Count > 0 ? ranges.Take(ranges.Count - 1).ToList() : new List<CellRange>();
+            ranges.Add(Shape(Math.Min(anchorRow, leadRow), Math.Min(anchorColumn, leadColumn), Math.Abs(leadRow - anchorRow) + 1, Math.Abs(leadColumn - anchorColumn) + 1));
             AnchorRow = anchorRow;
             AnchorColumn = anchorColumn;
             LeadRow = leadRow;

@@ -57,9 +57,9 @@ namespace FarPoint.Win.Spread.Model
         /// <summary>Joins a block (a span that began at its first cell is replaced).</summary>
         public void Add(int row, int column, int rowCount, int columnCount)
         {
-            spans.RemoveAll(s => s.Row == row && s.Column == column);
+            bool replaced = spans.RemoveAll(s => s.Row == row && s.Column == column) > 0;
             spans.Add(new CellRange(row, column, rowCount, columnCount));
-            OnChanged(new SheetSpanModelEventArgs(SheetSpanModelEventType.SpanAdded, row, column));
+            OnChanged(new SheetSpanModelEventArgs(replaced ? SheetSpanModelEventType.SpanUpdated : SheetSpanModelEventType.SpanAdded, row, column));
         }
 
         /// <summary>Parts the span that begins at a cell.</summary>

@@ -82,8 +82,23 @@ namespace FarPoint.Win.Spread.Model
             set => namedStyles = value;
         }
 
-        public virtual int RowCount { get; set; }
-        public virtual int ColumnCount { get; set; }
+        private int rowCount, columnCount;
+
+        /// <summary>How many rows and columns the model covers: a sheet's own style model counts the sheet's.</summary>
+        public virtual int RowCount
+        {
+            get => Sheet != null && this == Sheet.Models?.Style ? Sheet.RowCount : rowCount;
+            set => rowCount = value;
+        }
+
+        public virtual int ColumnCount
+        {
+            get => Sheet != null && this == Sheet.Models?.Style ? Sheet.ColumnCount : columnCount;
+            set => columnCount = value;
+        }
+
+        /// <summary>Tells the listeners of rows or columns the sheet added or removed.</summary>
+        internal void Raise(SheetStyleModelEventType type, int row, int column) => OnChanged(new SheetStyleModelEventArgs(type, row, column));
 
         internal void Move(bool rows, Func<int, int?> map) => Structure.Rekey(direct, rows, map);
 
