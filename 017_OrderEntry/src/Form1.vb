@@ -132,7 +132,7 @@ Public Class Form1
             End If
         Next
 
-        AddTotalsLine(formulabeginrow, CompRow + 1)
+        AddTotalsLine(formulabeginrow, CompRow)
         WriteAgedSummary(CompRow + 2)
 
         ' This trims the 1500 rows set in InitSpread to the last row holding data, so RowCount
@@ -419,7 +419,7 @@ Public Class Form1
 
         ws = Nothing
 
-        TotalOutstandingCustomers = TotalOutstandingCustomers + 1
+        If row = 0 OrElse Not company.Equals(ss.Sheets(0).Models.Data.GetValue(row - 1, 1)) Then TotalOutstandingCustomers = TotalOutstandingCustomers + 1
 
     End Sub
 
@@ -636,7 +636,7 @@ Public Class Form1
         pi.Margin = pm
         pi.Orientation = FarPoint.Win.Spread.PrintOrientation.Portrait
         pi.ColStart = 1
-        pi.RowStart = 1
+        pi.RowStart = 0
         pi.ColEnd = ss.Sheets(0).ColumnCount - 1
         pi.RowEnd = 50
         ' CellRange makes the printout follow ColStart, ColEnd, RowStart and RowEnd.

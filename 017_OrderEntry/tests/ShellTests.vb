@@ -59,6 +59,22 @@ Public Class ShellTests
     End Sub
 
     <Fact>
+    Public Sub FindingOrdersByAnOrderDateListsThatDaysOrders()
+        app.Click("btnFindOrder")
+        Dim day As Date = CDate(Driver.Query("SELECT OrderDate FROM Orders WHERE OrderID = 1").Rows(0)(0))
+        Find(app.Child(Of FindCust)(), 3, 1, day.ToString("d"))
+
+        Dim expected As New List(Of String)
+        For Each row As DataRow In Driver.Query("SELECT OrderID FROM Orders WHERE date(OrderDate) = '" & day.ToString("yyyy-MM-dd") & "' ORDER BY OrderID").Rows
+            expected.Add(CStr(row(0)))
+        Next
+        Dim found As List(Of String) = Driver.Texts(Driver.Member(Of FpSpread)(app.Child(Of FindCust)(), "ssCust").Sheets(0), 0)
+        found.Sort(Function(a, b) CInt(a).CompareTo(CInt(b)))
+        Assert.Contains("1", found)
+        Assert.Equal(expected, found)
+    End Sub
+
+    <Fact>
     Public Sub ACustomerAddedIsFoundEditedAndReadBackAndNeedsAContactName()
         Dim company As String = "Test Cellars " & Guid.NewGuid().ToString("N").Substring(0, 8)
         app.Click("btnEditCust")
@@ -100,7 +116,7 @@ Public Class ShellTests
 
         Dim open As DataTable = Driver.Query("SELECT OrderID, OrderDate, OrderTotal FROM Orders WHERE BalanceDue > 0")
         Dim seen As Integer = 0
-        Dim blockDue As Double = 0, grandDue As Double = 0
+        Dim blockDue As Double = 0, grandDue As Double = 0, blockCount As Integer = 0
         For r As Integer = 0 To sheet.RowCount - 1
             Dim orderNumber As String = sheet.Cells(r, 2).Text
             If sheet.Cells(r, 3).Value IsNot Nothing Then
@@ -112,8 +128,13 @@ Public Class ShellTests
                 Next
                 blockDue += CDbl(sheet.GetValue(r, 4))
                 seen += 1
+                blockCount += 1
             ElseIf sheet.Cells(r, 1).Text = "percentage of total:" Then
-                ' A company's totals row sums its invoices.
+                ' A company's totals row follows its last invoice and sums its invoices; the
+                ' row header names the number of orders where there are several.
+                Assert.NotNull(sheet.Cells(r - 1, 3).Value)
+                Assert.Equal(If(blockCount > 1, blockCount & " Orders", Nothing), sheet.RowHeader.Cells(r - blockCount, 0).Value)
+                blockCount = 0
                 Assert.Equal(blockDue, CDbl(sheet.GetValue(r, 4)), 2)
                 Assert.Equal(CDbl(sheet.GetValue(r, 5)) + CDbl(sheet.GetValue(r, 6)) + CDbl(sheet.GetValue(r, 7)) + CDbl(sheet.GetValue(r, 8)), blockDue, 2)
                 grandDue += blockDue
@@ -123,6 +144,7 @@ Public Class ShellTests
         Assert.Equal(open.Rows.Count, seen)
         Dim summary As Integer = sheet.RowCount - 1
         Assert.Equal(CDbl(open.Rows.Count), CDbl(sheet.GetValue(summary, 2)))
+        Assert.Equal(CDbl(Driver.Query("SELECT DISTINCT CustomerID FROM Orders WHERE BalanceDue > 0").Rows.Count), CDbl(sheet.GetValue(summary, 1)))
         Assert.Equal(grandDue, CDbl(sheet.GetValue(summary, 4)), 2)
     End Sub
 
@@ -166,5 +188,18 @@ Public Class ShellTests
             Assert.Equal(CDbl(products.Rows(r)(1)), CDbl(sheet.GetValue(r, 4)))
             Assert.Equal(CDbl(products.Rows(r)(1)) * CDbl(sheet.GetValue(r, 3)), CDbl(sheet.GetValue(r, 5)), 2)
         Next
+
+        ' A click on the Qty Sold heading sorts the whole numbers and the decimal total as numbers
+        ' (the whole sheet, as the program allows, the total's formula moving with its row).
+        Dim heading As Rectangle = grid.GetCellRectangle(0, 0, 0, 4)
+        Dim click As New MouseEventArgs(MouseButtons.Left, 1, heading.X + heading.Width \ 2, heading.Y - 5, 0)
+        Driver.Raise(grid, "OnMouseDown", click)
+        Driver.Raise(grid, "OnMouseUp", click)
+        Dim sold As New List(Of Double)
+        For r As Integer = 0 To sheet.RowCount - 1
+            If sheet.GetValue(r, 4) IsNot Nothing AndAlso String.IsNullOrEmpty(sheet.Cells(r, 4).Formula) Then sold.Add(CDbl(sheet.GetValue(r, 4)))
+        Next
+        Assert.Equal(products.Rows.Count, sold.Count)
+        Assert.Equal(sold.OrderBy(Function(n) n), sold)
     End Sub
 End Class

@@ -7,7 +7,8 @@
 ' literal, which joins text in Jet, becomes ||. Dates, whether bound as dates or as text in the
 ' culture's form (as Jet reads text into a date column), are bound as ISO text (yyyy-MM-dd, with
 ' the time where there is one), the form the .sql scripts store them in, so that they compare,
-' sort and read back as dates.
+' sort and read back as dates. LIKE reads a date column as Jet does, as its text in the culture's
+' short date form (with the time where there is one): the column goes through JETTEXT.
 Imports System.Data
 Imports System.IO
 Imports System.Text.RegularExpressions
@@ -20,6 +21,10 @@ Namespace Global.System.Data.OleDb
 
         Private ReadOnly connection As New SqliteConnection()
         Private source As String
+
+        Shared Sub New()
+            SqliteFunction.RegisterFunction(GetType(JetText))
+        End Sub
 
         Public Sub New()
         End Sub
@@ -130,6 +135,20 @@ Namespace Global.System.Data.OleDb
         End Function
     End Class
 
+    ''' <summary>JETTEXT(x): a date stored as ISO text as Jet shows it in text (the culture's short date, and the time where there is one); any other value as it is.</summary>
+    <SqliteFunction(Name:="JETTEXT", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Public Class JetText
+        Inherits SqliteFunction
+
+        Public Overrides Function Invoke(ByVal args() As Object) As Object
+            Dim day As DateTime
+            Dim text As String = TryCast(args(0), String)
+            If text Is Nothing OrElse Not Regex.IsMatch(text, "^\d{4}-\d{2}-\d{2}( \d{2}:\d{2}(:\d{2})?)?$") _
+                OrElse Not DateTime.TryParse(text, Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, day) Then Return args(0)
+            Return day.ToString(If(day.TimeOfDay = TimeSpan.Zero, "d", "G"), Globalization.CultureInfo.CurrentCulture)
+        End Function
+    End Class
+
     Public Class OleDbCommand
         Implements IDisposable
 
@@ -161,6 +180,7 @@ Namespace Global.System.Data.OleDb
                 ' A + next to a string literal joins text, which SQLite writes ||.
                 If i > 0 Then pieces(i) = Regex.Replace(pieces(i), "^(\s*)\+", "$1||")
                 If i < pieces.Length - 1 Then pieces(i) = Regex.Replace(pieces(i), "\+(\s*)$", "||$1")
+                pieces(i) = Regex.Replace(pieces(i), "(\[[^\]]+\]|[\w.]+)(\s+like\s)", "JETTEXT($1)$2", RegexOptions.IgnoreCase)
             Next
             sql = String.Join("'", pieces)
             Dim cmd As New SqliteCommand(sql, Connection.Sqlite)
