@@ -1083,13 +1083,13 @@ namespace examplesCSharp
             // menuItem103
             // 
             this.menuItem103.Index = 2;
-            this.menuItem103.Text = "AddCustomName (String, Int32, Int32)";
+            this.menuItem103.Text = "AddCustomName (Expression)";
             this.menuItem103.Click += new System.EventHandler(this.menuItem103_Click);
             // 
             // menuItem104
             // 
             this.menuItem104.Index = 3;
-            this.menuItem104.Text = "AddCustomName (Expression)";
+            this.menuItem104.Text = "AddCustomName (String, Int32, Int32)";
             this.menuItem104.Click += new System.EventHandler(this.menuItem104_Click);
             // 
             // menuItem105

@@ -62,6 +62,7 @@ namespace FarPoint.Demo
             {
                 this.invoiceSpread.ActiveSheet.Cells[2 + i, column].Value = lines[i];
             }
+            this.invoiceSpread.ActiveSheet.Columns[column].Width = Math.Max(this.invoiceSpread.ActiveSheet.Columns[column].Width, this.invoiceSpread.ActiveSheet.GetPreferredColumnWidth(column));
         }
 
         public void AddBillInfo(string name, string address, string city, string country)

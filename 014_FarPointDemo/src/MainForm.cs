@@ -24,7 +24,7 @@ namespace FarPoint.Demo
             this.InitializeComponent();
             this.dtOrders = FpNorthWind.Orders.GetOrders();
             this.ordersSpread.ActiveSheet.DataSource = this.dtOrders;
-            this.ordersSpread.ActiveSheet.OperationMode = FarPoint.Win.Spread.OperationMode.RowMode;
+            this.ordersSpread.ActiveSheet.OperationMode = FarPoint.Win.Spread.OperationMode.SingleSelect;
             this.ordersSpread.ActiveSheet.GetDataView(false).AllowNew = false;
             this.btnNew.Click += new EventHandler(this.btnNew_Click);
             this.btnEdit.Click += new EventHandler(this.btnEdit_Click);
