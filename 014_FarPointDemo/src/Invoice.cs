@@ -62,7 +62,16 @@ namespace FarPoint.Demo
             {
                 this.invoiceSpread.ActiveSheet.Cells[2 + i, column].Value = lines[i];
             }
-            this.invoiceSpread.ActiveSheet.Columns[column].Width = Math.Max(this.invoiceSpread.ActiveSheet.Columns[column].Width, this.invoiceSpread.ActiveSheet.GetPreferredColumnWidth(column));
+            this.Fit(column);
+        }
+
+        /// <summary>
+        /// Widens a column to the widest text written into it.
+        /// </summary>
+        private void Fit(int column)
+        {
+            FarPoint.Win.Spread.SheetView sheet = this.invoiceSpread.ActiveSheet;
+            sheet.Columns[column].Width = Math.Max(sheet.Columns[column].Width, sheet.GetPreferredColumnWidth(column));
         }
 
         public void AddBillInfo(string name, string address, string city, string country)
@@ -84,6 +93,10 @@ namespace FarPoint.Demo
             {
                 sheet.Cells[7 + i / 3, (i % 3) * 2].Value = labels[i];
                 sheet.Cells[7 + i / 3, (i % 3) * 2 + 1].Value = values[i];
+            }
+            for (int column = 0; column < sheet.ColumnCount; column++)
+            {
+                this.Fit(column);
             }
             this.freight = freight;
             this.Text = "Invoice " + orderID;
