@@ -98,7 +98,7 @@ Public Class Part6Tests
         PressKey(grid, Keys.D)
         Assert.Equal(Date.Today, CDate(grid.ActiveSheet.Cells(0, 0).Value).Date)
         PressKey(grid, Keys.P)
-        Dim calendar As MonthCalendar = Application.OpenForms.Cast(Of Form)().SelectMany(Function(f) f.Controls.OfType(Of MonthCalendar)()).Single()
+        Dim calendar As MonthCalendar = Application.OpenForms.Cast(Of Form)().SelectMany(Function(f) f.Controls.Cast(Of Control)()).SelectMany(Function(p) p.Controls.OfType(Of MonthCalendar)()).Single()
         Dim day As New Date(2026, 12, 20)
         Raise(calendar, "OnDateSelected", New DateRangeEventArgs(day, day))
         Assert.Equal(day, CDate(grid.ActiveSheet.Cells(0, 0).Value).Date)

@@ -398,7 +398,7 @@ namespace FarPoint.Win.Spread
             var sheet = ActiveSheet;
             if (sheet == null || sheet.OperationMode == OperationMode.ReadOnly) return false;
             if (!(sheet.GetCellType(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is EditBaseCellType edit)) return false;
-            var sub = edit.SubEditor ?? (calendar && edit is DateTimeCellType ? new DateTimeCellType.Calendar() : null);
+            var sub = edit.SubEditor ?? (calendar && edit is DateTimeCellType ? new DateTimeCellType.Calendar((DateTimeCellType)edit) : null);
             if (sub == null) return false;
             if (editor != null) EndEdit(true);
             OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, CellRectangle(PlaceLines(), sheet.ActiveRowIndex, sheet.ActiveColumnIndex), sub);

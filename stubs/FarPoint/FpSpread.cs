@@ -245,6 +245,9 @@ namespace FarPoint.Win.Spread
             /// <summary>The row and column viewport the line is placed in.</summary>
             public int RowViewport, ColumnViewport;
 
+            /// <summary>Where the line's row header (or the corner) stands: it stays put while the cells scroll sideways.</summary>
+            public int HeaderX;
+
             /// <summary>The height of the row's preview band, at the foot of the line.</summary>
             public int Preview;
             public Rectangle Clip;
@@ -591,6 +594,7 @@ namespace FarPoint.Win.Spread
                 if (header)
                 {
                     var headerLine = lines[0];
+                    headerLine.HeaderX = headerLine.X;
                     headerLine.X += band.Item3;
                     headerLine.Clip = new Rectangle(band.Item1, 0, band.Item2, top);
                     headerLine.Fixed = true;
@@ -601,6 +605,7 @@ namespace FarPoint.Win.Spread
                     {
                         var line = lines[i];
                         line.Y += rows.Item4;
+                        line.HeaderX = line.X;
                         line.X += band.Item3;
                         line.Clip = Rectangle.Intersect(rows.Item1, new Rectangle(band.Item1, rows.Item1.Y, band.Item2, rows.Item1.Height));
                         line.RowViewport = rows.Item5;
@@ -743,7 +748,7 @@ namespace FarPoint.Win.Spread
         {
             if (p.Y < FixedTop) return null;
             foreach (var line in PlaceLines())
-                if (line.Row >= 0 && p.Y >= line.Y && p.Y < line.Y + line.Height && line.Clip.Contains(p))
+                if (line.Row >= 0 && p.Y >= line.Y && p.Y < line.Y + line.Height && line.Clip.Contains(p) && p.X >= line.HeaderX + line.Sheet.RowHeaderWidth)
                 {
                     var sheet = line.Sheet;
                     int x = line.X + sheet.RowHeaderWidth;
@@ -826,16 +831,10 @@ namespace FarPoint.Win.Spread
         private void PaintColumnHeader(Graphics g, SheetView sheet, Line line, Rectangle corner)
         {
             var header = sheet.ColumnHeader;
-            if (corner.Width > 0)
-            {
-                PaintHeader(g, corner, sheet.SheetCorner.DefaultStyle, null, null, null);
-                sheet.SheetCorner.HorizontalGridLine?.Paint(g, corner, true);
-                sheet.SheetCorner.VerticalGridLine?.Paint(g, corner, false);
-            }
             int y = line.Y;
             for (int hr = 0; hr < header.RowCount; y += sheet.Zoom(header.Axis.GetSize(hr)), hr++)
             {
-                int x = corner.Right;
+                int x = line.X + sheet.RowHeaderWidth;
                 for (int c = 0; c < sheet.ColumnCount && x <= line.Clip.Right; x += sheet.ShownColumnWidth(c), c++)
                 {
                     var span = header.Spans.Find(hr, c);
@@ -856,6 +855,13 @@ namespace FarPoint.Win.Spread
                     }
                     if (hr == header.RowCount - 1 && sheet.AutoFilters(c)) PaintFilterButton(g, rect, sheet.RowFilter.GetColumnFilterBy(c) != null);
                 }
+            }
+            // The corner goes over the headings scrolled under it.
+            if (corner.Width > 0)
+            {
+                PaintHeader(g, corner, sheet.SheetCorner.DefaultStyle, null, null, null);
+                sheet.SheetCorner.HorizontalGridLine?.Paint(g, corner, true);
+                sheet.SheetCorner.VerticalGridLine?.Paint(g, corner, false);
             }
         }
 
@@ -895,7 +901,7 @@ namespace FarPoint.Win.Spread
         private void PaintLine(Graphics g, Line line, Rectangle area)
         {
             var sheet = line.Sheet;
-            var head = new Rectangle(line.X, line.Y, sheet.RowHeaderWidth, line.Height);
+            var head = new Rectangle(line.HeaderX, line.Y, sheet.RowHeaderWidth, line.Height);
             if (line.Row < 0)
             {
                 PaintColumnHeader(g, sheet, line, head);
@@ -915,7 +921,8 @@ namespace FarPoint.Win.Spread
                     if (group != null ? !group.Expanded : !sheet.IsRowExpanded(r)) g.DrawLine(Pens.Black, box.X + 4, box.Y + 2, box.X + 4, box.Bottom - 2);
                 }
             }
-            // Columns past the area's right edge are not painted (nor measured).
+            // Cells scrolled under the row header are not painted over it; columns past the area's right edge are not painted (nor measured).
+            if (head.Width > 0) area = Rectangle.FromLTRB(Math.Max(area.Left, head.Right), area.Top, area.Right, area.Bottom);
             for (int c = 0, at = 0, left = line.X + sheet.RowHeaderWidth; c < sheet.ColumnCount; c++)
             {
                 while (at < c) left += sheet.ShownColumnWidth(at++);
@@ -1078,7 +1085,7 @@ namespace FarPoint.Win.Spread
             if (StartDrag(lines, e)) return;
             if (e.Button == MouseButtons.Left)
                 foreach (var line in lines)
-                    if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.X && e.X < line.X + line.Sheet.RowHeaderWidth && e.Y >= FixedTop)
+                    if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.HeaderX && e.X < line.HeaderX + line.Sheet.RowHeaderWidth && e.Y >= FixedTop)
                     {
                         var group = line.Sheet.FindRangeGroup(line.Row);
                         if (group != null)
@@ -1172,7 +1179,7 @@ namespace FarPoint.Win.Spread
                 for (int y = line.Y + sheet.Zoom(sheet.ColumnHeader.Axis.GetSize(0)); row < sheet.ColumnHeader.RowCount - 1 && e.Y >= y; y += sheet.Zoom(sheet.ColumnHeader.Axis.GetSize(++row))) { }
                 int x = line.X + sheet.RowHeaderWidth;
                 // A click on the corner selects the whole sheet.
-                if (e.X < x && sheet == ActiveSheet && e.Button == MouseButtons.Left && Allows(SelectionBlockOptions.Sheet)) sheet.Models.Selection.SetSelection(0, 0, sheet.RowCount, sheet.ColumnCount);
+                if (e.X < line.HeaderX + sheet.RowHeaderWidth && sheet == ActiveSheet && e.Button == MouseButtons.Left && Allows(SelectionBlockOptions.Sheet)) sheet.Models.Selection.SetSelection(0, 0, sheet.RowCount, sheet.ColumnCount);
                 for (int c = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++)
                     if (e.X >= x && e.X < x + sheet.ShownColumnWidth(c))
                     {

@@ -173,7 +173,7 @@ namespace FarPoint.Win.Spread.CellType
         public TimeSpan MinimumTime { get; set; } = TimeSpan.Zero;
         public TimeSpan MaximumTime { get; set; } = new TimeSpan(23, 59, 59);
 
-        /// <summary>The texts of the drop-down calendar, which the cell's dates use too, and of its OK and Cancel buttons (kept).</summary>
+        /// <summary>The texts of the drop-down calendar, which the cell's dates use too, and of its OK and Cancel buttons.</summary>
         public void SetCalendarText(string[] dayNames, string[] monthNames, string[] shortDayNames, string[] shortMonthNames, string okText, string cancelText)
         {
             DayNames = dayNames;
@@ -191,23 +191,59 @@ namespace FarPoint.Win.Spread.CellType
 
         private string calendarOk, calendarCancel;
 
-        /// <summary>The drop-down calendar the cell opens when it has no sub-editor of its own: the day picked goes into the cell.</summary>
+        /// <summary>A month view in the cell type's day and month names (Mono's paints in the current culture's).</summary>
+        private sealed class NamedMonthCalendar : MonthCalendar
+        {
+            internal DateTimeCellType Type;
+
+            protected override void OnPaint(PaintEventArgs e)
+            {
+                var culture = System.Threading.Thread.CurrentThread.CurrentCulture;
+                var named = (CultureInfo)culture.Clone();
+                if (Type != null) named.DateTimeFormat = Type.Texts;
+                System.Threading.Thread.CurrentThread.CurrentCulture = named;
+                try { base.OnPaint(e); }
+                finally { System.Threading.Thread.CurrentThread.CurrentCulture = culture; }
+            }
+        }
+
+        /// <summary>
+        /// The drop-down calendar the cell opens when it has no sub-editor of its own, in the cell
+        /// type's texts: the day picked (or chosen with OK) goes into the cell; Cancel closes it.
+        /// </summary>
         internal sealed class Calendar : ISubEditor
         {
-            private readonly MonthCalendar calendar = new MonthCalendar { MaxSelectionCount = 1 };
+            private readonly NamedMonthCalendar calendar = new NamedMonthCalendar { MaxSelectionCount = 1 };
+            private readonly Size size;
+            private readonly Panel panel = new Panel();
             private DateTime picked;
 
-            public Calendar() => calendar.DateSelected += (s, e) =>
+            public Calendar(DateTimeCellType type)
             {
-                picked = e.Start.Date + picked.TimeOfDay;
+                calendar.Type = type;
+                size = calendar.Size + new Size(0, 26);
+                calendar.Dock = DockStyle.Fill;
+                var ok = new Button { Text = type?.calendarOk ?? "OK", Dock = DockStyle.Right };
+                var cancel = new Button { Text = type?.calendarCancel ?? "Cancel", Dock = DockStyle.Right };
+                var buttons = new Panel { Height = 26, Dock = DockStyle.Bottom };
+                buttons.Controls.AddRange(new Control[] { ok, cancel });
+                panel.Controls.AddRange(new Control[] { calendar, buttons });
+                calendar.DateSelected += (s, e) => Pick(e.Start, e);
+                ok.Click += (s, e) => Pick(calendar.SelectionStart, e);
+                cancel.Click += (s, e) => CloseUp?.Invoke(this, e);
+            }
+
+            private void Pick(DateTime day, EventArgs e)
+            {
+                picked = day.Date + picked.TimeOfDay;
                 ValueChanged?.Invoke(this, e);
                 CloseUp?.Invoke(this, e);
-            };
+            }
 
             public event EventHandler CloseUp, ValueChanged;
             public Point GetLocation(Rectangle rect) => Point.Empty;
-            public Size GetPreferredSize() => calendar.SingleMonthSize;
-            public Control GetSubEditorControl() => calendar;
+            public Size GetPreferredSize() => size;
+            public Control GetSubEditorControl() => panel;
             public object GetValue() => picked;
 
             public void SetValue(object value)
@@ -218,7 +254,7 @@ namespace FarPoint.Win.Spread.CellType
         }
 
         /// <summary>The culture's date texts with the cell type's own put in.</summary>
-        private DateTimeFormatInfo Texts
+        internal DateTimeFormatInfo Texts
         {
             get
             {
