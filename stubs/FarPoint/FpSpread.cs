@@ -266,7 +266,7 @@ namespace FarPoint.Win.Spread
             hover.Tick += (s, e) => ShowTextTip();
             // Text tips are drawn in TextTipAppearance's colours and font.
             tip.OwnerDraw = true;
-            tip.Popup += (s, e) => e.ToolTipSize = TextRenderer.MeasureText(tip.GetToolTip(this) ?? "", TextTipAppearance.Font ?? Font) + new Size(8, 6);
+            tip.Popup += (s, e) => e.ToolTipSize = TextRenderer.MeasureText(tipText ?? "", TextTipAppearance.Font ?? Font) + new Size(8, 6);
             tip.Draw += (s, e) =>
             {
                 using (var back = new SolidBrush(TextTipAppearance.BackColor.IsEmpty ? SystemColors.Info : TextTipAppearance.BackColor)) e.Graphics.FillRectangle(back, e.Bounds);
@@ -1290,6 +1290,7 @@ namespace FarPoint.Win.Spread
         }
 
         private readonly ToolTip tip = new ToolTip();
+        private string tipText;
         private bool dragAdds;
         private readonly Timer hover = new Timer { Interval = 500 };
         private Tuple<SheetView, int, int> tipCell;
@@ -1340,8 +1341,9 @@ namespace FarPoint.Win.Spread
             var args = new TextTipFetchEventArgs(GetRootWorkbook(), cell.Item1, cell.Item2, cell.Item3, HasPopupNote(cell));
             args.ShowTip = args.FetchCellNote;
             TextTipFetch?.Invoke(this, args);
-            if (args.ShowTip && !string.IsNullOrEmpty(args.TipText))
-                tip.Show(args.WrapText && args.TipWidth > 0 ? Wrap(args.TipText, args.TipWidth) : args.TipText, this, tipPoint.X, tipPoint.Y + 20);
+            if (!args.ShowTip || string.IsNullOrEmpty(args.TipText)) return;
+            tipText = args.WrapText && args.TipWidth > 0 ? Wrap(args.TipText, args.TipWidth) : args.TipText;
+            tip.Show(tipText, this, tipPoint.X, tipPoint.Y + 20);
         }
 
         /// <summary>Breaks a tip into lines no wider than the width asked for.</summary>
