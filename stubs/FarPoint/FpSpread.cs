@@ -1102,10 +1102,7 @@ namespace FarPoint.Win.Spread
                         }
                         if (line.Sheet == ActiveSheet && Allows(SelectionBlockOptions.Rows) && MoveActiveCell(line.Row, 0))
                         {
-                            // A click on a row header selects the row (Shift extends the selection from the active row).
-                            var rows = (ModifierKeys & Keys.Shift) != 0 ? ActiveSheet.GetSelection(0) : null;
-                            int first = Math.Min(rows?.Row ?? line.Row, line.Row), end = Math.Max(rows != null ? rows.Row + rows.RowCount - 1 : line.Row, line.Row);
-                            ActiveSheet.Models.Selection.SetSelection(first, 0, end - first + 1, ActiveSheet.ColumnCount);
+                            SelectRowFromHeader(ActiveSheet, line.Row);
                             return;
                         }
                     }
@@ -1150,6 +1147,14 @@ namespace FarPoint.Win.Spread
         }
 
         private bool Allows(SelectionBlockOptions block) => (SelectionBlockOptions & block) != 0;
+
+        /// <summary>A click on a row header selects the row (Shift extends the selection from the rows selected to it).</summary>
+        private void SelectRowFromHeader(SheetView sheet, int row)
+        {
+            var rows = (ModifierKeys & Keys.Shift) != 0 ? sheet.GetSelection(0) : null;
+            int first = Math.Min(rows?.Row ?? row, row), end = Math.Max(rows != null ? rows.Row + rows.RowCount - 1 : row, row);
+            sheet.Models.Selection.SetSelection(first, 0, end - first + 1, sheet.ColumnCount);
+        }
 
         public event LeaveCellEventHandler LeaveCell;
 

@@ -252,13 +252,7 @@ namespace FarPoint.Win.Spread
             {
                 // Released where it was pressed: a click on the header.
                 if (columns) HeaderClick(PlaceLines(), e);
-                else
-                {
-                    // A click on a row header selects the row; with Shift, from the rows selected to it.
-                    var rows = (ModifierKeys & Keys.Shift) != 0 ? sheet.GetSelection(0) : null;
-                    int first = Math.Min(rows?.Row ?? start, start), last = Math.Max(rows != null ? rows.Row + rows.RowCount - 1 : start, start);
-                    if (MoveActiveCell(start, 0)) sheet.Models.Selection.SetSelection(first, 0, last - first + 1, sheet.ColumnCount);
-                }
+                else if (MoveActiveCell(start, 0)) SelectRowFromHeader(sheet, start);
                 return true;
             }
             if (end < 0 || (columns ? !AllowColumnMove : !AllowRowMove)) return true;
