@@ -7,17 +7,19 @@ using FarPoint.Win.Spread.Model;
 
 namespace FarPoint.Win.Spread
 {
-    /// <summary>A column or a run of columns, or the default of all columns (index -1). Setting a property sets it on each.</summary>
+    /// <summary>A column or a run of columns, or the default of all columns (index -1). Setting a property sets it on each; a header's columns keep their colours in the header's styles.</summary>
     public class Column
     {
         private readonly SheetView sheet;
         private readonly DefaultSheetAxisModel axis;
+        private readonly BaseSheetStyleModel header;
         private readonly int last;
 
-        internal Column(SheetView sheet, DefaultSheetAxisModel axis, int index, int last)
+        internal Column(SheetView sheet, DefaultSheetAxisModel axis, int index, int last, BaseSheetStyleModel header = null)
         {
             this.sheet = sheet;
             this.axis = axis;
+            this.header = header;
             Index = index;
             this.last = last;
         }
@@ -109,11 +111,11 @@ namespace FarPoint.Win.Spread
 
         private void SetStyles(System.Action<StyleInfo> set)
         {
-            for (int i = Index; i <= last; i++) set(sheet.StyleModel.Direct(-1, i));
+            for (int i = Index; i <= last; i++) set((header ?? sheet.StyleModel).Direct(-1, i));
             sheet.Invalidate();
         }
 
-        private StyleInfo Style => sheet.StyleModel.Direct(-1, Index);
+        private StyleInfo Style => (header ?? sheet.StyleModel).Direct(-1, Index);
         public Color ForeColor { get => Style.ForeColor; set => SetStyles(s => s.ForeColor = value); }
         public IBorder Border { get => Style.Border; set => SetStyles(s => s.Border = value); }
         public object Editor { get => Style.Editor; set => SetStyles(s => s.Editor = value); }
@@ -188,8 +190,12 @@ namespace FarPoint.Win.Spread
 
         public Color BackColor
         {
-            get => Info.BackColor;
-            set => SetAll(i => i.BackColor = value);
+            get => header == null ? Info.BackColor : Style.BackColor;
+            set
+            {
+                if (header == null) SetAll(i => i.BackColor = value);
+                else SetStyles(s => s.BackColor = value);
+            }
         }
 
         public CellHorizontalAlignment HorizontalAlignment
@@ -333,14 +339,16 @@ namespace FarPoint.Win.Spread
     {
         private readonly SheetView sheet;
         private readonly DefaultSheetAxisModel axis;
+        private readonly BaseSheetStyleModel header;
 
-        internal Columns(SheetView sheet, DefaultSheetAxisModel axis)
+        internal Columns(SheetView sheet, DefaultSheetAxisModel axis, BaseSheetStyleModel header = null)
         {
             this.sheet = sheet;
             this.axis = axis;
+            this.header = header;
         }
 
-        public Column this[int index] => new Column(sheet, axis, index, index);
+        public Column this[int index] => new Column(sheet, axis, index, index, header);
         public Column Get(int index) => this[index];
 
         public int Count
@@ -354,8 +362,8 @@ namespace FarPoint.Win.Spread
 
         /// <summary>Takes columns out; the ones beyond move left.</summary>
         public void Remove(int index, int count) => sheet.RemoveColumns(index, count);
-        public Column this[int index, int index2] => new Column(sheet, axis, index, index2);
-        public Column Default => new Column(sheet, axis, -1, -1);
+        public Column this[int index, int index2] => new Column(sheet, axis, index, index2, header);
+        public Column Default => new Column(sheet, axis, -1, -1, header);
         public SheetView Parent => sheet;
     }
 

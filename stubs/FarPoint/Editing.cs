@@ -176,7 +176,7 @@ namespace FarPoint.Win.Spread
         {
             var info = sheet.DataCells.Find(row, column);
             var appearance = sheet.GetStyle(row, column).GetAppearance(null);
-            appearance.BackColor = First(info?.BackColor, sheet.FindRow(row)?.BackColor, sheet.FindColumn(column)?.BackColor, appearance.BackColor, SystemColors.Window);
+            appearance.BackColor = First(info?.BackColor, sheet.RowBackColor(row), sheet.FindColumn(column)?.BackColor, appearance.BackColor, SystemColors.Window);
             appearance.ForeColor = First(info?.ForeColor, appearance.ForeColor, SystemColors.WindowText);
             appearance.Font = info?.Font ?? sheet.FindColumn(column)?.Font ?? appearance.Font ?? Font;
             return appearance;
@@ -184,10 +184,11 @@ namespace FarPoint.Win.Spread
 
         /// <summary>
         /// Edits the active cell with its editor, starting from the typed text or, when that is
-        /// null, from the cell's value. A read-only or selecting operation mode refuses; a locked
-        /// cell of a protected sheet raises EditError.
+        /// null, from the cell's value, with the caret after the text (or the text selected where
+        /// selectAll asks). A read-only or selecting operation mode refuses; a locked cell of a
+        /// protected sheet raises EditError.
         /// </summary>
-        private bool StartEdit(string typed)
+        private bool StartEdit(string typed, bool selectAll = false)
         {
             var sheet = ActiveSheet;
             if (editor != null || sheet == null || FindForm() == null) return editor != null;
@@ -230,7 +231,7 @@ namespace FarPoint.Win.Spread
             Controls.Add(control);
             control.BringToFront();
             control.Focus();
-            cellEditor.StartEditing(EventArgs.Empty, typed == null, false);
+            cellEditor.StartEditing(EventArgs.Empty, selectAll, false);
             EditModeOn?.Invoke(this, EventArgs.Empty);
             if (typed != null && control is TextBoxBase box) TypeInto(box, typed);
             return true;
@@ -303,7 +304,7 @@ namespace FarPoint.Win.Spread
         private void OnEditorCanceled(object sender, EventArgs e) => EndEdit(false);
 
         /// <summary>Starts editing the active cell (with the text selected where selectAll is set).</summary>
-        public bool StartCellEditing(EventArgs e, bool selectAll) => StartEdit(null);
+        public bool StartCellEditing(EventArgs e, bool selectAll) => StartEdit(null, selectAll);
 
         /// <summary>Whether an edit started by typing replaces the cell's text; the stand-in always starts from what is typed.</summary>
         public bool EditModeReplace { get; set; }
@@ -379,8 +380,7 @@ namespace FarPoint.Win.Spread
                     return true;
                 case Keys.Tab:
                     EndEdit(true);
-                    if (ActiveSheet.ActiveColumnIndex + 1 < ActiveSheet.ColumnCount && MoveActiveCell(ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex + 1))
-                        ActiveSheet.Models.Selection.SetSelection(ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, 1, 1);
+                    if (ActiveSheet.ActiveColumnIndex + 1 < ActiveSheet.ColumnCount) MoveTo(ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex + 1);
                     return true;
                 case Keys.Escape:
                     EndEdit(false);
@@ -504,9 +504,9 @@ namespace FarPoint.Win.Spread
                 box.DroppedDown = true;
                 return true;
             }
-            if (type is NumberCellType number && number.SpinAt(rect, at) != 0)
+            if (type is EditBaseCellType spin && spin.SpinAt(rect, at) != 0)
             {
-                sheet.Cells[row, column].Value = number.Spin(sheet.GetValue(row, column), number.SpinAt(rect, at));
+                sheet.Cells[row, column].Value = spin.Spin(sheet.GetValue(row, column), spin.SpinAt(rect, at));
                 return true;
             }
             if (type is EditBaseCellType edit && edit.SubEditor != null)

@@ -457,9 +457,11 @@ namespace FarPoint.Win.Spread
         /// <summary>Lets a selected block be picked up at its border: the cursor shows it there.</summary>
         public bool AllowDragDrop { get; set; }
 
-        /// <summary>Returns the grid to one new, empty sheet, with its own settings (viewports, policies, scroll position) as new.</summary>
+        /// <summary>Ends any edit and returns the grid to one new, empty sheet, with its own settings (viewports, policies, scroll bars, tab strip, overflow, edit mode, input maps) as new.</summary>
         public void Reset()
         {
+            EndEdit(false);
+            closePopUp?.Invoke();
             Sheets.Clear();
             Sheets.Add(new SheetView { SheetName = "Sheet1" });
             ActiveSheetIndex = 0;
@@ -473,6 +475,12 @@ namespace FarPoint.Win.Spread
             TextTipPolicy = TextTipPolicy.Off;
             ScrollTipPolicy = ScrollTipPolicy.Off;
             ScrollBarTrackPolicy = ScrollBarTrackPolicy.Both;
+            verticalScrollBarWidth = SystemInformation.VerticalScrollBarWidth;
+            horizontalScrollBarHeight = SystemInformation.HorizontalScrollBarHeight;
+            TabStripRatio = 0.5;
+            leftTab = 0;
+            AllowCellOverflow = EditModePermanent = false;
+            inputMaps.Clear();
             vScroll.Value = hScroll.Value = 0;
             Invalidate();
         }
@@ -539,8 +547,10 @@ namespace FarPoint.Win.Spread
                 if (!widths.TryGetValue(line.Sheet, out var sheetWidth)) widths[line.Sheet] = sheetWidth = SheetWidth(line.Sheet);
                 width = Math.Max(width, line.X + sheetWidth);
             }
-            bool v = Shown(VerticalScrollBarPolicy, content > ClientSize.Height);
+            // The rows must fit above the footer and the bottom bar (whose scroll bar may come only with the vertical one).
+            bool v = Shown(VerticalScrollBarPolicy, content > ClientSize.Height - FooterHeight - (HasTabs ? HorizontalScrollBarHeight : 0));
             bool h = Shown(HorizontalScrollBarPolicy, width > ClientSize.Width - (v ? vScroll.Width : 0));
+            if (h && !v) v = Shown(VerticalScrollBarPolicy, content > ClientSize.Height - FooterHeight - HorizontalScrollBarHeight);
             if (vScroll.Visible != v) vScroll.Visible = v;
             if (hScroll.Visible != h) hScroll.Visible = h;
             int bar = BottomBar, view = Math.Max(1, ClientSize.Height - bar - top - FooterHeight);
@@ -554,10 +564,9 @@ namespace FarPoint.Win.Spread
             vScroll.Value = v ? Math.Max(0, Math.Min(vScroll.Value, vScroll.Maximum - view + 1)) : 0;
             hScroll.Maximum = width;
             hScroll.LargeChange = Math.Max(1, ClientSize.Width - (v ? vScroll.Width : 0));
+            hScroll.SmallChange = 20;
             hScroll.Value = h ? Math.Max(0, Math.Min(hScroll.Value, hScroll.Maximum - hScroll.LargeChange + 1)) : 0;
             var area = new Rectangle(0, top, ClientSize.Width - (v ? vScroll.Width : 0), view);
-            var split = rowViewports.Count > 1 ? Math.Min(view, rowViewports[0].Height > 0 ? rowViewports[0].Height : view / 2) : view;
-            rowSplitY = rowViewports.Count > 1 ? area.Y + split : -1;
             // Frozen rows stay under the header; the rest scroll under them.
             int frozenRows = ActiveSheet == null ? 0 : Math.Min(ActiveSheet.FrozenRowCount, ActiveSheet.RowCount), frozenHeight = 0, frozenLast = -1;
             for (int i = 0; i < lines.Count && frozenRows > 0; i++)
@@ -566,26 +575,45 @@ namespace FarPoint.Win.Spread
                     frozenHeight += lines[i].Height;
                     frozenLast = i;
                 }
-            // Row bands (clip, first and last line, offset): the first follows the scroll bar, the second shows the sheet from its own top row.
-            var rowBands = new List<Tuple<Rectangle, int, int, int, int>> { Tuple.Create(new Rectangle(area.X, area.Y + frozenHeight, area.Width, Math.Max(0, split - frozenHeight)), 0, lines.Count - 1, -vScroll.Value, 0) };
-            if (frozenLast >= 0) rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y, area.Width, Math.Min(frozenHeight, split)), 0, frozenLast, 0, 0));
-            int from = lines.FindIndex(l => l.Sheet == ActiveSheet && l.Row == (rowViewports.Count > 1 ? rowViewports[1].TopRow : -2));
-            if (from >= 0)
-                rowBands.Add(Tuple.Create(new Rectangle(area.X, area.Y + split + 2, area.Width, Math.Max(0, view - split - 2)), from, lines.Count - 1, area.Y + split + 2 - lines[from].Y, 1));
-            // Column bands (left, width, offset): the first follows the scroll bar (after the frozen columns, which a band of their own keeps still), a viewport's shows the sheet from its own left column.
-            int frozenWidth = 0;
+            // Row bands (clip, first and last line, offset, viewport), one a row viewport, each of its preferred height (none: a share of the rest):
+            // the first follows the scroll bar (under the frozen rows, which a band of their own keeps still), the others show the sheet from their own top row.
+            var rowBands = new List<Tuple<Rectangle, int, int, int, int>>();
+            rowAreas.Clear();
+            for (int k = 0, y = area.Y; k < rowViewports.Count; k++)
+            {
+                int rest = area.Bottom - y, n = rowViewports.Count - k;
+                var band = new Rectangle(area.X, y, area.Width, Math.Max(0, n == 1 ? rest : Math.Min(rest, rowViewports[k].Height > 0 ? rowViewports[k].Height : rest / n)));
+                rowAreas.Add(band);
+                y = band.Bottom + 2;
+                int from = k == 0 ? 0 : lines.FindIndex(l => l.Sheet == ActiveSheet && l.Row == rowViewports[k].TopRow);
+                if (k == 0) rowBands.Add(Tuple.Create(new Rectangle(band.X, band.Y + frozenHeight, band.Width, Math.Max(0, band.Height - frozenHeight)), 0, lines.Count - 1, -vScroll.Value, 0));
+                if (k == 0 && frozenLast >= 0) rowBands.Add(Tuple.Create(new Rectangle(band.X, band.Y, band.Width, Math.Min(frozenHeight, band.Height)), 0, frozenLast, 0, 0));
+                else if (k > 0 && from >= 0) rowBands.Add(Tuple.Create(band, 0, lines.Count - 1, band.Y - lines[from].Y, k));
+            }
+            rowSplitY = rowViewports.Count > 1 ? rowAreas[0].Bottom : -1;
+            // Column bands (left, width, offset, viewport): the first follows the scroll bar (after the frozen columns, which a band of their own keeps still), a viewport's shows the sheet from its own left column.
+            int frozenWidth = 0, headerWidth = ActiveSheet?.RowHeaderWidth ?? 0;
             for (int c = 0; ActiveSheet != null && c < Math.Min(ActiveSheet.FrozenColumnCount, ActiveSheet.ColumnCount); c++) frozenWidth += ActiveSheet.ShownColumnWidth(c);
-            if (frozenWidth > 0) frozenWidth += ActiveSheet.RowHeaderWidth;
+            if (frozenWidth > 0) frozenWidth += headerWidth;
             var columnBands = new List<Tuple<int, int, int, int>> { Tuple.Create(frozenWidth, area.Width - frozenWidth, -hScroll.Value, 0) };
+            columnAreas.Clear();
+            columnAreas.Add(new Rectangle(headerWidth, 0, Math.Max(0, area.Width - headerWidth), 0));
             columnSplitX = -1;
             if (frozenWidth > 0) columnBands.Add(Tuple.Create(0, Math.Min(frozenWidth, area.Width), 0, 0));
             if (columnViewportLeft.Count > 1 && ActiveSheet != null)
             {
-                int half = columnViewportWidth[0] > 0 ? Math.Min(area.Width, columnViewportWidth[0] + ActiveSheet.RowHeaderWidth) : area.Width / 2, left = ActiveSheet.RowHeaderWidth;
-                for (int c = 0; c < columnViewportLeft[1] && c < ActiveSheet.ColumnCount; c++) left += ActiveSheet.ShownColumnWidth(c);
-                columnBands[0] = Tuple.Create(0, half, -hScroll.Value, 0);
-                columnSplitX = half;
-                columnBands.Add(Tuple.Create(half + 2, area.Width - half - 2, half + 2 - left, 1));
+                columnBands.Clear();
+                columnAreas.Clear();
+                for (int k = 0, x = 0; k < columnViewportLeft.Count; k++)
+                {
+                    int rest = area.Width - x, n = columnViewportLeft.Count - k, left = headerWidth;
+                    int across = Math.Max(0, n == 1 ? rest : Math.Min(rest, columnViewportWidth[k] > 0 ? columnViewportWidth[k] + (k == 0 ? headerWidth : 0) : rest / n));
+                    for (int c = 0; c < columnViewportLeft[k] && c < ActiveSheet.ColumnCount; c++) left += ActiveSheet.ShownColumnWidth(c);
+                    columnBands.Add(Tuple.Create(x, across, k == 0 ? -hScroll.Value : x - left, k));
+                    columnAreas.Add(k == 0 ? new Rectangle(headerWidth, 0, Math.Max(0, across - headerWidth), 0) : new Rectangle(x, 0, across, 0));
+                    x += across + 2;
+                }
+                columnSplitX = columnBands[0].Item2;
             }
             var placed = new List<Line>();
             bool header = lines.Count > 0 && lines[0].Row < 0;
@@ -626,15 +654,17 @@ namespace FarPoint.Win.Spread
         private readonly List<int> columnViewportLeft = new List<int> { 0 };
         private readonly List<int> columnViewportWidth = new List<int> { 0 };
 
+        /// <summary>Where each row viewport lies, and where the cells of each column viewport lie across, as last placed.</summary>
+        private readonly List<Rectangle> rowAreas = new List<Rectangle>(), columnAreas = new List<Rectangle>();
+
         public int GetActiveRowViewportIndex() => activeRowViewport;
         public int GetActiveColumnViewportIndex() => activeColumnViewport;
 
-        /// <summary>The area the cells of a viewport take in the control (the whole cell area for the first).</summary>
+        /// <summary>The area the cells of a viewport take in the control.</summary>
         public Rectangle GetViewportRectangle(int rowViewportIndex, int columnViewportIndex)
         {
             PlaceLines();
-            int top = FixedTop, left = ActiveSheet?.RowHeaderWidth ?? 0;
-            return new Rectangle(left, top, Math.Max(0, ClientSize.Width - left - (vScroll.Visible ? vScroll.Width : 0)), Math.Max(0, ClientSize.Height - top - BottomBar - FooterHeight));
+            return ViewportArea(new Point(rowViewportIndex, columnViewportIndex));
         }
 
         /// <summary>The width of a column viewport (0 for half of the area).</summary>
@@ -644,19 +674,19 @@ namespace FarPoint.Win.Spread
             Invalidate();
         }
 
-        /// <summary>Adds a row viewport and a column viewport, at the given indexes or, past the last, at the end.</summary>
+        /// <summary>Splits the row viewport and the column viewport at the given indexes (past the last: adds one at the end); the new one follows it, from its rows and columns.</summary>
         public void AddViewport(int rowViewportIndex, int columnViewportIndex)
         {
             // -1 adds no viewport that way; the one added becomes the active one.
             if (rowViewportIndex >= 0)
             {
-                rowViewports.Insert(Math.Min(rowViewportIndex, rowViewports.Count), new RowViewport());
+                rowViewports.Insert(Math.Min(rowViewportIndex + 1, rowViewports.Count), new RowViewport { TopRow = GetViewportTopRow(rowViewportIndex) });
                 activeRowViewport = Math.Min(rowViewportIndex + 1, rowViewports.Count - 1);
             }
             if (columnViewportIndex >= 0)
             {
-                columnViewportLeft.Insert(Math.Min(columnViewportIndex, columnViewportLeft.Count), 0);
-                columnViewportWidth.Insert(Math.Min(columnViewportIndex, columnViewportWidth.Count), 0);
+                columnViewportLeft.Insert(Math.Min(columnViewportIndex + 1, columnViewportLeft.Count), GetViewportLeftColumn(columnViewportIndex));
+                columnViewportWidth.Insert(Math.Min(columnViewportIndex + 1, columnViewportWidth.Count), 0);
                 activeColumnViewport = Math.Min(columnViewportIndex + 1, columnViewportLeft.Count - 1);
             }
             Invalidate();
@@ -677,7 +707,7 @@ namespace FarPoint.Win.Spread
         /// <summary>The first column a column viewport of a row viewport shows (the column bands are the same in each row band).</summary>
         public void SetViewportLeftColumn(int rowViewportIndex, int columnViewportIndex, int column) => SetViewportLeftColumn(columnViewportIndex, column);
 
-        /// <summary>The viewport the keyboard works in; the stand-in keeps it.</summary>
+        /// <summary>The viewport the keyboard works in (a click makes its viewport the active one).</summary>
         public void SetActiveViewport(int rowViewportIndex, int columnViewportIndex, int subViewportIndex)
         {
             activeRowViewport = rowViewportIndex;
@@ -729,18 +759,41 @@ namespace FarPoint.Win.Spread
             throw new ArgumentOutOfRangeException(nameof(row), "The viewport does not show the cell.");
         }
 
-        /// <summary>The rectangle of a cell of the active sheet among lines already placed.</summary>
+        /// <summary>The rectangle of a cell of the active sheet among lines already placed, as the viewport that shows it places it.</summary>
         private Rectangle CellRectangle(List<Line> lines, int row, int column)
+        {
+            var view = ViewportOf(lines, row, column);
+            return CellRectangle(lines, row, column, view.X, view.Y);
+        }
+
+        /// <summary>The row (X) and column (Y) viewport that shows a cell of the active sheet: the active one where it does, else the first that does (none: the active one).</summary>
+        private Point ViewportOf(List<Line> lines, int row, int column)
+        {
+            var shown = lines.FindAll(l => l.Sheet == ActiveSheet && l.Row == row && l.Clip.IntersectsWith(CellBounds(l, column)));
+            var line = shown.Find(l => l.RowViewport == activeRowViewport && l.ColumnViewport == activeColumnViewport);
+            if (line.Sheet == null && shown.Count > 0) line = shown[0];
+            return line.Sheet == null ? new Point(activeRowViewport, activeColumnViewport) : new Point(line.RowViewport, line.ColumnViewport);
+        }
+
+        /// <summary>The rectangle of a cell of the active sheet as a viewport places it (in the band that shows it, where one does).</summary>
+        private Rectangle CellRectangle(List<Line> lines, int row, int column, int rowViewport, int columnViewport)
         {
             var found = Rectangle.Empty;
             foreach (var line in lines)
-                if (line.Sheet == ActiveSheet && line.Row == row)
+                if (line.Sheet == ActiveSheet && line.Row == row && line.RowViewport == rowViewport && line.ColumnViewport == columnViewport)
                 {
                     var rect = CellBounds(line, column);
                     if (line.Clip.IntersectsWith(rect)) return rect;
                     if (found.IsEmpty) found = rect;
                 }
             return found;
+        }
+
+        /// <summary>Where the cells of a row (X) and column (Y) viewport lie, as last placed.</summary>
+        private Rectangle ViewportArea(Point view)
+        {
+            Rectangle rows = rowAreas[Math.Max(0, Math.Min(view.X, rowAreas.Count - 1))], columns = columnAreas[Math.Max(0, Math.Min(view.Y, columnAreas.Count - 1))];
+            return new Rectangle(columns.X, rows.Y, columns.Width, rows.Height);
         }
 
         /// <summary>The sheet, row and column of the data cell under a point (a span's first cell for any cell of the span), or null.</summary>
@@ -771,6 +824,7 @@ namespace FarPoint.Win.Spread
 
         public int GetViewportTopRow(int rowViewportIndex)
         {
+            if (rowViewportIndex > 0 && rowViewportIndex < rowViewports.Count) return rowViewports[rowViewportIndex].TopRow;
             foreach (var line in PlaceLines())
                 if (line.Sheet == ActiveSheet && line.Row >= 0 && line.Y + line.Height > FixedTop) return line.Row;
             return 0;
@@ -778,6 +832,7 @@ namespace FarPoint.Win.Spread
 
         public int GetViewportLeftColumn(int columnViewportIndex)
         {
+            if (columnViewportIndex > 0 && columnViewportIndex < columnViewportLeft.Count) return columnViewportLeft[columnViewportIndex];
             int x = 0;
             for (int c = 0; ActiveSheet != null && c < ActiveSheet.ColumnCount; x += ActiveSheet.ShownColumnWidth(c), c++)
                 if (x + ActiveSheet.ShownColumnWidth(c) > hScroll.Value) return c;
@@ -811,8 +866,10 @@ namespace FarPoint.Win.Spread
             PaintStickyNotes(g, lines);
             if (ActiveSheet != null)
             {
-                // The active cell shows where it is (after a move by code too): through the focus renderer, else a plain focus frame.
-                var focus = CellRectangle(lines, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex);
+                // The active cell shows where it is (after a move by code too): through the focus renderer, else a plain focus frame, over the cells of its viewport only.
+                var view = ViewportOf(lines, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex);
+                var focus = CellRectangle(lines, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, view.X, view.Y);
+                g.SetClip(Rectangle.Intersect(area, ViewportArea(view)));
                 if (!focus.IsEmpty && FocusRenderer != null) FocusRenderer.Paint(g, focus.X, focus.Y, focus.Width, focus.Height, true, true, true, true);
                 else if (!focus.IsEmpty) ControlPaint.DrawFocusRectangle(g, Rectangle.Inflate(focus, -1, -1));
             }
@@ -889,13 +946,18 @@ namespace FarPoint.Win.Spread
         {
             var selection = ActiveSheet?.Models.Selection as BaseSheetSelectionModel;
             if (selection == null || SelectionRenderer == null || ActiveSheet.SelectionStyle == SelectionStyles.None || ActiveSheet.SelectionStyle == SelectionStyles.SelectionColors) return;
+            var area = g.ClipBounds;
             for (int i = 0; selection.Get(i) is CellRange block; i++)
             {
-                var first = CellRectangle(lines, block.Row, block.Column);
-                var last = CellRectangle(lines, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1);
+                // Each block is painted in the viewport that shows its first cell, within that viewport.
+                var view = ViewportOf(lines, block.Row, block.Column);
+                var first = CellRectangle(lines, block.Row, block.Column, view.X, view.Y);
+                var last = CellRectangle(lines, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1, view.X, view.Y);
                 if (first.IsEmpty || last.IsEmpty) continue;
+                g.SetClip(RectangleF.Intersect(area, ViewportArea(view)));
                 SelectionRenderer.PaintSelection(g, first.Left, first.Top, last.Right - first.Left, last.Bottom - first.Top);
             }
+            g.SetClip(area);
         }
 
         private void PaintLine(Graphics g, Line line, Rectangle area)
@@ -995,7 +1057,7 @@ namespace FarPoint.Win.Spread
             var info = sheet.DataCells.Find(r, c);
             var style = sheet.GetStyle(r, c);
             var appearance = style.GetAppearance(null);
-            appearance.BackColor = First(info?.BackColor, sheet.FindRow(r)?.BackColor, sheet.FindColumn(c)?.BackColor, style.BackColor);
+            appearance.BackColor = First(info?.BackColor, sheet.RowBackColor(r), sheet.FindColumn(c)?.BackColor, style.BackColor);
             appearance.ForeColor = First(info?.ForeColor, style.ForeColor, SystemColors.WindowText);
             appearance.Font = sheet.Zoom(info?.Font ?? sheet.FindColumn(c)?.Font ?? style.Font ?? Font);
             var filtered = (sheet.RowFilter as StyleRowFilter)?.StyleOf(r);
@@ -1083,6 +1145,9 @@ namespace FarPoint.Win.Spread
                 }
             var lines = PlaceLines();
             if (StartDrag(lines, e)) return;
+            // A click in a viewport makes it the active one.
+            int clicked = lines.FindIndex(l => !l.Fixed && l.Clip.Contains(e.Location));
+            if (clicked >= 0) SetActiveViewport(lines[clicked].RowViewport, lines[clicked].ColumnViewport, 0);
             if (e.Button == MouseButtons.Left)
                 foreach (var line in lines)
                     if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.HeaderX && e.X < line.HeaderX + line.Sheet.RowHeaderWidth && e.Y >= FixedTop)
@@ -1103,6 +1168,7 @@ namespace FarPoint.Win.Spread
                         if (line.Sheet == ActiveSheet && Allows(SelectionBlockOptions.Rows) && MoveActiveCell(line.Row, 0))
                         {
                             SelectRowFromHeader(ActiveSheet, line.Row);
+                            headerSelect = new Point(-1, line.Row);
                             return;
                         }
                     }
@@ -1200,6 +1266,7 @@ namespace FarPoint.Win.Spread
                             int first = Math.Min(columns?.Column ?? c, c), end = Math.Max(columns != null ? columns.Column + columns.ColumnCount - 1 : c, c);
                             if (columns == null) MoveActiveCell(0, c);
                             sheet.Models.Selection.SetSelection(0, first, sheet.RowCount, end - first + 1);
+                            headerSelect = new Point(c, -1);
                         }
                         return;
                     }
@@ -1209,9 +1276,13 @@ namespace FarPoint.Win.Spread
         /// <summary>The cell where a left-button drag that selects a block began.</summary>
         private Tuple<SheetView, int, int> dragFrom;
 
+        /// <summary>The column (Y -1) or row (X -1) whose header a drag that selects columns or rows began on.</summary>
+        private Point? headerSelect;
+
         protected override void OnMouseUp(MouseEventArgs e)
         {
             EndDrag(e);
+            headerSelect = null;
             if (dragFrom != null && ActiveSheet?.GetSelection(0) != null)
                 SelectionChanged?.Invoke(this, new SelectionChangedEventArgs(GetRootWorkbook(), ActiveSheet.GetSelection(0)));
             dragFrom = null;
@@ -1307,7 +1378,15 @@ namespace FarPoint.Win.Spread
             if (AnnotationMove(e)) return;
             var cell = CellAt(e.Location);
             if (Dragging(e)) return;
-            if (dragFrom != null && e.Button == MouseButtons.Left && cell != null && cell.Item1 == dragFrom.Item1)
+            // A drag over headers selects every column or row from the one it began on.
+            var passed = headerSelect == null || e.Button != MouseButtons.Left ? null : HeaderAt(PlaceLines(), e.Location) ?? CellAtHeaderLine(e.Location, headerSelect.Value);
+            if (passed != null && passed.Value.Y < 0 == headerSelect.Value.Y < 0)
+            {
+                int from = Math.Max(headerSelect.Value.X, headerSelect.Value.Y), to = Math.Max(passed.Value.X, passed.Value.Y), first = Math.Min(from, to), count = Math.Abs(from - to) + 1;
+                if (passed.Value.Y < 0) ActiveSheet.Models.Selection.SetSelection(0, first, ActiveSheet.RowCount, count);
+                else ActiveSheet.Models.Selection.SetSelection(first, 0, count, ActiveSheet.ColumnCount);
+            }
+            else if (dragFrom != null && e.Button == MouseButtons.Left && cell != null && cell.Item1 == dragFrom.Item1)
             {
                 ((BaseSheetSelectionModel)ActiveSheet.Models.Selection).Extend(dragFrom.Item2, dragFrom.Item3, cell.Item2, cell.Item3, dragAdds);
                 SelectionChanging?.Invoke(this, new SelectionChangingEventArgs(GetRootWorkbook(), ActiveSheet.GetSelection(0)));
@@ -1493,8 +1572,9 @@ namespace FarPoint.Win.Spread
                 ZoomFactor = Math.Max(0.1f, Math.Min(4f, ZoomFactor + Math.Sign(e.Delta) * 0.1f));
                 return;
             }
-            int max = Math.Max(0, vScroll.Maximum - vScroll.LargeChange + 1);
-            vScroll.Value = Math.Max(0, Math.Min(max, vScroll.Value - Math.Sign(e.Delta) * 60));
+            // It scrolls the row viewport under the mouse.
+            int under = Math.Max(0, rowAreas.FindIndex(a => e.Y >= a.Top && e.Y < a.Bottom));
+            SetRowOffset(under, RowOffset(under) - Math.Sign(e.Delta) * 60);
         }
     }
 }

@@ -120,6 +120,8 @@ namespace FarPoint.Win.Spread
         /// </summary>
         protected override bool ProcessCmdKey(ref Message msg, Keys keyData)
         {
+            // An open combo list takes its keys itself.
+            if (FromChildHandle(msg.HWnd) is ComboBox list && list.DroppedDown) return false;
             // An arrow the editor's AcceptsArrowKeys leaves to the grid ends the edit and moves.
             if (editor is CellType.EditBaseCellType edit && !edit.Keeps(keyData)) EndEdit(true);
             var order = EditMode ? new[] { InputMapMode.WhenAncestorOfFocused } : new[] { InputMapMode.WhenFocused, InputMapMode.WhenAncestorOfFocused };
@@ -146,7 +148,7 @@ namespace FarPoint.Win.Spread
             MoveTo(row, column);
         }
 
-        /// <summary>Makes a cell of the active sheet the active one and selects it, as a click does.</summary>
+        /// <summary>Makes a cell of the active sheet the active one and selects it, as a click does, and brings it into view.</summary>
         internal void MoveTo(int row, int column)
         {
             var sheet = ActiveSheet;
@@ -158,6 +160,7 @@ namespace FarPoint.Win.Spread
             }
             if (!MoveActiveCell(row, column)) return;
             sheet.Models.Selection.SetSelection(row, column, 1, 1);
+            ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest);
             Invalidate();
         }
     }

@@ -113,6 +113,7 @@ namespace FarPoint.Win.Spread
                     spread.ActiveSheetIndex = sheet;
                     target.SetActiveCell(r, c);
                     target.Models.Selection.SetSelection(r, c, 1, 1);
+                    spread.ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest);
                     result.Text = target.GetColumnLabel(c) + (r + 1);
                     return;
                 }

@@ -162,7 +162,6 @@ namespace FarPoint.Win.Spread
         {
             this.sheet = sheet;
             Cells = new Cells(sheet, Store);
-            Columns = sheet.Columns;
             Axis = new DefaultSheetAxisModel(20) { Sheet = sheet };
             Rows = new Rows(sheet, Axis);
             Spans = new DefaultSheetSpanModel { Sheet = sheet };
@@ -182,7 +181,8 @@ namespace FarPoint.Win.Spread
             style.Merge(StyleModel.GetCompositeInfo(row, column, -1, null));
             return style;
         }
-        public Columns Columns { get; }
+        /// <summary>The sheet's columns, whose colours here are the header's.</summary>
+        public Columns Columns => new Columns(sheet, sheet.Models.ColumnAxis, StyleModel);
         public Rows Rows { get; }
 
         private int rowCount = 1;
@@ -248,9 +248,9 @@ namespace FarPoint.Win.Spread
             this.sheet = sheet;
             Cells = new Cells(sheet, Store);
             Axis = new DefaultSheetAxisModel(40) { Sheet = sheet };
-            Columns = new Columns(sheet, Axis);
             Spans = new DefaultSheetSpanModel { Sheet = sheet };
             StyleModel = new DefaultSheetStyleModel { Sheet = sheet };
+            Columns = new Columns(sheet, Axis, StyleModel);
         }
 
         internal readonly CellStore Store = new CellStore();
@@ -764,8 +764,9 @@ namespace FarPoint.Win.Spread
         public Rows Rows { get; private set; }
         public OperationMode OperationMode { get; set; }
 
-        /// <summary>While set, locked cells refuse editing.</summary>
-        public bool Protect { get; set; }
+        /// <summary>While set, locked cells refuse editing (and show the lock colours).</summary>
+        public bool Protect { get => protect; set { protect = value; Invalidate(); } }
+        private bool protect;
         public GridLine HorizontalGridLine { get => horizontalGridLine; set { horizontalGridLine = value; Invalidate(); } }
         public GridLine VerticalGridLine { get => verticalGridLine; set { verticalGridLine = value; Invalidate(); } }
         private GridLine horizontalGridLine, verticalGridLine;
@@ -1072,7 +1073,8 @@ namespace FarPoint.Win.Spread
         /// <summary>The style a data cell is drawn with.</summary>
         internal StyleInfo GetStyle(int row, int column) => Models.Style.GetCompositeInfo(row, column, -1, null);
         internal CellRange FindSpan(int row, int column) => ((BaseSheetSpanModel)Models.Span).Find(row, column) ?? FindMerge(row, column) ?? FindRowMerge(row, column);
-        internal AxisInfo FindRow(int row) => rowAxis.Find(row);
+        /// <summary>A row's back colour; a row with none of its own takes the default row's.</summary>
+        internal Color RowBackColor(int row) => rowAxis.Find(row) is AxisInfo own && !own.BackColor.IsEmpty ? own.BackColor : rowAxis.Find(-1).BackColor;
         internal AxisInfo FindColumn(int column) => columnAxis.Find(column);
 
         /// <summary>The grid that shows this sheet, directly or as a child of one of its sheets.</summary>

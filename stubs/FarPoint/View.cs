@@ -104,32 +104,74 @@ namespace FarPoint.Win.Spread
                 : cursors.TryGetValue(CursorType.OtherCursor, out cursor) ? cursor : Cursors.Default;
         }
 
-        /// <summary>Scrolls so that a row stands at the top, middle or bottom of the cell area (Nearest: just in view).</summary>
+        /// <summary>Scrolls a row viewport so that a row stands at its top, middle or bottom (Nearest: just in view).</summary>
         public void ShowRow(int rowViewportIndex, int row, VerticalPosition position)
         {
-            var lines = PlaceLines();
-            var rect = CellRectangle(lines, row, 0);
-            if (rect.IsEmpty) return;
-            int top = FixedTop, view = GetViewportRectangle(0, 0).Height, y = rect.Y + vScroll.Value - top;
-            int target = position == VerticalPosition.Top ? y : position == VerticalPosition.Center ? y - (view - rect.Height) / 2
-                : position == VerticalPosition.Bottom ? y - view + rect.Height
-                : rect.Y < top ? y : rect.Bottom > top + view ? y - view + rect.Height : vScroll.Value;
-            vScroll.Value = Math.Max(0, Math.Min(target, Math.Max(0, vScroll.Maximum - vScroll.LargeChange + 1)));
+            var line = LayLines().Find(l => l.Sheet == ActiveSheet && l.Row == row);
+            if (line.Sheet == null) return;
+            int k = Math.Max(0, Math.Min(rowViewportIndex, rowViewports.Count - 1));
+            int y = line.Y - FixedTop, view = GetViewportRectangle(k, 0).Height, offset = RowOffset(k);
+            SetRowOffset(k, position == VerticalPosition.Top ? y : position == VerticalPosition.Center ? y - (view - line.Height) / 2
+                : position == VerticalPosition.Bottom ? y - view + line.Height
+                : y < offset ? y : y + line.Height > offset + view ? y - view + line.Height : offset);
         }
 
-        /// <summary>Scrolls so that a column stands at the left, middle or right of the cell area (Nearest: just in view).</summary>
+        /// <summary>Scrolls a column viewport so that a column stands at its left, middle or right (Nearest: just in view).</summary>
         public void ShowColumn(int columnViewportIndex, int column, HorizontalPosition position)
         {
             var sheet = ActiveSheet;
             if (sheet == null || column < 0 || column >= sheet.ColumnCount) return;
-            int x = 0;
+            int k = Math.Max(0, Math.Min(columnViewportIndex, columnViewportLeft.Count - 1)), x = 0;
             for (int c = 0; c < column; c++) x += sheet.ShownColumnWidth(c);
-            int width = sheet.ShownColumnWidth(column), view = CellAreaWidth;
-            int target = position == HorizontalPosition.Left ? x : position == HorizontalPosition.Center ? x - (view - width) / 2
+            int width = sheet.ShownColumnWidth(column), view = GetViewportRectangle(0, k).Width, offset = ColumnOffset(k);
+            SetColumnOffset(k, position == HorizontalPosition.Left ? x : position == HorizontalPosition.Center ? x - (view - width) / 2
                 : position == HorizontalPosition.Right ? x - view + width
-                : x < hScroll.Value ? x : x + width > hScroll.Value + view ? x - view + width : hScroll.Value;
+                : x < offset ? x : x + width > offset + view ? x - view + width : offset);
+        }
+
+        /// <summary>How far a row viewport is scrolled down, in pixels: the first by the scroll bar, the others to their top row.</summary>
+        private int RowOffset(int rowViewportIndex)
+        {
+            if (rowViewportIndex == 0) return vScroll.Value;
+            var top = LayLines().Find(l => l.Sheet == ActiveSheet && l.Row == rowViewports[rowViewportIndex].TopRow);
+            return top.Sheet == null ? 0 : top.Y - FixedTop;
+        }
+
+        /// <summary>Scrolls a row viewport down to an offset: the first by the scroll bar, the others to the first row from there.</summary>
+        private void SetRowOffset(int rowViewportIndex, int offset)
+        {
             PlaceLines();
-            hScroll.Value = Math.Max(0, Math.Min(target, Math.Max(0, hScroll.Maximum - hScroll.LargeChange + 1)));
+            if (rowViewportIndex == 0)
+            {
+                vScroll.Value = Math.Max(0, Math.Min(offset, Math.Max(0, vScroll.Maximum - vScroll.LargeChange + 1)));
+                return;
+            }
+            var lines = LayLines().FindAll(l => l.Sheet == ActiveSheet && l.Row >= 0);
+            int at = lines.FindIndex(l => l.Y - FixedTop >= offset);
+            if (lines.Count > 0) rowViewports[rowViewportIndex].TopRow = lines[at < 0 ? lines.Count - 1 : at].Row;
+            Invalidate();
+        }
+
+        private int ColumnOffset(int columnViewportIndex)
+        {
+            if (columnViewportIndex == 0) return hScroll.Value;
+            int x = 0;
+            for (int c = 0; c < columnViewportLeft[columnViewportIndex] && c < ActiveSheet.ColumnCount; c++) x += ActiveSheet.ShownColumnWidth(c);
+            return x;
+        }
+
+        /// <summary>Scrolls a column viewport across to an offset: the first by the scroll bar, the others to the first column from there.</summary>
+        private void SetColumnOffset(int columnViewportIndex, int offset)
+        {
+            PlaceLines();
+            if (columnViewportIndex == 0)
+            {
+                hScroll.Value = Math.Max(0, Math.Min(offset, Math.Max(0, hScroll.Maximum - hScroll.LargeChange + 1)));
+                return;
+            }
+            int column = 0;
+            for (int x = 0; column < ActiveSheet.ColumnCount - 1 && x < offset; column++) x += ActiveSheet.ShownColumnWidth(column);
+            SetViewportLeftColumn(columnViewportIndex, column);
         }
 
         /// <summary>Brings a cell into view at the positions given.</summary>
@@ -139,10 +181,10 @@ namespace FarPoint.Win.Spread
             ShowColumn(columnViewportIndex, column, horizontal);
         }
 
-        /// <summary>Brings the active cell into view.</summary>
+        /// <summary>Brings the active cell into view in the active viewport.</summary>
         public void ShowActiveCell(VerticalPosition vertical, HorizontalPosition horizontal)
         {
-            if (ActiveSheet != null) ShowCell(0, 0, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, vertical, horizontal);
+            if (ActiveSheet != null) ShowCell(activeRowViewport, activeColumnViewport, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, vertical, horizontal);
         }
 
         /// <summary>The preferred height of a row viewport, or width of a column viewport (0: half of the area).</summary>

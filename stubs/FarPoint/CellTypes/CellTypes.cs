@@ -264,15 +264,13 @@ namespace FarPoint.Win.Spread.CellType
         public double SpinIntegerIncrement { get; set; } = 1;
         public bool SpinWrap { get; set; }
 
-        /// <summary>Where the spin button of a cell is, the step a click there takes: +1 up, -1 down, 0 elsewhere.</summary>
-        internal int SpinAt(Rectangle r, Point at) =>
-            !SpinButton || r.Width < 24 || at.X < r.Right - 12 ? 0 : at.Y < r.Y + r.Height / 2 ? 1 : -1;
-
         /// <summary>What one step of the spin increments is worth in the value (a percent cell's value is a fraction).</summary>
         internal virtual double SpinUnit => 1;
 
+        internal override bool Spins => SpinButton;
+
         /// <summary>The value one spin step away.</summary>
-        internal double Spin(object value, int direction)
+        internal override object Spin(object value, int direction)
         {
             double d = value == null || value is DBNull ? 0 : Convert.ToDouble(value, CultureInfo.CurrentCulture);
             d += direction * (SpinIntegerIncrement != 0 ? SpinIntegerIncrement : SpinDecimalIncrement) * SpinUnit;
@@ -288,13 +286,7 @@ namespace FarPoint.Win.Spread.CellType
             return value;
         }
 
-        /// <summary>With SpinButton, a small up/down button at the right of the active cell.</summary>
-        internal override void PaintButtons(Graphics g, Rectangle r)
-        {
-            if (!SpinButton || r.Width < 24) return;
-            ControlPaint.DrawScrollButton(g, r.Right - 12, r.Y, 12, r.Height / 2, ScrollButton.Up, ButtonState.Flat);
-            ControlPaint.DrawScrollButton(g, r.Right - 12, r.Y + r.Height / 2, 12, r.Height - r.Height / 2, ScrollButton.Down, ButtonState.Flat);
-        }
+        internal override void PaintButtons(Graphics g, Rectangle r) => PaintSpin(g, r);
 
         /// <summary>A number as the culture writes it, with or without its group, currency and percent signs.</summary>
         internal override object Parse(string text) =>
@@ -526,6 +518,22 @@ namespace FarPoint.Win.Spread.CellType
 
         public ISubEditor SubEditor { get; set; }
         public FarPoint.Win.Picture BackgroundImage { get; set; }
+
+        /// <summary>Whether the type has a spin button (number and date cells with SpinButton), and the value one of its steps gives.</summary>
+        internal virtual bool Spins => false;
+        internal virtual object Spin(object value, int direction) => value;
+
+        /// <summary>Where the spin button of a cell is, the step a click there takes: +1 up, -1 down, 0 elsewhere.</summary>
+        internal int SpinAt(Rectangle r, Point at) =>
+            !Spins || r.Width < 24 || at.X < r.Right - 12 ? 0 : at.Y < r.Y + r.Height / 2 ? 1 : -1;
+
+        /// <summary>With a spin button, a small up/down button at the right of the active cell.</summary>
+        internal void PaintSpin(Graphics g, Rectangle r)
+        {
+            if (!Spins || r.Width < 24) return;
+            ControlPaint.DrawScrollButton(g, r.Right - 12, r.Y, 12, r.Height / 2, ScrollButton.Up, ButtonState.Flat);
+            ControlPaint.DrawScrollButton(g, r.Right - 12, r.Y + r.Height / 2, 12, r.Height - r.Height / 2, ScrollButton.Down, ButtonState.Flat);
+        }
 
         /// <summary>Which arrow keys the editor keeps for itself; once set, the others end the edit and move the active cell.</summary>
         public FarPoint.Win.SuperEdit.AcceptsArrowKeys AcceptsArrowKeys

@@ -283,7 +283,12 @@ namespace FarPoint.Win.Spread.CellType
         internal override void PaintButtons(Graphics g, Rectangle r)
         {
             if (SubEditor != null) ControlPaint.DrawComboButton(g, Button(r), ButtonState.Normal);
+            else PaintSpin(g, r);
         }
+
+        /// <summary>With SpinButton, a step of the spin button is a day (from today where the cell holds no date).</summary>
+        internal override bool Spins => SpinButton;
+        internal override object Spin(object value, int direction) => (value is DateTime d ? d : DateTime.Today).AddDays(direction);
 
         internal override bool AlignsRight(object value) => false;
         /// <summary>A date as the cell's texts write it; one outside the range is refused.</summary>
@@ -314,7 +319,7 @@ namespace FarPoint.Win.Spread.CellType
                 case DateTimeFormat.LongDateTime:
                 case DateTimeFormat.UserDefinedLongDateTime: return d.ToString("F", texts);
                 case DateTimeFormat.TimeOnly: return d.ToString("T", texts);
-                case DateTimeFormat.UserDefined: return d.ToString(UserDefinedFormat ?? "d", texts);
+                case DateTimeFormat.UserDefined: return d.ToString(UserDefinedFormat ?? "G", texts);
                 default: return d.ToString("d", texts);
             }
         }
