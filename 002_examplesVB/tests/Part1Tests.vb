@@ -145,6 +145,16 @@ Public Class Part1Tests
     End Sub
 
     <Fact>
+    Public Sub ColumnHeaderColumnsColourTheHeaderNotTheCells()
+        Dim sample As ColumnHeaderForm = Open(Of ColumnHeaderForm)("MenuItem16")
+        Pick(sample, "Columns")
+        Dim grid As FpSpread = Spread(sample)
+        Dim cell As Rectangle = grid.GetCellRectangle(0, 0, 0, 1)
+        Assert.Equal(Color.Teal.ToArgb(), Pixel(grid, cell.X + 3, cell.Y - 5).ToArgb())
+        Assert.NotEqual(Color.Teal.ToArgb(), CellColor(grid, 0, 1).ToArgb())
+    End Sub
+
+    <Fact>
     Public Sub ColumnsCountLeavesFiveColumns()
         Dim sample As ColumnsForm = Open(Of ColumnsForm)("MenuItem17")
         Pick(sample, "Count")

@@ -66,6 +66,14 @@ Public Class Part4Tests
         Pick(sample, "Put")
         Pick(sample, "Get")
         Assert.Equal("Enter = MoveToNextRow", Member(Of Label)(sample, "Label1").Text)
+        ' Typing down the column past the last row shown brings each new active cell into view.
+        Dim grid As FpSpread = Spread(sample)
+        For row As Integer = 0 To 29
+            grid.EditMode = True
+            PressKey(grid, Keys.Enter)
+        Next
+        Assert.Equal(30, grid.ActiveSheet.ActiveRowIndex)
+        Assert.True(grid.GetViewportRectangle(0, 0).Contains(grid.GetCellRectangle(0, 0, 30, 0)))
     End Sub
 
     <Fact>

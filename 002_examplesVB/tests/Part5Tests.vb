@@ -175,6 +175,16 @@ Public Class Part5Tests
     End Sub
 
     <Fact>
+    Public Sub RowsDefaultColoursEveryRowWithoutAColourOfItsOwn()
+        Dim sample As RowsForm = Open(Of RowsForm)("MenuItem82")
+        Pick(sample, "Item(Int32)")
+        Pick(sample, "Default")
+        Dim grid As FpSpread = Spread(sample)
+        Assert.Equal(Color.LightBlue.ToArgb(), CellColor(grid, 0, 1).ToArgb())
+        Assert.Equal(Color.Yellow.ToArgb(), CellColor(grid, 3, 1).ToArgb())
+    End Sub
+
+    <Fact>
     Public Sub RowsAddInsertsFiveRows()
         Dim sample As RowsForm = Open(Of RowsForm)("MenuItem82")
         Pick(sample, "Add")

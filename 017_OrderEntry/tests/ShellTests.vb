@@ -108,6 +108,18 @@ Public Class ShellTests
     End Sub
 
     <Fact>
+    Public Sub TheCustomersDiscountRowIsScrolledIntoViewAndTypedInto()
+        app.Click("btnEditCust")
+        Driver.Member(Of Button)(app.Child(Of FindCust)(), "btnAddCust").PerformClick()
+        Dim grid As FpSpread = Driver.Member(Of FpSpread)(app.Child(Of custaddedit)(), "ssCust")
+        ' The last row, Discount, lies partly below the grid's area until the wheel scrolls it up.
+        Driver.Raise(grid, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, -120))
+        Assert.True(grid.GetViewportRectangle(0, 0).Contains(grid.GetCellRectangle(0, 0, 7, 1)))
+        Driver.Type(grid, 7, 1, "5")
+        Assert.Equal(0.05, CDbl(grid.Sheets(0).GetValue(7, 1)), 3)
+    End Sub
+
+    <Fact>
     Public Sub TheReceivablesReportPutsEachOpenInvoiceInItsAgeBucketWithTotals()
         app.Click("btnReceivables")
         Dim report As Form1 = app.Child(Of Form1)()

@@ -218,6 +218,14 @@ Public Class Part3Tests
         ' measured on row 0 there meets the demo's own message.
         Member(Of ComboBox)(demo, "cbCol").SelectedItem = "2"
         Assert.Equal({"Viewport"}, Answering(Sub() Member(Of Button)(demo, "btnCol").PerformClick()))
+        ' A click in the lower viewport makes it the active one; a second split divides it at a row it shows.
+        Dim lower As New MouseEventArgs(MouseButtons.Left, 1, fifth.X + 5, spread.GetViewportRectangle(1, 0).Y + 5, 0)
+        Raise(spread, "OnMouseDown", lower)
+        Raise(spread, "OnMouseUp", lower)
+        Member(Of ComboBox)(demo, "cbRow").SelectedItem = "7"
+        Member(Of Button)(demo, "btnRow").PerformClick()
+        Assert.Equal(5, spread.GetViewportTopRow(1))
+        Assert.Equal(7, spread.GetCellFromPixel(0, 0, fifth.X + 5, spread.GetViewportRectangle(2, 0).Y + 5).Row)
     End Sub
 
     <Fact>
