@@ -1,18 +1,18 @@
 Imports FarPoint.Win.Spread
 
 ''' <summary>
-''' HorizontalPosition says where ShowColumn brings a column into view: each item shows column
-''' 20 there and names the position in Label1.
+''' HorizontalPosition says where ShowColumn brings a column into view: each item writes "Column
+''' 20" into column 20 (also after 恢复), shows it there and names the position in Label1.
 ''' </summary>
 Public Class HPForm
 
     Public Sub New()
         MyBase.New()
         InitializeComponent()
-        FpSpread1.ActiveSheet.Cells(0, 20).Text = "Column 20"
     End Sub
 
     Private Sub Show(ByVal position As HorizontalPosition)
+        FpSpread1.ActiveSheet.Cells(0, 20).Text = "Column 20"
         FpSpread1.ShowColumn(0, 20, position)
         Label1.Text = "HorizontalPosition." & position.ToString()
     End Sub

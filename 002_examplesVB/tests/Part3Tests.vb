@@ -132,6 +132,9 @@ Public Class Part3Tests
         Dim column As Rectangle = grid.GetCellRectangle(0, 0, 0, 20)
         Assert.InRange(grid.GetViewportRectangle(0, 0).Right - column.Right, 0, 2)
         Assert.Equal("HorizontalPosition.Right", Member(Of Label)(sample, "Label1").Text)
+        Pick(sample, "恢复")
+        Pick(sample, "Center")
+        Assert.Equal("Column 20", grid.ActiveSheet.Cells(0, 20).Text)
     End Sub
 
     <Fact>

@@ -33,17 +33,28 @@ Public Class Part3Tests
         Member(Of Button)(page, "button3").PerformClick()
         Dim options As PrintOpts = Application.OpenForms.OfType(Of PrintOpts)().Single()
         Assert.Equal({1, 4, 1, 3}, {Module1.pi.RowStart, Module1.pi.RowEnd, Module1.pi.ColStart, Module1.pi.ColEnd})
+        ' The header's text is given a font, as the cell's "..." button does.
+        Dim chosen As New Font("Liberation Serif", 14)
         Dim headerText As Action(Of Form) =
             Sub(editor)
                 Member(Of RadioButton)(editor, "_Option3_0").Checked = True
                 Member(Of FpSpread)(editor, "fpSpread1").ActiveSheet.Cells(0, 0).Text = "Quarterly orders"
+                Member(Of FpSpread)(editor, "fpSpread1").ActiveSheet.Cells(0, 0).Font = chosen
                 Member(Of Button)(editor, "button3").PerformClick()
             End Sub
         Assert.Equal({"页眉和页脚"}, Answering(Sub() Member(Of Button)(options, "btnHeaderFooter").PerformClick(), headerText))
         Assert.Contains("/lQuarterly orders/n", Module1.pi.Header)
-        Dim loaded As String = Nothing
-        Answering(Sub() Member(Of Button)(options, "btnHeaderFooter").PerformClick(), Sub(editor) loaded = Member(Of FpSpread)(editor, "fpSpread1").ActiveSheet.Cells(0, 0).Text)
-        Assert.Equal("Quarterly orders", loaded)
+        ' Each new editor reads the text back in its face and size, and saves it so again.
+        Dim loaded As New List(Of String)
+        Dim readBack As Action(Of Form) =
+            Sub(editor)
+                Dim cell As Cell = Member(Of FpSpread)(editor, "fpSpread1").ActiveSheet.Cells(0, 0)
+                loaded.Add(cell.Text & "|" & cell.Font.Name & "|" & cell.Font.Size)
+                Member(Of Button)(editor, "button3").PerformClick()
+            End Sub
+        Answering(Sub() Member(Of Button)(options, "btnHeaderFooter").PerformClick(), readBack)
+        Answering(Sub() Member(Of Button)(options, "btnHeaderFooter").PerformClick(), readBack)
+        Assert.Equal(Enumerable.Repeat("Quarterly orders|" & chosen.Name & "|14", 2), loaded)
         Dim previewed As Boolean = False
         Answering(Sub() Member(Of Button)(options, "btnPreview").PerformClick(), Sub(preview) previewed = TypeOf preview Is PrintPreviewDialog)
         Assert.True(previewed)

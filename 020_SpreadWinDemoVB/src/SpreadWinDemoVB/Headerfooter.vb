@@ -97,18 +97,18 @@ Public Class headerfooter
     End Sub
     ''' <summary>
     ''' Encodes one cell as markers. A bold centre cell reading "Title" gives
-    ''' "/fb1/fi0/fu0/fk0/cTitle", preceded by /fn"name"/fz"size" only when the style has no font.
+    ''' "/fb1/fi0/fu0/fk0/cTitle", preceded by the font's /fn"name"/fz"size".
     ''' </summary>
     Function GetCellData(ByVal Row As Integer, ByVal Col As Integer) As String
         Dim tempstyle As FarPoint.Win.Spread.StyleInfo = Me.fpSpread1.Sheets(0).Models.Style.GetCompositeInfo(Row, Col, -1, Nothing)
         Dim retval As String
         retval = ""
-        ' When no font is found, the default font is substituted and its name and size are written
-        ' in quotes, e.g. /fz"10".
+        ' When no font is found, the default font is substituted. The font's name and size are
+        ' written in quotes, e.g. /fz"10".
         If tempstyle.Font Is Nothing Then
             tempstyle.Font = New Font("宋体", 10, FontStyle.Regular)
-            retval = "/fn" + ControlChars.Quote + tempstyle.Font.Name + ControlChars.Quote + "/fz" + ControlChars.Quote + tempstyle.Font.Size.ToString() + ControlChars.Quote
         End If
+        retval = "/fn" + ControlChars.Quote + tempstyle.Font.Name + ControlChars.Quote + "/fz" + ControlChars.Quote + tempstyle.Font.Size.ToString() + ControlChars.Quote
         If tempstyle.Font.Bold Then
             retval = retval + "/fb1"
         Else
