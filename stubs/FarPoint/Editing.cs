@@ -184,11 +184,11 @@ namespace FarPoint.Win.Spread
 
         /// <summary>
         /// Edits the active cell with its editor, starting from the typed text or, when that is
-        /// null, from the cell's value, with the caret after the text (or the text selected where
-        /// selectAll asks). A read-only or selecting operation mode refuses; a locked cell of a
-        /// protected sheet raises EditError.
+        /// null, from the cell's value, selected unless selectAll says otherwise (StartCellEditing
+        /// from F2 leaves the caret after it). A read-only or selecting operation mode refuses; a
+        /// locked cell of a protected sheet raises EditError.
         /// </summary>
-        private bool StartEdit(string typed, bool selectAll = false)
+        private bool StartEdit(string typed, bool? selectAll = null)
         {
             var sheet = ActiveSheet;
             if (editor != null || sheet == null || FindForm() == null) return editor != null;
@@ -231,7 +231,7 @@ namespace FarPoint.Win.Spread
             Controls.Add(control);
             control.BringToFront();
             control.Focus();
-            cellEditor.StartEditing(EventArgs.Empty, selectAll, false);
+            cellEditor.StartEditing(EventArgs.Empty, selectAll ?? typed == null, false);
             EditModeOn?.Invoke(this, EventArgs.Empty);
             if (typed != null && control is TextBoxBase box) TypeInto(box, typed);
             return true;
