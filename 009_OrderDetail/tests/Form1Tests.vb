@@ -40,7 +40,8 @@ Public Class Form1Tests
 
             Dim orders As SheetView = customers.GetChildView(0, 0)
             Assert.Equal("CustOrders", orders.ParentRelationName)
-            Assert.Equal(2, orders.RowCount)
+            ' Every order of Alpha Trading's that the data holds (orders entered since come after these two).
+            Assert.Equal(CType(customers.DataSource, DataSet).Tables("Orders").Select("CustomerID = 'ALPHA'").Length, orders.RowCount)
             Assert.Equal(10248, CInt(orders.Cells(0, 1).Value))
             Assert.Equal("Nora Adams", orders.Cells(0, 3).Text & " " & orders.Cells(0, 4).Text)
             Assert.Equal("Omar Baker", orders.Cells(1, 3).Text & " " & orders.Cells(1, 4).Text)

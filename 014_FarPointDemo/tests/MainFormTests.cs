@@ -147,19 +147,23 @@ namespace FarPoint.Demo.Tests
         [Fact]
         public void AnEditedQuantityIsSavedAndCancelAsksFirst()
         {
+            // The quantity typed is one other than the order's first line has now; its customer stays.
+            const string quantity = "SELECT Quantity FROM [Order Details] WHERE OrderID = 10250 ORDER BY ProductID";
+            int typed = Convert.ToInt32(Query(quantity).Rows[0][0]) == 7 ? 8 : 7;
+            object customer = Query("SELECT CustomerID FROM Orders WHERE OrderID = 10250").Rows[0][0];
             var listed = main.Controls.OfType<FpSpread>().Single();
             ClickCell(listed, 2, 1);
             var form = Open("btnEdit");
             var lines = Field<FpSpread>(form, "listSpread");
             ClickCell(lines, 0, 2);
-            Raise(lines, "OnKeyPress", new KeyPressEventArgs('7'));
-            lines.EditingControl.Text = "7";
+            Raise(lines, "OnKeyPress", new KeyPressEventArgs(typed.ToString()[0]));
+            lines.EditingControl.Text = typed.ToString();
             typeof(FpSpread).GetMethod("ProcessCmdKey", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(lines, new object[] { new Message(), Keys.Enter });
             Assert.Equal(new[] { "确定" }, Answering(() => Field<Button>(form, "btnCancel").PerformClick()));
 
             Assert.Equal(new[] { "保存修改" }, Answering(() => Field<Button>(form, "btnOK").PerformClick()));
-            Assert.Equal(7, Convert.ToInt32(Query("SELECT Quantity FROM [Order Details] WHERE OrderID = 10250 ORDER BY ProductID").Rows[0][0]));
-            Assert.Equal("BOLTS", Query("SELECT CustomerID FROM Orders WHERE OrderID = 10250").Rows[0][0]);
+            Assert.Equal(typed, Convert.ToInt32(Query(quantity).Rows[0][0]));
+            Assert.Equal(customer, Query("SELECT CustomerID FROM Orders WHERE OrderID = 10250").Rows[0][0]);
         }
 
         [Fact]

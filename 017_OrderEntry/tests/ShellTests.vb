@@ -147,8 +147,8 @@ Public Class ShellTests
                 Assert.NotNull(sheet.Cells(r - 1, 3).Value)
                 Assert.Equal(If(blockCount > 1, blockCount & " Orders", Nothing), sheet.RowHeader.Cells(r - blockCount, 0).Value)
                 blockCount = 0
-                Assert.Equal(blockDue, CDbl(sheet.GetValue(r, 4)), 2)
-                Assert.Equal(CDbl(sheet.GetValue(r, 5)) + CDbl(sheet.GetValue(r, 6)) + CDbl(sheet.GetValue(r, 7)) + CDbl(sheet.GetValue(r, 8)), blockDue, 2)
+                Assert.Equal(blockDue, CDbl(sheet.GetValue(r, 4)), 0.01)
+                Assert.Equal(CDbl(sheet.GetValue(r, 5)) + CDbl(sheet.GetValue(r, 6)) + CDbl(sheet.GetValue(r, 7)) + CDbl(sheet.GetValue(r, 8)), blockDue, 0.01)
                 grandDue += blockDue
                 blockDue = 0
             End If
@@ -157,7 +157,7 @@ Public Class ShellTests
         Dim summary As Integer = sheet.RowCount - 1
         Assert.Equal(CDbl(open.Rows.Count), CDbl(sheet.GetValue(summary, 2)))
         Assert.Equal(CDbl(Driver.Query("SELECT DISTINCT CustomerID FROM Orders WHERE BalanceDue > 0").Rows.Count), CDbl(sheet.GetValue(summary, 1)))
-        Assert.Equal(grandDue, CDbl(sheet.GetValue(summary, 4)), 2)
+        Assert.Equal(grandDue, CDbl(sheet.GetValue(summary, 4)), 0.01)
     End Sub
 
     <Fact>
