@@ -1150,7 +1150,7 @@ namespace FarPoint.Win.Spread
             if (clicked >= 0) SetActiveViewport(lines[clicked].RowViewport, lines[clicked].ColumnViewport, 0);
             if (e.Button == MouseButtons.Left)
                 foreach (var line in lines)
-                    if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.HeaderX && e.X < line.HeaderX + line.Sheet.RowHeaderWidth && e.Y >= FixedTop)
+                    if (line.Row >= 0 && e.Y >= line.Y && e.Y < line.Y + line.Height && e.X >= line.HeaderX && e.X < line.HeaderX + line.Sheet.RowHeaderWidth && line.Clip.Contains(e.Location))
                     {
                         var group = line.Sheet.FindRangeGroup(line.Row);
                         if (group != null)

@@ -190,7 +190,7 @@ namespace FarPoint.Win.Spread
                 return null;
             }
             foreach (var line in lines)
-                if (line.Sheet == sheet && line.Row >= 0 && p.Y >= line.Y && p.Y < line.Y + line.Height && p.X >= line.HeaderX && p.X < line.HeaderX + sheet.RowHeaderWidth)
+                if (line.Sheet == sheet && line.Row >= 0 && p.Y >= line.Y && p.Y < line.Y + line.Height && p.X >= line.HeaderX && p.X < line.HeaderX + sheet.RowHeaderWidth && line.Clip.Contains(p))
                     return new Point(-1, line.Row);
             return null;
         }
