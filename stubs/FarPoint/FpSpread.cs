@@ -585,10 +585,14 @@ namespace FarPoint.Win.Spread
                 var band = new Rectangle(area.X, y, area.Width, Math.Max(0, n == 1 ? rest : Math.Min(rest, rowViewports[k].Height > 0 ? rowViewports[k].Height : rest / n)));
                 rowAreas.Add(band);
                 y = band.Bottom + 2;
-                int from = k == 0 ? 0 : lines.FindIndex(l => l.Sheet == ActiveSheet && l.Row == rowViewports[k].TopRow);
-                if (k == 0) rowBands.Add(Tuple.Create(new Rectangle(band.X, band.Y + frozenHeight, band.Width, Math.Max(0, band.Height - frozenHeight)), 0, lines.Count - 1, -vScroll.Value, 0));
-                if (k == 0 && frozenLast >= 0) rowBands.Add(Tuple.Create(new Rectangle(band.X, band.Y, band.Width, Math.Min(frozenHeight, band.Height)), 0, frozenLast, 0, 0));
-                else if (k > 0 && from >= 0) rowBands.Add(Tuple.Create(band, 0, lines.Count - 1, band.Y - lines[from].Y, k));
+                if (k == 0)
+                {
+                    rowBands.Add(Tuple.Create(new Rectangle(band.X, band.Y + frozenHeight, band.Width, Math.Max(0, band.Height - frozenHeight)), 0, lines.Count - 1, -vScroll.Value, 0));
+                    if (frozenLast >= 0) rowBands.Add(Tuple.Create(new Rectangle(band.X, band.Y, band.Width, Math.Min(frozenHeight, band.Height)), 0, frozenLast, 0, 0));
+                    continue;
+                }
+                int from = lines.FindIndex(l => l.Sheet == ActiveSheet && l.Row == rowViewports[k].TopRow);
+                if (from >= 0) rowBands.Add(Tuple.Create(band, 0, lines.Count - 1, band.Y - lines[from].Y, k));
             }
             rowSplitY = rowViewports.Count > 1 ? rowAreas[0].Bottom : -1;
             // Column bands (left, width, offset, viewport): the first follows the scroll bar (after the frozen columns, which a band of their own keeps still), a viewport's shows the sheet from its own left column.
@@ -606,10 +610,9 @@ namespace FarPoint.Win.Spread
                 columnAreas.Clear();
                 for (int k = 0, x = 0; k < columnViewportLeft.Count; k++)
                 {
-                    int rest = area.Width - x, n = columnViewportLeft.Count - k, left = headerWidth;
+                    int rest = area.Width - x, n = columnViewportLeft.Count - k;
                     int across = Math.Max(0, n == 1 ? rest : Math.Min(rest, columnViewportWidth[k] > 0 ? columnViewportWidth[k] + (k == 0 ? headerWidth : 0) : rest / n));
-                    for (int c = 0; c < columnViewportLeft[k] && c < ActiveSheet.ColumnCount; c++) left += ActiveSheet.ShownColumnWidth(c);
-                    columnBands.Add(Tuple.Create(x, across, k == 0 ? -hScroll.Value : x - left, k));
+                    columnBands.Add(Tuple.Create(x, across, k == 0 ? -hScroll.Value : x - headerWidth - ColumnOffset(k), k));
                     columnAreas.Add(k == 0 ? new Rectangle(headerWidth, 0, Math.Max(0, across - headerWidth), 0) : new Rectangle(x, 0, across, 0));
                     x += across + 2;
                 }
@@ -721,6 +724,14 @@ namespace FarPoint.Win.Spread
         {
             columnViewportLeft[columnViewportIndex] = column;
             Invalidate();
+        }
+
+        /// <summary>How far a column starts from the sheet's first one, in pixels.</summary>
+        private static int ColumnX(SheetView sheet, int column)
+        {
+            int x = 0;
+            for (int c = 0; c < column && c < sheet.ColumnCount; c++) x += sheet.ShownColumnWidth(c);
+            return x;
         }
 
         private static int SheetWidth(SheetView sheet)

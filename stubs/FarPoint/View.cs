@@ -121,8 +121,7 @@ namespace FarPoint.Win.Spread
         {
             var sheet = ActiveSheet;
             if (sheet == null || column < 0 || column >= sheet.ColumnCount) return;
-            int k = Math.Max(0, Math.Min(columnViewportIndex, columnViewportLeft.Count - 1)), x = 0;
-            for (int c = 0; c < column; c++) x += sheet.ShownColumnWidth(c);
+            int k = Math.Max(0, Math.Min(columnViewportIndex, columnViewportLeft.Count - 1)), x = ColumnX(sheet, column);
             int width = sheet.ShownColumnWidth(column), view = GetViewportRectangle(0, k).Width, offset = ColumnOffset(k);
             SetColumnOffset(k, position == HorizontalPosition.Left ? x : position == HorizontalPosition.Center ? x - (view - width) / 2
                 : position == HorizontalPosition.Right ? x - view + width
@@ -140,32 +139,27 @@ namespace FarPoint.Win.Spread
         /// <summary>Scrolls a row viewport down to an offset: the first by the scroll bar, the others to the first row from there.</summary>
         private void SetRowOffset(int rowViewportIndex, int offset)
         {
-            PlaceLines();
             if (rowViewportIndex == 0)
             {
+                PlaceLines();
                 vScroll.Value = Math.Max(0, Math.Min(offset, Math.Max(0, vScroll.Maximum - vScroll.LargeChange + 1)));
                 return;
             }
             var lines = LayLines().FindAll(l => l.Sheet == ActiveSheet && l.Row >= 0);
             int at = lines.FindIndex(l => l.Y - FixedTop >= offset);
-            if (lines.Count > 0) rowViewports[rowViewportIndex].TopRow = lines[at < 0 ? lines.Count - 1 : at].Row;
-            Invalidate();
+            if (lines.Count > 0) SetViewportTopRow(rowViewportIndex, lines[at < 0 ? lines.Count - 1 : at].Row);
         }
 
-        private int ColumnOffset(int columnViewportIndex)
-        {
-            if (columnViewportIndex == 0) return hScroll.Value;
-            int x = 0;
-            for (int c = 0; c < columnViewportLeft[columnViewportIndex] && c < ActiveSheet.ColumnCount; c++) x += ActiveSheet.ShownColumnWidth(c);
-            return x;
-        }
+        /// <summary>How far a column viewport is scrolled across, in pixels: the first by the scroll bar, the others to their left column.</summary>
+        private int ColumnOffset(int columnViewportIndex) =>
+            columnViewportIndex == 0 ? hScroll.Value : ColumnX(ActiveSheet, columnViewportLeft[columnViewportIndex]);
 
         /// <summary>Scrolls a column viewport across to an offset: the first by the scroll bar, the others to the first column from there.</summary>
         private void SetColumnOffset(int columnViewportIndex, int offset)
         {
-            PlaceLines();
             if (columnViewportIndex == 0)
             {
+                PlaceLines();
                 hScroll.Value = Math.Max(0, Math.Min(offset, Math.Max(0, hScroll.Maximum - hScroll.LargeChange + 1)));
                 return;
             }
