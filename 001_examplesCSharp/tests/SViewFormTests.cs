@@ -69,6 +69,24 @@ namespace examplesCSharp.Tests
             }
         }
 
+        private void Raise(string method, EventArgs e) =>
+            typeof(FpSpread).GetMethod(method, BindingFlags.NonPublic | BindingFlags.Instance).Invoke(spread, new object[] { e });
+
+        private void Key(Keys key) =>
+            typeof(FpSpread).GetMethod("ProcessCmdKey", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(spread, new object[] { new Message(), key });
+
+        /// <summary>Clicks a cell of the active sheet, types a text into it and ends with Enter.</summary>
+        private void Type(int row, int column, string text)
+        {
+            var cell = spread.GetCellRectangle(0, 0, row, column);
+            var at = new MouseEventArgs(MouseButtons.Left, 1, cell.X + cell.Width / 2, cell.Y + cell.Height / 2, 0);
+            Raise("OnMouseDown", at);
+            Raise("OnMouseUp", at);
+            Raise("OnKeyPress", new KeyPressEventArgs(text[0]));
+            spread.EditingControl.Text = text;
+            Key(Keys.Enter);
+        }
+
         [Fact]
         public void NewSheetByNameIsAddedAndMadeActive()
         {
@@ -99,6 +117,25 @@ namespace examplesCSharp.Tests
             Pick("ParentRelationName/ParentRowIndex");
             Assert.Contains("City/State", Label);
             Assert.EndsWith("1", Label);
+        }
+
+        [Fact]
+        public void LettersTypedIntoABoundNumberAreRefusedAndANumberIsStored()
+        {
+            Pick("ExpandRow");
+            Type(0, 2, "GA");
+            Assert.Equal(0, Convert.ToInt32(Sheet.GetValue(0, 2)));
+            Type(0, 2, "2003");
+            Assert.Equal(2003, Convert.ToInt32(Sheet.GetValue(0, 2)));
+        }
+
+        [Fact]
+        public void KeysPassOverTheHiddenFirstRow()
+        {
+            Pick("GetRowVisible");
+            Type(1, 0, "seen");
+            Key(Keys.Up);
+            Assert.Equal(1, Sheet.ActiveRowIndex);
         }
 
         [Fact]

@@ -56,6 +56,7 @@ Public Class Form1Tests
             ClickCell(spread, 4, 1)
             Dim combo As FarPoint.Win.FpCombo = spread.Controls.OfType(Of FarPoint.Win.FpCombo)().Single()
             combo.SelectedIndex = i
+            Raise(combo, "OnSelectionChangeCommitted", EventArgs.Empty)
             Raise(combo, "OnDropDownClosed", EventArgs.Empty)
             Assert.IsType(expected(i), spread.SelectionRenderer)
             Assert.Equal(i, CInt(spread.Sheets(0).Cells(4, 1).Value))

@@ -124,6 +124,7 @@ namespace FarPoint.Win.ResourcePortal.Tests
             Click(spread, 0, 1);
             var style = spread.Controls.OfType<FpCombo>().Single();
             style.SelectedIndex = 1;
+            Raise(style, "OnSelectionChangeCommitted", EventArgs.Empty);
             Raise(style, "OnDropDownClosed", EventArgs.Empty);
             Assert.IsType<AntiqueBorder>(sheet.Cells[3, 2].Border);
             Assert.Equal(29.98m, sheet.Cells[4, 1].Value);
@@ -177,6 +178,7 @@ namespace FarPoint.Win.ResourcePortal.Tests
                 Click(spread, row, 1);
                 var combo = spread.Controls.OfType<FpCombo>().Single();
                 combo.SelectedIndex = pick;
+                Raise(combo, "OnSelectionChangeCommitted", EventArgs.Empty);
                 Raise(combo, "OnDropDownClosed", EventArgs.Empty);
                 Assert.Equal(expected, spread.ActiveSheet.Cells[row, 2].Value);
             }

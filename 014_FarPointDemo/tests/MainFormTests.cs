@@ -145,6 +145,22 @@ namespace FarPoint.Demo.Tests
         }
 
         [Fact]
+        public void AProductIsPickedFromTheListWithTheArrowsAndEnter()
+        {
+            var lines = Field<FpSpread>(Open("btnNew"), "listSpread");
+            ClickCell(lines, 0, 0);
+            var list = (FpSpread)lines.Controls.OfType<GeneralEditor>().Single().SubEditor;
+            var key = typeof(FpSpread).GetMethod("ProcessCmdKey", BindingFlags.NonPublic | BindingFlags.Instance);
+            key.Invoke(list, new object[] { new Message(), Keys.Down });
+            key.Invoke(list, new object[] { new Message(), Keys.Down });
+            Assert.Null(lines.ActiveSheet.GetValue(0, 0));
+            string highlighted = list.ActiveSheet.Cells[list.ActiveSheet.ActiveRowIndex, 1].Text;
+            Answering(() => key.Invoke(list, new object[] { new Message(), Keys.Enter }));
+            Assert.Equal(highlighted, lines.ActiveSheet.Cells[0, 0].Text);
+            Assert.Empty(lines.Controls.OfType<GeneralEditor>());
+        }
+
+        [Fact]
         public void AnEditedQuantityIsSavedAndCancelAsksFirst()
         {
             // The quantity typed is one other than the order's first line has now; its customer stays.

@@ -67,6 +67,7 @@ Public Class Driver
         ClickCell(spread, row, column)
         Dim combo As FarPoint.Win.FpCombo = spread.Controls.OfType(Of FarPoint.Win.FpCombo)().Single()
         combo.SelectedIndex = index
+        Raise(combo, "OnSelectionChangeCommitted", EventArgs.Empty)
         Raise(combo, "OnDropDownClosed", EventArgs.Empty)
     End Sub
 

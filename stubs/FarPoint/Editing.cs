@@ -20,6 +20,21 @@ namespace FarPoint.Win
         private string typed = "";
         private DateTime lastTyped;
 
+        /// <summary>Whether the list closed by Enter or a click on an item, which pick; Escape or a click elsewhere picks nothing.</summary>
+        internal bool Picked;
+
+        protected override void OnKeyDown(KeyEventArgs e)
+        {
+            if (DroppedDown) Picked = e.KeyCode == Keys.Enter;
+            base.OnKeyDown(e);
+        }
+
+        protected override void OnSelectionChangeCommitted(EventArgs e)
+        {
+            Picked = true;
+            base.OnSelectionChangeCommitted(e);
+        }
+
         protected override void OnKeyPress(KeyPressEventArgs e)
         {
             if (SearchesWords && !char.IsControl(e.KeyChar))
@@ -190,7 +205,7 @@ namespace FarPoint.Win.Spread
         /// </summary>
         private bool StartEdit(string typed, bool? selectAll = null)
         {
-            var sheet = ActiveSheet;
+            var sheet = KeySheet;
             if (editor != null || sheet == null || FindForm() == null) return editor != null;
             if (sheet.OperationMode != OperationMode.Normal && sheet.OperationMode != OperationMode.RowMode) return false;
             int row = sheet.ActiveRowIndex, column = sheet.ActiveColumnIndex;
@@ -213,7 +228,8 @@ namespace FarPoint.Win.Spread
             if (control == null) return false;
             var formula = sheet.FindFormula(row, column);
             cellEditor.SetEditorValue(typed != null && control is TextBoxBase ? "" : typed ?? (formula != null && AllowUserFormulas ? "=" + formula : sheet.GetValue(row, column)));
-            var rect = CellRectangle(PlaceLines(), row, column);
+            ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest);
+            var rect = CellRectangle(PlaceLines(), row, column, sheet);
             var size = cellEditor.GetPreferredSize(control);
             control.Bounds = new Rectangle(rect.Location, size.IsEmpty ? rect.Size : size);
             editor = cellEditor;
@@ -331,6 +347,8 @@ namespace FarPoint.Win.Spread
             cellEditor.EditingCanceled -= OnEditorCanceled;
             // A check box's state is its value, kept whatever it ends as.
             if (commit && (control is CheckBox || control.Text != editStartText || editChanged)) Commit(cellEditor, control.Text);
+            // The formula bar shows what the cell holds now.
+            OnActiveCellChanged();
             bool focused = control.ContainsFocus;
             Controls.Remove(control);
             if (focused) Focus();
@@ -360,13 +378,13 @@ namespace FarPoint.Win.Spread
             object value;
             try { value = cellEditor.GetEditorValue(); }
             catch (Exception e) when (e is FormatException || e is InvalidCastException || e is OverflowException || e is ArgumentException) { value = e; }
-            if (value is Exception || !cellEditor.IsValid(value))
-                EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), editRow, editColumn, Spread.EditError.InvalidValue));
-            else
-            {
-                cell.Value = value;
-                Change?.Invoke(this, new ChangeEventArgs(GetRootWorkbook(), editRow, editColumn));
-            }
+            bool stored = !(value is Exception) && cellEditor.IsValid(value);
+            // A value the bound column's type refuses is an invalid one too.
+            if (stored)
+                try { cell.Value = value; }
+                catch (ArgumentException) { stored = false; }
+            if (!stored) EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), editRow, editColumn, Spread.EditError.InvalidValue));
+            else Change?.Invoke(this, new ChangeEventArgs(GetRootWorkbook(), editRow, editColumn));
         }
 
         /// <summary>While editing, Enter and Tab end the edit (Tab moving one cell right), Escape cancels it and F4 opens the sub-editor.</summary>
@@ -380,7 +398,7 @@ namespace FarPoint.Win.Spread
                     return true;
                 case Keys.Tab:
                     EndEdit(true);
-                    if (ActiveSheet.ActiveColumnIndex + 1 < ActiveSheet.ColumnCount) MoveTo(ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex + 1);
+                    if (KeySheet.ActiveColumnIndex + 1 < KeySheet.ColumnCount) MoveTo(KeySheet.ActiveRowIndex, KeySheet.ActiveColumnIndex + 1);
                     return true;
                 case Keys.Escape:
                     EndEdit(false);
@@ -395,13 +413,13 @@ namespace FarPoint.Win.Spread
         /// <summary>Opens the active cell's sub-editor (from a key, a date cell's calendar where it has none), ending its edit first; false where its type has none.</summary>
         internal bool OpenActiveSubEditor(bool calendar = false)
         {
-            var sheet = ActiveSheet;
+            var sheet = KeySheet;
             if (sheet == null || sheet.OperationMode == OperationMode.ReadOnly) return false;
             if (!(sheet.GetCellType(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is EditBaseCellType edit)) return false;
             var sub = edit.SubEditor ?? (calendar && edit is DateTimeCellType ? new DateTimeCellType.Calendar((DateTimeCellType)edit) : null);
             if (sub == null) return false;
             if (editor != null) EndEdit(true);
-            OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, CellRectangle(PlaceLines(), sheet.ActiveRowIndex, sheet.ActiveColumnIndex), sub);
+            OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, CellRectangle(PlaceLines(), sheet.ActiveRowIndex, sheet.ActiveColumnIndex, sheet), sub);
             return true;
         }
 
@@ -492,11 +510,12 @@ namespace FarPoint.Win.Spread
                 box.SelectedIndexChanged += (s, e) => ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
                 box.DropDownClosed += (s, e) =>
                 {
-                    sheet.Cells[row, column].Value = combo.ValueOf(box.SelectedIndex);
+                    if (box.Picked) sheet.Cells[row, column].Value = combo.ValueOf(box.SelectedIndex);
                     ComboCloseUp?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
                     combo.Open = null;
                     Controls.Remove(box);
                     box.Dispose();
+                    Focus();
                 };
                 Controls.Add(box);
                 box.Focus();
@@ -590,6 +609,7 @@ namespace FarPoint.Win.Spread
             host.KeyDown += escape;
             Application.AddMessageFilter(filter);
             host.Show(FindForm());
+            control.Focus();
         }
 
         public event EditorNotifyEventHandler ComboDropDown;
@@ -613,34 +633,40 @@ namespace FarPoint.Win.Spread
             editor.Bounds = rect;
             Controls.Add(editor);
             ComboDropDown?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), editor, row, column));
-            CellClickEventHandler click = (s, e) =>
+            Action<int> choose = listRow =>
             {
                 // A grouping model shows heading rows, which pick nothing.
-                int picked = list.ActiveSheet.Models.Data is GroupDataModel groups ? groups.TargetRow(e.Row) : e.Row;
+                int picked = list.ActiveSheet.Models.Data is GroupDataModel groups ? groups.TargetRow(listRow) : listRow;
                 if (picked < 0) return;
-                list.ActiveSheet.SetActiveCell(e.Row, 0);
-                list.ActiveSheet.Models.Selection.SetSelection(e.Row, 0, 1, list.ActiveSheet.ColumnCount);
+                list.ActiveSheet.SetActiveCell(listRow, 0);
+                list.ActiveSheet.Models.Selection.SetSelection(listRow, 0, 1, list.ActiveSheet.ColumnCount);
                 sheet.Cells[row, column].Value = combo.Picked = combo.List[picked][combo.ValueColumn];
                 editor.Text = sheet.GetText(row, column) ?? "";
                 ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), list, row, column));
             };
+            CellClickEventHandler click = (s, e) => choose(e.Row);
             CellClickEventHandler pick = (s, e) => closePopUp?.Invoke();
-            KeyEventHandler enter = (s, e) =>
+            // The arrows move the list's highlighted row (its active row); Enter picks it and closes the list.
+            var enter = new Keystroke(Keys.Enter, Keys.None);
+            var keys = list.GetInputMap(InputMapMode.WhenFocused);
+            var wasEnter = keys.Get(enter);
+            keys.Put(enter, new SpreadAction("PickListRow", s =>
             {
-                if (e.KeyCode == Keys.Enter) closePopUp?.Invoke();
-            };
+                choose(list.ActiveSheet.ActiveRowIndex);
+                closePopUp?.Invoke();
+            }));
             list.CellClick += click;
             list.CellDoubleClick += pick;
-            list.KeyDown += enter;
             int rows = Math.Min(combo.MaxDrop, list.ActiveSheet.RowCount);
             var size = new Size(combo.ListWidth > 0 ? combo.ListWidth : rect.Width, list.ActiveSheet.ColumnHeaderHeight + rows * list.ActiveSheet.ShownRowHeight(0) + SystemInformation.HorizontalScrollBarHeight + 4);
             OpenPopUp(list, PointToScreen(new Point(rect.Left, rect.Bottom)), size, Tuple.Create(sheet, row, column), () =>
             {
                 list.CellClick -= click;
                 list.CellDoubleClick -= pick;
-                list.KeyDown -= enter;
+                keys.Put(enter, wasEnter);
                 ComboCloseUp?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), editor, row, column));
                 Controls.Remove(editor);
+                Focus();
             });
         }
 

@@ -66,7 +66,7 @@ namespace FarPoint.Win.Spread
             Invalidate();
         }
 
-        /// <summary>Moves the active sheet's controls onto their cells and hides the others.</summary>
+        /// <summary>Moves the active sheet's controls (and an open editor) onto their cells and hides the others.</summary>
         private void PlaceControls(List<Line> lines, Rectangle area)
         {
             foreach (SheetView sheet in Sheets)
@@ -77,6 +77,9 @@ namespace FarPoint.Win.Spread
                     if (show && embedded.Control.Bounds != cell) embedded.Control.Bounds = cell;
                     if (embedded.Control.Visible != show) embedded.Control.Visible = show;
                 }
+            // An open editor stays over its cell as the cells scroll.
+            var edited = EditingControl != null ? CellRectangle(lines, editRow, editColumn, editSheet) : Rectangle.Empty;
+            if (!edited.IsEmpty && EditingControl.Location != edited.Location) EditingControl.Location = edited.Location;
         }
 
         /// <summary>The active sheet's inactive controls, painted as pictures in their cells.</summary>

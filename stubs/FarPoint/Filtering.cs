@@ -256,9 +256,19 @@ namespace FarPoint.Win.Spread
                 sheet.AutoFilterColumn(column, by);
                 AutoFilteredColumn?.Invoke(this, new AutoFilteredColumnEventArgs(column, by));
             };
+            // Enter picks the entry highlighted with the arrows.
+            KeyEventHandler enter = (s, e) =>
+            {
+                if (e.KeyCode == Keys.Enter) picked(s, e);
+            };
             list.Click += picked;
+            list.KeyDown += enter;
             OpenPopUp(list, PointToScreen(new Point(heading.Left, heading.Bottom)), new Size(Math.Max(heading.Width, 140), Math.Min(list.Items.Count, 12) * list.ItemHeight + 6),
-                Tuple.Create(sheet, -1, column), () => list.Click -= picked);
+                Tuple.Create(sheet, -1, column), () =>
+                {
+                    list.Click -= picked;
+                    list.KeyDown -= enter;
+                });
         }
 
         /// <summary>The drop-down button of a filtered column's heading.</summary>

@@ -276,6 +276,9 @@ namespace FarPoint.Win.Spread
             };
             vScroll.Scroll += (s, e) => { ShowScrollTip(e, true); Track(e, ScrollBarTrackPolicy.Vertical); };
             hScroll.Scroll += (s, e) => { ShowScrollTip(e, false); Track(e, ScrollBarTrackPolicy.Horizontal); };
+            // A click on a bar leaves the keys with the grid (or its editor).
+            vScroll.GotFocus += (s, e) => (EditingControl ?? this).Focus();
+            hScroll.GotFocus += (s, e) => (EditingControl ?? this).Focus();
             Controls.Add(scrollTip);
             Controls.Add(vScroll);
             Controls.Add(hScroll);
@@ -294,6 +297,7 @@ namespace FarPoint.Win.Spread
                 ActiveSheetChanging?.Invoke(this, changing);
                 if (changing.Cancel) return;
                 activeSheetIndex = value;
+                activeChild = null;
                 vScroll.Value = hScroll.Value = 0;
                 Invalidate();
                 ActiveSheetChanged?.Invoke(this, EventArgs.Empty);
@@ -771,27 +775,27 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>The rectangle of a cell of the active sheet among lines already placed, as the viewport that shows it places it.</summary>
-        private Rectangle CellRectangle(List<Line> lines, int row, int column)
+        private Rectangle CellRectangle(List<Line> lines, int row, int column, SheetView sheet = null)
         {
-            var view = ViewportOf(lines, row, column);
-            return CellRectangle(lines, row, column, view.X, view.Y);
+            var view = ViewportOf(lines, row, column, sheet);
+            return CellRectangle(lines, row, column, view.X, view.Y, sheet);
         }
 
         /// <summary>The row (X) and column (Y) viewport that shows a cell of the active sheet: the active one where it does, else the first that does (none: the active one).</summary>
-        private Point ViewportOf(List<Line> lines, int row, int column)
+        private Point ViewportOf(List<Line> lines, int row, int column, SheetView sheet = null)
         {
-            var shown = lines.FindAll(l => l.Sheet == ActiveSheet && l.Row == row && l.Clip.IntersectsWith(CellBounds(l, column)));
+            var shown = lines.FindAll(l => l.Sheet == (sheet ?? ActiveSheet) && l.Row == row && l.Clip.IntersectsWith(CellBounds(l, column)));
             var line = shown.Find(l => l.RowViewport == activeRowViewport && l.ColumnViewport == activeColumnViewport);
             if (line.Sheet == null && shown.Count > 0) line = shown[0];
             return line.Sheet == null ? new Point(activeRowViewport, activeColumnViewport) : new Point(line.RowViewport, line.ColumnViewport);
         }
 
         /// <summary>The rectangle of a cell of the active sheet as a viewport places it (in the band that shows it, where one does).</summary>
-        private Rectangle CellRectangle(List<Line> lines, int row, int column, int rowViewport, int columnViewport)
+        private Rectangle CellRectangle(List<Line> lines, int row, int column, int rowViewport, int columnViewport, SheetView sheet = null)
         {
             var found = Rectangle.Empty;
             foreach (var line in lines)
-                if (line.Sheet == ActiveSheet && line.Row == row && line.RowViewport == rowViewport && line.ColumnViewport == columnViewport)
+                if (line.Sheet == (sheet ?? ActiveSheet) && line.Row == row && line.RowViewport == rowViewport && line.ColumnViewport == columnViewport)
                 {
                     var rect = CellBounds(line, column);
                     if (line.Clip.IntersectsWith(rect)) return rect;
@@ -875,11 +879,11 @@ namespace FarPoint.Win.Spread
                     chart.Paint(g, Font, new Point(ActiveSheet.RowHeaderWidth - hScroll.Value, top - vScroll.Value));
             PaintSelection(lines, g);
             PaintStickyNotes(g, lines);
-            if (ActiveSheet != null)
+            if (KeySheet is SheetView keys)
             {
                 // The active cell shows where it is (after a move by code too): through the focus renderer, else a plain focus frame, over the cells of its viewport only.
-                var view = ViewportOf(lines, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex);
-                var focus = CellRectangle(lines, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, view.X, view.Y);
+                var view = ViewportOf(lines, keys.ActiveRowIndex, keys.ActiveColumnIndex, keys);
+                var focus = CellRectangle(lines, keys.ActiveRowIndex, keys.ActiveColumnIndex, view.X, view.Y, keys);
                 g.SetClip(Rectangle.Intersect(area, ViewportArea(view)));
                 if (!focus.IsEmpty && FocusRenderer != null) FocusRenderer.Paint(g, focus.X, focus.Y, focus.Width, focus.Height, true, true, true, true);
                 else if (!focus.IsEmpty) ControlPaint.DrawFocusRectangle(g, Rectangle.Inflate(focus, -1, -1));
@@ -955,15 +959,16 @@ namespace FarPoint.Win.Spread
         /// <summary>Each selected block of the active sheet, painted as a whole by the selection renderer.</summary>
         private void PaintSelection(List<Line> lines, Graphics g)
         {
-            var selection = ActiveSheet?.Models.Selection as BaseSheetSelectionModel;
-            if (selection == null || SelectionRenderer == null || ActiveSheet.SelectionStyle == SelectionStyles.None || ActiveSheet.SelectionStyle == SelectionStyles.SelectionColors) return;
+            var sheet = KeySheet;
+            var selection = sheet?.Models.Selection as BaseSheetSelectionModel;
+            if (selection == null || SelectionRenderer == null || sheet.SelectionStyle == SelectionStyles.None || sheet.SelectionStyle == SelectionStyles.SelectionColors) return;
             var area = g.ClipBounds;
             for (int i = 0; selection.Get(i) is CellRange block; i++)
             {
                 // Each block is painted in the viewport that shows its first cell, within that viewport.
-                var view = ViewportOf(lines, block.Row, block.Column);
-                var first = CellRectangle(lines, block.Row, block.Column, view.X, view.Y);
-                var last = CellRectangle(lines, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1, view.X, view.Y);
+                var view = ViewportOf(lines, block.Row, block.Column, sheet);
+                var first = CellRectangle(lines, block.Row, block.Column, view.X, view.Y, sheet);
+                var last = CellRectangle(lines, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1, view.X, view.Y, sheet);
                 if (first.IsEmpty || last.IsEmpty) continue;
                 g.SetClip(RectangleF.Intersect(area, ViewportArea(view)));
                 SelectionRenderer.PaintSelection(g, first.Left, first.Top, last.Right - first.Left, last.Bottom - first.Top);
@@ -1100,7 +1105,7 @@ namespace FarPoint.Win.Spread
             if (renderer is ButtonCellType button) button.Held = Equals(heldButton, Tuple.Create(sheet, r, c));
             if (content.Width > 0 && content.Height > 0)
                 renderer.PaintCell(g, content, appearance, sheet.GetValue(r, c), selected, sheet.OperationMode == OperationMode.ReadOnly, 1f);
-            if (sheet == ActiveSheet && r == sheet.ActiveRowIndex && c == sheet.ActiveColumnIndex) (renderer as BaseCellType)?.PaintButtons(g, rect);
+            if (sheet == KeySheet && r == sheet.ActiveRowIndex && c == sheet.ActiveColumnIndex) (renderer as BaseCellType)?.PaintButtons(g, rect);
             sheet.HorizontalGridLine.Paint(g, rect, true);
             sheet.VerticalGridLine.Paint(g, rect, false);
             border?.Paint(g, rect.X, rect.Y, rect.Width, rect.Height);
@@ -1155,6 +1160,7 @@ namespace FarPoint.Win.Spread
                     return;
                 }
             var lines = PlaceLines();
+            activeChild = null;
             if (StartDrag(lines, e)) return;
             // A click in a viewport makes it the active one.
             int clicked = lines.FindIndex(l => !l.Fixed && l.Clip.Contains(e.Location));
@@ -1192,6 +1198,14 @@ namespace FarPoint.Win.Spread
                 if (same) return;
             }
             if (cell == null && e.Clicks == 1) HeaderClick(lines, e);
+            if (cell != null && cell.Item1 != ActiveSheet && e.Clicks == 1 && e.Button == MouseButtons.Left)
+            {
+                // A click in a child sheet makes its cell the active one there; keys and typing then act on it.
+                activeChild = cell.Item1;
+                activeChild.SetActiveCell(cell.Item2, cell.Item3);
+                activeChild.Models.Selection.SetSelection(cell.Item2, cell.Item3, 1, 1);
+                Invalidate();
+            }
             if (cell == null || cell.Item1 != ActiveSheet || e.Clicks > 1) return;
             // A left click makes its cell the active one before CellClick, whose handlers read it; the selection follows after.
             bool moved = e.Button == MouseButtons.Left && MoveActiveCell(cell.Item2, cell.Item3);
@@ -1235,10 +1249,16 @@ namespace FarPoint.Win.Spread
 
         public event LeaveCellEventHandler LeaveCell;
 
-        /// <summary>Makes a cell of the active sheet the active cell as a user's move does: LeaveCell first, which may cancel it.</summary>
+        /// <summary>The child sheet whose cell was clicked last, or null: its active cell is the one keys and typing act on.</summary>
+        private SheetView activeChild;
+
+        /// <summary>The sheet whose active cell keys and typing act on: the child sheet clicked last, else the active sheet.</summary>
+        internal SheetView KeySheet => activeChild ?? ActiveSheet;
+
+        /// <summary>Makes a cell of the sheet keys act on the active cell as a user's move does: LeaveCell first, which may cancel it.</summary>
         private bool MoveActiveCell(int row, int column)
         {
-            var sheet = ActiveSheet;
+            var sheet = KeySheet;
             if (row == sheet.ActiveRowIndex && column == sheet.ActiveColumnIndex) return true;
             // RestrictRows and RestrictColumns keep the active cell within the rows and columns in use.
             if ((sheet.RestrictRows && row >= Math.Max(1, sheet.NonEmptyRowCount)) || (sheet.RestrictColumns && column >= Math.Max(1, sheet.NonEmptyColumnCount))) return false;
@@ -1333,11 +1353,11 @@ namespace FarPoint.Win.Spread
                 }
             if (EditStickyNote(e.Location) || RenameTab(e.Location)) return;
             var cell = CellAt(e.Location);
-            if (cell == null || cell.Item1 != ActiveSheet) return;
+            if (cell == null || cell.Item1 != KeySheet) return;
             var args = new CellClickEventArgs(GetRootWorkbook(), cell.Item2, cell.Item3, e.X, e.Y, e.Button, false, false);
             CellDoubleClick?.Invoke(this, args);
             // A double click on the active cell opens its sub-editor, or else edits it.
-            if (!args.Cancel && e.Button == MouseButtons.Left && cell.Item2 == ActiveSheet.ActiveRowIndex && cell.Item3 == ActiveSheet.ActiveColumnIndex && !OpenActiveSubEditor()) StartEdit(null);
+            if (!args.Cancel && e.Button == MouseButtons.Left && cell.Item2 == KeySheet.ActiveRowIndex && cell.Item3 == KeySheet.ActiveColumnIndex && !OpenActiveSubEditor()) StartEdit(null);
         }
 
         /// <summary>

@@ -35,9 +35,9 @@ namespace FarPoint.Win.Spread
         public static readonly object MoveToPreviousColumn = new SpreadAction("MoveToPreviousColumn", s => s.MoveBy(0, -1, false));
         public static readonly object MoveToNextColumnWrap = new SpreadAction("MoveToNextColumnWrap", s => s.MoveBy(0, 1, true));
         public static readonly object MoveToPreviousColumnWrap = new SpreadAction("MoveToPreviousColumnWrap", s => s.MoveBy(0, -1, true));
-        public static readonly object MoveToNextRowFirstColumn = new SpreadAction("MoveToNextRowFirstColumn", s => s.MoveTo(s.ActiveSheet.ActiveRowIndex + 1, 0));
-        public static readonly object ClearCell = new SpreadAction("ClearCell", s => s.ActiveSheet.Cells[s.ActiveSheet.ActiveRowIndex, s.ActiveSheet.ActiveColumnIndex].Value = null);
-        public static readonly object DateTimeNow = new SpreadAction("DateTimeNow", s => s.ActiveSheet.Cells[s.ActiveSheet.ActiveRowIndex, s.ActiveSheet.ActiveColumnIndex].Value = DateTime.Now);
+        public static readonly object MoveToNextRowFirstColumn = new SpreadAction("MoveToNextRowFirstColumn", s => s.MoveTo(s.KeySheet.ActiveRowIndex + 1, 0));
+        public static readonly object ClearCell = new SpreadAction("ClearCell", s => s.KeySheet.Cells[s.KeySheet.ActiveRowIndex, s.KeySheet.ActiveColumnIndex].Value = null);
+        public static readonly object DateTimeNow = new SpreadAction("DateTimeNow", s => s.KeySheet.Cells[s.KeySheet.ActiveRowIndex, s.KeySheet.ActiveColumnIndex].Value = DateTime.Now);
         public static readonly object ShowSubEditor = new SpreadAction("ShowSubEditor", s => s.OpenActiveSubEditor(true));
         public static readonly object StartEditing = new SpreadAction("StartEditing", s => s.StartCellEditing(EventArgs.Empty, false));
         public static readonly object StopEditing = new SpreadAction("StopEditing", s => s.StopCellEditing());
@@ -138,20 +138,34 @@ namespace FarPoint.Win.Spread
             return base.ProcessCmdKey(ref msg, keyData);
         }
 
-        /// <summary>Moves the active cell by rows and columns within the sheet (wrapping to the next or previous row where asked).</summary>
+        /// <summary>
+        /// Moves the active cell by rows and columns within the sheet (wrapping to the next or
+        /// previous row where asked), over hidden rows and columns and the rest of the span it is
+        /// in; a move into a span lands on its first cell.
+        /// </summary>
         internal void MoveBy(int rows, int columns, bool wrap)
         {
-            var sheet = ActiveSheet;
-            int row = sheet.ActiveRowIndex + rows, column = sheet.ActiveColumnIndex + columns;
-            if (wrap && column >= sheet.ColumnCount) { column = 0; row++; }
-            if (wrap && column < 0) { column = sheet.ColumnCount - 1; row--; }
-            MoveTo(row, column);
+            var sheet = KeySheet;
+            int row = sheet.ActiveRowIndex, column = sheet.ActiveColumnIndex;
+            var from = sheet.GetSpanCell(row, column);
+            do
+            {
+                row += rows;
+                column += columns;
+                if (wrap && column >= sheet.ColumnCount) { column = 0; row++; }
+                if (wrap && column < 0) { column = sheet.ColumnCount - 1; row--; }
+            }
+            while (row >= 0 && column >= 0 && row < sheet.RowCount && column < sheet.ColumnCount
+                && ((rows != 0 && sheet.ShownRowHeight(row) == 0) || (columns != 0 && sheet.ShownColumnWidth(column) == 0) || from?.Contains(row, column) == true));
+            var span = row >= 0 && column >= 0 ? sheet.GetSpanCell(row, column) : null;
+            if (span != null) MoveTo(span.Row, span.Column);
+            else MoveTo(row, column);
         }
 
-        /// <summary>Makes a cell of the active sheet the active one and selects it, as a click does, and brings it into view.</summary>
+        /// <summary>Makes a cell of the sheet keys act on the active one and selects it, as a click does, and brings it into view.</summary>
         internal void MoveTo(int row, int column)
         {
-            var sheet = ActiveSheet;
+            var sheet = KeySheet;
             if (row < 0 || column < 0 || row >= sheet.RowCount || column >= sheet.ColumnCount)
             {
                 // A move past the sheet's edge raises Advance: onward past the end, back past the start.
@@ -159,7 +173,10 @@ namespace FarPoint.Win.Spread
                 return;
             }
             if (!MoveActiveCell(row, column)) return;
-            sheet.Models.Selection.SetSelection(row, column, 1, 1);
+            // Where a click selects its row, so does a key.
+            var mode = sheet.OperationMode;
+            bool rows = mode == OperationMode.RowMode || mode == OperationMode.SingleSelect || mode == OperationMode.ExtendedSelect;
+            sheet.Models.Selection.SetSelection(row, rows ? 0 : column, 1, rows ? sheet.ColumnCount : 1);
             ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest);
             Invalidate();
         }

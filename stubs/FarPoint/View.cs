@@ -105,9 +105,12 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>Scrolls a row viewport so that a row stands at its top, middle or bottom (Nearest: just in view).</summary>
-        public void ShowRow(int rowViewportIndex, int row, VerticalPosition position)
+        public void ShowRow(int rowViewportIndex, int row, VerticalPosition position) => ShowRow(rowViewportIndex, ActiveSheet, row, position);
+
+        /// <summary>Scrolls a row viewport to a row of a sheet shown (the active one or a child of it).</summary>
+        private void ShowRow(int rowViewportIndex, SheetView sheet, int row, VerticalPosition position)
         {
-            var line = LayLines().Find(l => l.Sheet == ActiveSheet && l.Row == row);
+            var line = LayLines().Find(l => l.Sheet == sheet && l.Row == row);
             if (line.Sheet == null) return;
             int k = Math.Max(0, Math.Min(rowViewportIndex, rowViewports.Count - 1));
             int y = line.Y - FixedTop, view = GetViewportRectangle(k, 0).Height, offset = RowOffset(k);
@@ -175,10 +178,11 @@ namespace FarPoint.Win.Spread
             ShowColumn(columnViewportIndex, column, horizontal);
         }
 
-        /// <summary>Brings the active cell into view in the active viewport.</summary>
+        /// <summary>Brings the active cell into view in the active viewport (a child sheet's clicked cell: its row).</summary>
         public void ShowActiveCell(VerticalPosition vertical, HorizontalPosition horizontal)
         {
-            if (ActiveSheet != null) ShowCell(activeRowViewport, activeColumnViewport, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, vertical, horizontal);
+            if (KeySheet != ActiveSheet) ShowRow(activeRowViewport, KeySheet, KeySheet.ActiveRowIndex, vertical);
+            else if (ActiveSheet != null) ShowCell(activeRowViewport, activeColumnViewport, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, vertical, horizontal);
         }
 
         /// <summary>The preferred height of a row viewport, or width of a column viewport (0: half of the area).</summary>
