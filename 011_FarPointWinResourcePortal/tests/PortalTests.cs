@@ -58,8 +58,10 @@ namespace FarPoint.Win.ResourcePortal.Tests
             Application.DoEvents();
         }
 
-        private static void Enter(FpSpread spread) =>
-            spread.GetType().GetMethod("ProcessCmdKey", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(spread, new object[] { new Message(), Keys.Enter });
+        private static void Press(FpSpread spread, Keys key) =>
+            spread.GetType().GetMethod("ProcessCmdKey", BindingFlags.NonPublic | BindingFlags.Instance).Invoke(spread, new object[] { new Message(), key });
+
+        private static void Enter(FpSpread spread) => Press(spread, Keys.Enter);
 
         /// <summary>Types text into a cell's editor and presses Enter.</summary>
         private static void Type(FpSpread spread, int row, int column, string text)
@@ -235,6 +237,16 @@ namespace FarPoint.Win.ResourcePortal.Tests
             Raise(spread, "OnMouseDown", new MouseEventArgs(MouseButtons.Left, 1, options.X + 10, options.Y + options.Height / 2, 0));
             Assert.Equal(VisualStyles.On, cell.VisualStyles);
             Assert.Null(((MultiOptionCellType)cell.CellType).Picture[RadioPictureType.Down]);
+        }
+
+        [Fact]
+        public void CellTypesGridWithoutScrollBarsFollowsTheKeys()
+        {
+            var spread = Field<FpSpread>(Open<celltypes>("Number"), "fpSpread1");
+            Click(spread, 1, 1);
+            for (int i = 0; i < 30; i++) Press(spread, Keys.Down);
+            Assert.Equal(31, spread.ActiveSheet.ActiveRowIndex);
+            Assert.True(spread.GetCellRectangle(0, 0, 31, 1).Height > 0);
         }
 
         [Fact]

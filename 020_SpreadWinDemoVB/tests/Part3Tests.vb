@@ -76,6 +76,22 @@ Public Class Part3Tests
     End Sub
 
     <Fact>
+    Public Sub SortingUnderTheReorderLevelFilterShowsOnlyTheRowsThatPassIt()
+        Dim demo As PDFExport = Open(Of PDFExport)("menuItem26")
+        Dim spread As FpSpread = Member(Of FpSpread)(demo, "fpSpread1")
+        Dim sheet As SheetView = spread.ActiveSheet
+        Raise(spread, "OnMouseDown", Heading(spread, 8, 8))
+        Dim list As ListBox = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.FormBorderStyle = FormBorderStyle.None).SelectMany(Function(f) f.Controls.OfType(Of ListBox)()).Single()
+        list.SelectedItem = list.Items.Cast(Of Object)().First(Function(item) item.ToString() = "25")
+        Raise(list, "OnClick", EventArgs.Empty)
+        ' The second click on the ProductName heading sorts it descending.
+        Raise(spread, "OnMouseDown", Heading(spread, 1, 30))
+        Raise(spread, "OnMouseDown", Heading(spread, 1, 30))
+        Dim shown As List(Of Integer) = Enumerable.Range(0, sheet.RowCount).Where(Function(r) Not sheet.RowFilter.IsRowFilteredOut(r)).ToList()
+        Assert.Equal({"Fig Jam", "Corn Syrup", "Barley Tea"}, shown.Select(Function(r) sheet.Cells(r, 1).Text))
+    End Sub
+
+    <Fact>
     Public Sub SearchListsTheMatchesAndItsDialogFindsTheNextOne()
         Dim demo As search = Open(Of search)("MenuItem34")
         Member(Of Button)(demo, "btnProgSearch").PerformClick()
@@ -237,6 +253,14 @@ Public Class Part3Tests
         Member(Of Button)(demo, "btnRow").PerformClick()
         Assert.Equal(5, spread.GetViewportTopRow(1))
         Assert.Equal(7, spread.GetCellFromPixel(0, 0, fifth.X + 5, spread.GetViewportRectangle(2, 0).Y + 5).Row)
+        ' A split of the middle viewport leaves the lowest its height.
+        Dim lowest As Integer = spread.GetViewportRectangle(2, 0).Height
+        Raise(spread, "OnMouseDown", lower)
+        Raise(spread, "OnMouseUp", lower)
+        Member(Of ComboBox)(demo, "cbRow").SelectedItem = "6"
+        Member(Of Button)(demo, "btnRow").PerformClick()
+        Assert.Equal(6, spread.GetViewportTopRow(2))
+        Assert.Equal(lowest, spread.GetViewportRectangle(3, 0).Height)
     End Sub
 
     <Fact>

@@ -119,7 +119,7 @@ namespace FarPoint.Win.Spread
         public ArrayList GetFilteredOutRowList() => new ArrayList(filteredOut.OrderBy(r => r).ToList());
 
         /// <summary>Works out again which rows the filtered columns leave out.</summary>
-        private void Apply()
+        internal void Apply()
         {
             filteredOut.Clear();
             foreach (var pair in filterBy)

@@ -276,6 +276,8 @@ namespace FarPoint.Win.Spread
             };
             vScroll.Scroll += (s, e) => { ShowScrollTip(e, true); Track(e, ScrollBarTrackPolicy.Vertical); };
             hScroll.Scroll += (s, e) => { ShowScrollTip(e, false); Track(e, ScrollBarTrackPolicy.Horizontal); };
+            vScroll.Scroll += (s, e) => StepByArrow(e, true);
+            hScroll.Scroll += (s, e) => StepByArrow(e, false);
             // A click on a bar leaves the keys with the grid (or its editor).
             vScroll.GotFocus += (s, e) => (EditingControl ?? this).Focus();
             hScroll.GotFocus += (s, e) => (EditingControl ?? this).Focus();
@@ -563,13 +565,10 @@ namespace FarPoint.Win.Spread
             if (vScroll.Bounds != vBounds) vScroll.Bounds = vBounds;
             if (hScroll.Bounds != hBounds) hScroll.Bounds = hBounds;
             vScroll.Maximum = Math.Max(0, content - top);
-            vScroll.LargeChange = view;
-            vScroll.SmallChange = 20;
-            vScroll.Value = v ? Math.Max(0, Math.Min(vScroll.Value, vScroll.Maximum - view + 1)) : 0;
             hScroll.Maximum = width;
             hScroll.LargeChange = Math.Max(1, ClientSize.Width - (v ? vScroll.Width : 0));
-            hScroll.SmallChange = 20;
-            hScroll.Value = h ? Math.Max(0, Math.Min(hScroll.Value, hScroll.Maximum - hScroll.LargeChange + 1)) : 0;
+            // A hidden bar still scrolls the cells (by keys and the wheel).
+            hScroll.Value = Math.Max(0, Math.Min(hScroll.Value, hScroll.Maximum - hScroll.LargeChange + 1));
             var area = new Rectangle(0, top, ClientSize.Width - (v ? vScroll.Width : 0), view);
             // Frozen rows stay under the header; the rest scroll under them.
             int frozenRows = ActiveSheet == null ? 0 : Math.Min(ActiveSheet.FrozenRowCount, ActiveSheet.RowCount), frozenHeight = 0, frozenLast = -1;
@@ -591,6 +590,10 @@ namespace FarPoint.Win.Spread
                 y = band.Bottom + 2;
                 if (k == 0)
                 {
+                    // The vertical bar scrolls the first viewport, which can go on to the sheet's last row.
+                    vScroll.LargeChange = Math.Max(1, band.Height);
+                    vScroll.Value = Math.Max(0, Math.Min(vScroll.Value, vScroll.Maximum - vScroll.LargeChange + 1));
+                    frozenBottom = band.Y + Math.Min(frozenHeight, band.Height);
                     rowBands.Add(Tuple.Create(new Rectangle(band.X, band.Y + frozenHeight, band.Width, Math.Max(0, band.Height - frozenHeight)), 0, lines.Count - 1, -vScroll.Value, 0));
                     if (frozenLast >= 0) rowBands.Add(Tuple.Create(new Rectangle(band.X, band.Y, band.Width, Math.Min(frozenHeight, band.Height)), 0, frozenLast, 0, 0));
                     continue;
@@ -664,6 +667,9 @@ namespace FarPoint.Win.Spread
         /// <summary>Where each row viewport lies, and where the cells of each column viewport lie across, as last placed.</summary>
         private readonly List<Rectangle> rowAreas = new List<Rectangle>(), columnAreas = new List<Rectangle>();
 
+        /// <summary>Where the first row viewport's scrolling rows begin, under the frozen rows, as last placed.</summary>
+        private int frozenBottom;
+
         public int GetActiveRowViewportIndex() => activeRowViewport;
         public int GetActiveColumnViewportIndex() => activeColumnViewport;
 
@@ -687,7 +693,12 @@ namespace FarPoint.Win.Spread
             // -1 adds no viewport that way; the one added becomes the active one.
             if (rowViewportIndex >= 0)
             {
-                rowViewports.Insert(Math.Min(rowViewportIndex + 1, rowViewports.Count), new RowViewport { TopRow = GetViewportTopRow(rowViewportIndex) });
+                // The viewport split is shared by the two halves; the others keep the heights they have.
+                PlaceLines();
+                for (int k = 0; k < rowViewports.Count; k++) rowViewports[k].Height = rowAreas[k].Height;
+                int whole = rowAreas[Math.Min(rowViewportIndex, rowAreas.Count - 1)].Height;
+                rowViewports[Math.Min(rowViewportIndex, rowViewports.Count - 1)].Height = whole / 2;
+                rowViewports.Insert(Math.Min(rowViewportIndex + 1, rowViewports.Count), new RowViewport { TopRow = GetViewportTopRow(rowViewportIndex), Height = Math.Max(1, whole - whole / 2 - 2) });
                 activeRowViewport = Math.Min(rowViewportIndex + 1, rowViewports.Count - 1);
             }
             if (columnViewportIndex >= 0)
@@ -705,8 +716,11 @@ namespace FarPoint.Win.Spread
             Invalidate();
         }
 
+        /// <summary>The height of a row viewport; the one under it, where it has a height of its own, takes or gives the difference.</summary>
         public void SetViewportPreferredHeight(int rowViewportIndex, int height)
         {
+            var next = rowViewportIndex + 1 < rowViewports.Count ? rowViewports[rowViewportIndex + 1] : null;
+            if (next != null && next.Height > 0) next.Height = Math.Max(1, next.Height + GetViewportRectangle(rowViewportIndex, 0).Height - height);
             rowViewports[rowViewportIndex].Height = height;
             Invalidate();
         }
@@ -811,6 +825,13 @@ namespace FarPoint.Win.Spread
             return new Rectangle(columns.X, rows.Y, columns.Width, rows.Height);
         }
 
+        /// <summary>Where a viewport shows a selection or focus frame that begins at a row: one of scrolling rows stays under the frozen rows.</summary>
+        private Rectangle CellsClip(Point view, SheetView sheet, int row)
+        {
+            var clip = ViewportArea(view);
+            return view.X == 0 && sheet == ActiveSheet && row >= sheet.FrozenRowCount ? Rectangle.FromLTRB(clip.Left, Math.Max(clip.Top, frozenBottom), clip.Right, clip.Bottom) : clip;
+        }
+
         /// <summary>The sheet, row and column of the data cell under a point (a span's first cell for any cell of the span), or null.</summary>
         private Tuple<SheetView, int, int> CellAt(Point p)
         {
@@ -884,7 +905,7 @@ namespace FarPoint.Win.Spread
                 // The active cell shows where it is (after a move by code too): through the focus renderer, else a plain focus frame, over the cells of its viewport only.
                 var view = ViewportOf(lines, keys.ActiveRowIndex, keys.ActiveColumnIndex, keys);
                 var focus = CellRectangle(lines, keys.ActiveRowIndex, keys.ActiveColumnIndex, view.X, view.Y, keys);
-                g.SetClip(Rectangle.Intersect(area, ViewportArea(view)));
+                g.SetClip(Rectangle.Intersect(area, CellsClip(view, keys, keys.ActiveRowIndex)));
                 if (!focus.IsEmpty && FocusRenderer != null) FocusRenderer.Paint(g, focus.X, focus.Y, focus.Width, focus.Height, true, true, true, true);
                 else if (!focus.IsEmpty) ControlPaint.DrawFocusRectangle(g, Rectangle.Inflate(focus, -1, -1));
             }
@@ -938,19 +959,26 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>The row header cells of a row, one per column of the band; a span's first cell covers the whole span.</summary>
-        private void PaintRowHeader(Graphics g, SheetView sheet, int row, Rectangle head)
+        private void PaintRowHeader(Graphics g, SheetView sheet, int row, Rectangle head, bool top)
         {
             var header = sheet.RowHeader;
             int x = head.X;
             for (int hc = 0; hc < header.ColumnCount; x += sheet.Zoom(header.Axis.GetSize(hc)), hc++)
             {
                 var span = header.Spans.Find(row, hc);
-                if (span != null && (span.Row != row || span.Column != hc)) continue;
+                // A span whose first row is scrolled out above (the row is the top one in view) is drawn whole from there.
+                int first = span != null && span.Column == hc && span.Row < row && top ? span.Row : row;
+                if (span != null && (span.Row != first || span.Column != hc)) continue;
                 var rect = new Rectangle(x, head.Y, sheet.Zoom(header.Axis.GetSize(hc)), head.Height);
+                for (int i = first; i < row; i++)
+                {
+                    rect.Y -= sheet.ShownRowHeight(i);
+                    rect.Height += sheet.ShownRowHeight(i);
+                }
                 for (int i = hc + 1; span != null && i < Math.Min(header.ColumnCount, hc + span.ColumnCount); i++) rect.Width += sheet.Zoom(header.Axis.GetSize(i));
-                for (int i = row + 1; span != null && i < Math.Min(sheet.RowCount, row + span.RowCount); i++) rect.Height += sheet.ShownRowHeight(i);
+                for (int i = row + 1; span != null && i < Math.Min(sheet.RowCount, first + span.RowCount); i++) rect.Height += sheet.ShownRowHeight(i);
                 if (rect.Width == 0 || rect.Height == 0) continue;
-                PaintHeader(g, rect, header.GetStyle(row, hc), header.Store.Find(row, hc), sheet.GetRowLabel(row, hc), sheet.Zoom(header.Axis.Find(hc)?.Font ?? Font));
+                PaintHeader(g, rect, header.GetStyle(first, hc), header.Store.Find(first, hc), sheet.GetRowLabel(first, hc), sheet.Zoom(header.Axis.Find(hc)?.Font ?? Font));
                 header.HorizontalGridLine?.Paint(g, rect, true);
                 header.VerticalGridLine?.Paint(g, rect, false);
             }
@@ -963,16 +991,17 @@ namespace FarPoint.Win.Spread
             var selection = sheet?.Models.Selection as BaseSheetSelectionModel;
             if (selection == null || SelectionRenderer == null || sheet.SelectionStyle == SelectionStyles.None || sheet.SelectionStyle == SelectionStyles.SelectionColors) return;
             var area = g.ClipBounds;
+            // Each block is painted in every viewport that shows its cells, within that viewport.
             for (int i = 0; selection.Get(i) is CellRange block; i++)
-            {
-                // Each block is painted in the viewport that shows its first cell, within that viewport.
-                var view = ViewportOf(lines, block.Row, block.Column, sheet);
-                var first = CellRectangle(lines, block.Row, block.Column, view.X, view.Y, sheet);
-                var last = CellRectangle(lines, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1, view.X, view.Y, sheet);
-                if (first.IsEmpty || last.IsEmpty) continue;
-                g.SetClip(RectangleF.Intersect(area, ViewportArea(view)));
-                SelectionRenderer.PaintSelection(g, first.Left, first.Top, last.Right - first.Left, last.Bottom - first.Top);
-            }
+                for (int rowView = 0; rowView < rowAreas.Count; rowView++)
+                    for (int columnView = 0; columnView < columnAreas.Count; columnView++)
+                    {
+                        var first = CellRectangle(lines, block.Row, block.Column, rowView, columnView, sheet);
+                        var last = CellRectangle(lines, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1, rowView, columnView, sheet);
+                        if (first.IsEmpty || last.IsEmpty) continue;
+                        g.SetClip(RectangleF.Intersect(area, CellsClip(new Point(rowView, columnView), sheet, block.Row)));
+                        SelectionRenderer.PaintSelection(g, first.Left, first.Top, last.Right - first.Left, last.Bottom - first.Top);
+                    }
             g.SetClip(area);
         }
 
@@ -988,7 +1017,7 @@ namespace FarPoint.Win.Spread
             int r = line.Row;
             if (head.Width > 0)
             {
-                PaintRowHeader(g, sheet, r, head);
+                PaintRowHeader(g, sheet, r, head, line.Y <= area.Top);
                 var group = sheet.FindRangeGroup(r);
                 if (sheet.GetRowExpandable(r) || group != null)
                 {
@@ -1006,13 +1035,21 @@ namespace FarPoint.Win.Spread
                 while (at < c) left += sheet.ShownColumnWidth(at++);
                 if (left > area.Right) break;
                 var span = sheet.FindSpan(r, c);
-                if (span != null && (span.Row != r || span.Column != c)) continue;
+                // A span whose first row is scrolled out above (the row is the top one in view) is drawn whole from there.
+                int first = span != null && span.Column == c && span.Row < r && line.Y <= area.Top ? span.Row : r;
+                if (span != null && (span.Row != first || span.Column != c)) continue;
                 var rect = CellBounds(line, c);
+                if (first < r)
+                {
+                    for (int i = first; i < r; i++) rect.Y -= sheet.ShownRowHeight(i);
+                    for (int i = c + 1; i < c + span.ColumnCount; i++) rect.Width += sheet.ShownColumnWidth(i);
+                    for (int i = first; i < first + span.RowCount; i++) rect.Height += i == r ? 0 : sheet.ShownRowHeight(i);
+                }
                 if (rect.Width == 0 || rect.Height == 0 || rect.Left > area.Right) continue;
                 int covered = span == null ? Overflow(sheet, r, c) : 0;
                 for (int i = 1; i <= covered; i++) rect.Width += sheet.ShownColumnWidth(c + i);
                 g.SetClip(Rectangle.Intersect(rect, area));
-                PaintCell(g, sheet, r, c, rect);
+                PaintCell(g, sheet, first, c, rect);
                 g.SetClip(area);
                 c += covered;
             }
@@ -1478,6 +1515,23 @@ namespace FarPoint.Win.Spread
             }
             lines.Add(current);
             return string.Join("\n", lines);
+        }
+
+        /// <summary>An arrow of a scroll bar (raised before the bar moves) steps to the next or previous row or column.</summary>
+        private void StepByArrow(ScrollEventArgs e, bool vertical)
+        {
+            int step = e.Type == ScrollEventType.SmallIncrement ? 1 : e.Type == ScrollEventType.SmallDecrement ? -1 : 0;
+            var sheet = ActiveSheet;
+            if (step == 0 || sheet == null) return;
+            var bar = vertical ? (ScrollBar)vScroll : hScroll;
+            int at = bar.Value, to = step > 0 ? bar.Maximum - bar.LargeChange + 1 : 0;
+            // Where each row (each column) starts, as the bar measures.
+            var starts = new List<int>();
+            if (vertical) starts.AddRange(LayLines().FindAll(l => l.Row >= 0).ConvertAll(l => l.Y - FixedTop));
+            else for (int c = 0, x = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++) starts.Add(x);
+            foreach (int start in starts)
+                if (step > 0 ? start > at && start < to : start < at && start > to) to = start;
+            e.NewValue = Math.Max(0, Math.Min(to, bar.Maximum - bar.LargeChange + 1));
         }
 
         /// <summary>Whether a thumb is being dragged on a bar that ScrollBarTrackPolicy leaves out.</summary>

@@ -920,6 +920,8 @@ namespace FarPoint.Win.Spread
                     Models.Data.SetValue(r, c, moved[line, i].Item1);
                     if (moved[line, i].Item2 != null || FindFormula(r, c) != null) SetFormula(r, c, moved[line, i].Item2);
                 }
+            // The row filter hides the rows that fail it where they now stand.
+            (rowFilter as BaseRowFilter)?.Apply();
             Invalidate();
         }
 

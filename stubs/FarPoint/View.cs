@@ -114,6 +114,10 @@ namespace FarPoint.Win.Spread
             if (line.Sheet == null) return;
             int k = Math.Max(0, Math.Min(rowViewportIndex, rowViewports.Count - 1));
             int y = line.Y - FixedTop, view = GetViewportRectangle(k, 0).Height, offset = RowOffset(k);
+            // A row that scrolls shows under the frozen rows.
+            int frozen = k == 0 && !(sheet == ActiveSheet && row < sheet.FrozenRowCount) ? frozenBottom - rowAreas[0].Y : 0;
+            y -= frozen;
+            view -= frozen;
             SetRowOffset(k, position == VerticalPosition.Top ? y : position == VerticalPosition.Center ? y - (view - line.Height) / 2
                 : position == VerticalPosition.Bottom ? y - view + line.Height
                 : y < offset ? y : y + line.Height > offset + view ? y - view + line.Height : offset);

@@ -26,9 +26,11 @@ namespace FarPoint.Win.Spread.CellType
                 g.DrawLine(pen, r.Left, r.Bottom - 1, r.Right - 1, r.Bottom - 1);
                 g.DrawLine(pen, r.Right - 1, r.Top, r.Right - 1, r.Bottom - 1);
             }
+            // A label is centred unless its style aligns it left or right.
+            var across = appearance.HorizontalAlignment == CellHorizontalAlignment.Left ? TextFormatFlags.Left
+                : appearance.HorizontalAlignment == CellHorizontalAlignment.Right ? TextFormatFlags.Right : TextFormatFlags.HorizontalCenter;
             if (value != null)
-                TextRenderer.DrawText(g, value.ToString(), appearance.Font, r, appearance.ForeColor,
-                    TextFormatFlags.HorizontalCenter | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
+                TextRenderer.DrawText(g, value.ToString(), appearance.Font, r, appearance.ForeColor, across | TextFormatFlags.VerticalCenter | TextFormatFlags.EndEllipsis);
         }
 
         public bool CanBeOverflown() => false;
