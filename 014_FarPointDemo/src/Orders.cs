@@ -223,8 +223,10 @@ namespace FarPoint.Demo
                 // from the order's Customer value.
                 DataRow rowCustomer = this.dtCustomers.Rows.Find(this.billCombo.Text);
                 // The combo's Text matches no item (it shows names), so its selection, which OK
-                // saves, is moved to the order's customer; the ship fields are set from the order below.
+                // saves, is moved to the order's customer, and its text to that customer's name (an
+                // index it already has leaves the ID); the ship fields are set from the order below.
                 this.billCombo.SelectedIndex = this.dtCustomers.Rows.IndexOf(rowCustomer);
+                this.billCombo.Text = this.billCombo.GetItemText(this.billCombo.SelectedItem);
                 this.txtBillAddress.Text = rowCustomer["Address"].ToString();
                 this.txtBillCity.Text = rowCustomer["City"].ToString();
                 this.txtBillCountry.Text = rowCustomer["Country"].ToString();

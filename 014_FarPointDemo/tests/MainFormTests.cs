@@ -187,6 +187,8 @@ namespace FarPoint.Demo.Tests
         {
             ClickCell(main.Controls.OfType<FpSpread>().Single(), 0, 1);
             var form = Open("btnEdit");
+            // Order 10248 is Alpha Trading's, the first customer the bill-to list holds.
+            Assert.Equal("Alpha Trading", Field<ComboBox>(form, "billCombo").Text);
             Invoice invoice = null;
             Answering(() =>
             {
@@ -199,6 +201,7 @@ namespace FarPoint.Demo.Tests
             });
 
             var sheet = Field<FpSpread>(invoice, "invoiceSpread").ActiveSheet;
+            Assert.Equal("Alpha Trading", sheet.Cells[2, 0].Text);
             Assert.Equal("1 First St", sheet.Cells[3, 0].Text);
             Assert.Equal("Berlin", sheet.Cells[4, 3].Text);
             Assert.Equal("10248", sheet.Cells[7, 1].Text);
