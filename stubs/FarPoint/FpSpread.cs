@@ -274,10 +274,8 @@ namespace FarPoint.Win.Spread
                 TextRenderer.DrawText(e.Graphics, e.ToolTipText, TextTipAppearance.Font ?? Font, new Point(e.Bounds.X + 4, e.Bounds.Y + 3),
                     TextTipAppearance.ForeColor.IsEmpty ? SystemColors.InfoText : TextTipAppearance.ForeColor);
             };
-            vScroll.Scroll += (s, e) => { ShowScrollTip(e, true); Track(e, ScrollBarTrackPolicy.Vertical); };
-            hScroll.Scroll += (s, e) => { ShowScrollTip(e, false); Track(e, ScrollBarTrackPolicy.Horizontal); };
-            vScroll.Scroll += (s, e) => StepByArrow(e, true);
-            hScroll.Scroll += (s, e) => StepByArrow(e, false);
+            vScroll.Scroll += (s, e) => { StepByArrow(e, true); ShowScrollTip(e, true); Track(e, ScrollBarTrackPolicy.Vertical); };
+            hScroll.Scroll += (s, e) => { StepByArrow(e, false); ShowScrollTip(e, false); Track(e, ScrollBarTrackPolicy.Horizontal); };
             // A click on a bar leaves the keys with the grid (or its editor).
             vScroll.GotFocus += (s, e) => (EditingControl ?? this).Focus();
             hScroll.GotFocus += (s, e) => (EditingControl ?? this).Focus();
@@ -1525,9 +1523,10 @@ namespace FarPoint.Win.Spread
             if (step == 0 || sheet == null) return;
             var bar = vertical ? (ScrollBar)vScroll : hScroll;
             int at = bar.Value, to = step > 0 ? bar.Maximum - bar.LargeChange + 1 : 0;
-            // Where each row (each column) starts, as the bar measures.
+            // Where each row that scrolls (each column) starts, as the bar measures: a row from under the frozen rows.
             var starts = new List<int>();
-            if (vertical) starts.AddRange(LayLines().FindAll(l => l.Row >= 0).ConvertAll(l => l.Y - FixedTop));
+            int frozen = frozenBottom - rowAreas[0].Y;
+            if (vertical) starts.AddRange(LayLines().FindAll(l => l.Row >= 0 && !(l.Sheet == sheet && l.Row < sheet.FrozenRowCount)).ConvertAll(l => l.Y - FixedTop - frozen));
             else for (int c = 0, x = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++) starts.Add(x);
             foreach (int start in starts)
                 if (step > 0 ? start > at && start < to : start < at && start > to) to = start;
