@@ -566,7 +566,7 @@ namespace FarPoint.Win.Spread
             hScroll.Maximum = width;
             hScroll.LargeChange = Math.Max(1, ClientSize.Width - (v ? vScroll.Width : 0));
             // A hidden bar still scrolls the cells (by keys and the wheel).
-            hScroll.Value = Math.Max(0, Math.Min(hScroll.Value, hScroll.Maximum - hScroll.LargeChange + 1));
+            hScroll.Value = Reachable(hScroll, hScroll.Value);
             var area = new Rectangle(0, top, ClientSize.Width - (v ? vScroll.Width : 0), view);
             // Frozen rows stay under the header; the rest scroll under them.
             int frozenRows = ActiveSheet == null ? 0 : Math.Min(ActiveSheet.FrozenRowCount, ActiveSheet.RowCount), frozenHeight = 0, frozenLast = -1;
@@ -590,8 +590,8 @@ namespace FarPoint.Win.Spread
                 {
                     // The vertical bar scrolls the first viewport, which can go on to the sheet's last row.
                     vScroll.LargeChange = Math.Max(1, band.Height);
-                    vScroll.Value = Math.Max(0, Math.Min(vScroll.Value, vScroll.Maximum - vScroll.LargeChange + 1));
-                    frozenBottom = band.Y + Math.Min(frozenHeight, band.Height);
+                    vScroll.Value = Reachable(vScroll, vScroll.Value);
+                    frozenRowsHeight = Math.Min(frozenHeight, band.Height);
                     rowBands.Add(Tuple.Create(new Rectangle(band.X, band.Y + frozenHeight, band.Width, Math.Max(0, band.Height - frozenHeight)), 0, lines.Count - 1, -vScroll.Value, 0));
                     if (frozenLast >= 0) rowBands.Add(Tuple.Create(new Rectangle(band.X, band.Y, band.Width, Math.Min(frozenHeight, band.Height)), 0, frozenLast, 0, 0));
                     continue;
@@ -665,8 +665,11 @@ namespace FarPoint.Win.Spread
         /// <summary>Where each row viewport lies, and where the cells of each column viewport lie across, as last placed.</summary>
         private readonly List<Rectangle> rowAreas = new List<Rectangle>(), columnAreas = new List<Rectangle>();
 
-        /// <summary>Where the first row viewport's scrolling rows begin, under the frozen rows, as last placed.</summary>
-        private int frozenBottom;
+        /// <summary>How far down the first row viewport its scrolling rows begin, under the frozen rows, as last placed.</summary>
+        private int frozenRowsHeight;
+
+        /// <summary>A scroll position within what a bar reaches (its last page at the end).</summary>
+        private static int Reachable(ScrollBar bar, int value) => Math.Max(0, Math.Min(value, bar.Maximum - bar.LargeChange + 1));
 
         public int GetActiveRowViewportIndex() => activeRowViewport;
         public int GetActiveColumnViewportIndex() => activeColumnViewport;
@@ -694,8 +697,9 @@ namespace FarPoint.Win.Spread
                 // The viewport split is shared by the two halves; the others keep the heights they have.
                 PlaceLines();
                 for (int k = 0; k < rowViewports.Count; k++) rowViewports[k].Height = rowAreas[k].Height;
-                int whole = rowAreas[Math.Min(rowViewportIndex, rowAreas.Count - 1)].Height;
-                rowViewports[Math.Min(rowViewportIndex, rowViewports.Count - 1)].Height = whole / 2;
+                var split = rowViewports[Math.Min(rowViewportIndex, rowViewports.Count - 1)];
+                int whole = split.Height;
+                split.Height = whole / 2;
                 rowViewports.Insert(Math.Min(rowViewportIndex + 1, rowViewports.Count), new RowViewport { TopRow = GetViewportTopRow(rowViewportIndex), Height = Math.Max(1, whole - whole / 2 - 2) });
                 activeRowViewport = Math.Min(rowViewportIndex + 1, rowViewports.Count - 1);
             }
@@ -827,7 +831,7 @@ namespace FarPoint.Win.Spread
         private Rectangle CellsClip(Point view, SheetView sheet, int row)
         {
             var clip = ViewportArea(view);
-            return view.X == 0 && sheet == ActiveSheet && row >= sheet.FrozenRowCount ? Rectangle.FromLTRB(clip.Left, Math.Max(clip.Top, frozenBottom), clip.Right, clip.Bottom) : clip;
+            return view.X == 0 && sheet == ActiveSheet && row >= sheet.FrozenRowCount ? Rectangle.FromLTRB(clip.Left, clip.Top + frozenRowsHeight, clip.Right, clip.Bottom) : clip;
         }
 
         /// <summary>The sheet, row and column of the data cell under a point (a span's first cell for any cell of the span), or null.</summary>
@@ -1522,15 +1526,14 @@ namespace FarPoint.Win.Spread
             var sheet = ActiveSheet;
             if (step == 0 || sheet == null) return;
             var bar = vertical ? (ScrollBar)vScroll : hScroll;
-            int at = bar.Value, to = step > 0 ? bar.Maximum - bar.LargeChange + 1 : 0;
+            int at = bar.Value, to = Reachable(bar, step > 0 ? int.MaxValue : 0);
             // Where each row that scrolls (each column) starts, as the bar measures: a row from under the frozen rows.
             var starts = new List<int>();
-            int frozen = frozenBottom - rowAreas[0].Y;
-            if (vertical) starts.AddRange(LayLines().FindAll(l => l.Row >= 0 && !(l.Sheet == sheet && l.Row < sheet.FrozenRowCount)).ConvertAll(l => l.Y - FixedTop - frozen));
+            if (vertical) starts.AddRange(LayLines().FindAll(l => l.Row >= 0 && !(l.Sheet == sheet && l.Row < sheet.FrozenRowCount)).ConvertAll(l => l.Y - FixedTop - frozenRowsHeight));
             else for (int c = 0, x = 0; c < sheet.ColumnCount; x += sheet.ShownColumnWidth(c), c++) starts.Add(x);
             foreach (int start in starts)
                 if (step > 0 ? start > at && start < to : start < at && start > to) to = start;
-            e.NewValue = Math.Max(0, Math.Min(to, bar.Maximum - bar.LargeChange + 1));
+            e.NewValue = Reachable(bar, to);
         }
 
         /// <summary>Whether a thumb is being dragged on a bar that ScrollBarTrackPolicy leaves out.</summary>

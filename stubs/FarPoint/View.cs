@@ -115,7 +115,7 @@ namespace FarPoint.Win.Spread
             int k = Math.Max(0, Math.Min(rowViewportIndex, rowViewports.Count - 1));
             int y = line.Y - FixedTop, view = GetViewportRectangle(k, 0).Height, offset = RowOffset(k);
             // A row that scrolls shows under the frozen rows.
-            int frozen = k == 0 && !(sheet == ActiveSheet && row < sheet.FrozenRowCount) ? frozenBottom - rowAreas[0].Y : 0;
+            int frozen = k == 0 && !(sheet == ActiveSheet && row < sheet.FrozenRowCount) ? frozenRowsHeight : 0;
             y -= frozen;
             view -= frozen;
             SetRowOffset(k, position == VerticalPosition.Top ? y : position == VerticalPosition.Center ? y - (view - line.Height) / 2
@@ -149,7 +149,7 @@ namespace FarPoint.Win.Spread
             if (rowViewportIndex == 0)
             {
                 PlaceLines();
-                vScroll.Value = Math.Max(0, Math.Min(offset, Math.Max(0, vScroll.Maximum - vScroll.LargeChange + 1)));
+                vScroll.Value = Reachable(vScroll, offset);
                 return;
             }
             var lines = LayLines().FindAll(l => l.Sheet == ActiveSheet && l.Row >= 0);
@@ -167,7 +167,7 @@ namespace FarPoint.Win.Spread
             if (columnViewportIndex == 0)
             {
                 PlaceLines();
-                hScroll.Value = Math.Max(0, Math.Min(offset, Math.Max(0, hScroll.Maximum - hScroll.LargeChange + 1)));
+                hScroll.Value = Reachable(hScroll, offset);
                 return;
             }
             int column = 0;
