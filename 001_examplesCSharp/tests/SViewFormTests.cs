@@ -120,13 +120,26 @@ namespace examplesCSharp.Tests
         }
 
         [Fact]
-        public void LettersTypedIntoABoundNumberAreRefusedAndANumberIsStored()
+        public void ValuesTheBoundDataRefusesAreNotStoredAndANumberIs()
         {
             Pick("ExpandRow");
             Type(0, 2, "GA");
             Assert.Equal(0, Convert.ToInt32(Sheet.GetValue(0, 2)));
+            Type(0, 2, "2");
+            Assert.Equal(0, Convert.ToInt32(Sheet.GetValue(0, 2)));
             Type(0, 2, "2003");
             Assert.Equal(2003, Convert.ToInt32(Sheet.GetValue(0, 2)));
+            // Boston's Owner, in the child sheet under Williams, takes no ID that no customer has.
+            var child = Sheet.GetChildView(1, 0);
+            var parent = spread.GetCellRectangle(0, 0, 1, 0);
+            var at = new MouseEventArgs(MouseButtons.Left, 1, parent.X + (int)(child.RowHeader.Columns[0].Width + child.Columns[0].Width) + 5,
+                parent.Bottom + (int)child.ColumnHeader.Rows[0].Height + 5, 0);
+            Raise("OnMouseDown", at);
+            Raise("OnMouseUp", at);
+            Raise("OnKeyPress", new KeyPressEventArgs('3'));
+            Key(Keys.Enter);
+            Assert.Equal(1, Convert.ToInt32(child.GetValue(0, 1)));
+            Assert.Equal("Williams", Sheet.GetValue(1, 0));
         }
 
         [Fact]

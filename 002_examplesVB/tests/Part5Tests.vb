@@ -70,10 +70,17 @@ Public Class Part5Tests
     End Sub
 
     <Fact>
-    Public Sub NumberDecimalPlacesShowsThreeDigitsAfterItsSeparator()
+    Public Sub NumberDecimalPlacesShowsThreeDigitsAfterItsSeparatorWhichTypingUses()
         Dim sample As NumberForm = Open(Of NumberForm)("MenuItem72")
         Pick(sample, "DecimalPlaces")
-        Assert.Equal("443,910", Spread(sample).ActiveSheet.Cells(0, 0).Text)
+        Dim grid As FpSpread = Spread(sample)
+        Assert.Equal("443,910", grid.ActiveSheet.Cells(0, 0).Text)
+        ClickCell(grid, 0, 0)
+        grid.EditMode = True
+        Assert.Equal("443,9098", grid.EditingControl.Text)
+        grid.EditingControl.Text = "2500,5"
+        PressKey(grid, Keys.Enter)
+        Assert.Equal(2500.5, CDbl(grid.ActiveSheet.Cells(0, 0).Value))
     End Sub
 
     <Fact>

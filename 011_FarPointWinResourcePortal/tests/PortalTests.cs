@@ -133,6 +133,12 @@ namespace FarPoint.Win.ResourcePortal.Tests
             Assert.Equal(29.98 * 1.15, (double)sheet.Cells[6, 1].Value, 6);
             Click(spread, 2, 0);
             Assert.Equal(19.99m, sheet.Cells[4, 1].Value);
+            // Glossy only highlighted, the list closed without a pick: the price stays Antique's.
+            Click(spread, 0, 1);
+            style = spread.Controls.OfType<FpCombo>().Single();
+            style.SelectedIndex = 2;
+            Raise(style, "OnDropDownClosed", EventArgs.Empty);
+            Assert.Equal(19.99m, sheet.Cells[4, 1].Value);
             Click(spread, 1, 1);
             ((FpColorPicker)spread.EditingControl).Color = Color.Red;
             Assert.Null(spread.EditingControl);

@@ -379,10 +379,10 @@ namespace FarPoint.Win.Spread
             try { value = cellEditor.GetEditorValue(); }
             catch (Exception e) when (e is FormatException || e is InvalidCastException || e is OverflowException || e is ArgumentException) { value = e; }
             bool stored = !(value is Exception) && cellEditor.IsValid(value);
-            // A value the bound column's type refuses is an invalid one too.
+            // A value the bound column's type, or a constraint or relation of its data, refuses is an invalid one too.
             if (stored)
                 try { cell.Value = value; }
-                catch (ArgumentException) { stored = false; }
+                catch (Exception e) when (e is ArgumentException || e is System.Data.DataException) { stored = false; }
             if (!stored) EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), editRow, editColumn, Spread.EditError.InvalidValue));
             else Change?.Invoke(this, new ChangeEventArgs(GetRootWorkbook(), editRow, editColumn));
         }
@@ -419,6 +419,7 @@ namespace FarPoint.Win.Spread
             var sub = edit.SubEditor ?? (calendar && edit is DateTimeCellType ? new DateTimeCellType.Calendar((DateTimeCellType)edit) : null);
             if (sub == null) return false;
             if (editor != null) EndEdit(true);
+            ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest);
             OpenSubEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, CellRectangle(PlaceLines(), sheet.ActiveRowIndex, sheet.ActiveColumnIndex, sheet), sub);
             return true;
         }
@@ -504,13 +505,16 @@ namespace FarPoint.Win.Spread
                 box.Items.AddRange(items);
                 box.Show(combo.ImageList, combo.ListControl as ListBox);
                 int index = combo.IndexOf(sheet.GetValue(row, column));
-                box.SelectedIndex = index < items.Length ? index : -1;
+                if (index >= items.Length) index = -1;
+                box.SelectedIndex = index;
                 combo.Open = box;
                 box.SearchesWords = combo.AutoSearch == AutoSearch.MultipleCharacter;
                 box.SelectedIndexChanged += (s, e) => ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
                 box.DropDownClosed += (s, e) =>
                 {
                     if (box.Picked) sheet.Cells[row, column].Value = combo.ValueOf(box.SelectedIndex);
+                    // Closed without a pick, the list goes back to the cell's item, which its handlers then see.
+                    else if (box.SelectedIndex != index) box.SelectedIndex = index;
                     ComboCloseUp?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
                     combo.Open = null;
                     Controls.Remove(box);
@@ -604,6 +608,8 @@ namespace FarPoint.Win.Spread
                     host.Close();
                 }
                 onClose();
+                // The grid has the keys again.
+                Focus();
             };
             popUpCell = cell;
             host.KeyDown += escape;

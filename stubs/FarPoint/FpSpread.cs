@@ -469,6 +469,7 @@ namespace FarPoint.Win.Spread
             Sheets.Clear();
             Sheets.Add(new SheetView { SheetName = "Sheet1" });
             ActiveSheetIndex = 0;
+            activeChild = null;
             rowViewports.RemoveRange(1, rowViewports.Count - 1);
             rowViewports[0] = new RowViewport();
             columnViewportLeft.RemoveRange(1, columnViewportLeft.Count - 1);
@@ -1237,7 +1238,7 @@ namespace FarPoint.Win.Spread
                 if (same) return;
             }
             if (cell == null && e.Clicks == 1) HeaderClick(lines, e);
-            if (cell != null && cell.Item1 != ActiveSheet && e.Clicks == 1 && e.Button == MouseButtons.Left)
+            if (cell != null && cell.Item1 != ActiveSheet && e.Button == MouseButtons.Left)
             {
                 // A click in a child sheet makes its cell the active one there; keys and typing then act on it.
                 activeChild = cell.Item1;

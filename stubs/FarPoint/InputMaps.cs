@@ -173,10 +173,10 @@ namespace FarPoint.Win.Spread
                 return;
             }
             if (!MoveActiveCell(row, column)) return;
-            // Where a click selects its row, so does a key.
+            // Where a click selects its row, so does a key; in multi-select mode the rows picked stay.
             var mode = sheet.OperationMode;
             bool rows = mode == OperationMode.RowMode || mode == OperationMode.SingleSelect || mode == OperationMode.ExtendedSelect;
-            sheet.Models.Selection.SetSelection(row, rows ? 0 : column, 1, rows ? sheet.ColumnCount : 1);
+            if (mode != OperationMode.MultiSelect) sheet.Models.Selection.SetSelection(row, rows ? 0 : column, 1, rows ? sheet.ColumnCount : 1);
             ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest);
             Invalidate();
         }

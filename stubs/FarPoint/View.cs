@@ -124,11 +124,14 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>Scrolls a column viewport so that a column stands at its left, middle or right (Nearest: just in view).</summary>
-        public void ShowColumn(int columnViewportIndex, int column, HorizontalPosition position)
+        public void ShowColumn(int columnViewportIndex, int column, HorizontalPosition position) => ShowColumn(columnViewportIndex, ActiveSheet, column, position);
+
+        /// <summary>Scrolls a column viewport to a column of a sheet shown (a child sheet's columns start past the row headers left of it).</summary>
+        private void ShowColumn(int columnViewportIndex, SheetView sheet, int column, HorizontalPosition position)
         {
-            var sheet = ActiveSheet;
             if (sheet == null || column < 0 || column >= sheet.ColumnCount) return;
-            int k = Math.Max(0, Math.Min(columnViewportIndex, columnViewportLeft.Count - 1)), x = ColumnX(sheet, column);
+            int indent = sheet == ActiveSheet ? 0 : LayLines().Find(l => l.Sheet == sheet).X + sheet.RowHeaderWidth - ActiveSheet.RowHeaderWidth;
+            int k = Math.Max(0, Math.Min(columnViewportIndex, columnViewportLeft.Count - 1)), x = indent + ColumnX(sheet, column);
             int width = sheet.ShownColumnWidth(column), view = GetViewportRectangle(0, k).Width, offset = ColumnOffset(k);
             SetColumnOffset(k, position == HorizontalPosition.Left ? x : position == HorizontalPosition.Center ? x - (view - width) / 2
                 : position == HorizontalPosition.Right ? x - view + width
@@ -182,10 +185,14 @@ namespace FarPoint.Win.Spread
             ShowColumn(columnViewportIndex, column, horizontal);
         }
 
-        /// <summary>Brings the active cell into view in the active viewport (a child sheet's clicked cell: its row).</summary>
+        /// <summary>Brings the active cell into view in the active viewport (a child sheet's clicked cell too).</summary>
         public void ShowActiveCell(VerticalPosition vertical, HorizontalPosition horizontal)
         {
-            if (KeySheet != ActiveSheet) ShowRow(activeRowViewport, KeySheet, KeySheet.ActiveRowIndex, vertical);
+            if (KeySheet != ActiveSheet)
+            {
+                ShowRow(activeRowViewport, KeySheet, KeySheet.ActiveRowIndex, vertical);
+                ShowColumn(activeColumnViewport, KeySheet, KeySheet.ActiveColumnIndex, horizontal);
+            }
             else if (ActiveSheet != null) ShowCell(activeRowViewport, activeColumnViewport, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, vertical, horizontal);
         }
 

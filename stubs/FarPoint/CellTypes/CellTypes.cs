@@ -290,23 +290,23 @@ namespace FarPoint.Win.Spread.CellType
 
         /// <summary>A number as the culture writes it, with or without its group, currency and percent signs.</summary>
         internal override object Parse(string text) =>
-            Check(text.Trim().Length == 0 ? null : (object)double.Parse(text.Replace(CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, ""), NumberStyles.Any, CultureInfo.CurrentCulture));
+            Check(text.Trim().Length == 0 ? null : (object)double.Parse(text.Replace(CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, ""), NumberStyles.Any, Numbers));
 
         internal override string EditText(object value) =>
             value is IConvertible c && c.GetTypeCode() >= TypeCode.SByte && c.GetTypeCode() <= TypeCode.Decimal
-                ? Convert.ToDouble(value, CultureInfo.CurrentCulture).ToString(CultureInfo.CurrentCulture) : base.EditText(value);
+                ? Convert.ToDouble(value, CultureInfo.CurrentCulture).ToString(Numbers) : base.EditText(value);
 
         internal override bool AlignsRight(object value) => true;
         public override bool CanOverflow() => false;
 
-        /// <summary>The culture's number format with the cell type's own separators.</summary>
+        /// <summary>The culture's number format with the cell type's own separators (which typed text with a currency sign uses too).</summary>
         internal NumberFormatInfo Numbers
         {
             get
             {
                 var numbers = (NumberFormatInfo)CultureInfo.CurrentCulture.NumberFormat.Clone();
-                if (DecimalSeparator != null) numbers.NumberDecimalSeparator = DecimalSeparator;
-                if (Separator != null) numbers.NumberGroupSeparator = Separator;
+                if (DecimalSeparator != null) numbers.NumberDecimalSeparator = numbers.CurrencyDecimalSeparator = DecimalSeparator;
+                if (Separator != null) numbers.NumberGroupSeparator = numbers.CurrencyGroupSeparator = Separator;
                 return numbers;
             }
         }
@@ -543,11 +543,12 @@ namespace FarPoint.Win.Spread.CellType
         }
         private FarPoint.Win.SuperEdit.AcceptsArrowKeys? acceptsArrowKeys;
 
-        /// <summary>Whether the editor keeps a key (every key but an arrow that AcceptsArrowKeys leaves to the grid).</summary>
+        /// <summary>Whether the editor keeps a key (every key but an arrow that AcceptsArrowKeys leaves to the grid; where it is not set, Up and Down).</summary>
         internal bool Keeps(Keys key)
         {
             bool across = key == Keys.Left || key == Keys.Right;
-            if (acceptsArrowKeys == null || !(across || key == Keys.Up || key == Keys.Down)) return true;
+            if (!(across || key == Keys.Up || key == Keys.Down)) return true;
+            if (acceptsArrowKeys == null) return across;
             switch (acceptsArrowKeys.Value)
             {
                 case FarPoint.Win.SuperEdit.AcceptsArrowKeys.None: return false;
@@ -577,12 +578,13 @@ namespace FarPoint.Win.Spread.CellType
             if (!string.IsNullOrEmpty(text)) PaintText(g, r, appearance, text, AlignsRight(value));
         }
 
-        /// <summary>With a sub-editor, typed text goes through it: its SetValue reads the text, its GetValue gives the value.</summary>
+        /// <summary>With a sub-editor, typed text goes through it: its SetValue reads the text, its GetValue gives the value (text it gives is read by the cell's type).</summary>
         public override object GetEditorValue()
         {
             if (SubEditor == null) return base.GetEditorValue();
             SubEditor.SetValue(Editor.Text);
-            return SubEditor.GetValue();
+            var value = SubEditor.GetValue();
+            return value is string text ? Parse(text) : value;
         }
     }
 

@@ -357,7 +357,7 @@ namespace FarPoint.Win.Spread.CellType
         internal override object Parse(string text)
         {
             if (PercentSign != null) text = text.Replace(PercentSign, "");
-            var number = text.Trim().Length == 0 ? null : (object)(double.Parse(text.Replace(CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, ""), NumberStyles.Any, CultureInfo.CurrentCulture) / 100);
+            var number = text.Trim().Length == 0 ? null : (object)(double.Parse(text.Replace(CultureInfo.CurrentCulture.NumberFormat.PercentSymbol, ""), NumberStyles.Any, Numbers) / 100);
             return Check(number);
         }
 

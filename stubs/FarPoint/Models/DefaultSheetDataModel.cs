@@ -300,8 +300,17 @@ namespace FarPoint.Win.Spread.Model
             {
                 // A value put into the new row at the end adds a row to the source.
                 var added = View.AddNew();
-                added[TableColumn(column)] = value ?? System.DBNull.Value;
-                added.EndEdit();
+                try
+                {
+                    added[TableColumn(column)] = value ?? System.DBNull.Value;
+                    added.EndEdit();
+                }
+                catch
+                {
+                    // A value the source refuses adds no row.
+                    added.CancelEdit();
+                    throw;
+                }
             }
             else if (IsBound(row, column)) View[DataRow(row)][TableColumn(column)] = value ?? System.DBNull.Value;
             else if (value == null || value is System.DBNull) values.Remove((row, column));
