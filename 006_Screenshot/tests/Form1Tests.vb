@@ -96,4 +96,13 @@ Public Class Form1Tests
         ' Row 19 is shown in the second row viewport, which starts at it.
         Assert.NotNull(OpenHistory(19, 1))
     End Sub
+    <Fact>
+    Public Sub TheRightViewportScrollsAColumnAStepByItsOwnBar()
+        Dim bar As HScrollBar = spread.Controls.OfType(Of HScrollBar)().OrderBy(Function(b) b.Left).Last()
+        Assert.True(bar.Left > spread.Width \ 3)
+        bar.Value += bar.SmallChange
+        Assert.Equal(4, spread.GetViewportLeftColumn(1))
+        Assert.Equal(0, spread.GetViewportLeftColumn(0))
+    End Sub
+
 End Class

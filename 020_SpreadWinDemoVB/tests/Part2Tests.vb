@@ -19,7 +19,12 @@ Public Class Part2Tests
         Assert.Equal(Color.Silver.ToArgb(), Pixel(spread, frozen.X + frozen.Width \ 2, frozen.Y + 2).ToArgb())
         Raise(spread, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, -360))
         Assert.Equal(frozen, spread.GetCellRectangle(0, 0, 2, 0))
-        Assert.True(spread.GetCellFromPixel(0, 0, frozen.X + 5, frozen.Bottom + 5).Row > 3)
+        Dim under As Integer = spread.GetCellFromPixel(0, 0, frozen.X + 5, frozen.Bottom + 5).Row
+        Assert.True(under > 3)
+        ' An edit in a frozen row leaves the rows scrolled under it where they are.
+        Type(spread, 1, 1, "Chef")
+        Assert.Equal("Chef", spread.ActiveSheet.Cells(1, 1).Text)
+        Assert.Equal(under, spread.GetCellFromPixel(0, 0, frozen.X + 5, frozen.Bottom + 5).Row)
     End Sub
 
     <Fact>

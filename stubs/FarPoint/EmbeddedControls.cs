@@ -77,8 +77,9 @@ namespace FarPoint.Win.Spread
                     if (show && embedded.Control.Bounds != cell) embedded.Control.Bounds = cell;
                     if (embedded.Control.Visible != show) embedded.Control.Visible = show;
                 }
-            // An open editor stays over its cell as the cells scroll.
+            // An open editor stays over its cell as the cells scroll; while its cell is out of view it waits (with the keys) outside the grid.
             var edited = EditingControl != null ? CellRectangle(lines, editRow, editColumn, editSheet) : Rectangle.Empty;
+            if (!edited.IsEmpty && !lines.Exists(l => l.Sheet == editSheet && l.Row == editRow && l.Clip.IntersectsWith(edited))) edited.Location = new Point(-edited.Right, -edited.Bottom);
             if (!edited.IsEmpty && EditingControl.Location != edited.Location) EditingControl.Location = edited.Location;
         }
 

@@ -323,7 +323,9 @@ namespace FarPoint.Win.Spread
             get
             {
                 int width = ClientSize.Width - (vScroll.Visible ? vScroll.Width : 0);
-                return !HasTabs ? 0 : hScroll.Visible ? (int)(width * TabStripRatio) : width;
+                // With column viewports, the tabs share the first one's width with its bar.
+                int shared = columnViewportLeft.Count > 1 && columnSplitX > 0 ? columnSplitX : width;
+                return !HasTabs ? 0 : hScroll.Visible ? (int)(shared * TabStripRatio) : width;
             }
         }
 
@@ -562,12 +564,15 @@ namespace FarPoint.Win.Spread
             var vBounds = new Rectangle(ClientSize.Width - VerticalScrollBarWidth, 0, VerticalScrollBarWidth, ClientSize.Height - bar);
             var hBounds = new Rectangle(TabStripWidth, ClientSize.Height - bar, ClientSize.Width - (v ? vBounds.Width : 0) - TabStripWidth, bar);
             if (vScroll.Bounds != vBounds) vScroll.Bounds = vBounds;
-            if (hScroll.Bounds != hBounds) hScroll.Bounds = hBounds;
             vScroll.Maximum = Math.Max(0, content - top);
             hScroll.Maximum = width;
-            hScroll.LargeChange = Math.Max(1, ClientSize.Width - (v ? vScroll.Width : 0));
-            // A hidden bar still scrolls the cells (by keys and the wheel).
-            hScroll.Value = Reachable(hScroll, hScroll.Value);
+            // A hidden bar still scrolls the cells (by keys and the wheel); with column viewports it pages by the first one.
+            bool columnPanes = columnViewportLeft.Count > 1 && ActiveSheet != null;
+            if (!columnPanes)
+            {
+                hScroll.LargeChange = Math.Max(1, ClientSize.Width - (v ? vScroll.Width : 0));
+                hScroll.Value = Reachable(hScroll, hScroll.Value);
+            }
             var area = new Rectangle(0, top, ClientSize.Width - (v ? vScroll.Width : 0), view);
             // Frozen rows stay under the header; the rest scroll under them.
             int frozenRows = ActiveSheet == null ? 0 : Math.Min(ActiveSheet.FrozenRowCount, ActiveSheet.RowCount), frozenHeight = 0, frozenLast = -1;
@@ -610,7 +615,7 @@ namespace FarPoint.Win.Spread
             columnAreas.Add(new Rectangle(headerWidth, 0, Math.Max(0, area.Width - headerWidth), 0));
             columnSplitX = -1;
             if (frozenWidth > 0) columnBands.Add(Tuple.Create(0, Math.Min(frozenWidth, area.Width), 0, 0));
-            if (columnViewportLeft.Count > 1 && ActiveSheet != null)
+            if (columnPanes)
             {
                 columnBands.Clear();
                 columnAreas.Clear();
@@ -618,12 +623,26 @@ namespace FarPoint.Win.Spread
                 {
                     int rest = area.Width - x, n = columnViewportLeft.Count - k;
                     int across = Math.Max(0, n == 1 ? rest : Math.Min(rest, columnViewportWidth[k] > 0 ? columnViewportWidth[k] + (k == 0 ? headerWidth : 0) : rest / n));
+                    // Each column viewport scrolls across by a bar of its own under it: the first by the horizontal bar, the others a column a step.
+                    if (k == 0)
+                    {
+                        hBounds.Width = Math.Max(0, across - hBounds.X);
+                        hScroll.LargeChange = Math.Max(1, across - headerWidth);
+                        hScroll.Value = Reachable(hScroll, hScroll.Value);
+                    }
+                    else PlaceColumnBar(k, new Rectangle(x, hBounds.Y, across, hBounds.Height), h);
                     columnBands.Add(Tuple.Create(x, across, k == 0 ? -hScroll.Value : x - headerWidth - ColumnOffset(k), k));
                     columnAreas.Add(k == 0 ? new Rectangle(headerWidth, 0, Math.Max(0, across - headerWidth), 0) : new Rectangle(x, 0, across, 0));
                     x += across + 2;
                 }
                 columnSplitX = columnBands[0].Item2;
             }
+            while (columnBars.Count > (columnPanes ? columnViewportLeft.Count - 1 : 0))
+            {
+                columnBars[columnBars.Count - 1].Dispose();
+                columnBars.RemoveAt(columnBars.Count - 1);
+            }
+            if (hScroll.Bounds != hBounds) hScroll.Bounds = hBounds;
             var placed = new List<Line>();
             bool header = lines.Count > 0 && lines[0].Row < 0;
             foreach (var band in columnBands)
@@ -651,6 +670,27 @@ namespace FarPoint.Win.Spread
                     }
             }
             return placed;
+        }
+
+        /// <summary>The scroll bars of the column viewports after the first, whose values are their left columns.</summary>
+        private readonly List<HScrollBar> columnBars = new List<HScrollBar>();
+
+        private void PlaceColumnBar(int columnViewportIndex, Rectangle bounds, bool shown)
+        {
+            if (columnBars.Count < columnViewportIndex)
+            {
+                var bar = new HScrollBar { SmallChange = 1, LargeChange = 1 };
+                int k = columnBars.Count + 1;
+                bar.ValueChanged += (s, e) => { if (k < columnViewportLeft.Count && columnViewportLeft[k] != bar.Value) SetViewportLeftColumn(k, bar.Value); };
+                bar.GotFocus += (s, e) => (EditingControl ?? this).Focus();
+                columnBars.Add(bar);
+                Controls.Add(bar);
+            }
+            var own = columnBars[columnViewportIndex - 1];
+            if (own.Bounds != bounds) own.Bounds = bounds;
+            if (own.Visible != shown) own.Visible = shown;
+            own.Maximum = Math.Max(0, ActiveSheet.ColumnCount - 1);
+            own.Value = Math.Max(0, Math.Min(columnViewportLeft[columnViewportIndex], own.Maximum));
         }
 
         /// <summary>A band of rows with its own top row; the first follows the scroll bar.</summary>
@@ -962,9 +1002,10 @@ namespace FarPoint.Win.Spread
         }
 
         /// <summary>The row header cells of a row, one per column of the band; a span's first cell covers the whole span.</summary>
-        private void PaintRowHeader(Graphics g, SheetView sheet, int row, Rectangle head, bool top)
+        private void PaintRowHeader(Graphics g, SheetView sheet, int row, Rectangle head, Rectangle area)
         {
             var header = sheet.RowHeader;
+            bool top = head.Y <= area.Top;
             int x = head.X;
             for (int hc = 0; hc < header.ColumnCount; x += sheet.Zoom(header.Axis.GetSize(hc)), hc++)
             {
@@ -980,7 +1021,9 @@ namespace FarPoint.Win.Spread
                 }
                 for (int i = hc + 1; span != null && i < Math.Min(header.ColumnCount, hc + span.ColumnCount); i++) rect.Width += sheet.Zoom(header.Axis.GetSize(i));
                 for (int i = row + 1; span != null && i < Math.Min(sheet.RowCount, first + span.RowCount); i++) rect.Height += sheet.ShownRowHeight(i);
-                if (rect.Width == 0 || rect.Height == 0) continue;
+                // A span scrolled in part shows its label in the part in view.
+                if (span != null) rect = Rectangle.FromLTRB(rect.Left, Math.Max(rect.Top, area.Top), rect.Right, Math.Min(rect.Bottom, area.Bottom));
+                if (rect.Width <= 0 || rect.Height <= 0) continue;
                 PaintHeader(g, rect, header.GetStyle(first, hc), header.Store.Find(first, hc), sheet.GetRowLabel(first, hc), sheet.Zoom(header.Axis.Find(hc)?.Font ?? Font));
                 header.HorizontalGridLine?.Paint(g, rect, true);
                 header.VerticalGridLine?.Paint(g, rect, false);
@@ -1020,7 +1063,7 @@ namespace FarPoint.Win.Spread
             int r = line.Row;
             if (head.Width > 0)
             {
-                PaintRowHeader(g, sheet, r, head, line.Y <= area.Top);
+                PaintRowHeader(g, sheet, r, head, area);
                 var group = sheet.FindRangeGroup(r);
                 if (sheet.GetRowExpandable(r) || group != null)
                 {
@@ -1051,6 +1094,8 @@ namespace FarPoint.Win.Spread
                 if (rect.Width == 0 || rect.Height == 0 || rect.Left > area.Right) continue;
                 int covered = span == null ? Overflow(sheet, r, c) : 0;
                 for (int i = 1; i <= covered; i++) rect.Width += sheet.ShownColumnWidth(c + i);
+                // A span scrolled in part shows its text in the part in view.
+                if (span != null) rect.Intersect(area);
                 g.SetClip(Rectangle.Intersect(rect, area));
                 PaintCell(g, sheet, first, c, rect);
                 g.SetClip(area);

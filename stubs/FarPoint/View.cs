@@ -111,11 +111,12 @@ namespace FarPoint.Win.Spread
         private void ShowRow(int rowViewportIndex, SheetView sheet, int row, VerticalPosition position)
         {
             var line = LayLines().Find(l => l.Sheet == sheet && l.Row == row);
-            if (line.Sheet == null) return;
             int k = Math.Max(0, Math.Min(rowViewportIndex, rowViewports.Count - 1));
+            // A frozen row is always in view: the rows under it stay where they are.
+            if (line.Sheet == null || (k == 0 && sheet == ActiveSheet && row < sheet.FrozenRowCount)) return;
             int y = line.Y - FixedTop, view = GetViewportRectangle(k, 0).Height, offset = RowOffset(k);
             // A row that scrolls shows under the frozen rows.
-            int frozen = k == 0 && !(sheet == ActiveSheet && row < sheet.FrozenRowCount) ? frozenRowsHeight : 0;
+            int frozen = k == 0 ? frozenRowsHeight : 0;
             y -= frozen;
             view -= frozen;
             SetRowOffset(k, position == VerticalPosition.Top ? y : position == VerticalPosition.Center ? y - (view - line.Height) / 2

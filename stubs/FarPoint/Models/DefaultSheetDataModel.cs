@@ -193,6 +193,8 @@ namespace FarPoint.Win.Spread.Model
         private void Bind()
         {
             extraRows = 0;
+            // A new source starts without the notes set on the old one's rows.
+            notes.Clear();
             switch (dataSource)
             {
                 case DataSet set:
