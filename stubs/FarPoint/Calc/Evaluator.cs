@@ -17,13 +17,6 @@ namespace FarPoint.Win.Spread
         {
             public SheetView Sheet;
             public int Row, Column, Row2, Column2;
-
-            public IEnumerable<object> Values()
-            {
-                for (int r = Row; r <= Row2; r++)
-                    for (int c = Column; c <= Column2; c++)
-                        yield return Sheet.GetValue(r, c);
-            }
         }
 
         /// <summary>Stops a formula that refers to itself.</summary>
@@ -261,15 +254,21 @@ namespace FarPoint.Win.Spread
 
         private static double Number(object value) => FarPoint.CalcEngine.CalcConvert.ToDouble(Single(value));
 
-        /// <summary>The numbers among the arguments: every numeric cell of a range, and each plain argument.</summary>
+        /// <summary>The numbers among the arguments: every numeric cell of a range (text in a number cell as the number it reads), and each plain argument.</summary>
         private static IEnumerable<double> Numbers(List<object> args)
         {
             foreach (var arg in args)
             {
                 if (arg is Range r)
                 {
-                    foreach (var v in r.Values())
-                        if (v != null && !(v is DBNull) && !(v is string) && !(v is bool)) yield return Number(v);
+                    for (int row = r.Row; row <= r.Row2; row++)
+                        for (int column = r.Column; column <= r.Column2; column++)
+                        {
+                            var v = r.Sheet.GetValue(row, column);
+                            if (v is string text && r.Sheet.GetCellType(row, column) is CellType.NumberCellType type
+                                && double.TryParse(text, NumberStyles.Any, type.Numbers, out double typed)) yield return typed;
+                            else if (v != null && !(v is DBNull) && !(v is string) && !(v is bool)) yield return Number(v);
+                        }
                 }
                 else yield return Number(arg);
             }

@@ -578,11 +578,18 @@ namespace FarPoint.Win.Spread.CellType
             if (!string.IsNullOrEmpty(text)) PaintText(g, r, appearance, text, AlignsRight(value));
         }
 
-        /// <summary>With a sub-editor, typed text goes through it: its SetValue reads the text, its GetValue gives the value (text it gives is read by the cell's type).</summary>
+        /// <summary>
+        /// With a sub-editor, typed text goes through it: its SetValue gets the value the cell's type
+        /// reads from the text (the text where it reads none), its GetValue gives the value (text it
+        /// gives is read by the cell's type).
+        /// </summary>
         public override object GetEditorValue()
         {
             if (SubEditor == null) return base.GetEditorValue();
-            SubEditor.SetValue(Editor.Text);
+            object typed;
+            try { typed = Parse(Editor.Text); }
+            catch (Exception e) when (e is FormatException || e is OverflowException) { typed = Editor.Text; }
+            SubEditor.SetValue(typed);
             var value = SubEditor.GetValue();
             return value is string text ? Parse(text) : value;
         }
