@@ -74,9 +74,9 @@ namespace FarPoint.Win.ResourcePortal
 
         private void cellPadding_Load(object sender, System.EventArgs e)
         {
-            CreateData();
             FpSpread1.ActiveSheet.Rows.Count = 20;
             FpSpread1.ActiveSheet.Columns.Count = 10;
+            CreateData();
         }
 
         public void CreateData()
@@ -336,34 +336,22 @@ namespace FarPoint.Win.ResourcePortal
                 }
         private void nrTop_ValueChanged(object sender, EventArgs e)
                 {
-                    if (nrTop.Focused)
-                    {
-                        FpSpread1.ActiveSheet.ActiveCell.CellPadding.Top = Convert.ToInt16(nrTop.Value);
-                    }
+                    FpSpread1.ActiveSheet.ActiveCell.CellPadding.Top = Convert.ToInt16(nrTop.Value);
                 }
 
                 private void nrLeft_ValueChanged(object sender, EventArgs e)
                 {
-                    if (nrLeft.Focused)
-                    {
-                        FpSpread1.ActiveSheet.ActiveCell.CellPadding.Left = Convert.ToInt16(nrLeft.Value);
-                    }
+                    FpSpread1.ActiveSheet.ActiveCell.CellPadding.Left = Convert.ToInt16(nrLeft.Value);
                 }
 
                 private void nrRight_ValueChanged(object sender, EventArgs e)
                 {
-                    if (nrRight.Focused)
-                    {
-                        FpSpread1.ActiveSheet.ActiveCell.CellPadding.Right = Convert.ToInt16(nrRight.Value);
-                    }
+                    FpSpread1.ActiveSheet.ActiveCell.CellPadding.Right = Convert.ToInt16(nrRight.Value);
                 }
 
                 private void nrBottom_ValueChanged(object sender, EventArgs e)
                 {
-                    if (nrBottom.Focused)
-                    {
-                        FpSpread1.ActiveSheet.ActiveCell.CellPadding.Bottom = Convert.ToInt16(nrBottom.Value);
-                    }
+                    FpSpread1.ActiveSheet.ActiveCell.CellPadding.Bottom = Convert.ToInt16(nrBottom.Value);
                 }
 
                 private void FpSpread1_MouseUp(object sender, System.Windows.Forms.MouseEventArgs e)

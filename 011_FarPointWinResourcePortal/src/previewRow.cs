@@ -63,13 +63,9 @@ namespace FarPoint.Win.ResourcePortal
 
 		private void previewRow_Load(object sender, EventArgs e)
 		{
-			// CreateData sizes its loops and total row from the row and column counts the sheet
-			// has before the two assignments below.
-			this.CreateData();
-			
-
 			this.FpSpread1.ActiveSheet.Rows.Count = 20;
 			this.FpSpread1.ActiveSheet.Columns.Count = 10;
+			this.CreateData();
 
             this.FpSpread1.ActiveSheet.PreviewRowInfo.Visible = true;
             this.FpSpread1.ActiveSheet.PreviewRowInfo.ColumnIndex = 1;

@@ -47,6 +47,7 @@ public scrollingGrid()
 
 		private void conditionalFormatting_Load(object sender, System.EventArgs  e)
 		{
+			FpSpread1.ActiveSheet.Rows.Count = 50;
 			this.CreateData();
         	FpSpread1.ScrollTipPolicy = ScrollTipPolicy.Both;
 			FpSpread1.ScrollBarTrackPolicy = ScrollBarTrackPolicy.Both;
@@ -60,9 +61,6 @@ public scrollingGrid()
 			// Sheets[0] and ActiveSheet are the same sheet only while the first sheet is active.
 			// The radio handlers read the setting back through ActiveSheet.
 			FpSpread1.Sheets[0].ScrollingContentInfo = ScrollInfo;
-			// This is set after CreateData, so the per-row loops and the total row there used the
-			// row count in place before this line.
-			FpSpread1.ActiveSheet.Rows.Count = 50;
 		}	
 
 		public void CreateData()

@@ -334,13 +334,16 @@ namespace FarPoint.Win.ResourcePortal.Tests
             var spread = Field<FpSpread>(page, "FpSpread1");
             var top = Field<NumericUpDown>(page, "nrTop");
             Click(spread, 2, 1);
-            top.Focus();
             top.Value = 6;
             Assert.Equal(6, spread.ActiveSheet.Cells[2, 1].CellPadding.Top);
             Click(spread, 3, 1);
             Assert.Equal(0, top.Value);
             Click(spread, 2, 1);
             Assert.Equal(6, top.Value);
+            // The summary row closes the sheet, totalling the quantities above it.
+            var sheet = spread.ActiveSheet;
+            Assert.Equal("Inventory Summary:", sheet.Cells[sheet.RowCount - 1, 1].Text);
+            Assert.Equal(Enumerable.Range(0, 16).Sum(r => Convert.ToDouble(sheet.GetValue(r, 3))), Convert.ToDouble(sheet.GetValue(sheet.RowCount - 1, 3)));
         }
 
         [Fact]

@@ -472,9 +472,7 @@ Public Class subEditors
             Return System.Convert.ToDecimal(spr.ActiveSheet.Cells(0, 0).Value)
         End Function
         Public Sub SetValue(ByVal value As Object) Implements FarPoint.Win.Spread.CellType.ISubEditor.SetValue
-            ' The value is assigned through Text, so a numeric value is first turned into its
-            ' string form, 0.25 into "0.25".
-            spr.ActiveSheet.Cells(0, 0).Text = value
+            spr.ActiveSheet.Cells(0, 0).Value = value
         End Sub
 
 #End Region
@@ -938,6 +936,8 @@ Public Class subEditors
         End Function
         Public Sub SetValue(ByVal value As Object) Implements FarPoint.Win.Spread.CellType.ISubEditor.SetValue
             t.Text = value
+            ' A value shown with a decimal point is calculated as a decimal one.
+            If t.Text.Contains(".") Then deci = True
 
         End Sub
 
@@ -971,7 +971,7 @@ Public Class subEditors
 
             Dim dt As New DateTimeCellType
             dt.DateTimeFormat = CellType.DateTimeFormat.UserDefined
-            dt.UserDefinedFormat = "h:mm:ss"
+            dt.UserDefinedFormat = "H:mm:ss"
             dt.SpinButton = True
             dt.AcceptsArrowKeys = FarPoint.Win.SuperEdit.AcceptsArrowKeys.Both
 
@@ -1048,7 +1048,7 @@ Public Class subEditors
 
         Private Sub ss_EditChange(ByVal sender As Object, ByVal e As EditorNotifyEventArgs) Handles ss.EditChange
 
-            MyBase.Text = ss.ActiveSheet.Cells(0, 0).Text
+            MyBase.Text = e.EditingControl.Text
 
         End Sub
         Public Sub t_Tick(ByVal sender As Object, ByVal e As EventArgs)

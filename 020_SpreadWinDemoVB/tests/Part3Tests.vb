@@ -183,6 +183,12 @@ Public Class Part3Tests
         Assert.Equal(CDate(spread.ActiveSheet.Cells(1, 2).Text).ToShortTimeString(), clock.Text)
         Descendants(clock).OfType(Of Button)().First(Function(b) b.Text = "取消").PerformClick()
         Assert.False(clock.Visible)
+        ' The percent editor takes 33% as a value and gives it back.
+        ClickCell(spread, 2, 3)
+        PressF4(spread)
+        Dim percent As Form = Application.OpenForms.OfType(Of subEditors.vEditor)().Single()
+        Descendants(percent).OfType(Of Button)().First(Function(b) b.Text = "确定").PerformClick()
+        Assert.Equal(0.33, CDbl(spread.ActiveSheet.Cells(2, 3).Value), 6)
     End Sub
 
     ''' <summary>F4 pressed in the cell's editor (the grid edits the clicked cell at once here).</summary>
@@ -273,8 +279,15 @@ Public Class Part3Tests
             Assert.Equal("fpRoot", root.Name.LocalName)
             Assert.Equal(20, root.Elements("fpRow").Count())
             Assert.Equal("Alpha Trading", root.Elements("fpRow").First().Element("CompanyName").Value)
+            ' Unformatted, the stored values: an empty field is an empty element.
+            Member(Of RadioButton)(demo, "unformatted").Checked = True
+            Answering(Sub() Member(Of Button)(demo, "btnSave").PerformClick(), SavingAs(file & ".xml"))
+            root = Xml.Linq.XElement.Load(file & ".xml")
+            Assert.Equal(20, root.Elements("fpRow").Count())
+            Assert.Equal("", root.Elements("fpRow").First().Element("Region").Value)
         Finally
             IO.File.Delete(file)
+            IO.File.Delete(file & ".xml")
         End Try
     End Sub
 
@@ -349,5 +362,9 @@ Public Class Part3Tests
         Assert.Equal(0D, Member(Of NumericUpDown)(demo, "nrLeft").Value)
         ClickCell(spread, 2, 1)
         Assert.Equal(12D, Member(Of NumericUpDown)(demo, "nrLeft").Value)
+        ' The summary row closes the sheet, totalling the quantities above it.
+        Dim sheet As SheetView = spread.ActiveSheet
+        Assert.Equal("清单:", sheet.Cells(sheet.RowCount - 1, 1).Text)
+        Assert.Equal(Enumerable.Range(0, 16).Sum(Function(r) CDbl(sheet.GetValue(r, 3))), CDbl(sheet.GetValue(sheet.RowCount - 1, 3)))
     End Sub
 End Class

@@ -72,6 +72,7 @@ Partial Class headerfooter
         '
         '_Option3_0
         '
+        Me._Option3_0.Checked = True
         Me._Option3_0.Location = New System.Drawing.Point(19, 83)
         Me._Option3_0.Name = "_Option3_0"
         Me._Option3_0.Size = New System.Drawing.Size(240, 28)

@@ -14,8 +14,7 @@ Public Class scrollingGrid
 
     Private Sub conditionalFormatting_Load(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        ' CreateData sizes its column ranges, its loops and the total row from the row count the
-        ' sheet has at this point, not from the 20 set below.
+        Me.FpSpread1.ActiveSheet.Rows.Count = 20
         CreateData()
         ' Scroll tips appear on both scroll bars, and the grid also moves while either thumb is
         ' being dragged.
@@ -32,10 +31,6 @@ Public Class scrollingGrid
         sci.RowNumberPolicy = ScrollingContentRowNumberPolicy.Never
 
         Me.FpSpread1.Sheets(0).ScrollingContentInfo = sci
-
-        ' This is set after CreateData, so the formats and the total row it placed were based on
-        ' the earlier row count.
-        Me.FpSpread1.ActiveSheet.Rows.Count = 20
 
     End Sub
 	

@@ -195,7 +195,7 @@ Public Class fileXMLExport
                 If flags = fileXMLExport.Flags.Formatted Then
                     xwriter.WriteString(ss.Cells(r, c).Text)
                 Else
-                    xwriter.WriteString(CStr(ss.Cells(r, c).Value))
+                    xwriter.WriteString(Convert.ToString(ss.Cells(r, c).Value))
                 End If
                 xwriter.WriteEndElement()
             Next c

@@ -82,11 +82,11 @@ Partial Public Class Zoom
     End Sub
 
     ''' <summary>
-    ''' Handles both ValueChanged and TextChanged, so the zoom also updates while the number is
-    ''' typed. The selector is bounded to 0.25–4 in steps of 0.25, which keeps ZoomFactor in that
+    ''' Handles ValueChanged, so a typed zoom takes effect when it is entered (Enter or leaving the
+    ''' box). The selector is bounded to 0.25–4 in steps of 0.25, which keeps ZoomFactor in that
     ''' range.
     ''' </summary>
-    Private Sub numericChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles numericUpDown1.ValueChanged, numericUpDown1.TextChanged
+    Private Sub numericChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles numericUpDown1.ValueChanged
         fpSpread1.ZoomFactor = Convert.ToSingle(numericUpDown1.Value)
     End Sub
 End Class

@@ -29,14 +29,11 @@ Public Partial Class cellPadding
 
 
     Private Sub cellPadding_Load(ByVal sender As Object, ByVal e As EventArgs)
-        ' CreateData sizes every column range, the flag cycle and the total row from the row and
-        ' column counts in effect when it runs. The counts set after it do not reach back, so rows
-        ' added afterward get none of those cell types, checkboxes or the total styling.
-        ' CreateData also writes data rows 0 to 15 and columns 0 to 9, so the sheet must already
+        ' CreateData writes data rows 0 to 15 and columns 0 to 9, so the sheet must already
         ' have that many rows and columns.
-        CreateData()
         FpSpread1.ActiveSheet.Rows.Count = 20
         FpSpread1.ActiveSheet.Columns.Count = 10
+        CreateData()
     End Sub
 
     ''' <summary>

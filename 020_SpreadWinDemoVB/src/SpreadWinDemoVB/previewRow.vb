@@ -11,13 +11,12 @@ Public Partial Class previewRow
 	End Sub
 
 	''' <summary>
-	''' Runs when the form loads. CreateData runs first, so its loops and the total-row formula use
-	''' the sheet's row and column counts as they are before the counts below are set.
+	''' Runs when the form loads.
 	''' </summary>
 	Private Sub previewRow_Load(ByVal sender As Object, ByVal e As EventArgs)
-		CreateData()
 		Me.FpSpread1.ActiveSheet.Rows.Count = 20
 		Me.FpSpread1.ActiveSheet.Columns.Count = 10
+		CreateData()
 		Me.FpSpread1.ActiveSheet.PreviewRowInfo.Visible = True
 		Me.FpSpread1.ActiveSheet.PreviewRowInfo.ColumnIndex = 1
 		Me.FpSpread1.ActiveSheet.PreviewRowInfo.BackColor = Color.LightGreen
