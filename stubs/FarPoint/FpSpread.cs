@@ -968,6 +968,9 @@ namespace FarPoint.Win.Spread
         {
             var header = sheet.ColumnHeader;
             int y = line.Y;
+            // Headings scrolled across stay right of the corner (a child sheet's: of the row headers left of it too).
+            var clip = g.Clip;
+            g.SetClip(Rectangle.FromLTRB(corner.Right, line.Y, line.Clip.Right, line.Y + line.Height), System.Drawing.Drawing2D.CombineMode.Intersect);
             for (int hr = 0; hr < header.RowCount; y += sheet.Zoom(header.Axis.GetSize(hr)), hr++)
             {
                 int x = line.X + sheet.RowHeaderWidth;
@@ -992,6 +995,7 @@ namespace FarPoint.Win.Spread
                     if (hr == header.RowCount - 1 && sheet.AutoFilters(c)) PaintFilterButton(g, rect, sheet.RowFilter.GetColumnFilterBy(c) != null);
                 }
             }
+            g.Clip = clip;
             // The corner goes over the headings scrolled under it.
             if (corner.Width > 0)
             {
