@@ -994,7 +994,15 @@ namespace FarPoint.Win.Spread
         public object DataSource
         {
             get => (Models.Data as DefaultSheetDataModel)?.DataSource;
-            set { ((DefaultSheetDataModel)Models.Data).DataSource = value; SizeBoundColumns(); Invalidate(); }
+            set
+            {
+                // A new source starts without the old one's child sheets.
+                expandedRows.Clear();
+                childViews.Clear();
+                ((DefaultSheetDataModel)Models.Data).DataSource = value;
+                SizeBoundColumns();
+                Invalidate();
+            }
         }
 
         public string DataMember
