@@ -672,7 +672,6 @@ namespace FarPoint.Win.Spread
                 keys.Put(enter, wasEnter);
                 ComboCloseUp?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), editor, row, column));
                 Controls.Remove(editor);
-                Focus();
             });
         }
 

@@ -276,9 +276,8 @@ namespace FarPoint.Win.Spread
             };
             vScroll.Scroll += (s, e) => { StepByArrow(e, true); ShowScrollTip(e, true); Track(e, ScrollBarTrackPolicy.Vertical); };
             hScroll.Scroll += (s, e) => { StepByArrow(e, false); ShowScrollTip(e, false); Track(e, ScrollBarTrackPolicy.Horizontal); };
-            // A click on a bar leaves the keys with the grid (or its editor).
-            vScroll.GotFocus += (s, e) => (EditingControl ?? this).Focus();
-            hScroll.GotFocus += (s, e) => (EditingControl ?? this).Focus();
+            vScroll.GotFocus += KeysBackToGrid;
+            hScroll.GotFocus += KeysBackToGrid;
             Controls.Add(scrollTip);
             Controls.Add(vScroll);
             Controls.Add(hScroll);
@@ -672,6 +671,9 @@ namespace FarPoint.Win.Spread
             return placed;
         }
 
+        /// <summary>A click on a scroll bar leaves the keys with the grid (or its editor).</summary>
+        private void KeysBackToGrid(object sender, EventArgs e) => (EditingControl ?? this).Focus();
+
         /// <summary>The scroll bars of the column viewports after the first, whose values are their left columns.</summary>
         private readonly List<HScrollBar> columnBars = new List<HScrollBar>();
 
@@ -682,7 +684,7 @@ namespace FarPoint.Win.Spread
                 var bar = new HScrollBar { SmallChange = 1, LargeChange = 1 };
                 int k = columnBars.Count + 1;
                 bar.ValueChanged += (s, e) => { if (k < columnViewportLeft.Count && columnViewportLeft[k] != bar.Value) SetViewportLeftColumn(k, bar.Value); };
-                bar.GotFocus += (s, e) => (EditingControl ?? this).Focus();
+                bar.GotFocus += KeysBackToGrid;
                 columnBars.Add(bar);
                 Controls.Add(bar);
             }

@@ -189,12 +189,9 @@ namespace FarPoint.Win.Spread
         /// <summary>Brings the active cell into view in the active viewport (a child sheet's clicked cell too).</summary>
         public void ShowActiveCell(VerticalPosition vertical, HorizontalPosition horizontal)
         {
-            if (KeySheet != ActiveSheet)
-            {
-                ShowRow(activeRowViewport, KeySheet, KeySheet.ActiveRowIndex, vertical);
-                ShowColumn(activeColumnViewport, KeySheet, KeySheet.ActiveColumnIndex, horizontal);
-            }
-            else if (ActiveSheet != null) ShowCell(activeRowViewport, activeColumnViewport, ActiveSheet.ActiveRowIndex, ActiveSheet.ActiveColumnIndex, vertical, horizontal);
+            if (KeySheet == null) return;
+            ShowRow(activeRowViewport, KeySheet, KeySheet.ActiveRowIndex, vertical);
+            ShowColumn(activeColumnViewport, KeySheet, KeySheet.ActiveColumnIndex, horizontal);
         }
 
         /// <summary>The preferred height of a row viewport, or width of a column viewport (0: half of the area).</summary>
