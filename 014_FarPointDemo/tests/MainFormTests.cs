@@ -49,8 +49,8 @@ namespace FarPoint.Demo.Tests
             Raise(spread, "OnMouseUp", At(spread, row, column));
         }
 
-        /// <summary>Runs an action, closing each modal window it opens (a message box, a dialog); returns their texts.</summary>
-        private static List<string> Answering(Action action)
+        /// <summary>Runs an action, closing each modal window it opens (a message box, a dialog), each first handed to seen; returns their texts.</summary>
+        private static List<string> Answering(Action action, Action<Form> seen = null)
         {
             var captions = new List<string>();
             using (var timer = new Timer { Interval = 50 })
@@ -60,6 +60,7 @@ namespace FarPoint.Demo.Tests
                     foreach (var open in Application.OpenForms.Cast<Form>().Where(f => f.Modal).ToList())
                     {
                         captions.Add(open.Text);
+                        seen?.Invoke(open);
                         open.Close();
                     }
                 };
@@ -190,15 +191,7 @@ namespace FarPoint.Demo.Tests
             // Order 10248 is Alpha Trading's, the first customer the bill-to list holds.
             Assert.Equal("Alpha Trading", Field<ComboBox>(form, "billCombo").Text);
             Invoice invoice = null;
-            Answering(() =>
-            {
-                using (var timer = new Timer { Interval = 20 })
-                {
-                    timer.Tick += (s, e) => invoice = invoice ?? Application.OpenForms.OfType<Invoice>().FirstOrDefault();
-                    timer.Start();
-                    Field<Button>(form, "btnPrint").PerformClick();
-                }
-            });
+            Answering(() => Field<Button>(form, "btnPrint").PerformClick(), open => invoice = invoice ?? open as Invoice);
 
             var sheet = Field<FpSpread>(invoice, "invoiceSpread").ActiveSheet;
             Assert.Equal("Alpha Trading", sheet.Cells[2, 0].Text);
