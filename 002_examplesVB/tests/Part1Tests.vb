@@ -123,7 +123,12 @@ Public Class Part1Tests
             ClickCell(grid, 0, 0)
             seen.Add(Convert.ToString(grid.ActiveSheet.Cells(0, 0).Value))
         Next
-        Assert.Equal({"1", "2", "0"}, seen)
+        ' Space clicks it as well, from the state it is in.
+        For i As Integer = 1 To 3
+            Raise(grid, "OnKeyPress", New KeyPressEventArgs(" "c))
+            seen.Add(Convert.ToString(grid.ActiveSheet.Cells(0, 0).Value))
+        Next
+        Assert.Equal({"1", "2", "0", "1", "2", "0"}, seen)
     End Sub
 
     <Fact>

@@ -31,7 +31,24 @@ Public Class Part1Tests
         PressEnter(spread)
         Member(Of ComboBox)(demo, "cbAutofillSource").SelectedIndex = 1
         ClickCell(spread, 3, 1)
-        Assert.DoesNotContain("Anna Berg", CType(spread.EditingControl, TextBox).AutoCompleteCustomSource.Cast(Of String)())
+        Dim box As TextBox = CType(spread.EditingControl, TextBox)
+        Assert.DoesNotContain("Anna Berg", box.AutoCompleteCustomSource.Cast(Of String)())
+        ' "Ma" lists Mark and Marry: Down, Down and Enter take Marry, and Enter then keeps it.
+        For Each key As Char In "Ma"
+            Send(box, &H102, AscW(key))
+        Next
+        For Each key As Keys In {Keys.Down, Keys.Down, Keys.Enter, Keys.Enter}
+            Send(box, &H100, key)
+        Next
+        Assert.Equal("Marry", spread.ActiveSheet.Cells(3, 1).Value)
+    End Sub
+
+    ''' <summary>A key or character as the message loop hands it on: a key first to the form's handling (the grid's among it), then, where none takes it, to the control.</summary>
+    Private Shared Sub Send(ByVal control As Control, ByVal kind As Integer, ByVal key As Integer)
+        Dim m As Message = Message.Create(control.Handle, kind, New IntPtr(key), IntPtr.Zero)
+        If kind = &H100 AndAlso control.PreProcessMessage(m) Then Return
+        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, New Object() {m})
+        Application.DoEvents()
     End Sub
 
     <Fact>

@@ -183,6 +183,14 @@ Public Class Part3Tests
         Assert.Equal(CDate(spread.ActiveSheet.Cells(1, 2).Text).ToShortTimeString(), clock.Text)
         Descendants(clock).OfType(Of Button)().First(Function(b) b.Text = "取消").PerformClick()
         Assert.False(clock.Visible)
+        ' A time typed wrong into the clock is refused, and the cell keeps its time.
+        Dim time As Object = spread.ActiveSheet.Cells(1, 2).Value
+        PressF4(spread)
+        Dim face As FpSpread = Member(Of FpSpread)(clock, "ss")
+        face.EditMode = True
+        face.EditingControl.Text = "25:99:00"
+        Descendants(clock).OfType(Of Button)().First(Function(b) b.Text = "确定").PerformClick()
+        Assert.Equal(time, spread.ActiveSheet.Cells(1, 2).Value)
         ' The percent editor takes 33% as a value and gives it back.
         ClickCell(spread, 2, 3)
         PressF4(spread)

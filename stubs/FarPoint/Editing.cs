@@ -232,6 +232,8 @@ namespace FarPoint.Win.Spread
             var rect = CellRectangle(PlaceLines(), row, column, sheet);
             var size = cellEditor.GetPreferredSize(control);
             control.Bounds = new Rectangle(rect.Location, size.IsEmpty ? rect.Size : size);
+            editorSize = control.Size;
+            editorPlaced = control.Bounds;
             editor = cellEditor;
             editSheet = sheet;
             editRow = row;
@@ -424,10 +426,13 @@ namespace FarPoint.Win.Spread
             return true;
         }
 
-        /// <summary>A typed character starts editing the active cell with that character.</summary>
+        /// <summary>A typed character starts editing the active cell with that character; Space on a check box clicks it.</summary>
         protected override void OnKeyPress(KeyPressEventArgs e)
         {
             base.OnKeyPress(e);
+            var sheet = KeySheet;
+            if (!e.Handled && editor == null && e.KeyChar == ' ' && sheet?.GetCellType(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is CheckBoxCellType)
+                e.Handled = StartEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, Point.Empty);
             if (!e.Handled && editor == null && !char.IsControl(e.KeyChar) && StartEdit(e.KeyChar.ToString())) e.Handled = true;
         }
 
@@ -560,7 +565,22 @@ namespace FarPoint.Win.Spread
             var value = sheet.GetValue(row, column);
             sub.SetValue(value is TimeSpan time && sheet.GetCellType(row, column) is DateTimeCellType ? DateTime.Today + time : value);
             var at = sub.GetLocation(rect);
-            EventHandler changed = (s, e) => sheet.Cells[row, column].Value = sub.GetValue();
+            EventHandler changed = (s, e) =>
+            {
+                // The value is read by the cell type as typed text is; one it refuses is an edit error, and the cell keeps its own.
+                var type = sheet.GetCellType(row, column) as BaseCellType ?? plainCell;
+                var picked = sub.GetValue();
+                try
+                {
+                    if (picked is string text) picked = type.Parse(text);
+                    if (!type.IsValid(picked)) throw new FormatException();
+                    sheet.Cells[row, column].Value = picked;
+                }
+                catch (Exception refused) when (refused is FormatException || refused is InvalidCastException || refused is OverflowException || refused is ArgumentException || refused is System.Data.DataException)
+                {
+                    EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), row, column, Spread.EditError.InvalidValue));
+                }
+            };
             EventHandler closed = (s, e) => closePopUp?.Invoke();
             sub.ValueChanged += changed;
             sub.CloseUp += closed;
@@ -616,6 +636,8 @@ namespace FarPoint.Win.Spread
             Application.AddMessageFilter(filter);
             host.Show(FindForm());
             control.Focus();
+            // A panel hands the keys on to its first control (a calendar's days).
+            if (control is Panel) control.SelectNextControl(null, true, true, true, false);
         }
 
         public event EditorNotifyEventHandler ComboDropDown;

@@ -77,11 +77,24 @@ namespace FarPoint.Win.Spread
                     if (show && embedded.Control.Bounds != cell) embedded.Control.Bounds = cell;
                     if (embedded.Control.Visible != show) embedded.Control.Visible = show;
                 }
-            // An open editor stays over its cell as the cells scroll; while its cell is out of view it waits (with the keys) outside the grid.
-            var edited = EditingControl != null ? CellRectangle(lines, editRow, editColumn, editSheet) : Rectangle.Empty;
-            if (!edited.IsEmpty && !lines.Exists(l => l.Sheet == editSheet && l.Row == editRow && l.Clip.IntersectsWith(edited))) edited.Location = new Point(-edited.Right, -edited.Bottom);
-            if (!edited.IsEmpty && EditingControl.Location != edited.Location) EditingControl.Location = edited.Location;
+            // An open editor stays over its cell as the cells scroll, cut to the part of it in its pane's cells (right of its sheet's
+            // row headers); while its cell is out of them it waits (with the keys) outside the grid.
+            if (EditingControl == null) return;
+            var line = lines.Find(l => l.Sheet == editSheet && l.Row == editRow && l.RowViewport == activeRowViewport && l.ColumnViewport == activeColumnViewport);
+            var pane = line.Sheet == null ? Rectangle.Empty : Rectangle.Intersect(area,
+                Rectangle.FromLTRB(System.Math.Max(line.Clip.Left, line.HeaderX + editSheet.RowHeaderWidth), line.Clip.Top, line.Clip.Right, line.Clip.Bottom));
+            var shown = Rectangle.Intersect(pane, new Rectangle(line.Sheet == null ? Point.Empty : CellBounds(line, editColumn).Location, editorSize));
+            if (shown.Width <= 0 || shown.Height <= 0) shown = new Rectangle(-editorSize.Width, -editorSize.Height, editorSize.Width, editorSize.Height);
+            if (shown == editorPlaced) return;
+            editorPlaced = shown;
+            EditingControl.Bounds = shown;
+            // A control that keeps its own height (a one-line text box) stays inside the pane too.
+            if (shown.X >= 0 && EditingControl.Bottom > pane.Bottom) EditingControl.Top = System.Math.Max(pane.Top, pane.Bottom - EditingControl.Height);
         }
+
+        /// <summary>The open editor's own size, and where it was last placed.</summary>
+        private Size editorSize;
+        private Rectangle editorPlaced;
 
         /// <summary>The active sheet's inactive controls, painted as pictures in their cells.</summary>
         private void PaintControlPictures(List<Line> lines, Graphics g)

@@ -1100,8 +1100,8 @@ namespace FarPoint.Win.Spread
                 if (rect.Width == 0 || rect.Height == 0 || rect.Left > area.Right) continue;
                 int covered = span == null ? Overflow(sheet, r, c) : 0;
                 for (int i = 1; i <= covered; i++) rect.Width += sheet.ShownColumnWidth(c + i);
-                // A span scrolled in part shows its text in the part in view.
-                if (span != null) rect.Intersect(area);
+                // A span of text scrolled in part shows its text in the part in view; other spans are drawn in place.
+                if (span != null && Renderer(sheet, first, c) is EditBaseCellType) rect.Intersect(area);
                 g.SetClip(Rectangle.Intersect(rect, area));
                 PaintCell(g, sheet, first, c, rect);
                 g.SetClip(area);

@@ -120,10 +120,11 @@ namespace FarPoint.Win.Spread
         /// </summary>
         protected override bool ProcessCmdKey(ref Message msg, Keys keyData)
         {
-            // An open combo list takes its keys itself.
+            // An open combo list takes its keys itself, and an editor's open list of suggestions its own.
             if (FromChildHandle(msg.HWnd) is ComboBox list && list.DroppedDown) return false;
-            // An arrow the editor's AcceptsArrowKeys leaves to the grid ends the edit and moves.
-            if (editor is CellType.EditBaseCellType edit && !edit.Keeps(keyData)) EndEdit(true);
+            if (Suggests(EditingControl) && (keyData == Keys.Up || keyData == Keys.Down || keyData == Keys.Enter || keyData == Keys.Escape)) return false;
+            // An arrow the editor's AcceptsArrowKeys leaves to the grid ends the edit and moves; a check box leaves it Up and Down.
+            if (editor is CellType.EditBaseCellType edit ? !edit.Keeps(keyData) : EditingControl is CheckBox && (keyData == Keys.Up || keyData == Keys.Down)) EndEdit(true);
             var order = EditMode ? new[] { InputMapMode.WhenAncestorOfFocused } : new[] { InputMapMode.WhenFocused, InputMapMode.WhenAncestorOfFocused };
             foreach (var mode in order)
                 if (GetInputMap(mode).TryGet(keyData, out var found) && found is SpreadAction action && ActiveSheet != null)
@@ -137,6 +138,10 @@ namespace FarPoint.Win.Spread
             if (EditKey(keyData)) return true;
             return base.ProcessCmdKey(ref msg, keyData);
         }
+
+        /// <summary>Whether a text box shows its list of suggestions (which Mono keeps in a private field; elsewhere none is seen).</summary>
+        private static bool Suggests(Control control) =>
+            control is TextBox && (typeof(TextBox).GetField("auto_complete_listbox", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Instance)?.GetValue(control) as Control)?.Visible == true;
 
         /// <summary>
         /// Moves the active cell by rows and columns within the sheet (wrapping to the next or

@@ -127,13 +127,16 @@ namespace FarPoint.Win.Spread
         /// <summary>Scrolls a column viewport so that a column stands at its left, middle or right (Nearest: just in view).</summary>
         public void ShowColumn(int columnViewportIndex, int column, HorizontalPosition position) => ShowColumn(columnViewportIndex, ActiveSheet, column, position);
 
-        /// <summary>Scrolls a column viewport to a column of a sheet shown (a child sheet's columns start past the row headers left of it).</summary>
+        /// <summary>
+        /// Scrolls a column viewport to a column of a sheet shown (a child sheet's columns show right of its own row
+        /// headers, which stay put, so the part of the viewport they leave it is narrower by their indent).
+        /// </summary>
         private void ShowColumn(int columnViewportIndex, SheetView sheet, int column, HorizontalPosition position)
         {
             if (sheet == null || column < 0 || column >= sheet.ColumnCount) return;
             int indent = sheet == ActiveSheet ? 0 : LayLines().Find(l => l.Sheet == sheet).X + sheet.RowHeaderWidth - ActiveSheet.RowHeaderWidth;
-            int k = Math.Max(0, Math.Min(columnViewportIndex, columnViewportLeft.Count - 1)), x = indent + ColumnX(sheet, column);
-            int width = sheet.ShownColumnWidth(column), view = GetViewportRectangle(0, k).Width, offset = ColumnOffset(k);
+            int k = Math.Max(0, Math.Min(columnViewportIndex, columnViewportLeft.Count - 1)), x = ColumnX(sheet, column);
+            int width = sheet.ShownColumnWidth(column), view = GetViewportRectangle(0, k).Width - indent, offset = ColumnOffset(k);
             SetColumnOffset(k, position == HorizontalPosition.Left ? x : position == HorizontalPosition.Center ? x - (view - width) / 2
                 : position == HorizontalPosition.Right ? x - view + width
                 : x < offset ? x : x + width > offset + view ? x - view + width : offset);

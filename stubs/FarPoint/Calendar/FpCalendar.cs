@@ -196,6 +196,23 @@ namespace FarPoint.PluginCalendar.WinForms
             }
         }
 
+        /// <summary>The arrows pick the day before or after it, or a week up or down; Enter is a double click on the day picked.</summary>
+        protected override bool IsInputKey(Keys keyData) =>
+            keyData == Keys.Left || keyData == Keys.Right || keyData == Keys.Up || keyData == Keys.Down || keyData == Keys.Enter || base.IsInputKey(keyData);
+
+        protected override void OnKeyDown(KeyEventArgs e)
+        {
+            base.OnKeyDown(e);
+            int step = e.KeyCode == Keys.Left ? -1 : e.KeyCode == Keys.Right ? 1 : e.KeyCode == Keys.Up ? -7 : e.KeyCode == Keys.Down ? 7 : 0;
+            if (step != 0) Pick(current.AddDays(step));
+            else if (e.KeyCode == Keys.Enter)
+            {
+                var day = DayRectangle((current - FirstShownDay).Days);
+                mouse = new Point(day.X + day.Width / 2, day.Y + day.Height / 2);
+                OnDoubleClick(EventArgs.Empty);
+            }
+        }
+
         protected override void OnPaint(PaintEventArgs e)
         {
             var g = e.Graphics;

@@ -543,12 +543,12 @@ namespace FarPoint.Win.Spread.CellType
         }
         private FarPoint.Win.SuperEdit.AcceptsArrowKeys? acceptsArrowKeys;
 
-        /// <summary>Whether the editor keeps a key (every key but an arrow that AcceptsArrowKeys leaves to the grid; where it is not set, Up and Down).</summary>
+        /// <summary>Whether the editor keeps a key (every key but an arrow that AcceptsArrowKeys leaves to the grid; where it is not set, Up and Down, unless the editor has lines).</summary>
         internal bool Keeps(Keys key)
         {
             bool across = key == Keys.Left || key == Keys.Right;
             if (!(across || key == Keys.Up || key == Keys.Down)) return true;
-            if (acceptsArrowKeys == null) return across;
+            if (acceptsArrowKeys == null) return across || Editor != null && Editor.Multiline;
             switch (acceptsArrowKeys.Value)
             {
                 case FarPoint.Win.SuperEdit.AcceptsArrowKeys.None: return false;

@@ -229,6 +229,10 @@ namespace FarPoint.Win.Spread.CellType
                 buttons.Controls.AddRange(new Control[] { ok, cancel });
                 panel.Controls.AddRange(new Control[] { calendar, buttons });
                 calendar.DateSelected += (s, e) => Pick(e.Start, e);
+                calendar.KeyDown += (s, e) =>
+                {
+                    if (e.KeyCode == Keys.Enter) Pick(calendar.SelectionStart, e);
+                };
                 ok.Click += (s, e) => Pick(calendar.SelectionStart, e);
                 cancel.Click += (s, e) => CloseUp?.Invoke(this, e);
             }

@@ -32,8 +32,17 @@ namespace FarPoint.Win
         }
     }
 
-    /// <summary>The editor of slider cells.</summary>
-    public class FpSlider : TrackBar { }
+    /// <summary>The editor of slider cells; an inverted one shows its maximum where the track shows the minimum.</summary>
+    public class FpSlider : TrackBar
+    {
+        internal bool Inverted;
+
+        public new int Value
+        {
+            get => Inverted ? Minimum + Maximum - base.Value : base.Value;
+            set => base.Value = Inverted ? Minimum + Maximum - value : value;
+        }
+    }
 }
 
 namespace FarPoint.Win.Spread.CellType.BarCode
@@ -359,6 +368,7 @@ namespace FarPoint.Win.Spread.CellType
             slider.Maximum = Maximum;
             slider.TickFrequency = Math.Max(1, TickSpacing);
             slider.Orientation = Vertical ? System.Windows.Forms.Orientation.Vertical : System.Windows.Forms.Orientation.Horizontal;
+            slider.Inverted = Inverted;
             return slider;
         }
 
