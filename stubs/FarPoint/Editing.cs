@@ -377,16 +377,27 @@ namespace FarPoint.Win.Spread
                 Change?.Invoke(this, new ChangeEventArgs(GetRootWorkbook(), editRow, editColumn));
                 return;
             }
-            object value;
-            try { value = cellEditor.GetEditorValue(); }
-            catch (Exception e) when (e is FormatException || e is InvalidCastException || e is OverflowException || e is ArgumentException) { value = e; }
-            bool stored = !(value is Exception) && cellEditor.IsValid(value);
-            // A value the bound column's type, or a constraint or relation of its data, refuses is an invalid one too.
-            if (stored)
-                try { cell.Value = value; }
-                catch (Exception e) when (e is ArgumentException || e is System.Data.DataException) { stored = false; }
-            if (!stored) EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), editRow, editColumn, Spread.EditError.InvalidValue));
-            else Change?.Invoke(this, new ChangeEventArgs(GetRootWorkbook(), editRow, editColumn));
+            if (Store(cell, editRow, editColumn, cellEditor.GetEditorValue, cellEditor.IsValid)) Change?.Invoke(this, new ChangeEventArgs(GetRootWorkbook(), editRow, editColumn));
+        }
+
+        /// <summary>
+        /// Stores the value a cell's editor reads; one it can't read or refuses, or that the bound column's type or a
+        /// constraint or relation of its data refuses, raises EditError and leaves the cell as it was.
+        /// </summary>
+        private bool Store(Cell cell, int row, int column, Func<object> read, Func<object, bool> valid)
+        {
+            try
+            {
+                var value = read();
+                if (valid(value))
+                {
+                    cell.Value = value;
+                    return true;
+                }
+            }
+            catch (Exception e) when (e is FormatException || e is InvalidCastException || e is OverflowException || e is ArgumentException || e is System.Data.DataException) { }
+            EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), row, column, Spread.EditError.InvalidValue));
+            return false;
         }
 
         /// <summary>While editing, Enter and Tab end the edit (Tab moving one cell right), Escape cancels it and F4 opens the sub-editor.</summary>
@@ -567,19 +578,13 @@ namespace FarPoint.Win.Spread
             var at = sub.GetLocation(rect);
             EventHandler changed = (s, e) =>
             {
-                // The value is read by the cell type as typed text is; one it refuses is an edit error, and the cell keeps its own.
+                // The value is read by the cell type as typed text is.
                 var type = sheet.GetCellType(row, column) as BaseCellType ?? plainCell;
-                var picked = sub.GetValue();
-                try
+                Store(sheet.Cells[row, column], row, column, () =>
                 {
-                    if (picked is string text) picked = type.Parse(text);
-                    if (!type.IsValid(picked)) throw new FormatException();
-                    sheet.Cells[row, column].Value = picked;
-                }
-                catch (Exception refused) when (refused is FormatException || refused is InvalidCastException || refused is OverflowException || refused is ArgumentException || refused is System.Data.DataException)
-                {
-                    EditError?.Invoke(this, new EditErrorEventArgs(GetRootWorkbook(), row, column, Spread.EditError.InvalidValue));
-                }
+                    var picked = sub.GetValue();
+                    return picked is string text ? type.Parse(text) : picked;
+                }, type.IsValid);
             };
             EventHandler closed = (s, e) => closePopUp?.Invoke();
             sub.ValueChanged += changed;
