@@ -129,7 +129,7 @@ namespace FarPoint.Demo.Tests
         }
 
         [Fact]
-        public void AProductFillsItsLineAndTheSubtotalAndTheSameProductTwiceIsRefused()
+        public void AProductFillsItsLineAndTheSubtotalAndTheSameProductTwiceIsRefusedAndTheNextLineTakesAnother()
         {
             var form = Open("btnNew");
             var sheet = Field<FpSpread>(form, "listSpread").ActiveSheet;
@@ -143,6 +143,9 @@ namespace FarPoint.Demo.Tests
             Assert.Equal(new[] { "选择重复" }, PickProduct(form, 1, "Honey Cake"));
             Assert.Equal("", sheet.Cells[1, 0].Text);
             Assert.Equal("", sheet.Cells[1, 1].Text);
+
+            Assert.Empty(PickProduct(form, 2, "Fig Jam"));
+            Assert.Equal(25.0, Convert.ToDouble(sheet.GetValue(2, 1)));
         }
 
         [Fact]

@@ -138,6 +138,17 @@ Public Class Part2Tests
     End Sub
 
     <Fact>
+    Public Sub APlainCellIsTypedInAfterTheLastDemoClosedWithItsEditOpen()
+        Dim merging As FpSpread = Member(Of FpSpread)(Open(Of Merging)("menuItem13"), "fpSpread1")
+        ClickCell(merging, 2, 1)
+        merging.EditMode = True
+        merging.EditingControl.Text = "Oak"
+        Dim spread As FpSpread = Member(Of FpSpread)(Open(Of moveRowCol)("MenuItem32"), "FpSpread1")
+        Type(spread, 4, 2, "Elm")
+        Assert.Equal("Elm", spread.ActiveSheet.Cells(4, 2).Text)
+    End Sub
+
+    <Fact>
     Public Sub RowsAndColumnsMoveByTheirHeaders()
         Dim demo As moveRowCol = Open(Of moveRowCol)("MenuItem32")
         Dim spread As FpSpread = Member(Of FpSpread)(demo, "FpSpread1")

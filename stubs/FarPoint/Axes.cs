@@ -322,14 +322,14 @@ namespace FarPoint.Win.Spread
             set => sheet.RowHeader.Cells[Index, sheet.RowHeader.ColumnCount - 1, last, sheet.RowHeader.ColumnCount - 1].Value = value;
         }
 
-        /// <summary>A formula for every cell of the row (each cell given the same text).</summary>
+        /// <summary>A formula for every cell of the row, written for its first column: each cell reads its references that many columns across.</summary>
         public string Formula
         {
-            get => sheet.GetFormula(Index, 0);
+            get => Info.Formula ?? "";
             set
             {
-                for (int r = Index; r <= last; r++)
-                    for (int c = 0; c < sheet.ColumnCount; c++) sheet.SetFormula(r, c, string.IsNullOrEmpty(value) ? null : value);
+                SetAll(i => i.Formula = string.IsNullOrEmpty(value) ? null : value);
+                sheet.OnCellsChanged(new SheetDataModelEventArgs(-1, -1, -1, -1, SheetDataModelEventType.ModelChanged));
             }
         }
     }

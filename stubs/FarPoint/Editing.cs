@@ -226,6 +226,8 @@ namespace FarPoint.Win.Spread
             }
             var control = cellEditor.GetEditorControl(CellAppearance(sheet, row, column), 1f);
             if (control == null) return false;
+            // A check box opened by a typed character starts from the cell's own state.
+            if (control is CheckBox) typed = null;
             var formula = sheet.FindFormula(row, column);
             cellEditor.SetEditorValue(typed != null && control is TextBoxBase ? "" : typed ?? (formula != null && AllowUserFormulas ? "=" + formula : sheet.GetValue(row, column)));
             ShowActiveCell(VerticalPosition.Nearest, HorizontalPosition.Nearest);
@@ -442,8 +444,10 @@ namespace FarPoint.Win.Spread
         {
             base.OnKeyPress(e);
             var sheet = KeySheet;
-            if (!e.Handled && editor == null && e.KeyChar == ' ' && sheet?.GetCellType(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is CheckBoxCellType)
-                e.Handled = StartEditor(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, Point.Empty);
+            // A cell whose check box is only its Editor toggles too.
+            if (!e.Handled && editor == null && e.KeyChar == ' ' && sheet != null && sheet.OperationMode != OperationMode.ReadOnly
+                && sheet.GetEditor(sheet.ActiveRowIndex, sheet.ActiveColumnIndex) is CheckBoxCellType check)
+                e.Handled = Toggle(sheet, sheet.ActiveRowIndex, sheet.ActiveColumnIndex, check);
             if (!e.Handled && editor == null && !char.IsControl(e.KeyChar) && StartEdit(e.KeyChar.ToString())) e.Handled = true;
         }
 
@@ -457,14 +461,7 @@ namespace FarPoint.Win.Spread
             if (sheet.OperationMode == OperationMode.ReadOnly) return false;
             var rect = CellRectangle(PlaceLines(), row, column);
             var type = sheet.GetCellType(row, column);
-            if (type is CheckBoxCellType check)
-            {
-                var value = check.NextValue(sheet.GetValue(row, column));
-                sheet.Cells[row, column].Value = value;
-                var box = new FpCheckBox { ThreeState = check.ThreeState, Checked = CheckBoxCellType.IsChecked(value) };
-                ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
-                return true;
-            }
+            if (type is CheckBoxCellType check) return Toggle(sheet, row, column, check);
             if (type is ButtonCellType button)
             {
                 // The button shows pressed until the mouse is let go.
@@ -557,6 +554,16 @@ namespace FarPoint.Win.Spread
                 return true;
             }
             return false;
+        }
+
+        /// <summary>Clicks a check box cell: its next state, raising ButtonClicked.</summary>
+        private bool Toggle(SheetView sheet, int row, int column, CheckBoxCellType check)
+        {
+            var value = check.NextValue(sheet.GetValue(row, column));
+            sheet.Cells[row, column].Value = value;
+            var box = new FpCheckBox { ThreeState = check.ThreeState, Checked = CheckBoxCellType.IsChecked(value) };
+            ButtonClicked?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), box, row, column));
+            return true;
         }
 
         /// <summary>Closes the open sub-editor without a change; null when none is open.</summary>
@@ -666,13 +673,30 @@ namespace FarPoint.Win.Spread
             editor.Bounds = rect;
             Controls.Add(editor);
             ComboDropDown?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), editor, row, column));
-            Action<int> choose = listRow =>
+            // A grouping model shows heading rows, which pick nothing (-1).
+            Func<int, int> source = listRow => list.ActiveSheet.Models.Data is GroupDataModel groups ? groups.TargetRow(listRow) : listRow;
+            Action<int> highlight = listRow =>
             {
-                // A grouping model shows heading rows, which pick nothing.
-                int picked = list.ActiveSheet.Models.Data is GroupDataModel groups ? groups.TargetRow(listRow) : listRow;
-                if (picked < 0) return;
                 list.ActiveSheet.SetActiveCell(listRow, 0);
                 list.ActiveSheet.Models.Selection.SetSelection(listRow, 0, 1, list.ActiveSheet.ColumnCount);
+            };
+            // The list highlights the cell's item (none: no row) as it opens, and again when it closes without a pick.
+            Action showItem = () =>
+            {
+                var value = sheet.GetValue(row, column);
+                list.ActiveSheet.ClearSelection();
+                for (int listRow = 0; value != null && listRow < list.ActiveSheet.RowCount; listRow++)
+                    if (source(listRow) >= 0 && Convert.ToString(combo.List[source(listRow)][combo.ValueColumn]) == Convert.ToString(value))
+                    {
+                        highlight(listRow);
+                        return;
+                    }
+            };
+            Action<int> choose = listRow =>
+            {
+                int picked = source(listRow);
+                if (picked < 0) return;
+                highlight(listRow);
                 sheet.Cells[row, column].Value = combo.Picked = combo.List[picked][combo.ValueColumn];
                 editor.Text = sheet.GetText(row, column) ?? "";
                 ComboSelChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), list, row, column));
@@ -692,11 +716,13 @@ namespace FarPoint.Win.Spread
             list.CellDoubleClick += pick;
             int rows = Math.Min(combo.MaxDrop, list.ActiveSheet.RowCount);
             var size = new Size(combo.ListWidth > 0 ? combo.ListWidth : rect.Width, list.ActiveSheet.ColumnHeaderHeight + rows * list.ActiveSheet.ShownRowHeight(0) + SystemInformation.HorizontalScrollBarHeight + 4);
+            showItem();
             OpenPopUp(list, PointToScreen(new Point(rect.Left, rect.Bottom)), size, Tuple.Create(sheet, row, column), () =>
             {
                 list.CellClick -= click;
                 list.CellDoubleClick -= pick;
                 keys.Put(enter, wasEnter);
+                showItem();
                 ComboCloseUp?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), editor, row, column));
                 Controls.Remove(editor);
             });

@@ -157,12 +157,14 @@ namespace FarPoint.Win.Spread
                 return true;
             }
             var block = sheet.GetSelection(0);
-            if (AllowDragFill && block != null)
+            // With no selection the active cell is the block that fills.
+            var fill = block ?? (sheet.ActiveRowIndex >= 0 && sheet.ActiveColumnIndex >= 0 ? new CellRange(sheet.ActiveRowIndex, sheet.ActiveColumnIndex, 1, 1) : null);
+            if (AllowDragFill && fill != null)
             {
-                var last = CellRectangle(lines, block.Row + block.RowCount - 1, block.Column + block.ColumnCount - 1);
+                var last = CellRectangle(lines, fill.Row + fill.RowCount - 1, fill.Column + fill.ColumnCount - 1);
                 if (!last.IsEmpty && Math.Abs(e.X - last.Right) <= 3 && Math.Abs(e.Y - last.Bottom) <= 3)
                 {
-                    fillFrom = block;
+                    fillFrom = fill;
                     return true;
                 }
             }

@@ -572,6 +572,8 @@ namespace FarPoint.Win.Spread
             var formulaCells = new List<(int, int)>((Models.Data as DefaultSheetDataModel)?.FormulaCells ?? new (int, int)[0]);
             foreach (var column in columnAxis.Formulas)
                 for (int r = 0; r < RowCount; r++) formulaCells.Add((r, column));
+            foreach (var row in rowAxis.Formulas)
+                for (int c = 0; c < ColumnCount; c++) formulaCells.Add((row, c));
             foreach (var cell in formulaCells)
             {
                 var value = GetValue(cell.Item1, cell.Item2);
@@ -1097,8 +1099,8 @@ namespace FarPoint.Win.Spread
         internal void Invalidate() => Owner?.Invalidate();
 
         /// <summary>
-        /// A cell's value: a formula's result where the cell holds one (or its column does, its
-        /// relative references then counting from the cell's row), else the model's value.
+        /// A cell's value: a formula's result where the cell holds one (or its column or row does, its
+        /// relative references then counting from the cell's row or column), else the model's value.
         /// </summary>
         public object GetValue(int row, int column)
         {
@@ -1107,6 +1109,8 @@ namespace FarPoint.Win.Spread
                 return Models.Data is DefaultSheetDataModel model && model.Sheet == this ? model.GetValue(row, column) : Evaluator.Evaluate(this, row, column, formula);
             var columnFormula = columnAxis.Find(column)?.Formula;
             if (columnFormula != null && row < RowCount) return Evaluator.Evaluate(this, row, column, columnFormula, row);
+            var rowFormula = rowAxis.Find(row)?.Formula;
+            if (rowFormula != null && column < ColumnCount) return Evaluator.Evaluate(this, row, column, rowFormula, 0, column);
             return Models.Data.GetValue(row, column);
         }
 

@@ -24,30 +24,32 @@ namespace FarPoint.Win.Spread
 
         private readonly SheetView sheet;
         private readonly string text;
-        private readonly int row, column, rowOffset;
+        private readonly int row, column, rowOffset, columnOffset;
         private int pos;
 
-        private Evaluator(SheetView sheet, int row, int column, string text, int rowOffset)
+        private Evaluator(SheetView sheet, int row, int column, string text, int rowOffset, int columnOffset)
         {
             this.sheet = sheet;
             this.row = row;
             this.column = column;
             this.text = text;
             this.rowOffset = rowOffset;
+            this.columnOffset = columnOffset;
         }
 
         /// <summary>
         /// The value of the formula in a cell (whose place R1C1 references count from). A1
         /// references without $ before their row move down by rowOffset rows (a column's formula
-        /// written for its first row, read in another).
+        /// written for its first row, read in another), those without $ before their column across
+        /// by columnOffset columns (a row's formula, written for its first column).
         /// </summary>
-        public static object Evaluate(SheetView sheet, int row, int column, string formula, int rowOffset = 0)
+        public static object Evaluate(SheetView sheet, int row, int column, string formula, int rowOffset = 0, int columnOffset = 0)
         {
             if (depth > 64) return "#REF!";
             depth++;
             try
             {
-                var e = new Evaluator(sheet, row, column, formula.TrimStart('='), rowOffset);
+                var e = new Evaluator(sheet, row, column, formula.TrimStart('='), rowOffset, columnOffset);
                 var value = Single(e.Compare());
                 e.Skip();
                 return e.pos < e.text.Length ? "#NAME?" : value;
@@ -229,7 +231,7 @@ namespace FarPoint.Win.Spread
         /// <summary>An A1 reference such as B3 or $B$3 (in a range also a whole column such as C), or on an R1C1 sheet one such as R4C2, RC[-4] or R4C.</summary>
         private Range Reference(string name, SheetView target, bool wholeColumn)
         {
-            bool absoluteRow = System.Text.RegularExpressions.Regex.IsMatch(name, @"\$\d");
+            bool absoluteRow = System.Text.RegularExpressions.Regex.IsMatch(name, @"\$\d"), absoluteColumn = name.StartsWith("$");
             name = name.Replace("$", "").ToUpperInvariant();
             if (sheet.ReferenceStyle == Model.ReferenceStyle.R1C1)
             {
@@ -242,8 +244,8 @@ namespace FarPoint.Win.Spread
             while (i < name.Length && name[i] >= 'A' && name[i] <= 'Z') col = col * 26 + (name[i++] - 'A' + 1);
             if (wholeColumn && i > 0 && i == name.Length) return new Range { Sheet = target, Row = 0, Column = col - 1, Row2 = target.RowCount - 1, Column2 = col - 1 };
             if (i == 0 || !int.TryParse(name.Substring(i), out number)) throw new ArgumentException(name);
-            int r0 = number - 1 + (absoluteRow ? 0 : rowOffset);
-            return new Range { Sheet = target, Row = r0, Column = col - 1, Row2 = r0, Column2 = col - 1 };
+            int r0 = number - 1 + (absoluteRow ? 0 : rowOffset), c0 = col - 1 + (absoluteColumn ? 0 : columnOffset);
+            return new Range { Sheet = target, Row = r0, Column = c0, Row2 = r0, Column2 = c0 };
         }
 
         /// <summary>One part of an R1C1 reference: empty is this cell's own, [n] is n away from it, n is the n-th (from 1).</summary>

@@ -42,7 +42,8 @@ namespace FarPoint.Win.Spread.CellType
         public virtual Control GetEditorControl(Appearance appearance, float zoomFactor)
         {
             if (!Typed) return null;
-            Editor = Editor ?? NewEditor();
+            // A grid closed while its edit was open disposed the editor with it (the plain cell type serves every grid).
+            if (Editor == null || Editor.IsDisposed) Editor = NewEditor();
             Editor.Font = appearance?.Font ?? Control.DefaultFont;
             if (appearance != null && appearance.BackColor.A == 255) Editor.BackColor = appearance.BackColor;
             return Editor;

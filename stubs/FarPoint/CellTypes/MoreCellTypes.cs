@@ -79,7 +79,12 @@ namespace FarPoint.Win.Spread.CellType
         /// <summary>A check box that edits the cell; its state is the value (three-state: 0, 1, 2).</summary>
         public override Control GetEditorControl(Appearance appearance, float zoomFactor)
         {
-            box = box ?? new CheckBox();
+            if (box == null)
+            {
+                // A click or Space runs the states in the cell's own order.
+                box = new CheckBox { AutoCheck = false };
+                box.Click += (s, e) => SetEditorValue(NextValue(GetEditorValue()));
+            }
             box.ThreeState = ThreeState;
             if (appearance != null && appearance.BackColor.A == 255) box.BackColor = appearance.BackColor;
             return box;

@@ -288,11 +288,15 @@ namespace FarPoint.Win.Spread.Model
 
         private bool IsBound(int row, int column) => DataRow(row) >= 0 && TableColumn(column) >= 0;
 
-        /// <summary>A cell's value; a formula cell's is computed.</summary>
+        /// <summary>A cell's value; a formula cell's is computed, and a bound cell holding no value (DBNull) has none (null).</summary>
         public override object GetValue(int row, int column)
         {
             if (Sheet != null && formulas.TryGetValue((row, column), out var formula)) return Computed(row, column, (string)formula);
-            if (IsBound(row, column)) return View[DataRow(row)][TableColumn(column)];
+            if (IsBound(row, column))
+            {
+                var bound = View[DataRow(row)][TableColumn(column)];
+                return bound is System.DBNull ? null : bound;
+            }
             return values.TryGetValue((row, column), out var value) ? value : null;
         }
 
