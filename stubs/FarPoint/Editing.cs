@@ -683,10 +683,10 @@ namespace FarPoint.Win.Spread
             // The list highlights the cell's item (none: no row) as it opens, and again when it closes without a pick.
             Action showItem = () =>
             {
-                var value = sheet.GetValue(row, column);
+                int item = combo.IndexOf(sheet.GetValue(row, column));
                 list.ActiveSheet.ClearSelection();
-                for (int listRow = 0; value != null && listRow < list.ActiveSheet.RowCount; listRow++)
-                    if (source(listRow) >= 0 && Convert.ToString(combo.List[source(listRow)][combo.ValueColumn]) == Convert.ToString(value))
+                for (int listRow = 0; item >= 0 && listRow < list.ActiveSheet.RowCount; listRow++)
+                    if (source(listRow) == item)
                     {
                         highlight(listRow);
                         return;

@@ -80,10 +80,7 @@ namespace FarPoint.Win.Spread
             // An open editor stays over its cell as the cells scroll, cut to the part of it in its pane's cells (right of its sheet's
             // row headers); while its cell is out of them it waits (with the keys) outside the grid.
             if (EditingControl == null) return;
-            // A frozen row or column has a line in the scrolling band too, which doesn't show the cell: the line whose clip does is taken.
-            var rowLines = lines.FindAll(l => l.Sheet == editSheet && l.Row == editRow && l.RowViewport == activeRowViewport && l.ColumnViewport == activeColumnViewport);
-            var line = rowLines.Find(l => l.Clip.IntersectsWith(CellBounds(l, editColumn)));
-            if (line.Sheet == null && rowLines.Count > 0) line = rowLines[0];
+            var line = LineOf(lines, editSheet, editRow, editColumn, activeRowViewport, activeColumnViewport);
             var pane = line.Sheet == null ? Rectangle.Empty : Rectangle.Intersect(area,
                 Rectangle.FromLTRB(System.Math.Max(line.Clip.Left, line.HeaderX + editSheet.RowHeaderWidth), line.Clip.Top, line.Clip.Right, line.Clip.Bottom));
             var shown = Rectangle.Intersect(pane, new Rectangle(line.Sheet == null ? Point.Empty : CellBounds(line, editColumn).Location, editorSize));

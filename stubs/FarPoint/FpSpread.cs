@@ -852,15 +852,19 @@ namespace FarPoint.Win.Spread
         /// <summary>The rectangle of a cell of the active sheet as a viewport places it (in the band that shows it, where one does).</summary>
         private Rectangle CellRectangle(List<Line> lines, int row, int column, int rowViewport, int columnViewport, SheetView sheet = null)
         {
-            var found = Rectangle.Empty;
-            foreach (var line in lines)
-                if (line.Sheet == (sheet ?? ActiveSheet) && line.Row == row && line.RowViewport == rowViewport && line.ColumnViewport == columnViewport)
-                {
-                    var rect = CellBounds(line, column);
-                    if (line.Clip.IntersectsWith(rect)) return rect;
-                    if (found.IsEmpty) found = rect;
-                }
-            return found;
+            var line = LineOf(lines, sheet ?? ActiveSheet, row, column, rowViewport, columnViewport);
+            return line.Sheet == null ? Rectangle.Empty : CellBounds(line, column);
+        }
+
+        /// <summary>
+        /// The line of a sheet's row in a row and column viewport: the one whose clip shows the cell (a frozen row or column has a
+        /// line in the scrolling band too, which doesn't), else the first; none (no Sheet) where the viewport places no such line.
+        /// </summary>
+        private static Line LineOf(List<Line> lines, SheetView sheet, int row, int column, int rowViewport, int columnViewport)
+        {
+            var rowLines = lines.FindAll(l => l.Sheet == sheet && l.Row == row && l.RowViewport == rowViewport && l.ColumnViewport == columnViewport);
+            var line = rowLines.Find(l => l.Clip.IntersectsWith(CellBounds(l, column)));
+            return line.Sheet != null || rowLines.Count == 0 ? line : rowLines[0];
         }
 
         /// <summary>Where the cells of a row (X) and column (Y) viewport lie, as last placed.</summary>

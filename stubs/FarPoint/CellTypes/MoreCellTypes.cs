@@ -728,13 +728,19 @@ namespace FarPoint.Win.Spread.CellType
         /// <summary>The field the cell keeps.</summary>
         internal string ValueColumn => DataColumnName ?? List?.Table.Columns[0].ColumnName;
 
-        internal override string Format(object value)
+        /// <summary>The index of the source's row whose ValueColumn holds a value; -1 where none does.</summary>
+        internal int IndexOf(object value)
         {
             var rows = List;
-            if (rows == null || value == null || value is DBNull || ColumnEditName == null) return base.Format(value);
-            foreach (System.Data.DataRowView row in rows)
-                if (Equals(row[ValueColumn], value) || Convert.ToString(row[ValueColumn]) == Convert.ToString(value)) return Convert.ToString(row[ColumnEditName]);
-            return base.Format(value);
+            for (int i = 0; rows != null && value != null && !(value is DBNull) && i < rows.Count; i++)
+                if (Equals(rows[i][ValueColumn], value) || Convert.ToString(rows[i][ValueColumn]) == Convert.ToString(value)) return i;
+            return -1;
+        }
+
+        internal override string Format(object value)
+        {
+            int index = ColumnEditName == null ? -1 : IndexOf(value);
+            return index >= 0 ? Convert.ToString(List[index][ColumnEditName]) : base.Format(value);
         }
 
         public override void PaintCell(Graphics g, Rectangle r, Appearance appearance, object value, bool isSelected, bool isLocked, float zoomFactor)
