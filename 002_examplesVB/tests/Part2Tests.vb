@@ -64,6 +64,18 @@ Public Class Part2Tests
     End Sub
 
     <Fact>
+    Public Sub DateTimeFormatUserDefinedTakesADateTypedInItsOwnFormat()
+        Dim sample As DTFormatForm = Open(Of DTFormatForm)("MenuItem24")
+        Pick(sample, "UserDefined")
+        Dim grid As FpSpread = Spread(sample)
+        ClickCell(grid, 0, 0)
+        grid.EditMode = True
+        grid.EditingControl.Text = "25/12/2004 - 08:30:00"
+        PressKey(grid, Keys.Enter)
+        Assert.Equal(New DateTime(2004, 12, 25, 8, 30, 0), grid.ActiveSheet.GetValue(0, 0))
+    End Sub
+
+    <Fact>
     Public Sub DefaultSheetAxisModelSerializeThenDeserializeReadsTheModelBack()
         Dim sample As DSAMForm = Open(Of DSAMForm)("MenuItem25")
         Pick(sample, "SetSize")

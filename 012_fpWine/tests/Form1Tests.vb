@@ -97,6 +97,21 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub AnOrderBoxChangedInItsOpenEditorKeepsTheCartInStep()
+        PickRegion("USA", "California")
+        Dim wines As FpSpread = Grid("fpWineList")
+        Dim cart As SheetView = Grid("fpCart").ActiveSheet
+        ' F2 on the first wine's box, a click on the open box, then Enter: ticked, then unticked.
+        For Each expected As String() In {New String() {"Ridge Reserve Cabernet - 2001"}, New String() {}}
+            wines.ActiveSheet.SetActiveCell(0, 10)
+            Raise(wines, "OnKeyDown", New KeyEventArgs(Keys.F2))
+            Raise(wines.EditingControl, "OnClick", EventArgs.Empty)
+            wines.StopCellEditing()
+            Assert.Equal(expected, Labels(cart, 2))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub ShowSpreadShowsAndHidesTheGridsHeaders()
         PickRegion("USA", "California")
         ClickCell(Grid("fpWineList"), 0, 10)

@@ -149,7 +149,7 @@ namespace FarPoint.Demo.Tests
         }
 
         [Fact]
-        public void AProductIsPickedFromTheListWithTheArrowsAndEnter()
+        public void AProductIsPickedFromTheListWithTheArrowsAndEnterAndAnEmptyLinesListPicksNothing()
         {
             var lines = Field<FpSpread>(Open("btnNew"), "listSpread");
             ClickCell(lines, 0, 0);
@@ -161,6 +161,13 @@ namespace FarPoint.Demo.Tests
             string highlighted = list.ActiveSheet.Cells[list.ActiveSheet.ActiveRowIndex, 1].Text;
             Answering(() => key.Invoke(list, new object[] { new Message(), Keys.Enter }));
             Assert.Equal(highlighted, lines.ActiveSheet.Cells[0, 0].Text);
+            Assert.Empty(lines.Controls.OfType<GeneralEditor>());
+
+            // The next line's list highlights no row, so Enter closes it with nothing picked.
+            ClickCell(lines, 1, 0);
+            list = (FpSpread)lines.Controls.OfType<GeneralEditor>().Single().SubEditor;
+            Assert.Empty(Answering(() => key.Invoke(list, new object[] { new Message(), Keys.Enter })));
+            Assert.Null(lines.ActiveSheet.GetValue(1, 0));
             Assert.Empty(lines.Controls.OfType<GeneralEditor>());
         }
 

@@ -255,8 +255,8 @@ Public Class Part3Tests
         Raise(spread, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 100, 100, -120))
         Assert.NotEqual(0, spread.GetCellFromPixel(0, 0, fifth.X + 5, spread.GetViewportRectangle(0, 0).Y + 5).Row)
         Assert.Equal(5, spread.GetCellFromPixel(0, 0, fifth.X + 5, fifth.Y + 8).Row)
-        ' The new lower viewport is the active one; it does not show row 0, so a column split
-        ' measured on row 0 there meets the demo's own message.
+        ' No viewport shows row 0 now (the wheel scrolled the upper one), so a column split
+        ' measured on row 0 meets the demo's own message.
         Member(Of ComboBox)(demo, "cbCol").SelectedItem = "2"
         Assert.Equal({"Viewport"}, Answering(Sub() Member(Of Button)(demo, "btnCol").PerformClick()))
         ' A click in the lower viewport makes it the active one; a second split divides it at a row it shows.
@@ -275,6 +275,26 @@ Public Class Part3Tests
         Member(Of Button)(demo, "btnRow").PerformClick()
         Assert.Equal(6, spread.GetViewportTopRow(2))
         Assert.Equal(lowest, spread.GetViewportRectangle(3, 0).Height)
+    End Sub
+
+    <Fact>
+    Public Sub ViewportsSplitAtARowInViewFromTheRightPaneOfAColumnSplit()
+        Dim demo As viewports = Open(Of viewports)("MenuItem37")
+        Dim spread As FpSpread = Member(Of FpSpread)(demo, "FpSpread1")
+        Member(Of ComboBox)(demo, "cbCol").SelectedItem = "2"
+        Member(Of Button)(demo, "btnCol").PerformClick()
+        Dim right As Rectangle = spread.GetViewportRectangle(0, 1)
+        Dim click As New MouseEventArgs(MouseButtons.Left, 1, right.X + 5, right.Y + 5, 0)
+        Raise(spread, "OnMouseDown", click)
+        Raise(spread, "OnMouseUp", click)
+        ' The row just above the view is out of it.
+        Raise(spread, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, right.X + 5, right.Y + 5, -120))
+        Member(Of ComboBox)(demo, "cbRow").SelectedItem = CStr(spread.GetViewportTopRow(0) - 1)
+        Assert.Equal({"Viewport"}, Answering(Sub() Member(Of Button)(demo, "btnRow").PerformClick()))
+        Raise(spread, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, right.X + 5, right.Y + 5, 120))
+        Member(Of ComboBox)(demo, "cbRow").SelectedItem = "5"
+        Assert.Empty(Answering(Sub() Member(Of Button)(demo, "btnRow").PerformClick()))
+        Assert.Equal(5, spread.GetViewportTopRow(1))
     End Sub
 
     <Fact>

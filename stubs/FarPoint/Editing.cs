@@ -292,6 +292,8 @@ namespace FarPoint.Win.Spread
             {
                 if (on) check.CheckStateChanged += OnEditChanged;
                 else check.CheckStateChanged -= OnEditChanged;
+                if (on) check.Click += OnCheckBoxClick;
+                else check.Click -= OnCheckBoxClick;
             }
             else if (on) control.TextChanged += OnEditChanged;
             else control.TextChanged -= OnEditChanged;
@@ -311,6 +313,14 @@ namespace FarPoint.Win.Spread
 
         private void OnEditChange() =>
             EditChange?.Invoke(this, new EditorNotifyEventArgs(GetRootWorkbook(), EditingControl, editRow, editColumn));
+
+        /// <summary>A click or Space on a check box cell's open box clicks the cell (its next state, raising ButtonClicked), which the box then shows.</summary>
+        private void OnCheckBoxClick(object sender, EventArgs e)
+        {
+            if (!(editor is CheckBoxCellType check)) return;
+            Toggle(editSheet, editRow, editColumn, check);
+            check.SetEditorValue(editSheet.GetValue(editRow, editColumn));
+        }
 
         private void OnEditorLostFocus(object sender, EventArgs e)
         {
@@ -680,11 +690,13 @@ namespace FarPoint.Win.Spread
                 list.ActiveSheet.SetActiveCell(listRow, 0);
                 list.ActiveSheet.Models.Selection.SetSelection(listRow, 0, 1, list.ActiveSheet.ColumnCount);
             };
-            // The list highlights the cell's item (none: no row) as it opens, and again when it closes without a pick.
+            // The list highlights the cell's item as it opens, and again when it closes without a pick;
+            // with none, no row is active, so the first Down reaches the first row and Enter picks nothing.
             Action showItem = () =>
             {
                 int item = combo.IndexOf(sheet.GetValue(row, column));
                 list.ActiveSheet.ClearSelection();
+                list.ActiveSheet.SetActiveCell(-1, 0);
                 for (int listRow = 0; item >= 0 && listRow < list.ActiveSheet.RowCount; listRow++)
                     if (source(listRow) == item)
                     {
@@ -694,7 +706,7 @@ namespace FarPoint.Win.Spread
             };
             Action<int> choose = listRow =>
             {
-                int picked = source(listRow);
+                int picked = listRow < 0 ? -1 : source(listRow);
                 if (picked < 0) return;
                 highlight(listRow);
                 sheet.Cells[row, column].Value = combo.Picked = combo.List[picked][combo.ValueColumn];

@@ -820,17 +820,25 @@ namespace FarPoint.Win.Spread
             return rect;
         }
 
-        /// <summary>The rectangle of a cell of the active sheet as a viewport shows it, in the control's coordinates; a cell the viewport does not show fails.</summary>
+        /// <summary>
+        /// The rectangle of a cell of the active sheet as a viewport places it, in the control's
+        /// coordinates: past the viewport's edge where another viewport shows the cell. A cell that
+        /// no viewport shows on the screen fails.
+        /// </summary>
         public Rectangle GetCellRectangle(int rowViewportIndex, int columnViewportIndex, int row, int column)
         {
-            // A folded row or hidden column counts as shown where it lies inside the viewport, with no size.
-            foreach (var line in PlaceLines())
+            // A folded row or hidden column counts as shown where it lies inside a viewport, with no size; a row or column that ends where the viewport begins doesn't.
+            Func<int, int, int, int, bool> within = (start, end, from, to) => start < to && (end > from || (start == end && start >= from));
+            Func<Line, bool> shows = line =>
             {
-                if (line.Sheet != ActiveSheet || line.Row != row || line.RowViewport != rowViewportIndex || line.ColumnViewport != columnViewportIndex) continue;
                 var rect = CellBounds(line, column);
-                if (rect.Left < line.Clip.Right && rect.Right >= line.Clip.Left && rect.Top < line.Clip.Bottom && rect.Bottom >= line.Clip.Top) return rect;
-            }
-            throw new ArgumentOutOfRangeException(nameof(row), "The viewport does not show the cell.");
+                return line.Sheet == ActiveSheet && line.Row == row && within(rect.Left, rect.Right, line.Clip.Left, line.Clip.Right) && within(rect.Top, rect.Bottom, line.Clip.Top, line.Clip.Bottom);
+            };
+            var lines = PlaceLines();
+            var own = lines.FindAll(l => l.Sheet == ActiveSheet && l.Row == row && l.RowViewport == rowViewportIndex && l.ColumnViewport == columnViewportIndex);
+            if (own.Count == 0 || !lines.Exists(l => shows(l))) throw new ArgumentOutOfRangeException(nameof(row), "No viewport shows the cell.");
+            var line = own.Find(l => shows(l));
+            return CellBounds(line.Sheet != null ? line : own[0], column);
         }
 
         /// <summary>The rectangle of a cell of the active sheet among lines already placed, as the viewport that shows it places it.</summary>

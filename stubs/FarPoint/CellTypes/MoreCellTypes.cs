@@ -79,12 +79,8 @@ namespace FarPoint.Win.Spread.CellType
         /// <summary>A check box that edits the cell; its state is the value (three-state: 0, 1, 2).</summary>
         public override Control GetEditorControl(Appearance appearance, float zoomFactor)
         {
-            if (box == null)
-            {
-                // A click or Space runs the states in the cell's own order.
-                box = new CheckBox { AutoCheck = false };
-                box.Click += (s, e) => SetEditorValue(NextValue(GetEditorValue()));
-            }
+            // A click or Space clicks the cell, as the grid does for a click on the cell.
+            if (box == null) box = new CheckBox { AutoCheck = false };
             box.ThreeState = ThreeState;
             if (appearance != null && appearance.BackColor.A == 255) box.BackColor = appearance.BackColor;
             return box;
@@ -300,11 +296,12 @@ namespace FarPoint.Win.Spread.CellType
         internal override object Spin(object value, int direction) => (value is DateTime d ? d : DateTime.Today).AddDays(direction);
 
         internal override bool AlignsRight(object value) => false;
-        /// <summary>A date as the cell's texts write it; one outside the range is refused.</summary>
+        /// <summary>A date as the cell's texts write it (or, UserDefined, as its own format does); one outside the range is refused.</summary>
         internal override object Parse(string text)
         {
             if (text.Trim().Length == 0) return null;
-            var d = DateTime.Parse(text, Texts);
+            if (!(DateTimeFormat == DateTimeFormat.UserDefined && UserDefinedFormat != null && DateTime.TryParseExact(text.Trim(), UserDefinedFormat, Texts, DateTimeStyles.None, out var d)))
+                d = DateTime.Parse(text, Texts);
             if (!IsValid(d)) throw new FormatException();
             return d;
         }
