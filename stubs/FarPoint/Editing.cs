@@ -246,6 +246,7 @@ namespace FarPoint.Win.Spread
             Watch(control, true);
             control.LostFocus += OnEditorLostFocus;
             control.MouseDoubleClick += OnEditorDoubleClick;
+            control.Click += OnCheckBoxClick;
             cellEditor.EditingStopped += OnEditorStopped;
             cellEditor.EditingCanceled += OnEditorCanceled;
             Controls.Add(control);
@@ -292,8 +293,6 @@ namespace FarPoint.Win.Spread
             {
                 if (on) check.CheckStateChanged += OnEditChanged;
                 else check.CheckStateChanged -= OnEditChanged;
-                if (on) check.Click += OnCheckBoxClick;
-                else check.Click -= OnCheckBoxClick;
             }
             else if (on) control.TextChanged += OnEditChanged;
             else control.TextChanged -= OnEditChanged;
@@ -357,6 +356,7 @@ namespace FarPoint.Win.Spread
             Watch(control, false);
             control.LostFocus -= OnEditorLostFocus;
             control.MouseDoubleClick -= OnEditorDoubleClick;
+            control.Click -= OnCheckBoxClick;
             cellEditor.EditingStopped -= OnEditorStopped;
             cellEditor.EditingCanceled -= OnEditorCanceled;
             // A check box's state is its value, kept whatever it ends as.
@@ -706,7 +706,7 @@ namespace FarPoint.Win.Spread
             };
             Action<int> choose = listRow =>
             {
-                int picked = listRow < 0 ? -1 : source(listRow);
+                int picked = source(listRow);
                 if (picked < 0) return;
                 highlight(listRow);
                 sheet.Cells[row, column].Value = combo.Picked = combo.List[picked][combo.ValueColumn];

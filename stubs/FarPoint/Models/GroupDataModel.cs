@@ -89,7 +89,7 @@ namespace FarPoint.Win.Spread.Model
         }
 
         /// <summary>The target's row shown at a row, or -1 for a heading or footer.</summary>
-        internal int TargetRow(int row) => rows == null ? row : row < rows.Count && rows[row].kind == Kind.Data ? rows[row].index : -1;
+        internal int TargetRow(int row) => rows == null ? row : row >= 0 && row < rows.Count && rows[row].kind == Kind.Data ? rows[row].index : -1;
 
         public int RowCount
         {
