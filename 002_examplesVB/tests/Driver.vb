@@ -87,6 +87,14 @@ Public Class Driver
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Types into a cell: a click on it, its editor's text, then Enter.</summary>
+    Public Shared Sub Type(ByVal grid As FpSpread, ByVal row As Integer, ByVal column As Integer, ByVal text As String)
+        ClickCell(grid, row, column)
+        grid.EditMode = True
+        grid.EditingControl.Text = text
+        PressKey(grid, Keys.Enter)
+    End Sub
+
     ''' <summary>Runs an action, answering each modal window it opens (by its button of that text, else by closing it); returns their texts.</summary>
     Public Shared Function Answering(ByVal action As Action, Optional ByVal answer As String = Nothing) As List(Of String)
         Dim seen As New List(Of String)

@@ -68,10 +68,7 @@ Public Class Part2Tests
         Dim sample As DTFormatForm = Open(Of DTFormatForm)("MenuItem24")
         Pick(sample, "UserDefined")
         Dim grid As FpSpread = Spread(sample)
-        ClickCell(grid, 0, 0)
-        grid.EditMode = True
-        grid.EditingControl.Text = "25/12/2004 - 08:30:00"
-        PressKey(grid, Keys.Enter)
+        Type(grid, 0, 0, "25/12/2004 - 08:30:00")
         Assert.Equal(New DateTime(2004, 12, 25, 8, 30, 0), grid.ActiveSheet.GetValue(0, 0))
     End Sub
 

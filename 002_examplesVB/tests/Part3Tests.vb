@@ -50,10 +50,7 @@ Public Class Part3Tests
         Dim sample As EditEnterActionForm = Open(Of EditEnterActionForm)("MenuItem35")
         Pick(sample, "2 - Down")
         Dim grid As FpSpread = Spread(sample)
-        ClickCell(grid, 1, 1)
-        grid.EditMode = True
-        grid.EditingControl.Text = "typed"
-        PressKey(grid, Keys.Enter)
+        Type(grid, 1, 1, "typed")
         Assert.Equal("typed", grid.ActiveSheet.Cells(1, 1).Text)
         Assert.Equal(2, grid.ActiveSheet.ActiveRowIndex)
     End Sub
