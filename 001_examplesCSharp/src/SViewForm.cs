@@ -140,8 +140,8 @@ namespace examplesCSharp
 		{
 			// This sets the 1-by-1 cell at row 0, column 0.
 			this.fpSpread1.ActiveSheet.Cells[0,0,1,1].Text = "Fill";
-			// The fill starts from the single cell at row 3, column 0 and fills to the right.
-			this.fpSpread1.ActiveSheet.FillRange(3, 0, 1, 1, 1, FillDirection.Right);
+			// The fill starts from the single cell at row 0, column 0 and fills to the right.
+			this.fpSpread1.ActiveSheet.FillRange(0, 0, 1, 1, 1, FillDirection.Right);
 		
 		}
 
@@ -258,7 +258,7 @@ namespace examplesCSharp
 				// Both lookups below can return null, for example when no child view exists at
 				// that position. The label is set only when both the child view and its own child
 				// view are found.
-				SheetView sv=this.fpSpread1.Sheets[0].FindChildView(0,0);
+				SheetView sv=this.fpSpread1.ActiveSheet.FindChildView(0,0);
 
 				if (sv!=null)
 				{
