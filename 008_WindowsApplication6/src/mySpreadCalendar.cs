@@ -50,7 +50,7 @@ namespace WindowsApplication6
 			// Only the short day names reach the calendar grid; the full day names are used for
 			// the title text alone.
 			this.Calendar.DayNames = (shortDayNames != null && shortDayNames.Length > 6) ? shortDayNames : null;
-			this.Calendar.MonthNames = monthNames;
+			this.Calendar.MonthNames = this.monthNames;
 			// The "1225" recurring element paints 25 December red in every year shown.
 			FarPoint.PluginCalendar.WinForms.RecurringDateElement redElement = new FarPoint.PluginCalendar.WinForms.RecurringDateElement("1225");
 			redElement.BackColor = System.Drawing.Color.Red;
@@ -103,15 +103,15 @@ namespace WindowsApplication6
 
 			// Writing names into dtInfo changes the caller's DateTimeFormatInfo, so it must not be
 			// read-only.
-			if(dayNames != null)	
-				dtInfo.DayNames = dayNames;
-			if(monthNames != null)
+			if(this.dayNames != null)	
+				dtInfo.DayNames = this.dayNames;
+			if(this.monthNames != null)
 			{
 				// DateTimeFormatInfo.MonthNames needs 13 entries, so the given 12 are copied and
 				// the 13th is left empty.
 				string[] newMonthNames = new string[13];
-				for(int i = 0; i < monthNames.Length; i++)
-					newMonthNames[i] = monthNames[i];
+				for(int i = 0; i < 12; i++)
+					newMonthNames[i] = this.monthNames[i];
 				newMonthNames[12] = "";
 				dtInfo.MonthNames = newMonthNames;
 			}
