@@ -164,7 +164,6 @@ namespace FarPoint
             get
             {
                 RegistryKey key = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(@"FarPoint.Win.Spread\Common");
-                string installRoot = defaultInstallRoot;
                 if (key != null)
                 {
                     object value = null;
@@ -178,7 +177,7 @@ namespace FarPoint
                     }
                     if (value != null && Directory.Exists(value.ToString()))
                     {
-                        installRoot = value.ToString();
+                        return value.ToString();
                     }
                 }
                 return Path.Combine(defaultInstallRoot, "Common");
