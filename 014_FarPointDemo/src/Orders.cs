@@ -210,6 +210,7 @@ namespace FarPoint.Demo
                 this.salesCombo.SelectedIndex = 0;
                 this.btnPrint.Visible = false;
                 this.labelOrderID.Text = "* " + FpNorthWind.Orders.GetNextOrderID().ToString();
+                this.dateShipped.Value = this.dateShipped.MinDate;
             }
 
             if (this.currentAction == ActionType.Edit)
@@ -313,7 +314,7 @@ namespace FarPoint.Demo
                                     this.FindEmployeeIDByName(this.salesCombo.Text),                                                               
                                     this.dateOrder.Value,
                                     this.dateRequired.Value,
-                                    this.dateShipped.Value,
+                                    this.dateShipped.Value.Date == this.dateShipped.MinDate.Date ? (object)DBNull.Value : this.dateShipped.Value,
                                     this.GetShipperID(),
                                     Convert.ToDecimal(this.txtFreight.Text.Substring(1, this.txtFreight.TextLength - 1)),
                                     this.txtShipTo.Text,
@@ -771,7 +772,11 @@ namespace FarPoint.Demo
                 using (System.IO.MemoryStream stream = new System.IO.MemoryStream(arrByte2))
                 {
                     stream.Write(arrByte2, 0, arrByte2.Length);
-                    multipartitalteImage = (Bitmap)Image.FromStream(stream, true);
+                    stream.Position = 0;
+                    using (Image decoded = Image.FromStream(stream, true))
+                    {
+                        multipartitalteImage = new Bitmap(decoded);
+                    }
                 }
                 dt.Rows[i]["Category"] = multipartitalteImage;
             }
