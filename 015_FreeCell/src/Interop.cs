@@ -49,7 +49,8 @@ internal class Interop
 			{
 				stream = Assembly.GetExecutingAssembly().
 					GetManifestResourceStream("FreeCell.res." + (i * 13 + j + 1).ToString() + ".png");
-				cards[i][j] = new Bitmap(stream);
+				using (Bitmap loaded = new Bitmap(stream))
+					cards[i][j] = new Bitmap(loaded);
 				stream.Close();
 			}
 		}
