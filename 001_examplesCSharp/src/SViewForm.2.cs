@@ -102,7 +102,7 @@ namespace examplesCSharp
 			if(result==DialogResult.Yes)
 			{
 				//find a sheet view by starting row and start column
-				SheetView svChild=fpSpread1.Sheets[0].FindChildView(0,0);
+				SheetView svChild=fpSpread1.ActiveSheet.FindChildView(0,0);
 				if (svChild!=null)
 				{
 					//Get the third level sheet view if one exists
