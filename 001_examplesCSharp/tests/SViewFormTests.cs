@@ -120,6 +120,17 @@ namespace examplesCSharp.Tests
         }
 
         [Fact]
+        public void ChildViewsAreFoundOnTheActiveSheetTwoAndThreeLevelsDown()
+        {
+            Pick("SheetView(String)");
+            Pick("FindChildView");
+            Assert.Equal("76 - 80 - 85", Label);
+            Field<Label>("label1").Text = "";
+            Pick("FindChildView (三层)");
+            Assert.Equal("76 - 80 - 85", Label);
+        }
+
+        [Fact]
         public void ValuesTheBoundDataRefusesAreNotStoredAndANumberIs()
         {
             Pick("ExpandRow");
