@@ -115,10 +115,12 @@ namespace FarPoint.Demo.Tests
             PickProduct(form, 1, "Fig Jam");
             Assert.Equal(new[] { "新订单" }, Answering(() => Field<Button>(form, "btnOK").PerformClick()));
 
-            var order = Query("SELECT OrderID, CustomerID, EmployeeID, ShipVia, ShipName FROM Orders ORDER BY OrderID DESC LIMIT 1").Rows[0];
+            var order = Query("SELECT OrderID, CustomerID, EmployeeID, ShipVia, ShipName, ShippedDate FROM Orders ORDER BY OrderID DESC LIMIT 1").Rows[0];
             Assert.Equal("BOLTS", order["CustomerID"]);
             Assert.Equal(3, Convert.ToInt32(order["EmployeeID"]));
             Assert.Equal(2, Convert.ToInt32(order["ShipVia"]));
+            // A new order isn't shipped yet.
+            Assert.Equal(DBNull.Value, order["ShippedDate"]);
             var details = Query("SELECT ProductID, UnitPrice, Quantity, Discount FROM [Order Details] WHERE OrderID = " + order["OrderID"] + " ORDER BY ProductID");
             Assert.Equal(new[] { 2.0, 19, 1, 0, 6, 25, 1, 0 }, details.Rows.Cast<DataRow>().SelectMany(r => r.ItemArray.Select(Convert.ToDouble)));
 
