@@ -767,7 +767,7 @@ namespace FarPoint.Demo
                 {
                     arrByte2[j] = arrByte[j + 78];
                 }
-                Bitmap multipartitalteImage;
+                Bitmap categoryImage;
 
                 using (System.IO.MemoryStream stream = new System.IO.MemoryStream(arrByte2))
                 {
@@ -775,10 +775,10 @@ namespace FarPoint.Demo
                     stream.Position = 0;
                     using (Image decoded = Image.FromStream(stream, true))
                     {
-                        multipartitalteImage = new Bitmap(decoded);
+                        categoryImage = new Bitmap(decoded);
                     }
                 }
-                dt.Rows[i]["Category"] = multipartitalteImage;
+                dt.Rows[i]["Category"] = categoryImage;
             }
             dt.Columns.Remove(dt.Columns["Picture"]);
         }
