@@ -42,7 +42,7 @@ Partial Class BaseSheetAxisModelForm
   Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
       Dim BaseSheetAxisModel As BaseSheetAxisModel = FpSpread1.ActiveSheet.Models.ColumnAxis
       BaseSheetAxisModel.SetResizable(1, True)
-      Dim result As Boolean = BaseSheetAxisModel.GetResizable(2)
+      Dim result As Boolean = BaseSheetAxisModel.GetResizable(1)
       Me.ListBox1.Items.Add(result.ToString)
   End Sub
   Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
@@ -89,6 +89,7 @@ Partial Class BaseSheetAxisModelForm
       Dim result As Boolean
       BaseSheetAxisModel.SetSize(0, 80)
       BaseSheetAxisModel.ResetProperty(0, SheetAxisProperty.Size)
+      result = BaseSheetAxisModel.IsPropertySet(0, SheetAxisProperty.Size)
       Me.ListBox1.Items.Add(result.ToString)
   End Sub
   '属性
