@@ -66,7 +66,7 @@ Public Class BaseSheetDataModelForm
 	Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
 		Dim id As Guid = Guid.NewGuid()
 		Dim model As BaseSheetDataModel = CType(FpSpread1.ActiveSheet.Models.Data, BaseSheetDataModel)
-		model.SetValue(0, 0, "Test Value")
+		model.SetValue(0, 0, "Test Value", id)
 		Dim value As Object = model.GetValue(0, 0)
 		ListBox1.Items.Add(value.ToString())
 	End Sub

@@ -88,6 +88,8 @@ namespace FarPoint.Win.Spread.Model
         public abstract int ColumnCount { get; set; }
         public abstract object GetValue(int row, int column);
         public abstract void SetValue(int row, int column, object value);
+        /// <summary>Sets a value for the change that id names; the stand-in keeps no record of the id.</summary>
+        public virtual void SetValue(int row, int column, object value, System.Guid id) => SetValue(row, column, value);
         public abstract string GetNote(int row, int column);
         public abstract void SetNote(int row, int column, string value);
         public abstract object GetTag(int row, int column);
