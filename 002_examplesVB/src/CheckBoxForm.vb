@@ -6,6 +6,14 @@ Imports FarPoint.Win
 ''' </summary>
 Public Class CheckBoxForm
 
+    Private checkedImage As System.Drawing.Image
+    Private uncheckedImage As System.Drawing.Image
+
+    Private Function LoadImage(ByRef cached As System.Drawing.Image, ByVal path As String) As System.Drawing.Image
+        If cached Is Nothing Then cached = System.Drawing.Image.FromFile(path)
+        Return cached
+    End Function
+
     Public Sub New()
         MyBase.New()
 
@@ -48,8 +56,8 @@ Public Class CheckBoxForm
         Dim cellType1 As New FarPoint.Win.Spread.CellType.CheckBoxCellType
         ' Image.FromFile keeps the gif open for as long as the image lives. Only the checked and
         ' unchecked states get a custom picture here.
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = System.Drawing.Image.FromFile("..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = System.Drawing.Image.FromFile("..\bin\unchecked.gif")
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = LoadImage(checkedImage, "..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = LoadImage(uncheckedImage, "..\bin\unchecked.gif")
 
         ' The picture goes on the left and the text on the right.
         cellType1.TextAlign = FarPoint.Win.ButtonTextAlign.TextRightPictureLeft         '改為文字靠右
@@ -64,8 +72,8 @@ Public Class CheckBoxForm
 
     Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
         Dim cellType1 As New FarPoint.Win.Spread.CellType.CheckBoxCellType
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = System.Drawing.Image.FromFile("..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = System.Drawing.Image.FromFile("..\bin\unchecked.gif")
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = LoadImage(checkedImage, "..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = LoadImage(uncheckedImage, "..\bin\unchecked.gif")
 
         cellType1.TextAlign = FarPoint.Win.ButtonTextAlign.TextRightPictureLeft         '改為文字靠右
         cellType1.TextFalse = "False"                                '設定三個狀態的文字
@@ -77,8 +85,8 @@ Public Class CheckBoxForm
 
     Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
         Dim cellType1 As New FarPoint.Win.Spread.CellType.CheckBoxCellType
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = System.Drawing.Image.FromFile("..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = System.Drawing.Image.FromFile("..\bin\unchecked.gif")
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = LoadImage(checkedImage, "..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = LoadImage(uncheckedImage, "..\bin\unchecked.gif")
 
         cellType1.TextAlign = FarPoint.Win.ButtonTextAlign.TextRightPictureLeft         '改為文字靠右
         cellType1.TextFalse = "False"                                '設定三個狀態的文字
@@ -90,8 +98,8 @@ Public Class CheckBoxForm
 
     Private Sub MenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.Click
         Dim cellType1 As New FarPoint.Win.Spread.CellType.CheckBoxCellType
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = System.Drawing.Image.FromFile("..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = System.Drawing.Image.FromFile("..\bin\unchecked.gif")
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = LoadImage(checkedImage, "..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = LoadImage(uncheckedImage, "..\bin\unchecked.gif")
 
         cellType1.TextAlign = FarPoint.Win.ButtonTextAlign.TextRightPictureLeft         '改為文字靠右
         cellType1.TextFalse = "False"                                '設定三個狀態的文字
@@ -103,8 +111,8 @@ Public Class CheckBoxForm
 
     Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
         Dim cellType1 As New FarPoint.Win.Spread.CellType.CheckBoxCellType
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = System.Drawing.Image.FromFile("..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = System.Drawing.Image.FromFile("..\bin\unchecked.gif")
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = LoadImage(checkedImage, "..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = LoadImage(uncheckedImage, "..\bin\unchecked.gif")
 
         cellType1.TextAlign = FarPoint.Win.ButtonTextAlign.TextRightPictureLeft         '改為文字靠右
         cellType1.TextFalse = "False"                                '設定三個狀態的文字
@@ -116,8 +124,8 @@ Public Class CheckBoxForm
 
     Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         Dim cellType1 As New FarPoint.Win.Spread.CellType.CheckBoxCellType
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = System.Drawing.Image.FromFile("..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
-        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = System.Drawing.Image.FromFile("..\bin\unchecked.gif")
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Checked) = LoadImage(checkedImage, "..\bin\checked.gif")     '將所有checkbox改為自訂的核選/未核選圖示
+        cellType1.Picture(FarPoint.Win.CheckBoxPictureIndex.Unchecked) = LoadImage(uncheckedImage, "..\bin\unchecked.gif")
 
         cellType1.TextAlign = FarPoint.Win.ButtonTextAlign.TextRightPictureLeft         '改為文字靠右
         cellType1.TextFalse = "False"                                '設定三個狀態的文字
