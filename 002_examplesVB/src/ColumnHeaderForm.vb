@@ -105,7 +105,7 @@ Public Class ColumnHeaderForm
             .RowCount = 3
             Dim i As Integer
             For i = 0 To .Rows.Count - 1
-                .Cells(i, 0).BackColor = Color.Teal
+                .Rows(i).BackColor = Color.Teal
             Next i
         End With
     End Sub
