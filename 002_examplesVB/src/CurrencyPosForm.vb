@@ -53,7 +53,7 @@ Partial Public Class CurrencyPosForm
 	End Sub
 	Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
 		Dim celltype As New CurrencyCellType
-		celltype.PositiveFormat = CurrencyPositiveFormat.CurrencySymbolBeforeWithSpace
+		celltype.PositiveFormat = CurrencyPositiveFormat.UseRegional
 		celltype.CurrencySymbol = Chr(163)
 		FpSpread1.ActiveSheet.Cells(0, 0).CellType = celltype
 		FpSpread1.ActiveSheet.Cells(0, 0).Value = 435.45
