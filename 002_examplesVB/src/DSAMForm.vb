@@ -55,7 +55,8 @@ Public Class DSAMForm
         Dim xmlDoc As XmlDocument = New XmlDocument
         ' With no resolver, loading fetches no external DTDs or entities.
         xmlDoc.XmlResolver = Nothing
-        ' The Serialize command writes this file. Load throws if it has not been run yet.
+        ' The Serialize command writes this file; until it has run there is nothing to load.
+        If Not File.Exists(Application.StartupPath & "\myser.xml") Then Exit Sub
         xmlDoc.Load(Application.StartupPath & "\myser.xml")
 
         ' The first child may be the XML declaration, so sibling nodes are walked until the
@@ -75,7 +76,7 @@ Public Class DSAMForm
     Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
         Dim sModel As DefaultSheetAxisModel = New DefaultSheetAxisModel()
         sModel = FpSpread1.ActiveSheet.Models.ColumnAxis
-        sModel.GetPageBreak(10)
+        ListBox1.Items.Add(sModel.GetPageBreak(10).ToString())
 
     End Sub
 
