@@ -30,6 +30,7 @@ Public Class DSDMForm
             ' concatenates as an empty string, which leaves a bare file name resolved against the
             ' working directory.
             spreadInstallPath = sKey.GetValue("v52005")
+            sKey.Close()
         Else
             ' Has no drive letter, so it resolves against the root of the current drive.
             spreadInstallPath = "\Program Files\GrapeCity\Spread.WinForms.5.dotNet20\Common\"
@@ -276,8 +277,9 @@ Public Class DSDMForm
         Dim doc As XmlDocument = New XmlDocument
         ' With no resolver, Load fetches no external DTDs or entities that the file refers to.
         doc.XmlResolver = Nothing
-        ' Reads the file written by either Serialize menu, so one of them has to run first or Load
-        ' fails on a missing file.
+        ' Reads the file written by either Serialize menu, so one of them has to run first or there
+        ' is nothing to load.
+        If Not File.Exists(Application.StartupPath & "\myser.xml") Then Exit Sub
         doc.Load(Application.StartupPath & "\myser.xml")
         Dim dmElement As XmlNode = doc.FirstChild
         ' WriteStartDocument puts an XML declaration ahead of the root, so FirstChild is not the
@@ -1395,7 +1397,7 @@ Public Class DSDMForm
         dsdm.SetValue(0, 0, 5)
         dsdm.SetValue(1, 0, 5)
 
-        dsdm.SetFormula(0, 0, "Sum(A1,B1)")
+        dsdm.SetFormula(1, 1, "Sum(A1,A2)")
         ' The model is placed in the grid only after its cells are filled.
         FpSpread1.ActiveSheet.Models.Data = dsdm
 
