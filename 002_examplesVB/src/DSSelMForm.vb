@@ -56,6 +56,7 @@ Public Class DSSelMForm
 		Dim myxml As New XmlDocument
 		' The file comes from the Serialize command and must hold a top-level Selection element,
 		' since this loop only stops on that name.
+		If Not File.Exists(Application.StartupPath + "\myser.xml") Then Exit Sub
 		myxml.Load(Application.StartupPath + "\myser.xml")
 		Dim xnode As XmlNode = myxml.FirstChild
 		' Walking siblings skips the XML declaration that WriteStartDocument puts before the root
