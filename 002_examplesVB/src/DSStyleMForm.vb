@@ -92,6 +92,9 @@ Partial Public Class DSStyleMForm
         doc.XmlResolver = Nothing
 
         ' Load the XML file to be read.
+        If Not File.Exists(Application.StartupPath + "\myser.xml") Then
+            Exit Sub
+        End If
         doc.Load(Application.StartupPath + "\myser.xml")
         Dim xmlNode0 As XmlNode = doc.FirstChild
         ' The Style element is not the first child because the declaration written by
