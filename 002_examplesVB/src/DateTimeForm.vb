@@ -214,11 +214,12 @@ Partial Public Class DateTimeForm
         FpSpread1.ActiveSheet.Columns(0).Width = 130
 
 
-        ' Without a saved file this Load throws, so Serialize must be run first to write mydt.xml.
+        ' Without a saved file there is nothing to load, so Serialize must be run first to write mydt.xml.
         ' The path must match the one used in MenuItem18_Click.
         Dim doc As New Xml.XmlDocument
         ' With no resolver, Load fetches no external DTD or entity the file may name.
         doc.XmlResolver = Nothing
+        If Not IO.File.Exists(Application.StartupPath & "\mydt.xml") Then Exit Sub
         doc.Load(Application.StartupPath & "\mydt.xml")
         Dim root As Xml.XmlNode = doc.FirstChild
         ' The first node is the XML declaration written by WriteStartDocument, so top-level
