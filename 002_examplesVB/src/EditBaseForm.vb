@@ -8,6 +8,8 @@ Imports FarPoint.Win.Spread.CellType.EditBaseCellType
 
 Partial Public Class EditBaseForm
 
+	Private trffcIcon As Image = Nothing
+
 	Public Sub New()
 		InitializeComponent()
 	End Sub
@@ -175,7 +177,12 @@ Partial Public Class EditBaseForm
 		Dim edt As New EditBaseCellType()
 		FpSpread1.ActiveSheet.Cells(0, 0).Text = "这是 EditBaseCellType"
 		edt.AcceptsArrowKeys = 0
-		edt.BackgroundImage = New FarPoint.Win.Picture(System.Drawing.Image.FromFile(System.Windows.Forms.Application.StartupPath & "\Trffc14.ico"))
+		If trffcIcon Is Nothing Then
+			Using img As Image = System.Drawing.Image.FromFile(System.Windows.Forms.Application.StartupPath & "\Trffc14.ico")
+				trffcIcon = New Bitmap(img)
+			End Using
+		End If
+		edt.BackgroundImage = New FarPoint.Win.Picture(trffcIcon)
 		edt.StringTrim = StringTrimming.EllipsisCharacter
 		' Each call builds a new editor form instance.
 		edt.SubEditor = New se
