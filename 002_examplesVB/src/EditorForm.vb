@@ -76,9 +76,16 @@ Public Class EditorForm
         End Function
 
         Public Sub SetEditorValue(ByVal value As Object) Implements FarPoint.Win.Spread.CellType.IEditor.SetEditorValue
-            ' The incoming value is ignored, so the box shows Checked every time editing starts,
-            ' whatever the cell held.
-            ck.CheckState = CheckState.Checked
+            ' The box shows the state the cell held when editing starts.
+            If value Is Nothing OrElse value Is DBNull.Value Then
+                ck.CheckState = CheckState.Unchecked
+            ElseIf TypeOf value Is CheckState Then
+                ck.CheckState = CType(value, CheckState)
+            ElseIf Convert.ToBoolean(value) Then
+                ck.CheckState = CheckState.Checked
+            Else
+                ck.CheckState = CheckState.Unchecked
+            End If
         End Sub
 
         Public Function IsReservedLocation(ByVal g As System.Drawing.Graphics, ByVal x As Integer, ByVal y As Integer, ByVal r As System.Drawing.Rectangle, ByVal appr As FarPoint.Win.Spread.Appearance, ByVal value As Object, ByVal zoom As Single) As Object Implements FarPoint.Win.Spread.CellType.IEditor.IsReservedLocation
@@ -90,7 +97,7 @@ Public Class EditorForm
         End Sub
 
         Public Sub ShowSubEditor() Implements FarPoint.Win.Spread.CellType.IEditor.ShowSubEditor
-            Me.ShowSubEditor()
+            ' This editor has no sub-editor to show.
         End Sub
 
     End Class

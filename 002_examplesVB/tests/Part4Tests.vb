@@ -22,9 +22,10 @@ Public Class Part4Tests
         ClickCell(grid, 0, 0)
         grid.EditMode = True
         Assert.IsType(Of CheckBox)(grid.EditingControl)
-        ' The box starts ticked; the state it ends the edit with is the cell's value.
+        ' The box starts with the state A1 held, unticked for an empty cell; the state it ends the
+        ' edit with is the cell's value.
         grid.EditMode = False
-        Assert.Equal(CheckState.Checked, grid.ActiveSheet.GetValue(0, 0))
+        Assert.Equal(CheckState.Unchecked, grid.ActiveSheet.GetValue(0, 0))
     End Sub
 
     <Fact>
