@@ -405,6 +405,7 @@ Public Class FpSpreadEventsForm
 
     Private Sub FpSpread1_SelectionChanging(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.SelectionChangingEventArgs) Handles FpSpread1.SelectionChanging
         Dim range As CellRange = e.View.Sheets(0).GetSelection(0)
+        If range Is Nothing Then Return
         ' The label stays blue after this until the reset menu item runs.
         Label1.BackColor = System.Drawing.Color.Blue
         Label1.Text = "The first column in the selection is " & range.Column & " and the first row is " & range.Row
@@ -447,11 +448,13 @@ Public Class FpSpreadEventsForm
 
     End Sub
 
+    Private ReadOnly tipFont As New System.Drawing.Font("Comic Sans MS", 10, System.Drawing.FontStyle.Bold)
+
     Private Sub FpSpread1_TextTipFetch(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.TextTipFetchEventArgs) Handles FpSpread1.TextTipFetch
         e.ShowTip = True
         e.TipText = "I am over cell " & e.Row & " ," & e.Column
         ' These appearance settings apply to the view's tip, not only to this one cell.
-        e.View.TextTipAppearance.Font = New System.Drawing.Font("Comic Sans MS", 10, System.Drawing.FontStyle.Bold)
+        e.View.TextTipAppearance.Font = tipFont
         e.View.TextTipAppearance.BackColor = System.Drawing.Color.Yellow
         e.View.TextTipAppearance.ForeColor = System.Drawing.Color.Red
 
