@@ -50,8 +50,8 @@ Partial Public Class GeneralForm
 
         ' CurrentInfo is read-only, so CurrencySymbol is set on a clone instead.
         numberFormat = NumberFormatInfo.CurrentInfo.Clone
-        ' Chr maps through the system ANSI code page, so the symbol can differ between machines.
-        yen = Chr(163)
+        ' ChrW takes a Unicode code point, so the symbol is the same on every machine.
+        yen = ChrW(165)
 
         numberFormat.CurrencySymbol = yen
 
