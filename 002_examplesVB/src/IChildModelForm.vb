@@ -28,6 +28,7 @@ Partial Public Class IChildModelForm
         Dim newKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("FarPoint.Win.Spread\Common")
         If (Not IsNothing(newKey)) Then
             dbPath = newKey.GetValue("v52005")
+            newKey.Close()
 
         Else
             ' This path has no drive letter, so it resolves against the root of the current drive.
