@@ -27,6 +27,7 @@ Public Class IDSSForm
             ' If the key exists but this value does not, GetValue returns Nothing and the result
             ' is just the bare file name, resolved against the working directory.
             path = key.GetValue("v52005")
+            key.Close()
         Else
             ' No drive letter, so this resolves against the root of the current drive.
             path = "\Program Files\FarPoint Technologies\Spread.WinForms.5.dotNet20\Common\"
