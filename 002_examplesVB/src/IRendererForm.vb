@@ -17,6 +17,8 @@ Public Class IRendererForm
     Public Class myRenderer
         Implements IRenderer
 
+        Private Shared ReadOnly cellFont As New Font("MS Sans Serif", 10)
+
         'Methods
         Public Function GetPreferredSize(ByVal g As Graphics, ByVal s As Size, ByVal appr As Appearance, ByVal value As Object, ByVal zoom As Single) As Size Implements IRenderer.GetPreferredSize
             ' The incoming size is ignored, so every cell asks for 50 by 50.
@@ -29,7 +31,7 @@ Public Class IRendererForm
             ' Value holds.
             ck.CheckState = CheckState.Checked
             Dim strValue As String = CType(ck.CheckState, CheckState).ToString
-            Dim Font As New Font("MS Sans Serif", 10)
+            Dim Font As Font = cellFont
             appr.BackColor = Color.Red
             appr.ForeColor = Color.Yellow
             appr.Font = Font
