@@ -29,9 +29,9 @@ Public Class OwnerPrintDocument : Inherits Printing.PrintDocument
         MyBase.OnPrintPage(e)
         ' Page units are hundredths of an inch, so the grid starts 0.17 in below the patient
         ' title. Halving converts to Integer: a width of 825 gives 412.
-        Dim rec1 As Rectangle = New Rectangle(e.PageBounds.X, e.PageBounds.Y + 17, (e.PageBounds.Width / 2), (e.PageBounds.Height / 2))
+        Dim rec1 As Rectangle = New Rectangle(e.PageBounds.X, e.PageBounds.Y + 17, (e.PageBounds.Width / 2), 235 - 17)
         ' Starts 15 units below the doctor title at 235, and above "End of Reports" at 400.
-        Dim rec2 As Rectangle = New Rectangle(e.PageBounds.X, e.PageBounds.Y + 250, (e.PageBounds.Width / 2), (e.PageBounds.Height / 2))
+        Dim rec2 As Rectangle = New Rectangle(e.PageBounds.X, e.PageBounds.Y + 250, (e.PageBounds.Width / 2), 400 - 250)
 
         Dim nrOfPages, nrOfPages2 As Integer
 
@@ -49,7 +49,7 @@ Public Class OwnerPrintDocument : Inherits Printing.PrintDocument
         End If
         ' </snippet>
 
-        nrOfPages2 = op1_Spread.GetOwnerPrintPageCount(e.Graphics, rec1, 0)
+        nrOfPages2 = op1_Spread.GetOwnerPrintPageCount(e.Graphics, rec2, 0)
 
         ' <snippet idNum="3" Description="Draw the pages">
         If nrOfPages2 > 0 Then
@@ -80,6 +80,7 @@ Public Class OwnerPrintDocument : Inherits Printing.PrintDocument
         e.Graphics.DrawString(PatientTitle, PrinterFont, brush, rect1)
         e.Graphics.DrawString(DoctorTitle, PrinterFont, brush, rect2)
         e.Graphics.DrawString("End of Reports", PrinterFont, brush, rect3)
+        brush.Dispose()
 
     End Sub
 End Class
