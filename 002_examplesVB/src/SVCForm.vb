@@ -20,8 +20,8 @@ Partial Public Class SVCForm
         myS.ColumnCount = 4
         myS.RowCount = 4
         Me.FpSpread1.Sheets.Add(myS)
-        ' Never hides the tab strip. It stays hidden until another menu sets AsNeeded.
-        Me.FpSpread1.TabStripPolicy = TabStripPolicy.Never
+        ' AsNeeded shows the tab strip whenever there is more than one sheet.
+        Me.FpSpread1.TabStripPolicy = TabStripPolicy.AsNeeded
     End Sub
 
     Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
@@ -61,6 +61,7 @@ Partial Public Class SVCForm
         Me.FpSpread1.Sheets.AddRange(myAL)
         Me.FpSpread1.TabStripPolicy = TabStripPolicy.AsNeeded
 
+        ReDim myArray(Me.FpSpread1.Sheets.Count - 1)
         Me.FpSpread1.Sheets.CopyTo(myArray, 0)
         ' Slot 0 holds the collection's first sheet, which is not necessarily mySheet.
         Me.ListBox1.Items.Add(myArray.GetValue(0).ToString)
