@@ -143,9 +143,12 @@ Public Class SheetSkinForm
             ' OpenFileDialog.OpenFile opens the chosen file read-only, which is enough for Load.
             Dim stream As Stream = loadDialog.OpenFile()
             If Not stream Is Nothing Then
-                Dim skin As SheetSkin = SheetSkin.Load(stream)
-                skin.Apply(Me.FpSpread1)
-                stream.Close()
+                Try
+                    Dim skin As SheetSkin = SheetSkin.Load(stream)
+                    skin.Apply(Me.FpSpread1)
+                Finally
+                    stream.Close()
+                End Try
             End If
         End If
     End Sub
