@@ -112,6 +112,7 @@ Public Class SheetStylePropertyForm
         ' replaces the sheet's default style and adds nothing to the list.
         If Dialog.ShowDialog() = DialogResult.OK Then
             ss.Font = Dialog.Font
+            FpSpread1.ActiveSheet.DefaultStyle = ss
             Dim b As Boolean = ss.IsPropertySet(SheetStyleProperty.Font)
 
             'リストボックスに表示する
