@@ -26,6 +26,7 @@ Public Class TextSelectionForm
     Private Sub FpSpread1_EditModeOn(ByVal sender As Object, ByVal e As System.EventArgs) Handles FpSpread1.EditModeOn
         ' Capture the editor when editing starts so keys typed inside the cell reach
         ' cellControl_KeyDown.
+        If cellControl IsNot Nothing Then RemoveHandler cellControl.KeyDown, AddressOf cellControl_KeyDown
         cellControl = FpSpread1.EditingControl
         AddHandler cellControl.KeyDown, AddressOf cellControl_KeyDown
     End Sub
