@@ -119,6 +119,14 @@ Friend Class MultiColumnList
         AddHandler KeyDown, AddressOf SpreadKeyDown
     End Sub
 
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso filter IsNot Nothing Then
+            System.Windows.Forms.Application.RemoveMessageFilter(filter)
+            filter = Nothing
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
 
     ''' <summary>
     ''' ValueChanged is raised before CloseUp, so the chosen row is reported before the list is
