@@ -46,6 +46,7 @@ Public Class Form1
 
         If Not IsNothing(key1) Then
             Dir1 = key1.GetValue("v52005")
+            key1.Close()
 
         Else
             Dir1 = "\Program Files\GrapeCity\Spread.WinForms.5.dotNet20\Common\"
@@ -141,6 +142,7 @@ Public Class Form1
                 c.ShowCurrencySymbol = True
                 c.ShowSeparator = True
                 .Columns(4).CellType = c
+                nc = New NumberCellType
                 nc.DecimalPlaces = 2
                 .Columns(5).CellType = nc
                 .Columns(6).CellType = c
