@@ -7,7 +7,8 @@ Public Class Form1
         ' Define connection string to the patients database
         Dim my_reg_key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("FarPoint.Win.Spread\Common")
         If my_reg_key IsNot Nothing Then
-            InstallDir = my_reg_key.GetValue("v52005").ToString()
+            InstallDir = my_reg_key.GetValue("v52005", "\Program Files\FarPoint Technologies\Spread.WinForms.5.dotNet20\Common\").ToString()
+            my_reg_key.Close()
         Else
             InstallDir = "\Program Files\FarPoint Technologies\Spread.WinForms.5.dotNet20\Common\"
         End If
@@ -104,10 +105,11 @@ Public Class Form1
 
         Try
             'Get current selection 
-            cr = FpSpread1.ActiveSheet.GetSelection(0)
+            Dim sel As FarPoint.Win.Spread.Model.CellRange = FpSpread1.ActiveSheet.GetSelection(0)
             ' If there is no selection or reading it fails, the catch shows a message. The text
             ' boxes then keep their earlier values.
-            s = FpSpread1.ActiveSheet.GetClip(cr.Row, cr.Column, cr.RowCount, cr.ColumnCount)
+            s = FpSpread1.ActiveSheet.GetClip(sel.Row, sel.Column, sel.RowCount, sel.ColumnCount)
+            cr = sel
         Catch ex As Exception
             MessageBox.Show("You didn't make a selection!!")
             Exit Sub
