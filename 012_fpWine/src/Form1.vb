@@ -110,6 +110,8 @@ Public Class Form1
         Dim ds As DataTable
         Dim notes As String
         ds = oCat.GetSubCategories(mainCategoryID)
+        ' Reset drops the arrow column added by the last load before rebinding.
+        fpSubCategories.Reset()
         fpSubCategories.DataSource = ds
 
         With fpSubCategories
@@ -321,12 +323,13 @@ Public Class Form1
 
             Dim oStream As System.IO.Stream
             oStream = Me.GetType().Assembly.GetManifestResourceStream("fpWine.wineborder.jpg")
-            .BackgroundImage = New FarPoint.Win.Picture(System.Drawing.Image.FromStream(oStream), FarPoint.Win.RenderStyle.Normal, Color.White, 40)
+            Dim borderImage As System.Drawing.Image = System.Drawing.Image.FromStream(oStream)
+            .BackgroundImage = New FarPoint.Win.Picture(borderImage, FarPoint.Win.RenderStyle.Normal, Color.White, 40)
 
             ' The frame keeps the background image's size and cannot be resized or rotated.
             .CanSize = FarPoint.Win.Spread.DrawingSpace.Sizing.None
-            .Width = System.Drawing.Image.FromStream(oStream).Width
-            .Height = System.Drawing.Image.FromStream(oStream).Height
+            .Width = borderImage.Width
+            .Height = borderImage.Height
 
             .Border = Nothing
             .CanRotate = False
