@@ -27,7 +27,9 @@ Public Class FramedTextShape
            ' long notes inside the frame.
            r.Inflate(-7, -10)
            g.SetClip(r)
-           g.DrawString(FormatText(g, Me.Font, Me.Text), Me.Font, New SolidBrush(Me.ForeColor), r.X, r.Y)
+           Using textBrush As New SolidBrush(Me.ForeColor)
+               g.DrawString(FormatText(g, Me.Font, Me.Text), Me.Font, textBrush, r.X, r.Y)
+           End Using
        End Sub
        Private Function FormatText(ByVal g As System.Drawing.Graphics, ByVal myFont As Font, ByVal note As String) As String
            ' An empty note returns an empty string without measuring anything.
