@@ -54,8 +54,9 @@ Class GradientHeader
             ' the cell gets a negative offset.
             Dim rect1 As RectangleF = New RectangleF(r.X + (((r.Width - g.MeasureString(value.ToString, font1).Width)) / 2), r.Y, g.MeasureString(value.ToString, font1).Width, r.Height)
             g.DrawString(value, font1, b1, rect1)
-            B.Dispose()
-            b1.Dispose()
         End If
+        B.Dispose()
+        b1.Dispose()
+        font1.Dispose()
     End Sub
 End Class
