@@ -27,6 +27,8 @@ Public Class PathGradientSelectionRenderer
             surroundColor = New Color() {Color.FromArgb(100, 0, 0, 255)}
             pathBrush.SurroundColors = surroundColor
             g.FillRectangle(pathBrush, x, y, width, height)
+            pathBrush.Dispose()
+            p.Dispose()
         End If
     End Sub
 End Class
