@@ -61,10 +61,11 @@ Inherits FarPoint.Win.Spread.CellType.TextCellType
 
             g.DrawString(value, FontText, BrushGradiantText, rt)
 
-            BrushGradiantFill.Dispose()
-            BrushGradiantText.Dispose()
-
         End If
+
+        BrushGradiantFill.Dispose()
+        BrushGradiantText.Dispose()
+        FontText.Dispose()
 
     End Sub
 End Class
