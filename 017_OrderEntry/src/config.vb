@@ -13,6 +13,7 @@ Friend Module Config
         If Not IsNothing(key) Then
             ' fpWine.mdb is appended directly, so this value must end with a backslash.
             tempPath = CType(key.GetValue("v52005"), String)
+            key.Close()
         Else
             tempPath = "\Program Files\GrapeCity\Spread.WinForms.5.dotNet20\Common\"
         End If
