@@ -247,6 +247,12 @@ Public Class custaddedit
 
         End With
 
+        ' Check to see if found
+        If rowcount = 0 Then
+            MessageBox.Show("客户未找到。 ", "错误", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
         'Show User customer updated
         MessageBox.Show("客户已更新。", "保存", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
