@@ -360,10 +360,10 @@ Partial Public Class reportsProducts
             begindate = "01/01/1980"
             enddate = Date.Now
         End Try
-        If begindate Is Nothing Then
+        If begindate Is Nothing And Not ssReport.Sheets(0).Rows(2).Visible Then
             begindate = "01/01/1980"
         End If
-        If enddate Is Nothing Then
+        If enddate Is Nothing And Not ssReport.Sheets(0).Rows(2).Visible Then
             enddate = Date.Now
         End If
         ' Dates are required only while the date rows are shown. ComboSelChange shows them only
