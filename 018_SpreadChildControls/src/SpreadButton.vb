@@ -55,12 +55,15 @@ Public Class SpreadButton
         r.Width = Me.Width
         r.Height = Me.Height
 
-        g.FillRectangle(New SolidBrush(Color.Yellow), r)
+        Using fillBrush As New SolidBrush(Color.Yellow)
+            g.FillRectangle(fillBrush, r)
+        End Using
         ' ButtonState.All sets every state flag at once, so the preview looks the same whatever
         ' happens to the button.
         System.Windows.Forms.ControlPaint.DrawButton(g, r, ButtonState.All)
 
         g.SetClip(clipRegion, CombineMode.Replace)
+        clipRegion.Dispose()
     End Sub
 
     Sub New()
