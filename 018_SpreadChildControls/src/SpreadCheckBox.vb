@@ -53,15 +53,15 @@ Public Class SpreadCheckBox
         r.Width = Me.Width
         r.Height = Me.Height
 
-        ' The glyph state comes from the isSelected argument passed in, so it tracks selection on
-        ' the sheet, not CheckState.
-        If isSelected Then
+        ' The glyph state comes from the control's CheckState, not from selection on the sheet.
+        If Me.CheckState = CheckState.Checked Then
             System.Windows.Forms.ControlPaint.DrawCheckBox(g, r, ButtonState.Checked)
         Else
             System.Windows.Forms.ControlPaint.DrawCheckBox(g, r, ButtonState.Normal)
         End If
 
         g.SetClip(clipRegion, CombineMode.Replace)
+        clipRegion.Dispose()
 
     End Sub
 
