@@ -50,12 +50,17 @@ Public Class SpreadTextBox
         g.SetClip(r, CombineMode.Intersect)
 
         'paint back color
-        g.FillRectangle(New SolidBrush(Me.BackColor), r)
+        Using backBrush As New SolidBrush(Me.BackColor)
+            g.FillRectangle(backBrush, r)
+        End Using
 
         ' Drawn from the top-left corner without wrapping; anything past r is cut off by the clip.
-        g.DrawString(Me.Text, Me.Font, New SolidBrush(Me.ForeColor), r.X, r.Y)
+        Using foreBrush As New SolidBrush(Me.ForeColor)
+            g.DrawString(Me.Text, Me.Font, foreBrush, r.X, r.Y)
+        End Using
 
         g.SetClip(clipRegion, CombineMode.Replace)
+        clipRegion.Dispose()
 
     End Sub
 
