@@ -56,9 +56,14 @@ Namespace SpreadWinDemoVB
                 fileDialog.FilterIndex = 0
                 ' Cancelling the dialog leaves the picture and the price unchanged.
                 If fileDialog.ShowDialog() = DialogResult.OK Then
-                    Dim img As Image = Image.FromFile(fileDialog.FileName)
+                    Dim img As Image
+                    Using loaded As Image = Image.FromFile(fileDialog.FileName)
+                        img = New Bitmap(loaded)
+                    End Using
+                    Dim oldImg As Image = TryCast(fpSpread1.ActiveSheet.Cells(3, 2).Value, Image)
                     ' The picture goes into (3,2), the same cell whose border DoBorder replaces.
                     fpSpread1.ActiveSheet.Cells(3, 2).Value = img
+                    If oldImg IsNot Nothing Then oldImg.Dispose()
 
                     Dim type As Integer = CInt(fpSpread1.ActiveSheet.Cells(0, 1).Value)
                     Dim color1 As System.Drawing.Color = CType(fpSpread1.ActiveSheet.Cells(1, 1).Value, Color)
