@@ -75,7 +75,7 @@ Public Class cursorType
                 ' The file dialog opens each time this item becomes the selection. Picking the
                 ' same item again does not change the index, so loading another file first needs a
                 ' different item chosen.
-                Dim op As New OpenFileDialog()
+                Using op As New OpenFileDialog()
                 op.Filter = "(*.cur)|*.cur"
                 ' Puts the process's current directory back after the dialog closes, so a later
                 ' relative path does not depend on where the user browsed.
@@ -86,6 +86,7 @@ Public Class cursorType
                     s = op.FileName
                     Me.FpSpread1.SetCursor(FarPoint.Win.Spread.CursorType.OtherCursor, New Cursor(s))
                 End If
+                End Using
         End Select
     End Sub
     ''' <summary>
