@@ -20,12 +20,13 @@ Private Sub New_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handle
 End Sub
 
 Public Sub GetData()
-    Dim FpFile As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("SpreadWinDemoVB.agedReceivable.xml")
+    Using FpFile As System.IO.Stream = System.Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("SpreadWinDemoVB.agedReceivable.xml")
     ' If the resource name does not match, the stream is Nothing, the sheet stays empty, and the
     ' groups are still added.
     If (Not FpFile Is Nothing) Then
         fpSpread1.Open(FpFile)
     End If
+    End Using
 End Sub
 
 ''' <summary>
