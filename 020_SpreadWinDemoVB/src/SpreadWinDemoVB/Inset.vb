@@ -283,19 +283,19 @@ Namespace SpreadWinDemoVB
                 ' built from one value.
                 Dim fill As Integer = Inset.Bottom
 
-                For i = 0 To fill And i < width - 1
+                For i = 0 To CInt(Math.Min(fill, width - 2))
                     g.DrawLine(p, x + i, y, x + i, y + height - 1)
                 Next
 
-                For i = 0 To fill And i < height - 1
+                For i = 0 To CInt(Math.Min(fill, height - 2))
                     g.DrawLine(p, x, y + i, x + width - 1, y + i)
                 Next
 
-                For i = 0 To fill And i < width - 1
+                For i = 0 To CInt(Math.Min(fill, width - 2))
                     g.DrawLine(p, x + width - 1 - i, y, x + width - 1 - i, y + height - 1)
                 Next
 
-                For i = 0 To fill And i < height - 1
+                For i = 0 To CInt(Math.Min(fill, height - 2))
                     g.DrawLine(p, x, y + height - 1 - i, x + width - 1, y + height - 1 - i)
                 Next
                 ' The matte pen is released before the frame pen is made, and the frame is drawn
@@ -303,19 +303,19 @@ Namespace SpreadWinDemoVB
                 p.Dispose()
                 p = New Pen(Color)
 
-                For i = 0 To Thickness And i < width - 1
+                For i = 0 To CInt(Math.Min(Thickness, width - 2))
                     g.DrawLine(p, x + i, y, x + i, y + height - 1)
                 Next
 
-                For i = 0 To Thickness And i < height - 1
+                For i = 0 To CInt(Math.Min(Thickness, height - 2))
                     g.DrawLine(p, x, y + i, x + width - 1, y + i)
                 Next
 
-                For i = 0 To Thickness And i < width - 1
+                For i = 0 To CInt(Math.Min(Thickness, width - 2))
                     g.DrawLine(p, x + width - 1 - i, y, x + width - 1 - i, y + height - 1)
                 Next
 
-                For i = 0 To Thickness And i < height - 1
+                For i = 0 To CInt(Math.Min(Thickness, height - 2))
                     g.DrawLine(p, x, y + height - 1 - i, x + width - 1, y + height - 1 - i)
                 Next
                 p.Dispose()
@@ -370,19 +370,19 @@ Namespace SpreadWinDemoVB
                     ' side.
                     Dim Fill As Integer = Inset.Bottom
 
-                    For i = 0 To Fill And i < width - 1
+                    For i = 0 To Math.Min(Fill, width - 2)
                         g.DrawLine(p, x + i, y, x + i, y + height - 1)
                     Next
 
-                    For i = 0 To Fill And i < height - 1
+                    For i = 0 To Math.Min(Fill, height - 2)
                         g.DrawLine(p, x, y + i, x + width - 1, y + i)
                     Next
 
-                    For i = 0 To Fill And i < width - 1
+                    For i = 0 To Math.Min(Fill, width - 2)
                         g.DrawLine(p, x + width - 1 - i, y, x + width - 1 - i, y + height - 1)
                     Next
 
-                    For i = 0 To Fill And i < height - 1
+                    For i = 0 To Math.Min(Fill, height - 2)
                         g.DrawLine(p, x, y + height - 1 - i, x + width - 1, y + height - 1 - i)
                     Next
                     p.Dispose()
@@ -428,6 +428,10 @@ Namespace SpreadWinDemoVB
                     g.FillRectangle(b, x + width - 5, y + 4, 1, height - 8)
                     g.FillRectangle(a, x + width - 6, y + 5, 1, height - 10)
                     g.FillRectangle(d, x + width - 7, y + 6, 1, height - 12)
+                    a.Dispose()
+                    b.Dispose()
+                    c.Dispose()
+                    d.Dispose()
                 End If
             End Sub
 #End Region    ' IBorder
