@@ -16,10 +16,14 @@ Public Class Printing
 
     Private Sub New_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim reg As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("FarPoint.Win.Spread\\Common")
-        Dim v52005 As Object
+        Dim v52005 As Object = Nothing
 
         If Not reg Is Nothing Then
             v52005 = reg.GetValue("v52005")
+            reg.Close()
+        End If
+
+        If Not v52005 Is Nothing Then
             pathname = v52005.ToString()
         Else
             pathname = "C:\\Program Files\\GrapeCity\\Spread.WinForms.5.dotNet20\\Common\\"
