@@ -16,6 +16,7 @@ Namespace SpreadWinDemoVB
                 ' "Nwind.mdb", resolved against the working directory. The stored value must end
                 ' with a path separator.
                 path = key.GetValue("v52005")
+                key.Close()
             Else
                 path = "C:\\Program Files\\GrapeCity\\Spread.WinForms.5.dotNet20\\Common\\"
             End If
