@@ -22,12 +22,14 @@ Public Class xmlExport
             If formatted.Checked Then
                 If CheckRootCollection() Then
                     fileName = ExportToFile("Save Formatted XML")
+                    If fileName Is Nothing Then Exit Sub
                     ' Always exports the first sheet, whichever sheet is active.
                     fileXMLExport.ExportToXML(FpSpread1.Sheets(0), fileName, root.Text, collection.Text, fileXMLExport.Flags.Formatted)
                 End If
             Else
                 If CheckRootCollection() Then
                     fileName = ExportToFile("Save Unformatted XML")
+                    If fileName Is Nothing Then Exit Sub
                     fileXMLExport.ExportToXML(FpSpread1.Sheets(0), fileName, root.Text, collection.Text, fileXMLExport.Flags.UnFormatted)
                 End If
             End If
@@ -37,11 +39,13 @@ Public Class xmlExport
                 ' even when there is no selection. cr is set only when IsSelection returns True.
                 If (IsSelection(cr) And CheckRootCollection()) Then
                     fileName = ExportToFile("Save Formatted Range XML")
+                    If fileName Is Nothing Then Exit Sub
                     fileXMLExport.ExportRangeToXML(FpSpread1.Sheets(0), cr.Row, cr.Column, cr.RowCount, cr.ColumnCount, fileName, root.Text, collection.Text, fileXMLExport.Flags.Formatted)
                 End If
             Else
                 If (IsSelection(cr) And CheckRootCollection()) Then
                     fileName = ExportToFile("Save Unformatted Range XML")
+                    If fileName Is Nothing Then Exit Sub
                     fileXMLExport.ExportRangeToXML(FpSpread1.Sheets(0), cr.Row, cr.Column, cr.RowCount, cr.ColumnCount, fileName, root.Text, collection.Text, fileXMLExport.Flags.UnFormatted)
                 End If
             End If
@@ -61,9 +65,10 @@ Public Class xmlExport
         dlg.InitialDirectory = Application.StartupPath
         dlg.Filter = "XML 文件 (*.xml)|*.xml|All files (*.*)|*.*"
         dlg.Title = title
-        ' The dialog result is not checked: on Cancel the file name stays empty, so the export
-        ' still writes test.xml in the startup folder.
-        dlg.ShowDialog()
+        ' On Cancel Nothing is returned, so the caller skips the export.
+        If dlg.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            Return Nothing
+        End If
         If dlg.FileName <> Nothing Then
             fileName = dlg.FileName
         End If
@@ -180,6 +185,7 @@ Public Class fileXMLExport
             columncount = ss.ColumnCount
         End If
 
+        Try
         xwriter.WriteStartDocument()
         xwriter.WriteStartElement(root)
 
@@ -203,9 +209,11 @@ Public Class fileXMLExport
         Next
 
         xwriter.Flush()
+        Finally
         ' This closes the writer even when the caller passed it in, so a writer can serve only one
         ' export and cannot be reused afterwards.
         xwriter.Close()
+        End Try
 
     End Sub
 
