@@ -1172,6 +1172,7 @@ Namespace SpreadWinDemoVB
             dtF.FullDateTimePattern = "dddd, MMMM dd, yyyy h:mm:ss tt"
             dtF.LongDatePattern = "dddd, MMMM dd, yyyy"
             dtF.ShortDatePattern = "ddd, MMM/dd/yy"
+            g1sheet.DateTimeFormat = dtF
             GeneralSheet.Cells(1, 1).CellType = g1sheet
             ' Date.Now, so the shown value differs on every run.
             GeneralSheet.Cells(1, 1).Value = Date.Now()
