@@ -174,7 +174,7 @@ Partial Public Class columnGroupFooter
         i += 1
         Me.FpSpread1.Sheets(1).ColumnFooter.SetAggregationType(1, i, AggregationType.Var)
         Me.FpSpread1.Sheets(1).ColumnFooter.Cells(0, i).Text = "Variance:"
-        Me.FpSpread1.Sheets(1).ColumnFooter.Cells(1, i).CellType = New PercentCellType()
+        Me.FpSpread1.Sheets(1).ColumnFooter.Cells(1, i).CellType = New NumberCellType()
 
         i += 1
         Me.FpSpread1.Sheets(1).ColumnFooter.SetAggregationType(1, i, AggregationType.VarP)
