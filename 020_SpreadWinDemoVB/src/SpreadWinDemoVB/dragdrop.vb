@@ -97,7 +97,7 @@ Public Class dragDrop
         ' We will be using the right mouse button to control drag selection
         ' You only need this if statement if you want to use the right mouse button for
         ' your drag and drop control, if not just remove the 'if' statement
-        If e.Button = Windows.Forms.MouseButtons.Right Then
+        If e.Button = Windows.Forms.MouseButtons.Right AndAlso s IsNot Nothing Then
 
             ' Notice that I am 'Copying' the text, I'm not physically moving the text. Although
             ' you will notice when you do the drop, it is replaced with spaces
@@ -144,6 +144,11 @@ Public Class dragDrop
         Dim column As Integer
         Dim p As Point
         Dim cellR As CellRange
+
+        If cr Is Nothing Then
+            e.Effect = DragDropEffects.None
+            Exit Sub
+        End If
 
 
         Dim rowCount As Integer
