@@ -24,7 +24,8 @@ Public Class importexport
         ' the default location
         Dim subkey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("FarPoint.Win.Spread\Common")
         If (Not (subkey) Is Nothing) Then
-            pathname = subkey.GetValue("v52005").ToString
+            pathname = subkey.GetValue("v52005", "\Program Files\GrapeCity\Spread.WinForms.5.dotNet20\Common\").ToString
+            subkey.Close()
         Else
             ' With no drive letter this path is resolved against the current drive.
             pathname = "\Program Files\GrapeCity\Spread.WinForms.5.dotNet20\Common\"
