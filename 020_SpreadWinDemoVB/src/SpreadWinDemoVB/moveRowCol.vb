@@ -46,9 +46,9 @@ Public Class moveRowCol
     End Sub
 
     Private Sub FpSpread1_ColumnDragMove(ByVal sender As Object, ByVal e As FarPoint.Win.Spread.DragMoveEventArgs) Handles FpSpread1.ColumnDragMove
-        ' This is cleared on every column drag; only columns get this handler, so row drags keep
+        ' This is set on every column drag; only columns get this handler, so row drags keep
         ' the grid's default.
-        e.MoveContent = False
+        e.MoveContent = True
     End Sub
 
     Private Sub ckAllowMultiRowMov_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ckAllowMultiRowMov.CheckedChanged
