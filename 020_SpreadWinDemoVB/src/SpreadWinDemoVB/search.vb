@@ -53,11 +53,15 @@ Public Class search
 				' Indexes are zero-based, so a match at row 0, column 2 shows as row=1, col=3.
 				lbResults.Items.Add("row=" & (nFoundRow + 1) & ", col=" & (nFoundCol + 1))
 			End If
-			' A match on a later row restarts the search at column 0 of the next row; a match on
-			' the start row moves one column right.
+			' A match on a later row restarts the search one column right of it, or at column 0 of
+			' the next row after the last column; a match on the start row moves one column right.
 			If Not nFoundRow = - 1 And Not nFoundRow = nStartRow Then
-				nStartRow = nFoundRow + 1
-				nStartCol = 0
+				nStartRow = nFoundRow
+				nStartCol = nFoundCol + 1
+				If nStartCol > nLastCol Then
+					nStartRow = nFoundRow + 1
+					nStartCol = 0
+				End If
 			ElseIf Not nFoundCol = - 1 And nStartRow = nFoundRow Then 
 				nStartCol = nFoundCol + 1
 			End If
