@@ -66,18 +66,20 @@ Public Class shapes
     End Sub
 
     ''' <summary>
-    ''' Activated fires each time the form gains focus, so a new toolbar is made each time.
+    ''' Activated fires each time the form gains focus; a new toolbar is made only when none is open.
     ''' </summary>
     Private Sub shapes_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated
         'Make the toolbar visible
-        ShowToolbar()
+        If draw Is Nothing OrElse draw.IsDisposed Then
+            ShowToolbar()
+        End If
     End Sub
 
     ''' <summary>
-    ''' Clearing the field lets a later Deactivate skip the close, and Activated builds a fresh
-    ''' toolbar next time.
+    ''' The toolbar is closed when the form closes. Clearing the field lets a later call skip the
+    ''' close, and Activated builds a fresh toolbar next time.
     ''' </summary>
-    Private Sub shapes_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Deactivate
+    Private Sub shapes_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
         If Not draw Is Nothing Then
             draw.Close()
             draw.Dispose()
