@@ -753,9 +753,9 @@ Public Class subEditors
         Private Sub bp_Click(ByVal sender As Object, ByVal e As EventArgs)
             op = "+"
             If (deci = False) Then
-                ' op1 is read from the display before the display is blanked. Pressing two
-                ' operators in a row leaves " " to parse, which throws FormatException.
-                op1 = Int32.Parse(t.Text)
+                ' The first operand is read from the display before the display is blanked.
+                ' Pressing two operators in a row leaves " ", which keeps the earlier operand.
+                ReadOperand1()
             Else
                 opd1 = Convert.ToDecimal(t.Text)
                 Console.WriteLine(opd1)
@@ -766,7 +766,7 @@ Public Class subEditors
         Private Sub bs_Click(ByVal sender As Object, ByVal e As EventArgs)
             op = "-"
             If (deci = False) Then
-                op1 = Int32.Parse(t.Text)
+                ReadOperand1()
             Else
                 opd1 = Convert.ToDecimal(t.Text)
                 Console.WriteLine(opd1)
@@ -777,7 +777,7 @@ Public Class subEditors
         Private Sub bm_Click(ByVal sender As Object, ByVal e As EventArgs)
             op = "*"
             If (deci = False) Then
-                op1 = Int32.Parse(t.Text)
+                ReadOperand1()
             Else
                 opd1 = Convert.ToDecimal(t.Text)
                 Console.WriteLine(opd1)
@@ -788,13 +788,27 @@ Public Class subEditors
         Private Sub bd_Click(ByVal sender As Object, ByVal e As EventArgs)
             op = "/"
             If (deci = False) Then
-                op1 = Int32.Parse(t.Text)
+                ReadOperand1()
             Else
                 opd1 = Convert.ToDecimal(t.Text)
                 Console.WriteLine(opd1)
             End If
             t.Text = " "
 
+        End Sub
+        ''' <summary>
+        ''' Reads the display into both first operands. A blank display keeps the earlier operand,
+        ''' and a fractional or out-of-range value switches to the Decimal operands.
+        ''' </summary>
+        Private Sub ReadOperand1()
+            Dim v As Decimal
+            If (Not Decimal.TryParse(t.Text, v)) Then Return
+            opd1 = v
+            If (v = Decimal.Truncate(v) AndAlso v >= Int32.MinValue AndAlso v <= Int32.MaxValue) Then
+                op1 = CInt(v)
+            Else
+                deci = True
+            End If
         End Sub
         Private Sub be_Click(ByVal sender As Object, ByVal e As EventArgs)
             If (deci = False) Then
@@ -889,21 +903,28 @@ Public Class subEditors
                             ' OverflowException. That is an ArithmeticException, so it is caught
                             ' and ope keeps its previous result.
                             ope = op1 / op2
+                            t.Text = ope.ToString
 
                         Catch ex As ArithmeticException
                             Console.Write("divide by zero erroe")
+                            t.Text = "Error"
+                            clr = True
 
                         Finally
                             Console.WriteLine("finally")
                         End Try
-                        ' After a caught conversion failure this shows whatever ope held from the
-                        ' last integer result, which is 0 on first use.
-                        t.Text = ope.ToString
+                        ' After a caught conversion failure the display shows Error, and the next
+                        ' digit replaces it.
                     Else
-                        ' Decimal division by zero raises DivideByZeroException, and unlike the
-                        ' integer branch it is not caught here.
-                        Dim rs As Decimal = opd1 / opd2
-                        t.Text = rs.ToString
+                        ' Decimal division by zero raises DivideByZeroException, and like the
+                        ' integer branch it is caught here.
+                        Try
+                            Dim rs As Decimal = opd1 / opd2
+                            t.Text = rs.ToString
+                        Catch ex As ArithmeticException
+                            t.Text = "Error"
+                            clr = True
+                        End Try
                     End If
 
                     op = " "
@@ -1096,9 +1117,11 @@ Public Class subEditors
             Return MyBase.Text
         End Function
         Public Sub SetValue(ByVal value As Object) Implements FarPoint.Win.Spread.CellType.ISubEditor.SetValue
-            ' The value must convert to Date, and a null value falls back to the current time.
-            ' Either way the caption becomes a short time string in the current culture.
-            If (value IsNot Nothing) Then
+            ' The value must be a TimeSpan or convert to Date, and a null value falls back to the
+            ' current time. Either way the caption becomes a short time string in the current culture.
+            If (TypeOf value Is TimeSpan) Then
+                MyBase.Text = Date.Today.Add(CType(value, TimeSpan)).ToShortTimeString()
+            ElseIf (value IsNot Nothing) Then
                 MyBase.Text = CType(value, Date).ToShortTimeString()
             Else
                 MyBase.Text = Date.Now.ToShortTimeString()
