@@ -1638,6 +1638,7 @@ namespace examplesCSharp
         {
             Microsoft.Win32.RegistryKey key = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("FarPoint.Win.Spread\\Common");
             string path = key != null ? (string)key.GetValue("v52005") : "";
+            key?.Close();
             return path + "Patients2000.mdb";
         }
 

@@ -77,6 +77,7 @@ Partial Public Class ColumnForm
         regKey = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("FarPoint.Win.Spread\Common")
         If (Not IsNothing(regKey)) Then
             strDBPath = CStr(regKey.GetValue("v52008"))
+            regKey.Close()
         Else
             ' Used only when the registry key is absent. It is a rooted path without a drive
             ' letter, so it resolves against the current drive.

@@ -18,6 +18,7 @@ Public Class OPForm
         key = Microsoft.Win32.Registry.ClassesRoot.OpenSubKey("FarPoint.Win.Spread\Common")
         If Not IsNothing(key) Then
             Path = CStr(key.GetValue("v52005"))
+            key.Close()
         Else
             ' A leading backslash roots this path on the current drive.
             Path = "\Program Files\GrapeCity\Spread.WinForms.5.dotNet20\Common\"

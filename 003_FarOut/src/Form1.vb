@@ -327,6 +327,7 @@ Partial Public Class Form1
             ' The file name is appended with no separator, so this value and the fallback must end
             ' in a backslash.
             strTempPath = CStr(ClassesRootView.GetValue("v52005"))
+            ClassesRootView.Close()
         Else
             strTempPath = "C:\Program Files\GrapeCity\Spread.WinForms.5.dotNet20\Common\"
         End If
@@ -587,6 +588,7 @@ Partial Public Class Form1
         ' becomes just the file name.
         If Not IsNothing(ClassesRootView) Then
             strTempPath = CStr(ClassesRootView.GetValue("v52005"))
+            ClassesRootView.Close()
         Else
             strTempPath = "\Program Files\GrapeCity\Spread.WinForms.5.dotNet20\Common\"
         End If

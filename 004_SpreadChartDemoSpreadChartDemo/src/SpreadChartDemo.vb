@@ -57,6 +57,7 @@ Public Class SpreadChartDemo
 			' A missing key or non-string value falls back to the Common folder beside the
 			' startup path.
 			Dim oRegCommon As Object = keyCommon.GetValue("v52005", value)
+			keyCommon.Close()
 			If TypeOf oRegCommon Is String Then
 				commonPath = CStr(oRegCommon)
 			Else

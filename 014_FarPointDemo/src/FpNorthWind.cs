@@ -29,6 +29,7 @@ namespace FarPoint.Demo
             {
                 RegistryKey key = Registry.ClassesRoot.OpenSubKey("FarPoint.Win.Spread\\Common");
                 string folder = key != null ? (string)key.GetValue("v52005") : "\\Program Files\\GrapeCity\\Spread.WinForms.5.dotNet20\\Common\\";
+                key?.Close();
                 return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + folder + "nwind.mdb";
             }
         }

@@ -70,6 +70,7 @@ namespace FarPoint
                     // Passing the current root as the default means a key without InstallPath
                     // leaves the root unchanged.
                     value = key.GetValue("InstallPath", defaultInstallRoot);
+                    key.Close();
                     if (value != null)
                         defaultInstallRoot = value.ToString();
                 }
@@ -85,6 +86,7 @@ namespace FarPoint
                 if (key != null)
                 {
                     value = key.GetValue("", defaultInstallRoot);
+                    key.Close();
                     if (value != null)
                         defaultInstallRoot = value.ToString();
                 }
@@ -148,6 +150,7 @@ namespace FarPoint
                 if (key != null)
                 {
                     object value = key.GetValue(null, defaultInstallRoot);
+                    key.Close();
                     if (value != null && Directory.Exists(value.ToString()))
                         return value.ToString();
                 }
@@ -175,6 +178,7 @@ namespace FarPoint
                     {
                         value = key.GetValue("v52008", Path.Combine(InstallPath, "Common"));
                     }
+                    key.Close();
                     if (value != null && Directory.Exists(value.ToString()))
                     {
                         return value.ToString();

@@ -35,6 +35,7 @@ Namespace SpreadWinDemoVB
             Dim path As String
             If Not key Is Nothing Then
                 path = key.GetValue("v52005")
+                key.Close()
             Else
                 path = "C:\\Program Files\\GrapeCity\\Spread.WinForms.5.dotNet20\\Common\\"
             End If
