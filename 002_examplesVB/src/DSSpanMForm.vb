@@ -82,8 +82,9 @@ Public Class DSSpanMForm
 		Dim xd As XmlDocument = New XmlDocument
 		' With no resolver, loading does not fetch external DTDs or entities.
 		xd.XmlResolver = Nothing
-		' Reads the file written by the Serialize entry; loading throws if that entry has not
-		' been run.
+		' Reads the file written by the Serialize entry; until that entry has run there is
+		' nothing to load.
+		If Not File.Exists(Application.StartupPath + "\myser.xml") Then Exit Sub
 		xd.Load(Application.StartupPath + "\myser.xml")
 		Dim root As XmlNode = xd.FirstChild
 		' The XML declaration comes before the Span element, so the loop walks siblings until
