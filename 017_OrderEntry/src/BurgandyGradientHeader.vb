@@ -62,10 +62,11 @@ Friend Class BurgandyGradientHeader
 
             g.DrawString(value, FontText, BrushGradiantText, rt)
 
-            BrushGradiantFill.Dispose()
-            BrushGradiantText.Dispose()
-
         End If
+
+        BrushGradiantFill.Dispose()
+        BrushGradiantText.Dispose()
+        FontText.Dispose()
 
     End Sub
 End Class
