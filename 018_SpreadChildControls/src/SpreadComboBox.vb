@@ -52,9 +52,13 @@ Public Class SpreadComboBox
         r.Width = Me.Width
         r.Height = Me.Height
 
-        g.FillRectangle(New SolidBrush(Color.Yellow), r)
+        Using fillBrush As New SolidBrush(Color.Yellow)
+            g.FillRectangle(fillBrush, r)
+        End Using
         ' The label is fixed text, not the selected item.
-        g.DrawString("ComboBox", Me.Font, New SolidBrush(Color.Black), r.X, r.Y)
+        Using textBrush As New SolidBrush(Color.Black)
+            g.DrawString("ComboBox", Me.Font, textBrush, r.X, r.Y)
+        End Using
         ' The drop-down button sits flush with the right edge and is one caption-button wide.
         ' Example: X 10, width 120, button width 18 puts it at 112 to 130.
         r.X += r.Width - SystemInformation.CaptionButtonSize.Width
@@ -62,6 +66,7 @@ Public Class SpreadComboBox
         System.Windows.Forms.ControlPaint.DrawComboButton(g, r, ButtonState.Normal)
 
         g.SetClip(clipRegion, CombineMode.Replace)
+        clipRegion.Dispose()
     End Sub
 
     Sub New()

@@ -65,12 +65,17 @@ Public Class SpreadPropertyGrid
         g.SetClip(r, CombineMode.Intersect)
 
         'draw background
-        g.FillRectangle(New SolidBrush(Me.BackColor), r)
+        Using backBrush As New SolidBrush(Me.BackColor)
+            g.FillRectangle(backBrush, r)
+        End Using
 
         ' The label is white, so it needs a dark BackColor to be readable.
-        g.DrawString("PropertyGrid", Me.Font, New SolidBrush(System.Drawing.Color.White), r.X, r.Y)
+        Using textBrush As New SolidBrush(System.Drawing.Color.White)
+            g.DrawString("PropertyGrid", Me.Font, textBrush, r.X, r.Y)
+        End Using
 
         g.SetClip(clipRegion, CombineMode.Replace)
+        clipRegion.Dispose()
 
     End Sub
 End Class

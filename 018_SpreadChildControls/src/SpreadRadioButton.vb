@@ -64,12 +64,17 @@ Public Class SpreadRadioButton
         'draw text
         If Me.ForeColor.IsEmpty Then
             ' Color.Empty has zero alpha and would draw invisible text, so black is used instead.
-            g.DrawString(Me.Text, Me.Font, New SolidBrush(Color.Black), r.X + r.Width, r.Y)
+            Using textBrush As New SolidBrush(Color.Black)
+                g.DrawString(Me.Text, Me.Font, textBrush, r.X + r.Width, r.Y)
+            End Using
         Else
-            g.DrawString(Me.Text, Me.Font, New SolidBrush(Me.ForeColor), r.X + r.Width, r.Y)
+            Using textBrush As New SolidBrush(Me.ForeColor)
+                g.DrawString(Me.Text, Me.Font, textBrush, r.X + r.Width, r.Y)
+            End Using
         End If
 
         g.SetClip(clipRegion, CombineMode.Replace)
+        clipRegion.Dispose()
 
     End Sub
 
