@@ -97,6 +97,10 @@ Public Class Part3Tests
         Member(Of Button)(demo, "btnProgSearch").PerformClick()
         Dim results As List(Of String) = Member(Of ListBox)(demo, "lbResults").Items.Cast(Of String)().ToList()
         Assert.Equal({"row=2, col=4", "row=5, col=4", "row=9, col=4"}, results.Take(3))
+        ' A row below the first that holds the text twice lists both cells.
+        Member(Of FpSpread)(demo, "FpSpread1").ActiveSheet.Cells(1, 5).Text = "Sales"
+        Member(Of Button)(demo, "btnProgSearch").PerformClick()
+        Assert.Equal({"row=2, col=4", "row=2, col=6"}, Member(Of ListBox)(demo, "lbResults").Items.Cast(Of String)().Take(2))
         Dim spread As FpSpread = Member(Of FpSpread)(demo, "FpSpread1")
         Answering(Sub() Member(Of Button)(demo, "btnSearch").PerformClick(),
                   Sub(find)
@@ -177,6 +181,14 @@ Public Class Part3Tests
         Next
         Descendants(calculator).OfType(Of Button)().First(Function(b) b.Text = "确定").PerformClick()
         Assert.Equal(200.0, CDbl(spread.ActiveSheet.Cells(0, 0).Value), 6)
+        ' A second operand with a decimal point is added to the whole first one.
+        ClickCell(spread, 0, 0)
+        PressF4(spread)
+        For Each key As String In {"+", ".", "5", "="}
+            Descendants(calculator).OfType(Of Button)().First(Function(b) b.Text = key).PerformClick()
+        Next
+        Descendants(calculator).OfType(Of Button)().First(Function(b) b.Text = "确定").PerformClick()
+        Assert.Equal(200.5, CDbl(spread.ActiveSheet.Cells(0, 0).Value), 6)
         ClickCell(spread, 1, 2)
         PressF4(spread)
         Dim clock As Form = Application.OpenForms.OfType(Of subEditors.clkEditor)().Single()
