@@ -168,6 +168,9 @@ Public Class ShellTests
         Dim first As Date = Date.Today.AddDays(-60)
         Driver.Pick(grid, 0, 1, 1)
         Assert.True(grid.Sheets(0).Rows(2).Visible)
+        ' Run with the dates left empty, it asks for them and builds no report.
+        Assert.Equal({"选择日期"}, Driver.Answering(Sub() Driver.ClickCell(grid, 4, 1)))
+        Assert.True(grid.Sheets(0).Rows(2).Visible)
         Driver.Type(grid, 2, 1, first.ToString("d"))
         Driver.Type(grid, 3, 1, Date.Today.ToString("d"))
         Driver.ClickCell(grid, 4, 1)
