@@ -51,6 +51,8 @@ Public Class Form1Tests
             Assert.Equal("ItemsPurchased", items.ParentRelationName)
             Assert.Equal("Apple Juice", items.Cells(0, 3).Text)
             Assert.Equal("Barley Tea", items.Cells(1, 3).Text)
+            ' Quantities are whole numbers; only the discount shows two decimals.
+            Assert.Equal({"8", "0.05"}, {items.Cells(1, 2).Text, items.Cells(1, 5).Text})
         End Using
     End Sub
 
