@@ -31,10 +31,9 @@ Public Class IRendererForm
             ' Value holds.
             ck.CheckState = CheckState.Checked
             Dim strValue As String = CType(ck.CheckState, CheckState).ToString
-            Dim Font As Font = cellFont
             appr.BackColor = Color.Red
             appr.ForeColor = Color.Yellow
-            appr.Font = Font
+            appr.Font = cellFont
             Dim brush As brush = New SolidBrush(appr.BackColor)
             Dim brush2 As brush = New SolidBrush(appr.ForeColor)
             g.FillRectangle(brush, r)
