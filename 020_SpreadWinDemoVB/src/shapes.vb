@@ -79,7 +79,7 @@ Public Class shapes
     ''' The toolbar is closed when the form closes. Clearing the field lets a later call skip the
     ''' close, and Activated builds a fresh toolbar next time.
     ''' </summary>
-    Private Sub shapes_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
+    Private Sub shapes_FormClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.FormClosed
         If Not draw Is Nothing Then
             draw.Close()
             draw.Dispose()
