@@ -757,7 +757,7 @@ Public Class subEditors
                 ' Pressing two operators in a row leaves " ", which keeps the earlier operand.
                 ReadOperand1()
             Else
-                opd1 = Convert.ToDecimal(t.Text)
+                ReadOperand1()
                 Console.WriteLine(opd1)
             End If
             t.Text = " "
@@ -768,7 +768,7 @@ Public Class subEditors
             If (deci = False) Then
                 ReadOperand1()
             Else
-                opd1 = Convert.ToDecimal(t.Text)
+                ReadOperand1()
                 Console.WriteLine(opd1)
             End If
             t.Text = " "
@@ -779,7 +779,7 @@ Public Class subEditors
             If (deci = False) Then
                 ReadOperand1()
             Else
-                opd1 = Convert.ToDecimal(t.Text)
+                ReadOperand1()
                 Console.WriteLine(opd1)
             End If
             t.Text = " "
@@ -790,7 +790,7 @@ Public Class subEditors
             If (deci = False) Then
                 ReadOperand1()
             Else
-                opd1 = Convert.ToDecimal(t.Text)
+                ReadOperand1()
                 Console.WriteLine(opd1)
             End If
             t.Text = " "
