@@ -45,15 +45,15 @@ Partial Public Class DefaultSkinsForm
         ' the list. Without this exit, GetAt would be called with -1.
         If ListBox1.SelectedIndex < 0 Then Exit Sub
 
-        ' The list position doubles as the skin index. This only holds while ListBox1 is
-        ' filled in the order of DefaultSkins.Skins, as the menu handlers do.
-        DefaultSkins.GetAt(ListBox1.SelectedIndex).Apply(FpSpread1)
+        ' Each listing menu appends the names in the order of DefaultSkins.Skins, so the list
+        ' position, taken modulo the skin count, is the skin index in every appended batch.
+        DefaultSkins.GetAt(ListBox1.SelectedIndex Mod DefaultSkins.Count).Apply(FpSpread1)
         For Each mySkin In DefaultSkins.Skins
             ' Looks the skin up by the text shown in the list. TextBox1 then shows True or
             ' False for whether the found skin is in the collection.
             b = DefaultSkins.Contains(DefaultSkins.Find(CStr(ListBox1.SelectedItem)))
             ' Position of the applied skin, which TextBox2 shows.
-            intVal = DefaultSkins.IndexOf(DefaultSkins.GetAt(ListBox1.SelectedIndex))
+            intVal = DefaultSkins.IndexOf(DefaultSkins.GetAt(ListBox1.SelectedIndex Mod DefaultSkins.Count))
             TextBox1.Text = b.ToString
             TextBox2.Text = intVal.ToString
 
