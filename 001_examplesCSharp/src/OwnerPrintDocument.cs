@@ -9,6 +9,8 @@ namespace examplesCSharp
     {
         private FpSpread op_Spread;
         private FpSpread op1_Spread;
+        // The report page that the printed page being drawn shows, from 0.
+        private int pageIndex;
         public Font PrinterFont;
 
         public string PatientTitle;
@@ -25,6 +27,7 @@ namespace examplesCSharp
         protected override void OnBeginPrint(PrintEventArgs ev)
         {
             base.OnBeginPrint(ev);
+            pageIndex = 0;
             // A font set by the caller before printing is kept; otherwise Arial 9 is used.
             if (PrinterFont == null)
                 PrinterFont = new Font("Arial", 9);
@@ -42,13 +45,11 @@ namespace examplesCSharp
             fpSpreadBounds = new Rectangle(e.PageBounds.X, e.PageBounds.Y + 17, e.PageBounds.Width / 2, e.PageBounds.Height / 2);
             pageCount = op_Spread.GetOwnerPrintPageCount(e.Graphics, fpSpreadBounds, 0);
 
-            if (pageCount > 0)
+            if (pageCount > pageIndex)
             {
-                // Only the last page that fits the rectangle is drawn, so a sheet longer than one
-                // page shows just its final part.
-                op_Spread.OwnerPrintDraw(e.Graphics, fpSpreadBounds, 0, pageCount - 1);
-                // Everything goes on one page, so no further pages are requested.
-                e.HasMorePages = false;
+                // Each printed page draws the report's next page, so a sheet longer than one
+                // page goes on over the following printed pages.
+                op_Spread.OwnerPrintDraw(e.Graphics, fpSpreadBounds, 0, pageIndex);
             }
 
             //Prints second report
@@ -58,11 +59,13 @@ namespace examplesCSharp
             fpSpreadBound2 = new Rectangle(e.PageBounds.X, e.PageBounds.Y + 250, e.PageBounds.Width / 2, e.PageBounds.Height / 2);
             int page = op1_Spread.GetOwnerPrintPageCount(e.Graphics, fpSpreadBounds, 0);
 
-            if (page > 0)
+            if (page > pageIndex)
             {
-                op1_Spread.OwnerPrintDraw(e.Graphics, fpSpreadBound2, 0, page - 1);
-                e.HasMorePages = false;
+                op1_Spread.OwnerPrintDraw(e.Graphics, fpSpreadBound2, 0, pageIndex);
             }
+            // Another page follows while either report has pages left.
+            pageIndex++;
+            e.HasMorePages = pageIndex < Math.Max(pageCount, page);
 
             //Prints header/titles
             e.Graphics.DrawString(PatientTitle, PrinterFont, new SolidBrush(Color.Black), new Rectangle(e.PageBounds.X, e.PageBounds.Y, e.PageBounds.Width / 2, e.PageBounds.Height / 2));

@@ -1,11 +1,13 @@
 Imports FarPoint.Win.Spread
 
 ''' <summary>
-''' Prints two grids on a single page, with a title line above each grid and a closing line
-''' below both.
+''' Prints two grids, one above the other, with a title line above each grid and a closing line
+''' below both. A grid that needs more than one page goes on over the next printed pages.
 ''' </summary>
 Public Class OwnerPrintDocument : Inherits Printing.PrintDocument
     Private op_Spread, op1_Spread As FarPoint.Win.Spread.FpSpread
+    ' The grid page that the printed page being drawn shows, from 0.
+    Private pageIndex As Integer
 
     Public PrinterFont As Font
     Public PatientTitle As String
@@ -18,6 +20,7 @@ Public Class OwnerPrintDocument : Inherits Printing.PrintDocument
 
     Protected Overrides Sub OnBeginPrint(ByVal ev As System.Drawing.Printing.PrintEventArgs)
         MyBase.OnBeginPrint(ev)
+        pageIndex = 0
         ' The Arial 9 default applies only when the caller has not set a font, so a caller's
         ' font is kept.
         If PrinterFont Is Nothing Then
@@ -42,20 +45,20 @@ Public Class OwnerPrintDocument : Inherits Printing.PrintDocument
 
         ' </snippet>
         ' <snippet idNum="3" Description="Draw the pages">
-        If nrOfPages > 0 Then
-            op_Spread.OwnerPrintDraw(e.Graphics, rec1, 0, nrOfPages - 1)
-            ' Nothing spills onto a second page; everything prints on this one.
-            e.HasMorePages = False
+        If nrOfPages > pageIndex Then
+            op_Spread.OwnerPrintDraw(e.Graphics, rec1, 0, pageIndex)
         End If
         ' </snippet>
 
         nrOfPages2 = op1_Spread.GetOwnerPrintPageCount(e.Graphics, rec2, 0)
 
         ' <snippet idNum="3" Description="Draw the pages">
-        If nrOfPages2 > 0 Then
-            op1_Spread.OwnerPrintDraw(e.Graphics, rec2, 0, nrOfPages2 - 1)
-            e.HasMorePages = False
+        If nrOfPages2 > pageIndex Then
+            op1_Spread.OwnerPrintDraw(e.Graphics, rec2, 0, pageIndex)
         End If
+        ' Another page follows while either grid has pages left.
+        pageIndex += 1
+        e.HasMorePages = pageIndex < Math.Max(nrOfPages, nrOfPages2)
         ' </snippet>
 
         ' Rectangles for drawing strings
