@@ -32,19 +32,16 @@ namespace SpreadWinDemo
         }
 
         /// <summary>
-        /// Runs when the form loads. CreateData reads RowCount for its loops and for the total row
-        /// before the two lines below resize the sheet. It therefore works with whatever row count
-        /// the sheet holds at that point. Moving the resize above the call moves the yellow total
-        /// row and its formula.
+        /// Runs when the form loads. The sheet is resized first, since CreateData reads RowCount
+        /// for its loops and for the yellow total row and its formula.
         /// </summary>
         private void cellPadding_Load(object sender, System.EventArgs e)
         {
+            FpSpread1.ActiveSheet.Rows.Count = 20;
+            FpSpread1.ActiveSheet.Columns.Count = 10;
 
             // Populate spread with data
             CreateData();
-
-            FpSpread1.ActiveSheet.Rows.Count = 20;
-            FpSpread1.ActiveSheet.Columns.Count = 10;
         }
 
         public void CreateData()

@@ -21,12 +21,12 @@ namespace SpreadWinDemo
         /// </summary>
         private void previewRow_Load(object sender, System.EventArgs e)
         {           
-            //Populates the data into spread
-            CreateData();
             // CreateData reads RowCount and Columns.Count at the moment it runs, so its loops,
-            // ranges and lastRow are sized before these counts are applied.
+            // ranges and lastRow are sized by these counts.
             FpSpread1.ActiveSheet.Rows.Count = 20;
           FpSpread1.ActiveSheet.Columns.Count = 10;
+            //Populates the data into spread
+            CreateData();
             FpSpread1.ActiveSheet.PreviewRowInfo.Visible = true;
             // Column 1 holds the product names, so the preview line under each row shows that
             // row's name.
