@@ -40,7 +40,7 @@ Private Sub MenuItem7_Click(ByVal sender As System.Object, _
 	ns.Name = "StyleHeaders"
 	ns.Parent = "HeaderDefault"
 
-	nColl.Add(ns.Name, ns.Parent)
+	nColl.Add(ns.Name, ns.Parent).BackColor = ns.BackColor
 	' Adds to the spread's existing NamedStyles instead of replacing it, so styles from
 	' earlier items stay.
 	FpSpread1.NamedStyles.Add(nColl(0))
