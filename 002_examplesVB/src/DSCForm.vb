@@ -52,8 +52,7 @@ Public Class DSCForm
     End Sub
 
     ''' <summary>
-    ''' The list box is never cleared here, so a second run appends below earlier output. Index 0
-    ''' may then hold text from an earlier command.
+    ''' The list box is never cleared here, so a second run appends below earlier output.
     ''' </summary>
     Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         'this example shows how to use Contains(NamedStyle) method of DefaultStyleCollection class.
@@ -71,11 +70,10 @@ Public Class DSCForm
         ' Each pass adds two entries, a name and then a True or False. With 5 styles the list
         ' grows by 10 lines.
         For Each named1 In FarPoint.Win.Spread.DefaultStyleCollection.Styles
-            ' The name must be added before SetSelected(0, True), or an empty list box has no
-            ' index 0 to select.
+            ' The name must be added before it is selected, as the last item of the list box.
             ListBox1.Items.Add(named1.Name)
             'selects item in the ListBox.
-            ListBox1.SetSelected(0, True)
+            ListBox1.SetSelected(ListBox1.Items.Count - 1, True)
             'checks the default style using Contains method and finds the selected item using Find method for given style name.
             contained = accstyles.Contains(accstyles.Find(ListBox1.SelectedItem.ToString()))
             ' The Boolean is added as text, so the list alternates between names and "True" or
@@ -147,10 +145,10 @@ Public Class DSCForm
         'adds to List box with item name.
         Dim named1 As FarPoint.Win.Spread.NamedStyle
         For Each named1 In FarPoint.Win.Spread.DefaultStyleCollection.Styles
-            ' An item has to exist before index 0 can be selected on the next line.
+            ' The name is added first, so that the next line selects it as the last item.
             ListBox1.Items.Add(named1.Name)
             'selects item in the ListBox.
-            ListBox1.SetSelected(0, True)
+            ListBox1.SetSelected(ListBox1.Items.Count - 1, True)
             'checks the default style using Contains method and finds the selected item using Find method for given style name.
             contained = accstyles.Contains(accstyles.Find(ListBox1.SelectedItem.ToString()))
             ' Output alternates between a name and its True or False result, adding two entries
