@@ -128,6 +128,10 @@ Public Class Part2Tests
         Pick(sample, "CopyTo")
         Assert.Equal(14, Member(Of ListBox)(sample, "ListBox1").Items.Count)
         Assert.Equal("Colorful2", Member(Of ListBox)(sample, "ListBox2").Items(0).ToString())
+        ' A second listing appends another batch, whose fifth name is the fifth skin.
+        Answering(Sub() Pick(sample, "GetAt"))
+        Member(Of ListBox)(sample, "ListBox1").SelectedIndex = 18
+        Assert.Equal("4", Member(Of TextBox)(sample, "TextBox2").Text)
         Pick(sample, "Colorful2")
         Assert.Equal(Color.DarkOrange.ToArgb(), Spread(sample).ActiveSheet.ColumnHeader.DefaultStyle.BackColor.ToArgb())
     End Sub
@@ -139,6 +143,13 @@ Public Class Part2Tests
         Dim shown As String() = List(sample)
         Assert.Equal(10, shown.Length)
         Assert.Equal({"DataAreaDefault", "True"}, shown.Take(2))
+        ' After other output, Find and Contains still look up each style's own name.
+        Pick(sample, "恢复")
+        Pick(sample, "Count")
+        Pick(sample, "Find")
+        Pick(sample, "Contains")
+        Assert.Equal({"5", "DataAreaDefault", "True"}, List(sample).Take(3))
+        Assert.Equal({"CornerDefault", "True"}, List(sample).Skip(19))
     End Sub
 
     <Fact>

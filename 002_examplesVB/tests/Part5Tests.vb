@@ -60,6 +60,8 @@ Public Class Part5Tests
         Assert.Equal("True", List(sample).Last())
         Pick(sample, "CopyTo(Array,Int32)")
         Assert.Equal("集合中第一个样式名称为 StyleHeaders", Member(Of Label)(sample, "Label1").Text)
+        Pick(sample, "Add(String,String)")
+        Assert.Equal(Color.LightBlue.ToArgb(), Spread(sample).ActiveSheet.ColumnHeader.DefaultStyle.BackColor.ToArgb())
     End Sub
 
     <Fact>
