@@ -58,7 +58,7 @@ INSERT INTO Products VALUES (8, 'Honey Cake', 4, 3, '20 boxes', 40.0, 6, 0, 0, 0
 CREATE TABLE Orders (OrderID INT PRIMARY KEY, CustomerID TEXT, EmployeeID INT, OrderDate DATETIME, RequiredDate DATETIME,
   ShippedDate DATETIME, ShipVia INT, Freight CURRENCY, ShipName TEXT, ShipAddress TEXT, ShipCity TEXT, ShipRegion TEXT,
   ShipPostalCode TEXT, ShipCountry TEXT);
-CREATE TABLE [Order Details] (OrderID INT, ProductID INT, UnitPrice CURRENCY, Quantity INT, Discount REAL, PRIMARY KEY (OrderID, ProductID));
+CREATE TABLE [Order Details] (OrderID INT NOT NULL, ProductID INT NOT NULL, UnitPrice CURRENCY, Quantity INT, Discount REAL, PRIMARY KEY (OrderID, ProductID));
 INSERT INTO Orders VALUES (10248, 'ALPHA', 1, '2007-01-03', '2007-01-05', '2007-01-04', 1, 5.0, 'Alpha Trading', '1 First St', 'Berlin', NULL, '10115', 'Germany');
 INSERT INTO Orders VALUES (10249, 'ALPHA', 2, '2007-02-08', '2007-02-10', '2007-02-09', 2, 34.25, 'Alpha Trading', '1 First St', 'Berlin', NULL, '10115', 'Germany');
 INSERT INTO Orders VALUES (10250, 'BOLTS', 2, '2007-02-10', '2007-02-12', '2007-02-11', 1, 18.0, 'Bolt Supplies', '2 Second St', 'Oslo', NULL, '0150', 'Norway');

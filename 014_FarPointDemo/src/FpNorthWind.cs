@@ -1,5 +1,6 @@
 using System;
 using System.Data;
+using System.Data.Common;
 using System.Data.OleDb;
 using Microsoft.Win32;
 
@@ -109,11 +110,18 @@ namespace FarPoint.Demo
 
             /// <summary>
             /// Adds a line from OrderID, ProductID, UnitPrice, Quantity and Discount; true when one
-            /// row was added.
+            /// row was added, false when the database refuses it (a line with no product, say).
             /// </summary>
             public static bool Insert(object[] fields)
             {
-                return Execute("INSERT INTO [Order Details] (OrderID, ProductID, UnitPrice, Quantity, Discount) VALUES (?, ?, ?, ?, ?)", fields) == 1;
+                try
+                {
+                    return Execute("INSERT INTO [Order Details] (OrderID, ProductID, UnitPrice, Quantity, Discount) VALUES (?, ?, ?, ?, ?)", fields) == 1;
+                }
+                catch (DbException)
+                {
+                    return false;
+                }
             }
         }
 

@@ -352,8 +352,7 @@ namespace FarPoint.Demo
                                 this.dtOrderDetails.Rows[i]["Discount"]
                             };
                             // result is ANDed over every insert, so the form closes only when
-                            // every detail insert returned true; otherwise it stays open with no
-                            // message.
+                            // every detail insert returned true; otherwise it stays open and says so.
                             result &= FpNorthWind.OrderDetails.Insert(orderFields);
 
                         }
@@ -373,6 +372,13 @@ namespace FarPoint.Demo
                                 MessageBox.Show("新订单已录入。", "新订单", MessageBoxButtons.OK, MessageBoxIcon.Asterisk);
                             }
                             this.Close();
+                        }
+                        else
+                        {
+                            // The order itself is stored by now, so OK again saves it as an edit:
+                            // its header is updated and all its lines are written again.
+                            this.currentAction = ActionType.Edit;
+                            MessageBox.Show("订单明细未能全部保存。", "保存失败", MessageBoxButtons.OK, MessageBoxIcon.Warning);
                         }
                     }
                 }

@@ -131,6 +131,25 @@ namespace FarPoint.Demo.Tests
         }
 
         [Fact]
+        public void ALineTheDatabaseRefusesIsReportedAndOKAgainSavesTheOrderOnce()
+        {
+            int orders = Query("SELECT OrderID FROM Orders").Rows.Count;
+            var form = Open("btnNew");
+            Field<ComboBox>(form, "billCombo").SelectedIndex = 1;
+            Field<ComboBox>(form, "salesCombo").SelectedIndex = 2;
+            PickProduct(form, 0, "Barley Tea");
+            // The same product again empties line 2, which then has no product to store.
+            PickProduct(form, 1, "Barley Tea");
+            Assert.Equal(new[] { "保存失败" }, Answering(() => Field<Button>(form, "btnOK").PerformClick()));
+
+            PickProduct(form, 1, "Fig Jam");
+            Assert.Equal(new[] { "保存修改" }, Answering(() => Field<Button>(form, "btnOK").PerformClick()));
+            Assert.Equal(orders + 1, Query("SELECT OrderID FROM Orders").Rows.Count);
+            object id = Query("SELECT MAX(OrderID) FROM Orders").Rows[0][0];
+            Assert.Equal(new[] { 2L, 6L }, Query("SELECT ProductID FROM [Order Details] WHERE OrderID = " + id + " ORDER BY ProductID").Rows.Cast<DataRow>().Select(r => Convert.ToInt64(r[0])));
+        }
+
+        [Fact]
         public void AProductFillsItsLineAndTheSubtotalAndTheSameProductTwiceIsRefusedAndTheNextLineTakesAnother()
         {
             var form = Open("btnNew");
