@@ -57,7 +57,7 @@ namespace examplesCSharp
             // This starts 15 units below the doctor title at +235, using the same half-width,
             // half-height size as the first report.
             fpSpreadBound2 = new Rectangle(e.PageBounds.X, e.PageBounds.Y + 250, e.PageBounds.Width / 2, e.PageBounds.Height / 2);
-            int page = op1_Spread.GetOwnerPrintPageCount(e.Graphics, fpSpreadBounds, 0);
+            int page = op1_Spread.GetOwnerPrintPageCount(e.Graphics, fpSpreadBound2, 0);
 
             if (page > pageIndex)
             {
