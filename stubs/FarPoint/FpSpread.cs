@@ -1010,6 +1010,8 @@ namespace FarPoint.Win.Spread
                 }
             }
             g.Clip = clip;
+            // Freed here, not left to the finalizer thread, whose GdipDeleteRegion could abort the program.
+            clip.Dispose();
             // The corner goes over the headings scrolled under it.
             if (corner.Width > 0)
             {
