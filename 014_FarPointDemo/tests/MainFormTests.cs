@@ -145,8 +145,7 @@ namespace FarPoint.Demo.Tests
             PickProduct(form, 1, "Fig Jam");
             Assert.Equal(new[] { "保存修改" }, Answering(() => Field<Button>(form, "btnOK").PerformClick()));
             Assert.Equal(orders + 1, Query("SELECT OrderID FROM Orders").Rows.Count);
-            object id = Query("SELECT MAX(OrderID) FROM Orders").Rows[0][0];
-            Assert.Equal(new[] { 2L, 6L }, Query("SELECT ProductID FROM [Order Details] WHERE OrderID = " + id + " ORDER BY ProductID").Rows.Cast<DataRow>().Select(r => Convert.ToInt64(r[0])));
+            Assert.Equal(new[] { 2L, 6L }, Query("SELECT ProductID FROM [Order Details] WHERE OrderID = (SELECT MAX(OrderID) FROM Orders) ORDER BY ProductID").Rows.Cast<DataRow>().Select(r => Convert.ToInt64(r[0])));
         }
 
         [Fact]
